@@ -1,0 +1,4 @@
+Partial Class frmSalesInvNewInvoice
+    Inherits System.Windows.Forms.Form
+
+End Class

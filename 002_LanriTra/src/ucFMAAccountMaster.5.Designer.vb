@@ -1,0 +1,53 @@
+Partial Class ucFMAAccountMaster
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents pnlData As System.Windows.Forms.Panel
+    Friend WithEvents pnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents linData_7 As TJUI1.ucTJContlsLine
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents linData_6 As TJUI1.ucTJContlsLine
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents pnlData_1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlData_2 As System.Windows.Forms.Panel
+    Friend WithEvents tjlblLanguage As ucTJLabel
+    Friend WithEvents tjcboLanguage As ucTJCombo
+    Friend WithEvents tjlblCurrency_2 As ucTJLabel
+    Friend WithEvents tjcboCurrency_2 As ucTJCombo
+    Friend WithEvents tjlblCountry_2 As ucTJLabel
+    Friend WithEvents tjcboCountry_2 As ucTJCombo
+    Friend WithEvents tjtxtPostCode_2 As ucTJTextBox
+    Friend WithEvents linData_3 As TJUI1.ucTJContlsLine
+    Friend WithEvents pnlAccount As System.Windows.Forms.Panel
+    Friend WithEvents tjtxtAccount As ucTJTextBox
+    Friend WithEvents tjtxtAddressLine_5 As ucTJTextBox
+    Friend WithEvents tjtxtAddressLine_4 As ucTJTextBox
+    Friend WithEvents tjtxtAddressLine_3 As ucTJTextBox
+    Friend WithEvents tjtxtAddressLine_2 As ucTJTextBox
+    Friend WithEvents tjtxtAddressLine_1 As ucTJTextBox
+    Friend WithEvents tjtxtRelatedAccount As ucTJTextBox
+    Friend WithEvents linData_1 As TJUI1.ucTJContlsLine
+    Friend WithEvents tjtxtAccrualAccount As ucTJTextBox
+    Friend WithEvents tjcboCurrency_1 As ucTJCombo
+    Friend WithEvents tjcboRevaluation As ucTJCombo
+    Friend WithEvents linData_5 As TJUI1.ucTJContlsLine
+    Friend WithEvents linData_4 As TJUI1.ucTJContlsLine
+    Friend WithEvents tjcboAnalysisRule As ucTJCombo
+    Friend WithEvents tjcboAnalysisType As ucTJCombo
+    Friend WithEvents tjcboYearEndExcept As ucTJCombo
+    Friend WithEvents tjtxtCostCentre As ucTJTextBox
+    Friend WithEvents tjcboReportingLine As ucTJCombo
+    Friend WithEvents tjtxtTaxLineNo As ucTJTextBox
+    Friend WithEvents tjcboBudgetCode As ucTJCombo
+    Friend WithEvents tjtxtAlternateAccount As ucTJTextBox
+    Friend WithEvents tjtxtProject As ucTJTextBox
+    Friend WithEvents tjlblReportingLine As ucTJLabel
+    Friend WithEvents tjlblBudgetReporting As ucTJLabel
+    Friend WithEvents tjlblRevalutaion As ucTJLabel
+    Friend WithEvents tjlblYearEndExcept As ucTJLabel
+    Friend WithEvents tjlblAnalysisRule As ucTJLabel
+    Friend WithEvents tjtxtACode As ucTJTextBox
+    Friend WithEvents tjtxtFixedAsset As ucTJTextBox
+End Class

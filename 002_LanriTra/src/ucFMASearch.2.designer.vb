@@ -1,0 +1,54 @@
+Partial Class ucFMASearch
+  Inherits System.Windows.Forms.UserControl
+
+  Friend WithEvents pnlGridContain As System.Windows.Forms.Panel
+  Public WithEvents txtAddressDrop As System.Windows.Forms.TextBox
+  Friend WithEvents fgData As C1.Win.C1FlexGrid.C1FlexGrid
+  Public WithEvents pnlButtons As System.Windows.Forms.Panel
+  Public WithEvents btnFindNow As System.Windows.Forms.Button
+  Public WithEvents btnNewSearch As System.Windows.Forms.Button
+  Public WithEvents btnEscape As System.Windows.Forms.Button
+  Public WithEvents btnStop As System.Windows.Forms.Button
+  Friend WithEvents pnlSearch As System.Windows.Forms.Panel
+  Friend WithEvents pnlAccountLedgers As System.Windows.Forms.Panel
+  Public WithEvents chkAccountCreditors As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_9 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_8 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_7 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_6 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_5 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_4 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_3 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_2 As System.Windows.Forms.CheckBox
+  Public WithEvents chkAccountLedger_1 As System.Windows.Forms.CheckBox
+  Friend WithEvents lblSublegders As System.Windows.Forms.Label
+  Public WithEvents chkAccountDebtors As System.Windows.Forms.CheckBox
+  Public WithEvents pnlStatus As System.Windows.Forms.Panel
+  Public WithEvents chkStatus_2 As System.Windows.Forms.CheckBox
+  Public WithEvents chkStatus_3 As System.Windows.Forms.CheckBox
+  Public WithEvents chkStatus_1 As System.Windows.Forms.CheckBox
+  Public WithEvents lblStatus As System.Windows.Forms.Label
+  Public WithEvents pnlAccountSubLedgerPCodePhone As System.Windows.Forms.Panel
+  Public WithEvents lblVAT As System.Windows.Forms.Label
+  Public WithEvents lblTelephone As System.Windows.Forms.Label
+  Public WithEvents lblPostcode As System.Windows.Forms.Label
+  Public WithEvents pnlSearchString As System.Windows.Forms.Panel
+  Public WithEvents lblSearchString As System.Windows.Forms.Label
+  Public WithEvents pnlAccountSearchRange As System.Windows.Forms.Panel
+  Public WithEvents optAccountSearchWithin_1 As System.Windows.Forms.RadioButton
+  Public WithEvents optAccountSearchWithin_0 As System.Windows.Forms.RadioButton
+  Public WithEvents lblSearch As System.Windows.Forms.Label
+  Public WithEvents pnlAccount_All As System.Windows.Forms.Panel
+  Public WithEvents optAccountType_1 As System.Windows.Forms.RadioButton
+  Public WithEvents optAccountType_0 As System.Windows.Forms.RadioButton
+  Public WithEvents pnlAssLedger As System.Windows.Forms.Panel
+  Public WithEvents lblAssetLedgerDesc As System.Windows.Forms.Label
+  Public WithEvents lblAssLedger As System.Windows.Forms.Label
+  Friend WithEvents pnlLine1 As ucTJLine
+  Friend WithEvents pnlLine2 As ucTJLine
+  Friend WithEvents pnlGridLineTop As ucTJLine
+  Friend WithEvents pnlLineSeparator As ucTJLine
+  Friend WithEvents tjtxtAssLedger As ucTJTextBox
+  Friend WithEvents tjtxtAccountPostcode As ucTJTextBox
+  Friend WithEvents tjtxtVATReg As ucTJTextBox
+End Class

@@ -1,0 +1,379 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ucFennofenSuppliers
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucFennofenSuppliers))
+        Me.SplitContainer = New System.Windows.Forms.SplitContainer()
+        Me.pnlData = New System.Windows.Forms.Panel()
+        Me.linData = New TJUI1.ucTJContlsLine()
+        Me.pnlButtons = New System.Windows.Forms.Panel()
+        Me.lblResetAddress = New System.Windows.Forms.LinkLabel()
+        Me.UcTJContlsLine2 = New TJUI1.ucTJContlsLine()
+        Me.btnExport = New System.Windows.Forms.Button()
+        Me.btnDelete = New System.Windows.Forms.Button()
+        Me.btnEdit = New System.Windows.Forms.Button()
+        Me.btnAdd = New System.Windows.Forms.Button()
+        Me.fgData = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.pnlData2 = New System.Windows.Forms.Panel()
+        Me.pnlButtons2 = New System.Windows.Forms.Panel()
+        Me.btnEditContact = New System.Windows.Forms.Button()
+        Me.btnDeleteContact = New System.Windows.Forms.Button()
+        Me.btnAddContact = New System.Windows.Forms.Button()
+        Me.linData2 = New TJUI1.ucTJContlsLine()
+        Me.fgData2 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        CType(Me.SplitContainer, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer.Panel1.SuspendLayout()
+        Me.SplitContainer.Panel2.SuspendLayout()
+        Me.SplitContainer.SuspendLayout()
+        Me.pnlData.SuspendLayout()
+        Me.pnlButtons.SuspendLayout()
+        CType(Me.fgData, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlData2.SuspendLayout()
+        Me.pnlButtons2.SuspendLayout()
+        CType(Me.fgData2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainer
+        '
+        Me.SplitContainer.BackColor = System.Drawing.Color.White
+        Me.SplitContainer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.SplitContainer.Name = "SplitContainer"
+        '
+        'SplitContainer.Panel1
+        '
+        Me.SplitContainer.Panel1.BackColor = System.Drawing.SystemColors.Control
+        Me.SplitContainer.Panel1.Controls.Add(Me.pnlData)
+        Me.SplitContainer.Panel1MinSize = 450
+        '
+        'SplitContainer.Panel2
+        '
+        Me.SplitContainer.Panel2.BackColor = System.Drawing.SystemColors.Control
+        Me.SplitContainer.Panel2.Controls.Add(Me.pnlData2)
+        Me.SplitContainer.Panel2MinSize = 270
+        Me.SplitContainer.Size = New System.Drawing.Size(1052, 590)
+        Me.SplitContainer.SplitterDistance = 775
+        Me.SplitContainer.SplitterWidth = 5
+        Me.SplitContainer.TabIndex = 112
+        Me.SplitContainer.TabStop = False
+        '
+        'pnlData
+        '
+        Me.pnlData.Controls.Add(Me.linData)
+        Me.pnlData.Controls.Add(Me.pnlButtons)
+        Me.pnlData.Controls.Add(Me.fgData)
+        Me.pnlData.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlData.Location = New System.Drawing.Point(0, 0)
+        Me.pnlData.Name = "pnlData"
+        Me.pnlData.Size = New System.Drawing.Size(775, 590)
+        Me.pnlData.TabIndex = 111
+        '
+        'linData
+        '
+        Me.linData.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.linData.ColourDarkLine = System.Drawing.Color.FromArgb(CType(CType(153, Byte), Integer), CType(CType(180, Byte), Integer), CType(CType(209, Byte), Integer))
+        Me.linData.ColourLightLine = System.Drawing.SystemColors.ButtonHighlight
+        Me.linData.Dock = System.Windows.Forms.DockStyle.Right
+        Me.linData.FlatLineSize = 1
+        Me.linData.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.linData.LineStyle = TJUI1.ucTJContlsLine.TJLineStylesEnum.Vertical
+        Me.linData.Location = New System.Drawing.Point(774, 0)
+        Me.linData.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.linData.Name = "linData"
+        Me.linData.Size = New System.Drawing.Size(1, 550)
+        Me.linData.TabIndex = 1047
+        Me.linData.TabStop = False
+        '
+        'pnlButtons
+        '
+        Me.pnlButtons.Controls.Add(Me.lblResetAddress)
+        Me.pnlButtons.Controls.Add(Me.UcTJContlsLine2)
+        Me.pnlButtons.Controls.Add(Me.btnExport)
+        Me.pnlButtons.Controls.Add(Me.btnDelete)
+        Me.pnlButtons.Controls.Add(Me.btnEdit)
+        Me.pnlButtons.Controls.Add(Me.btnAdd)
+        Me.pnlButtons.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlButtons.Location = New System.Drawing.Point(0, 550)
+        Me.pnlButtons.Name = "pnlButtons"
+        Me.pnlButtons.Size = New System.Drawing.Size(775, 40)
+        Me.pnlButtons.TabIndex = 6
+        '
+        'lblResetAddress
+        '
+        Me.lblResetAddress.AccessibleDescription = "Supp0004"
+        Me.lblResetAddress.AutoSize = True
+        Me.lblResetAddress.Location = New System.Drawing.Point(120, 6)
+        Me.lblResetAddress.Name = "lblResetAddress"
+        Me.lblResetAddress.Size = New System.Drawing.Size(162, 17)
+        Me.lblResetAddress.TabIndex = 10008
+        Me.lblResetAddress.TabStop = True
+        Me.lblResetAddress.Text = "Use FMA Account Address"
+        Me.lblResetAddress.Visible = False
+        '
+        'UcTJContlsLine2
+        '
+        Me.UcTJContlsLine2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.UcTJContlsLine2.ColourDarkLine = System.Drawing.Color.FromArgb(CType(CType(153, Byte), Integer), CType(CType(180, Byte), Integer), CType(CType(209, Byte), Integer))
+        Me.UcTJContlsLine2.ColourLightLine = System.Drawing.SystemColors.ButtonHighlight
+        Me.UcTJContlsLine2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.UcTJContlsLine2.FlatLineSize = 1
+        Me.UcTJContlsLine2.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.UcTJContlsLine2.LineStyle = TJUI1.ucTJContlsLine.TJLineStylesEnum.Vertical
+        Me.UcTJContlsLine2.Location = New System.Drawing.Point(774, 0)
+        Me.UcTJContlsLine2.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.UcTJContlsLine2.Name = "UcTJContlsLine2"
+        Me.UcTJContlsLine2.Size = New System.Drawing.Size(1, 40)
+        Me.UcTJContlsLine2.TabIndex = 1049
+        Me.UcTJContlsLine2.TabStop = False
+        '
+        'btnExport
+        '
+        Me.btnExport.BackColor = System.Drawing.SystemColors.Control
+        Me.btnExport.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnExport.Enabled = False
+        Me.btnExport.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnExport.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnExport.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnExport.Location = New System.Drawing.Point(10, 0)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnExport.Size = New System.Drawing.Size(90, 26)
+        Me.btnExport.TabIndex = 1
+        Me.btnExport.Text = "Export"
+        Me.btnExport.UseVisualStyleBackColor = False
+        '
+        'btnDelete
+        '
+        Me.btnDelete.BackColor = System.Drawing.SystemColors.Control
+        Me.btnDelete.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnDelete.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnDelete.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnDelete.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnDelete.Location = New System.Drawing.Point(670, 0)
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnDelete.Size = New System.Drawing.Size(90, 26)
+        Me.btnDelete.TabIndex = 4
+        Me.btnDelete.Text = "Remove"
+        Me.btnDelete.UseVisualStyleBackColor = False
+        '
+        'btnEdit
+        '
+        Me.btnEdit.BackColor = System.Drawing.SystemColors.Control
+        Me.btnEdit.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnEdit.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnEdit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnEdit.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnEdit.Location = New System.Drawing.Point(570, 0)
+        Me.btnEdit.Name = "btnEdit"
+        Me.btnEdit.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnEdit.Size = New System.Drawing.Size(90, 26)
+        Me.btnEdit.TabIndex = 3
+        Me.btnEdit.Text = "Edit"
+        Me.btnEdit.UseVisualStyleBackColor = False
+        '
+        'btnAdd
+        '
+        Me.btnAdd.BackColor = System.Drawing.SystemColors.Control
+        Me.btnAdd.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnAdd.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnAdd.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnAdd.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnAdd.Location = New System.Drawing.Point(470, 0)
+        Me.btnAdd.Name = "btnAdd"
+        Me.btnAdd.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnAdd.Size = New System.Drawing.Size(90, 26)
+        Me.btnAdd.TabIndex = 2
+        Me.btnAdd.Text = "Register"
+        Me.btnAdd.UseVisualStyleBackColor = False
+        '
+        'fgData
+        '
+        Me.fgData.AllowDragging = C1.Win.C1FlexGrid.AllowDraggingEnum.None
+        Me.fgData.AllowEditing = False
+        Me.fgData.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.FixedOnly
+        Me.fgData.AutoSearch = C1.Win.C1FlexGrid.AutoSearchEnum.FromTop
+        Me.fgData.BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.Light3D
+        Me.fgData.ColumnInfo = "8,0,2,0,0,120,Columns:"
+        Me.fgData.FocusRect = C1.Win.C1FlexGrid.FocusRectEnum.None
+        Me.fgData.Location = New System.Drawing.Point(10, 10)
+        Me.fgData.Margin = New System.Windows.Forms.Padding(3, 7, 3, 7)
+        Me.fgData.Name = "fgData"
+        Me.fgData.Rows.Count = 3
+        Me.fgData.Rows.DefaultSize = 24
+        Me.fgData.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.Row
+        Me.fgData.Size = New System.Drawing.Size(750, 530)
+        Me.fgData.StyleInfo = resources.GetString("fgData.StyleInfo")
+        Me.fgData.TabIndex = 0
+        Me.fgData.Tag = "0"
+        '
+        'pnlData2
+        '
+        Me.pnlData2.Controls.Add(Me.pnlButtons2)
+        Me.pnlData2.Controls.Add(Me.linData2)
+        Me.pnlData2.Controls.Add(Me.fgData2)
+        Me.pnlData2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlData2.Location = New System.Drawing.Point(0, 0)
+        Me.pnlData2.Name = "pnlData2"
+        Me.pnlData2.Size = New System.Drawing.Size(272, 590)
+        Me.pnlData2.TabIndex = 112
+        '
+        'pnlButtons2
+        '
+        Me.pnlButtons2.Controls.Add(Me.btnEditContact)
+        Me.pnlButtons2.Controls.Add(Me.btnDeleteContact)
+        Me.pnlButtons2.Controls.Add(Me.btnAddContact)
+        Me.pnlButtons2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlButtons2.Location = New System.Drawing.Point(1, 550)
+        Me.pnlButtons2.Name = "pnlButtons2"
+        Me.pnlButtons2.Size = New System.Drawing.Size(271, 40)
+        Me.pnlButtons2.TabIndex = 1048
+        '
+        'btnEditContact
+        '
+        Me.btnEditContact.BackColor = System.Drawing.SystemColors.Control
+        Me.btnEditContact.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnEditContact.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnEditContact.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnEditContact.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnEditContact.Location = New System.Drawing.Point(95, 0)
+        Me.btnEditContact.Name = "btnEditContact"
+        Me.btnEditContact.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnEditContact.Size = New System.Drawing.Size(80, 26)
+        Me.btnEditContact.TabIndex = 7
+        Me.btnEditContact.Text = "Edit"
+        Me.btnEditContact.UseVisualStyleBackColor = False
+        '
+        'btnDeleteContact
+        '
+        Me.btnDeleteContact.BackColor = System.Drawing.SystemColors.Control
+        Me.btnDeleteContact.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnDeleteContact.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnDeleteContact.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnDeleteContact.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnDeleteContact.Location = New System.Drawing.Point(180, 0)
+        Me.btnDeleteContact.Name = "btnDeleteContact"
+        Me.btnDeleteContact.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnDeleteContact.Size = New System.Drawing.Size(80, 26)
+        Me.btnDeleteContact.TabIndex = 8
+        Me.btnDeleteContact.Text = "Remove"
+        Me.btnDeleteContact.UseVisualStyleBackColor = False
+        '
+        'btnAddContact
+        '
+        Me.btnAddContact.BackColor = System.Drawing.SystemColors.Control
+        Me.btnAddContact.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btnAddContact.FlatAppearance.BorderColor = System.Drawing.SystemColors.ButtonShadow
+        Me.btnAddContact.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnAddContact.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnAddContact.Location = New System.Drawing.Point(10, 0)
+        Me.btnAddContact.Name = "btnAddContact"
+        Me.btnAddContact.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.btnAddContact.Size = New System.Drawing.Size(80, 26)
+        Me.btnAddContact.TabIndex = 6
+        Me.btnAddContact.Text = "Add"
+        Me.btnAddContact.UseVisualStyleBackColor = False
+        '
+        'linData2
+        '
+        Me.linData2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.linData2.ColourDarkLine = System.Drawing.Color.FromArgb(CType(CType(153, Byte), Integer), CType(CType(180, Byte), Integer), CType(CType(209, Byte), Integer))
+        Me.linData2.ColourLightLine = System.Drawing.SystemColors.ButtonHighlight
+        Me.linData2.Dock = System.Windows.Forms.DockStyle.Left
+        Me.linData2.FlatLineSize = 1
+        Me.linData2.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.linData2.LineStyle = TJUI1.ucTJContlsLine.TJLineStylesEnum.Vertical
+        Me.linData2.Location = New System.Drawing.Point(0, 0)
+        Me.linData2.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.linData2.Name = "linData2"
+        Me.linData2.Size = New System.Drawing.Size(1, 590)
+        Me.linData2.TabIndex = 1046
+        Me.linData2.TabStop = False
+        '
+        'fgData2
+        '
+        Me.fgData2.AllowDragging = C1.Win.C1FlexGrid.AllowDraggingEnum.None
+        Me.fgData2.AllowEditing = False
+        Me.fgData2.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.FixedOnly
+        Me.fgData2.AutoSearch = C1.Win.C1FlexGrid.AutoSearchEnum.FromTop
+        Me.fgData2.BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.Light3D
+        Me.fgData2.ColumnInfo = "2,0,0,0,0,120,Columns:"
+        Me.fgData2.ExtendLastCol = True
+        Me.fgData2.FocusRect = C1.Win.C1FlexGrid.FocusRectEnum.None
+        Me.fgData2.Location = New System.Drawing.Point(10, 10)
+        Me.fgData2.Margin = New System.Windows.Forms.Padding(3, 7, 3, 7)
+        Me.fgData2.Name = "fgData2"
+        Me.fgData2.Rows.Count = 3
+        Me.fgData2.Rows.DefaultSize = 24
+        Me.fgData2.Rows.Fixed = 2
+        Me.fgData2.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.Row
+        Me.fgData2.Size = New System.Drawing.Size(250, 530)
+        Me.fgData2.StyleInfo = resources.GetString("fgData2.StyleInfo")
+        Me.fgData2.TabIndex = 5
+        Me.fgData2.Tag = "0"
+        '
+        'ucFennofenSuppliers
+        '
+        Me.AccessibleDescription = "Suppluers"
+        Me.AccessibleName = ""
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 17.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.SplitContainer)
+        Me.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.Name = "ucFennofenSuppliers"
+        Me.Size = New System.Drawing.Size(1052, 590)
+        Me.SplitContainer.Panel1.ResumeLayout(False)
+        Me.SplitContainer.Panel2.ResumeLayout(False)
+        CType(Me.SplitContainer, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer.ResumeLayout(False)
+        Me.pnlData.ResumeLayout(False)
+        Me.pnlButtons.ResumeLayout(False)
+        Me.pnlButtons.PerformLayout()
+        CType(Me.fgData, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlData2.ResumeLayout(False)
+        Me.pnlButtons2.ResumeLayout(False)
+        CType(Me.fgData2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents pnlData As Panel
+    Friend WithEvents pnlButtons As Panel
+    Public WithEvents btnExport As Button
+    Public WithEvents btnDelete As Button
+    Public WithEvents btnEdit As Button
+    Public WithEvents btnAdd As Button
+    Friend WithEvents fgData As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents SplitContainer As SplitContainer
+    Friend WithEvents pnlData2 As Panel
+    Friend WithEvents pnlButtons2 As Panel
+    Public WithEvents btnEditContact As Button
+    Public WithEvents btnDeleteContact As Button
+    Public WithEvents btnAddContact As Button
+    Friend WithEvents linData2 As TJUI1.ucTJContlsLine
+    Friend WithEvents fgData2 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents linData As TJUI1.ucTJContlsLine
+    Friend WithEvents UcTJContlsLine2 As TJUI1.ucTJContlsLine
+    Friend WithEvents lblResetAddress As LinkLabel
+End Class

@@ -1,0 +1,133 @@
+Partial Public Class ucSalesInvoiceIFCorrections
+  Inherits UserControl
+
+  ''' <summary>
+  ''' Builds a SQL CASE expression that maps each numeric STATUS code to its message text. It is
+  ''' meant to be placed in a query's select list, where the resulting column keeps the name STATUS.
+  ''' The string is built on the first call, stored in mstrTranslateStatusCodes, and returned
+  ''' unchanged on later calls, so message texts are looked up only once while that field holds a
+  ''' value.
+  ''' </summary>
+  Private Function TranslateStatusCodes() As String
+
+    ' The expression is rebuilt only while the cached field is Nothing. Setting the field back to
+    ' Nothing is the only way shown here to make the next call look up the LGS texts again.
+    If mstrTranslateStatusCodes Is Nothing Then
+
+      ' The timer is started only on the path that builds the string, so the trace below measures
+      ' just the LGS lookups and the concatenation, not calls that return the cached value.
+      Dim swElapsed As Stopwatch = Stopwatch.StartNew()
+
+      ' Each WHEN clause is written as WHEN, the code from CStr, THEN, and the message in single
+      ' quotes. For example, status 121 yields WHEN 121 THEN followed by the quoted text LGS
+      ' returns for msgFieldInvalid with the Account label passed in. Every message goes through
+      ' Replace, which doubles any single quote so the text cannot end the SQL literal early: a
+      ' translation such as Can't becomes 'Can''t' in the SQL. The codes are all distinct, so the
+      ' order of the WHEN clauses does not change which message a row gets, even where they are
+      ' not in numeric order. The CASE has no ELSE, so by standard SQL a STATUS value not listed
+      ' here gives NULL. Messages that take two field labels, such as code 131, pass both labels
+      ' to LGS after the empty argument. The code-211 branch places the literal 1 and a space
+      ' inside the quotes before the looked-up text. Any change to the set of status codes must be
+      ' made here, and on an instance whose cached string is already built it takes effect only
+      ' after that cache is cleared.
+      mstrTranslateStatusCodes = "(CASE STATUS WHEN " & CStr(100) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
+       & "' WHEN " & CStr(101) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
+       & "' WHEN " & CStr(112) & " THEN '" _
+       & Replace(LGS("msgFieldNotAllowed", "%1 is not allowed.", , LGS("litVoucherNumber", "Voucher Number")), "'", "''") _
+       & "' WHEN " & CStr(115) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litBookText", "Book Text")), "'", "''") _
+       & "' WHEN " & CStr(121) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAccount", "Account")), "'", "''") _
+       & "' WHEN " & CStr(120) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAccount", "Account")), "'", "''") _
+       & "' WHEN " & CStr(130) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litVATCode", "VAT Code")), "'", "''") _
+       & "' WHEN " & CStr(131) & " THEN '" _
+       & Replace(LGS("msgField1NotAllowedWithField2", "%1 is not allowed with %2.", _
+         , LGS("litVATCode", "VAT Code"), LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
+       & "' WHEN " & CStr(132) & " THEN '" _
+       & Replace(LGS("msgDefaultVATRateNotFound", "A default VAT Rate could not be found the selected account."), "'", "''") _
+       & "' WHEN " & CStr(140) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCurrency", "Currency")), "'", "''") _
+       & "' WHEN " & CStr(141) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCurrency", "Currency")), "'", "''") _
+       & "' WHEN " & CStr(142) & " THEN '" _
+       & Replace(LGS("msgField1NotAllowedWithField2", "%1 is not allowed with %2.", _
+         , LGS("litCurrency", "Currency"), LGS("litAccount", "Account")), "'", "''") _
+       & "' WHEN " & CStr(150) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCurrencyRate", "Currency Rate")), "'", "''") _
+       & "' WHEN " & CStr(151) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCurrencyRate", "Currency Rate")), "'", "''") _
+       & "' WHEN " & CStr(160) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litInvoiceLanguage", "Invoice Language")), "'", "''") _
+       & "' WHEN " & CStr(161) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litInvoiceLanguage", "Invoice Language")), "'", "''") _
+       & "' WHEN " & CStr(170) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litNetTotal", "Net Total")), "'", "''") _
+       & "' WHEN " & CStr(200) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litNarrative", "Narrative")), "'", "''") _
+       & "' WHEN " & CStr(210) & " THEN '" _
+       & Replace(LGS("msgFieldSumToMatchFieldValue", "The sum of the %1 must equal the %2 value.", _
+         , LGS("litInvoiceLineAmount", "Invoice Line Amount"), LGS("litInvoiceAmount", "Invoice Amount")), "'", "''") _
+       & "' WHEN " & CStr(211) & " THEN '1 " _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litInvoiceLineAmount", "Invoice Line Amount")), "'", "''") _
+       & "' WHEN " & CStr(212) & " THEN '" _
+       & Replace(LGS("msgVATReconciliationConfirmNet", "VAT reconciliation - confirm Net Amount."), "'", "''") _
+       & "' WHEN " & CStr(300) & " THEN '" _
+       & Replace(LGS("msgFieldSumToMatchFieldValue", "The sum of the %1 must equal the %2 value.", _
+         , LGS("litPostingLineAmount", "Posting Line Amount"), LGS("litInvoiceAmount", "Invoice Amount")), "'", "''") _
+       & "' WHEN " & CStr(310) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litPostingLineAmount", "Posting Line Amount")), "'", "''") _
+       & "' WHEN " & CStr(322) & " THEN '" _
+       & Replace(LGS("MsgFieldNotFound", "%1 not found.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
+       & "' WHEN " & CStr(321) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
+       & "' WHEN " & CStr(320) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
+       & "' WHEN " & CStr(323) & " THEN '" _
+       & Replace(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency."), "'", "''") _
+       & "' WHEN " & CStr(340) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCostCentre", "Cost Centre")), "'", "''") _
+       & "' WHEN " & CStr(341) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litProject", "Project")), "'", "''") _
+       & "' WHEN " & CStr(342) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
+       & "' WHEN " & CStr(343) & " THEN '" _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAnalysisCode", "Project")), "'", "''") _
+       & "' WHEN " & CStr(330) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCostCentre", "Cost Centre")), "'", "''") _
+       & "' WHEN " & CStr(331) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litProject", "Project")), "'", "''") _
+       & "' WHEN " & CStr(332) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
+       & "' WHEN " & CStr(333) & " THEN '" _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAnalysisCode", "Project")), "'", "''") _
+       & "' WHEN " & CStr(350) & " THEN '" _
+       & Replace(LGS("MsgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89)."), "'", "''") _
+       & "' WHEN " & CStr(400) & " THEN '" _
+       & Replace(LGS("msgNoDeferredRevenueRecords", "There are no deferred revenue records to import."), "'", "''") _
+       & "' WHEN " & CStr(410) & " THEN '" _
+       & Replace(LGS("msgDeferredRevenueStartDateRequired", "Deferred Revenue Start Date is required."), "'", "''") _
+       & "' WHEN " & CStr(420) & " THEN '" _
+       & Replace(LGS("msgDeferredRevenueOccurrencesNotValid", "Deferred Revenue Occurrences is not valid."), "'", "''") _
+       & "' WHEN " & CStr(430) & " THEN '" _
+       & Replace(LGS("msgDeferredRevenueDayOfPeriodNotValid", "Deferred Revenue Day of Period is not valid."), "'", "''") _
+       & "' WHEN " & CStr(450) & " THEN '" _
+       & Replace(LGS("msgDeferredRevenueCreditsNotEqualToDebits", "Deferred Revenue Credits to equal Debits."), "'", "''") _
+       & "' END) AS STATUS"
+
+      ' Writes the build time to the trace log, formatted by TraceTimeString from the stopwatch's
+      ' elapsed time. This runs only when the string was just built, so there is one trace line
+      ' for each time the cache is filled.
+      gTrace.Trace("Get Languages 53 translations - - - - - -" & gTrace.TraceTimeString("", swElapsed.Elapsed))
+    End If
+
+    ' Returns the same cached string on every call after the first build, so callers should not
+    ' rely on it picking up a language change made after that point.
+    Return mstrTranslateStatusCodes
+
+  End Function
+
+End Class
