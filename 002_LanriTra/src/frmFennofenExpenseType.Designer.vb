@@ -34,12 +34,12 @@ Partial Class frmFennofenExpenseType
         Me.lblPrimaryAccount = New System.Windows.Forms.Label()
         Me.pnlBuyerExpenseTypeData = New System.Windows.Forms.Panel()
         Me.lblPOLimit = New System.Windows.Forms.Label()
-        Me.tjnoPOLimit = New TJUI1.ucTJNumeric()
-        Me.tjlblSACode = New TJUI1.ucTJLabel()
-        Me.tjcboSACode = New TJUI1.ucTJCombo()
-        Me.tjcboAccount = New TJUI1.ucTJCombo()
-        Me.tjlblAccount = New TJUI1.ucTJLabel()
-        Me.tjtxtName = New TJUI1.ucTJTextBox()
+        Me.tjnoPOLimit = New ucTJNumeric()
+        Me.tjlblSACode = New ucTJLabel()
+        Me.tjcboSACode = New ucTJCombo()
+        Me.tjcboAccount = New ucTJCombo()
+        Me.tjlblAccount = New ucTJLabel()
+        Me.tjtxtName = New ucTJTextBox()
         Me.pnlButtons.SuspendLayout()
         Me.pnlData.SuspendLayout()
         Me.pnlExpenseTypeData.SuspendLayout()
@@ -225,8 +225,8 @@ Partial Class frmFennofenExpenseType
         Me.tjcboSACode.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.tjcboSACode.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
         Me.tjcboSACode.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
-        Me.tjcboSACode.ComboType = TJUI1.ucTJCombo.ComboTypes.COMBO_STANDARD
-        Me.tjcboSACode.ComboUsage = TJUI1.ucTJCombo.ComboUsages.COMBO_VALIDATION
+        Me.tjcboSACode.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
+        Me.tjcboSACode.ComboUsage = ucTJCombo.ComboUsages.COMBO_VALIDATION
         Me.tjcboSACode.DataBinding = ""
         Me.tjcboSACode.DelayValidation = False
         Me.tjcboSACode.DisplayAdditionalColums = False
@@ -250,8 +250,8 @@ Partial Class frmFennofenExpenseType
         Me.tjcboAccount.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.tjcboAccount.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
         Me.tjcboAccount.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
-        Me.tjcboAccount.ComboType = TJUI1.ucTJCombo.ComboTypes.COMBO_STANDARD
-        Me.tjcboAccount.ComboUsage = TJUI1.ucTJCombo.ComboUsages.COMBO_VALIDATION
+        Me.tjcboAccount.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
+        Me.tjcboAccount.ComboUsage = ucTJCombo.ComboUsages.COMBO_VALIDATION
         Me.tjcboAccount.DataBinding = ""
         Me.tjcboAccount.DelayValidation = False
         Me.tjcboAccount.DisplayAdditionalColums = False
@@ -311,8 +311,8 @@ Partial Class frmFennofenExpenseType
         Me.tjtxtName.Size = New System.Drawing.Size(460, 22)
         Me.tjtxtName.TabIndex = 0
         Me.tjtxtName.Tag = ""
-        Me.tjtxtName.TextBoxType = TJUI1.ucTJTextBox.TextBoxTypes.TEXTBOX_STANDARD
-        Me.tjtxtName.TextBoxUsage = TJUI1.ucTJTextBox.TextBoxUsages.TEXTBOX_RANGE_FILTER
+        Me.tjtxtName.TextBoxType = ucTJTextBox.TextBoxTypes.TEXTBOX_STANDARD
+        Me.tjtxtName.TextBoxUsage = ucTJTextBox.TextBoxUsages.TEXTBOX_RANGE_FILTER
         Me.tjtxtName.TJLabelControl = Nothing
         Me.tjtxtName.ValueIsNumeric = False
         '
@@ -353,16 +353,16 @@ Partial Class frmFennofenExpenseType
     Public WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents pnlButtons As System.Windows.Forms.Panel
     Friend WithEvents pnlData As System.Windows.Forms.Panel
-    Friend WithEvents tjtxtName As TJUI1.ucTJTextBox
+    Friend WithEvents tjtxtName As ucTJTextBox
     Friend WithEvents lblName As System.Windows.Forms.Label
     Friend WithEvents pnlExpenseTypeData As System.Windows.Forms.Panel
     Friend WithEvents pnlBuyerExpenseTypeData As System.Windows.Forms.Panel
-    Friend WithEvents tjlblAccount As TJUI1.ucTJLabel
+    Friend WithEvents tjlblAccount As ucTJLabel
     Friend WithEvents lblPrimaryAccount As System.Windows.Forms.Label
-    Friend WithEvents tjnoPOLimit As TJUI1.ucTJNumeric
+    Friend WithEvents tjnoPOLimit As ucTJNumeric
     Friend WithEvents lblPOLimit As System.Windows.Forms.Label
-    Friend WithEvents tjcboAccount As TJUI1.ucTJCombo
-    Friend WithEvents tjcboSACode As TJUI1.ucTJCombo
+    Friend WithEvents tjcboAccount As ucTJCombo
+    Friend WithEvents tjcboSACode As ucTJCombo
     Friend WithEvents lblSACode As System.Windows.Forms.Label
-    Friend WithEvents tjlblSACode As TJUI1.ucTJLabel
+    Friend WithEvents tjlblSACode As ucTJLabel
 End Class

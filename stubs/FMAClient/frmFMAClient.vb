@@ -1,0 +1,95 @@
+' Stand-in for the FMA Client's main window: it starts the FMA applications, sends them the
+' function codes the user types (the first one from the command line), shows what they answer and
+' send back, holds their embedded controls, and ends them through Quit when it closes.
+Imports System.Configuration
+
+Public Class frmFMAClient
+    Inherits Form
+
+    Private WithEvents txtCode As New TextBox With {.Dock = DockStyle.Fill}
+    Private WithEvents btnSend As New Button With {.Text = "Communicate", .Dock = DockStyle.Right, .Width = 110}
+    Private ReadOnly txtLog As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Bottom, .Height = 140}
+    Private ReadOnly pnlEmbedded As New Panel With {.Dock = DockStyle.Fill}
+    Private WithEvents tmrAutoClose As New Timer
+    Private ReadOnly mFirstCode As String
+    Private mFMAApps As Object
+
+    Public Sub New(FirstCode As String)
+        mFirstCode = FirstCode
+        Text = "FMA Client"
+        ClientSize = New Size(1000, 700)
+        Dim pnlCode As New Panel With {.Dock = DockStyle.Top, .Height = 26}
+        pnlCode.Controls.Add(txtCode)
+        pnlCode.Controls.Add(btnSend)
+        Controls.Add(pnlEmbedded)
+        Controls.Add(txtLog)
+        Controls.Add(pnlCode)
+        AcceptButton = btnSend
+        tmrAutoClose.Interval = CInt(ConfigurationManager.AppSettings("AutoCloseSeconds")) * 1000
+    End Sub
+
+    Private Sub frmFMAClient_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If mFirstCode <> "" Then
+            txtCode.Text = mFirstCode
+            SendCode(mFirstCode)
+        End If
+    End Sub
+
+    ''' <summary>Starts the applications on first use, as the host does, and sends one code.</summary>
+    Private Sub SendCode(Parameters As String)
+        If mFMAApps Is Nothing Then
+            mFMAApps = New LanriTra.FMAClient_Interface
+            mFMAApps.Initialise(New clsFMACApp(Me))
+            Log("Initialise", If(mFMAApps.IsRunning, "running", "failed"))
+        End If
+        Log("Communicate " & Parameters, mFMAApps.Communicate(True, Parameters))
+    End Sub
+
+    Private Sub btnSend_Click(sender As Object, e As EventArgs) Handles btnSend.Click
+        SendCode(txtCode.Text)
+    End Sub
+
+    Public Sub Log(What As String, Data As String)
+        txtLog.AppendText(Now.ToString("HH:mm:ss") & " " & What & ": " & Data & vbCrLf)
+        Console.WriteLine(What & ": " & Data)
+    End Sub
+
+    Public Sub Embed(EmbeddedControl As Control)
+        EmbeddedControl.Dock = DockStyle.Fill
+        pnlEmbedded.Controls.Add(EmbeddedControl)
+        EmbeddedControl.BringToFront()
+    End Sub
+
+    Public Sub Unembed(EmbeddedControl As Control)
+        pnlEmbedded.Controls.Remove(EmbeddedControl)
+    End Sub
+
+    Public Sub RestartAutoCloseTimer()
+        tmrAutoClose.Stop()
+        tmrAutoClose.Start()
+    End Sub
+
+    ''' <summary>Once the applications have nothing open, the host lets them go.</summary>
+    Private Sub tmrAutoClose_Tick(sender As Object, e As EventArgs) Handles tmrAutoClose.Tick
+        tmrAutoClose.Stop()
+        If mFMAApps IsNot Nothing AndAlso Not mFMAApps.IsActive Then
+            mFMAApps.FMAAutoClose = True
+            mFMAApps = Nothing
+            Log("AutoClose", "FMA applications closed")
+        End If
+    End Sub
+
+    Private Sub frmFMAClient_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If mFMAApps IsNot Nothing Then mFMAApps.Quit()
+    End Sub
+
+End Class
+
+Module modFMAClient
+    ''' <summary>FMAClient.exe [function code], e.g. FMAClient.exe EVENTLOG</summary>
+    <STAThread>
+    Public Sub Main(Args As String())
+        Application.EnableVisualStyles()
+        Application.Run(New frmFMAClient(String.Join(" ", Args)))
+    End Sub
+End Module
