@@ -11,10 +11,6 @@ Imports System.Threading
 
 Partial Public Class FMAClient_Interface
 
-    Private Property fGRNMatching As ucGRNMatching
-    Private Property fFMAAAdvancedExport As ucFMAAdvancedExport
-    Private Property ucpdfsInvPDFInvoiceSelection As ucInvPDFInvoiceSelection
-    Private Property fasApproverSelection As ucInvApproverSelection
     Public WriteOnly Property FMAAutoClose() As Boolean
         Set(bolNewValue As Boolean)
             IsFMAAutoClose = True
@@ -287,7 +283,7 @@ Partial Public Class FMAClient_Interface
         InitialiseCultureFormatting(Thread.CurrentThread.CurrentCulture, FMACApp.CurrentFMAUser.Company.Number)
 
         'Put in a log msg
-        AddToEventsLog(FMACApp.SessionNumber, mstrFMAUserID, "APPS", modLogEvents.EventsRecType.SecurityAlert, , modLogEvents.EventsStartEnd.None, "000")
+        AddToEventsLog(FMACApp.SessionNumber, mstrFMAUserID, "APPS", modLogEvents.EventsRecType.ertLogVersion, , modLogEvents.EventsStartEnd.eseVersion, "000")
         gTrace.UserName = mstrFMAUserID
 
         If FMAAppsAssemblyDir Is Nothing Then

@@ -218,7 +218,7 @@ Partial Public Class FMAClient_Interface
                 ' Debtor Item Matching
 
                 ' Everytime open create new object if not the same debtor as last time...
-                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, strFunction, EventsStartEnd.enStartFunction, "000")
+                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, strFunction, EventsStartEnd.eseStart, "000")
                 ' The cached enquiry is reused only when its account number equals the whole,
                 ' untrimmed strExtraInfo and its company equals the current company; otherwise a
                 ' new one is built and loaded. For example, asking twice for "12345" in one
@@ -234,11 +234,11 @@ Partial Public Class FMAClient_Interface
                 ' as the return value, so Communicate itself returns the default "1". Start and
                 ' end events in the event log bracket this work.
                 gApp.AccessTerminalStream(DebtorItemMatchingEnquiry.GridDisplayString)  ' Send across the (DebtorAccount, CompanyNo, AccountBalance) as well
-                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, strFunction, EventsStartEnd.enEndFunction, "000")
+                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, strFunction, EventsStartEnd.eseEnd, "000")
 
             Case strFunction.Equals("SINVIF")
                 ' FMA : Sales invoice interface
-                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, Parameters, EventsStartEnd.enStartFunction, "000")
+                AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, Parameters, EventsStartEnd.eseStart, "000")
                 If hlpSINVIF Is Nothing Then
                     hlpSINVIF = New clsHelp(mstrHelpEXEPath, _
                             mstrHelpPath & strFunction, _
@@ -386,7 +386,7 @@ Partial Public Class FMAClient_Interface
                 ' strExtraInfo whenever Parameters has at least eight characters.
                 If fGRNMatching Is Nothing Then
                     fGRNMatching = New ucGRNMatching
-                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, "GRNMATCH - " & Parameters.Substring(8), EventsStartEnd.enStartFunction, "000")
+                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "GRNMATCH - " & Parameters.Substring(8), EventsStartEnd.eseStart, "000")
                 End If
 
                 ' The first three characters of strExtraInfo select the subcommand, so
@@ -495,7 +495,7 @@ Partial Public Class FMAClient_Interface
                 ' repeated subcommands within one session do not log repeated starts. hlpkey holds
                 ' the function name for this test and is then reused for the subcommand.
                 If Not FMAFunctionHasOpenForms(hlpkey) Then
-                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, "PINVA", EventsStartEnd.enStartFunction, "000")
+                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "PINVA", EventsStartEnd.eseStart, "000")
                 End If
 
                 ' When no document holder exists, one is created with an empty name, so the
@@ -818,7 +818,7 @@ Partial Public Class FMAClient_Interface
                 ' creation.
                 If fFMAAAdvancedExport Is Nothing Then
                     fFMAAAdvancedExport = New ucFMAAdvancedExport
-                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.enFunctionID, "ADVEXPT", EventsStartEnd.enStartFunction, "000")
+                    AddToEventsLog(CStr(gApp.SessionNumber), mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "ADVEXPT", EventsStartEnd.eseStart, "000")
                 End If
 
                 ' The first three characters select the subcommand, so strExtraInfo must hold at

@@ -80,7 +80,7 @@ Partial Public Class FMAClient_Interface
                 System.Windows.Forms.Application.DoEvents()
             End If
             If GeneratingDocuments Then
-                AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "DEBSTATE-RUN Generate documents - Switch to Lowest Priority", EventsStartEnd.eseInformation, "000")
+                AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "DEBSTATE-RUN Generate documents - Switch to Lowest Priority", EventsStartEnd.eseOther, "000")
                 System.Threading.Thread.CurrentThread.Priority = Threading.ThreadPriority.Lowest
                 GeneratingDocuments = False
             End If

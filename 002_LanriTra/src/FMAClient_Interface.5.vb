@@ -158,9 +158,9 @@ Partial Public Class FMAClient_Interface
         AddToEventsLog(gApp.SessionNumber,
                    mstrFMAUserID,
                    "APPS",
-                   EventsRecType.eOpenDetailed,
+                   EventsRecType.ertFunctionStartOrEnd,
                    "FMAWSO",
-                   EventsStartEnd.End,
+                   EventsStartEnd.eseEnd,
                    "000")
 
     End Sub
@@ -172,7 +172,7 @@ Partial Public Class FMAClient_Interface
         hlpADVEXPT.DisplayHelp(hlpADVEXPT.TJHelpArguments("CloseHelp"))
 
         ' The End event is logged under the function "FAMASTS" with menu number "000".
-        AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.eOpenDetailed, "FAMASTS", EventsStartEnd.End, "000")
+        AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "FAMASTS", EventsStartEnd.eseEnd, "000")
 
     End Sub
 
@@ -289,9 +289,9 @@ Partial Public Class FMAClient_Interface
         AddToEventsLog(gApp.SessionNumber,
                        mstrFMAUserID,
                        "APPS",
-                       EventsRecType.eOpenDetailed,
+                       EventsRecType.ertFunctionStartOrEnd,
                        "BSINVH",
-                       EventsStartEnd.End,
+                       EventsStartEnd.eseEnd,
                        frmClosed.FMAMenuNumber)
 
         ' When the closed form asks for another invoice, a replacement gets the same menu number

@@ -318,7 +318,7 @@ Class clsActiveReports
             Dim zugResult As New clsZUGFeRD
             ' In the ZUGFeRD branch the in-memory PDF and the target path are passed to
             ' clsZUGFeRD, and CreateSignedPDFFile is not called.
-            zugResult.AddZUGFeRDAttachment(clsZUGFeRD.ZUGFeRDSource.FMAInvoice, DocumentId, FilePath, memoryStream)
+            zugResult.AddZUGFeRDAttachment(clsZUGFeRD.ZUGFeRDSource.zsZENVIVIASalesInvoicing, DocumentId, FilePath, memoryStream)
         Else
             'Use Syncfusion to digitally sign
             Using pdfLoadedDocument As New Syncfusion.Pdf.Parsing.PdfLoadedDocument(memoryStream)

@@ -29,9 +29,9 @@ Public Class clsAssetData2
 
 		Select Case ColName
 			Case "ASS_KEY" : Return "~AssKey," & GetOLEDBVarChar & ",16,ASS_KEY~"
-			Case "ASSET_FLEX_ID" : Return "~FlexId," & ucWSODataSets.DataTypes.flexDTInteger & ",9,ASSET_FLEX_ID~"
+			Case "ASSET_FLEX_ID" : Return "~FlexId," & OleDb.OleDbType.Decimal & ",9,ASSET_FLEX_ID~"
 			Case "ASSET_FLEX_DATA" : Return "~FlexData," & GetOLEDBVarChar & ",50,ASSET_FLEX_DATA~"
-			Case "ASSET_FLEX_NO" : Return "~FlexNo," & ucWSODataSets.DataTypes.flexDTInteger & ",19,ASSET_FLEX_NO~"
+			Case "ASSET_FLEX_NO" : Return "~FlexNo," & OleDb.OleDbType.Decimal & ",19,ASSET_FLEX_NO~"
 			Case Else : Return ""
 		End Select
 

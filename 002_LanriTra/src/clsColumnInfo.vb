@@ -189,12 +189,12 @@ Public Class clsColumnInfo
                         ' customer accounts, and a zero searches income accounts. Both calls fill
                         ' Status by reference.
                         If Value.ToString.Substring(0, 1).Equals("0") = False Then
-                            If modZENVIVIASalesInvoiceImport.GetCustomerAccountInfo(CStr(Value), ZENVIVIACompany, "", "", "", "", "", Status, False) = False Then
+                            If modFMASalesInvoiceImport.GetCustomerAccountInfo(CStr(Value), ZENVIVIACompany, "", "", "", "", "", Status, False) = False Then
                                 ex = ValidationExceptions.veZENVIVIAAccountNotFound
                                 Return False
                             End If
                         ElseIf Value.ToString.Substring(0, 1).Equals("0") = True Then
-                            If modZENVIVIASalesInvoiceImport.GetIncomeAccount(CStr(Value), ZENVIVIACompany, Status) = False Then
+                            If modFMASalesInvoiceImport.GetIncomeAccount(CStr(Value), ZENVIVIACompany, Status) = False Then
                                 ex = ValidationExceptions.veZENVIVIAAccountNotFound
                                 Return False
                             End If

@@ -54,7 +54,7 @@ Friend Class clsCreditorInvoiceDocuments
         Get
             ' Read on every access, so it always reflects the current user's company rather than a
             ' value stored when the object was built.
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
     Public Property DocumentFilename As String
@@ -105,7 +105,7 @@ Friend Class clsCreditorInvoiceDocuments
             loNameValues.Add("VoucherGroup", mstrVoucherGroup)
             loNameValues.Add("VoucherNumber", mstrVoucherNumber)
             loNameValues.Add("VoucherDate", mstrDateCode)
-            loNameValues.Add("User", gApp.CurrentZENVIVIAUser.UserID)
+            loNameValues.Add("User", gApp.CurrentFMAUser.UserID)
             ' Approvers are numbered consecutively from Approver1, skipping blank entries.
             Dim inx As Integer = 1
             If mstrApprovers IsNot Nothing Then
@@ -190,7 +190,7 @@ Friend Class clsCreditorInvoiceDocuments
     ''' Unlike VoucherInfo, Parameters has no 3-character prefix. The same fixed fields start at
     ''' offset 0, and everything from offset 32 is the target location.
     ''' </summary>
-    Public Function MoveInvoiceToZENVIVIALocation(ByRef Parameters As String) As Boolean
+    Public Function MoveInvoiceToFMALocation(ByRef Parameters As String) As Boolean
         Dim strSupplierAccount As String = Parameters.Substring(0, 7)
         Dim strInvoiceId As String = Parameters.Substring(7, 9)
         Dim strVoucherGroup As String = Parameters.Substring(16, 2)

@@ -271,7 +271,7 @@ Friend Class clsDebtorG04AndMPH
         Dim lsReturn As String = ""
 
         For liCounter = 1 To 9
-            If ZENVIVIALedgerType(liCounter, ZENVIVIACompany) = LedgerTypes.LEDGER_TYPE_DEBTORS Then
+            If FMALedgerType(liCounter, ZENVIVIACompany) = LedgerTypes.LEDGER_TYPE_DEBTORS Then
                 ' The first match is written without a leading comma, and later ones are added
                 ' after a comma.
                 If lsReturn.Length = 0 Then

@@ -286,11 +286,11 @@ Public Class clsFMAFAFlexData
             ' Status codes 1 and 0 take their names from LGS, falling back to Active and Inactive;
             ' single quotes in the translated text are doubled so they stay inside the SQL
             ' literal.
-            strSQL = "SELECT '1' as CODE,'" & Replace(LGS("litFMAStatusActive", "Active", LGSNone, "", "", False, False, Nothing), "'", "''") & "' as NAME"
+            strSQL = "SELECT '1' as CODE,'" & Replace(LGS("litFMAStatusActive", "Active", TextSuffixes.tsNone, "", "", False, False, Nothing), "'", "''") & "' as NAME"
             If (gApp.HostType = HostTypes.HOST_HPUX) Then
                 strSQL &= " FROM DUAL"
             End If
-            strSQL &= " UNION SELECT '0' as CODE,'" & Replace(LGS("litFMAStatusInactive", "Inactive", LGSNone, "", "", False, False, Nothing), "'", "''") & "' as NAME"
+            strSQL &= " UNION SELECT '0' as CODE,'" & Replace(LGS("litFMAStatusInactive", "Inactive", TextSuffixes.tsNone, "", "", False, False, Nothing), "'", "''") & "' as NAME"
             If (gApp.HostType = HostTypes.HOST_HPUX) Then
                 strSQL &= " FROM DUAL"
             End If

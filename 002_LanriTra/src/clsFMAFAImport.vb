@@ -135,7 +135,7 @@ Public Class clsFMAFAImport
         mLog = New clsLogASSETS
         ' The log helper takes the session, user and menu number at this point, so every log row
         ' written later carries them.
-        mLog.Initialise(Company, gApp.SessionNumber, gApp.CurrentFMAUser.UserID, gApp.CurrentFMAUser.RealName, GetFMAMenuNumber())
+        mLog.Initialise(Company, gApp.SessionNumber, gApp.CurrentFMAUser.UserID, gApp.CurrentFMAUser.RealName, FMAClient_Interface.GetFMAMenuNumber())
 
         ' The ledger query filters only on company, so it can run before a ledger number is set.
         PopulateDataviews(mIndexes.mAssetLedger, mdvAssetLedger)

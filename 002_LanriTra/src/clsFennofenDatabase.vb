@@ -162,7 +162,7 @@ Public Class clsFennofenControl
         If CompanyNo > 0 Then
             SelectCmd.Parameters.AddWithValue("@Company", Right("000" & CompanyNo.ToString, 3))
         Else
-            SelectCmd.Parameters.AddWithValue("@Company", gApp.CurrentZENVIVIAUser.Company.Number)
+            SelectCmd.Parameters.AddWithValue("@Company", gApp.CurrentFMAUser.Company.Number)
         End If
 
         ' This call runs after the "?" parameter has been added, so @Company stays first in the

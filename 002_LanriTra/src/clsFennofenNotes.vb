@@ -22,7 +22,7 @@ Public Class clsFennofenNotes
         Get
             'Get the Company to Match the Employee Address Book Record for both Employee Id and Compary as most times users
             'Enter their HourlyEmployee.xls file with their Company Name and NOT the Company Number........
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 

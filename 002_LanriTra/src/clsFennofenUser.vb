@@ -7,7 +7,7 @@ Public Class clsFennofenUser
     Private mstrRealName As String
     Private mstrCompanyName As String
     Private mstrCompanyAddr As String
-    Private mLanguage As ZENVIVIALanguages
+    Private mLanguage As FMALanguages
     ''' <summary>
     ''' Holds the active user row read by SetUser; the read-only properties and UserCanMaintain take
     ''' their values from its first row and fall back when it is empty.
@@ -93,11 +93,11 @@ Public Class clsFennofenUser
             mUserType = value
         End Set
     End Property
-    Friend Property Language() As ZENVIVIALanguages
+    Friend Property Language() As FMALanguages
         Get
             Return mLanguage
         End Get
-        Set(ByVal value As ZENVIVIALanguages)
+        Set(ByVal value As FMALanguages)
             mLanguage = value
         End Set
     End Property
@@ -128,7 +128,7 @@ Public Class clsFennofenUser
         mstrCompanyName = Name
         mstrHomeCountry = ""
     End Sub
-    Friend Sub SetLanguage(ByVal Language As ZENVIVIALanguages)
+    Friend Sub SetLanguage(ByVal Language As FMALanguages)
         mLanguage = Language
     End Sub
     ''' <summary>
@@ -358,7 +358,7 @@ Public Class clsFennofenUser
             ' The message text is looked up by key, with the English text as fallback, and shown
             ' under the caller's title.
             MsgBoxTJ(LGS("MsgCannotRemoveBuyerAuthoiriser",
-               "Buyers cannot be removed if they are authorisers", TextSuffixes.tsMsg),
+               "Buyers cannot be removed if they are authorisers", TextSuffixes.tsNone),
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
 
             Return False

@@ -277,10 +277,10 @@ Public Class clsWSOBuildSQL
             Call SQLTables(mParent.mItems(intItem).Table, mParent.mItems(intItem).ViaTable)
             If mParent.mItems(intItem).BCU_BMU Then
                 mblnBCU_BMU = True
-                ' A BCU_BMU item whose DropDown is cbiDateFrom sets mblnBMU and one with cbiDateTo
+                ' A BCU_BMU item whose DropDown is ddtBMU sets mblnBMU and one with ddtBCU
                 ' sets mblnBCU; GetSQL uses the pair to pick a budget function.
-                If mParent.mItems(intItem).DropDown = CBIControls.cbiDateFrom Then mblnBMU = True
-                If mParent.mItems(intItem).DropDown = CBIControls.cbiDateTo Then mblnBCU = True
+                If mParent.mItems(intItem).DropDown = clsWSOCombos.DropDownTypes.ddtBMU Then mblnBMU = True
+                If mParent.mItems(intItem).DropDown = clsWSOCombos.DropDownTypes.ddtBCU Then mblnBCU = True
             End If
             If mParent.mItems(intItem).Budgets Then
                 mblnBudgets = True
@@ -423,7 +423,7 @@ Public Class clsWSOBuildSQL
                             ' Period values keep the case as typed and are later compared without
                             ' UPPER; all other values are uppercased to match the UPPER that
                             ' SQLUpper applies to the column.
-                            If mParent.mItems(intItem).DropDown = CBIControls.cbiPeriod Then
+                            If mParent.mItems(intItem).DropDown = clsWSOCombos.DropDownTypes.ddtBCUYear Then
                                 strValue1 = GetCharTrans(.Item(intRow, 1), True)
                                 strValue2 = GetCharTrans(.Item(intRow, 2), True)
                             Else
@@ -558,7 +558,7 @@ Public Class clsWSOBuildSQL
                             ' matching their unchanged case above.
                             If Len(mParent.mItems(intItem).Expression) > 0 Then
                                 strSQLItem = strSQLItem & "(" & mParent.mItems(intItem).Expression & strValue1
-                            ElseIf mParent.mItems(intItem).DropDown = CBIControls.cbiPeriod Then
+                            ElseIf mParent.mItems(intItem).DropDown = clsWSOCombos.DropDownTypes.ddtBCUYear Then
                                 strSQLItem = strSQLItem & "(" & SQLUpper(mParent.tjfgDataSets.FMATable(mParent.mItems(intItem).Table), mParent.mItems(intItem).Field, strValue1, mParent.mItems(intItem).DataType, True)
                             Else
                                 strSQLItem = strSQLItem & "(" & SQLUpper(mParent.tjfgDataSets.FMATable(mParent.mItems(intItem).Table), mParent.mItems(intItem).Field, strValue1, mParent.mItems(intItem).DataType)

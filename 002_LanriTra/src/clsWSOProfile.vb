@@ -423,7 +423,7 @@ Public Class clsWSOProfile
     ''' </summary>
     Private Function FormatDateSave(ByRef DateString As String) As String
         Dim dt As Date = CDate(DateString)
-        FormatDateSave = Year(dt) & Format(Month(dt), "00") & Format(Day(dt), "00")
+        FormatDateSave = Year(dt) & Format(Month(dt), "00") & Format(DateAndTime.Day(dt), "00")
     End Function
 
     ''' <summary>

@@ -284,7 +284,7 @@ Public Class clsZUGFeRD
     Private Function ZENVIVIAPaymentDetails(ByRef Company As String) As Data.DataView
         Dim dvZENVIVIAData As DataView
 
-        Dim strFMADBName As String = GetSharedCompany("01", Company)
+        Dim strFMADBName As String = modFMAPDF.GetSharedCompany("01", Company)
 
         dvZENVIVIAData = GetView(SQLSpecificDB("Select SUBSTRING(PAR_DBKEY, 11, 2) as NODE_ID, RTRIM(LTRIM(SUBSTRING(PAR_DATA,1,21))) as NODE_DESC, RTRIM(LTRIM(SUBSTRING(PAR_DATA, 23, 47))) as NODE_VALUE From EUROBS.ESPPAR Where PAR_DBKEY Like '0" & CStr(strFMADBName).Replace("'", "''") & "01%'"), False)
 
@@ -304,11 +304,11 @@ Public Class clsZUGFeRD
             Dim DocLangZENVIVIA As String = .Item("INVOICE_LANGUAGE")
             ' The culture derived from the invoice language is passed to every LGS call below, so
             ' all note labels share the document's language.
-            Dim Culture As CultureInfo = LanguageCultureFromZENVIVIALanguageCode(DocLangZENVIVIA)
+            Dim Culture As CultureInfo = LanguageCultureFromFMALanguageCode(DocLangZENVIVIA)
             .Item("INVOICE_LANGUAGE") = DocLangZENVIVIA
 
             Dim DocCo As String = .Item("COMPANY")
-            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetZENVIVIADocsDateFormat(DocCo)
+            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetFMADocsDateFormat(DocCo)
             .Item("COMPANY") = DocCo
 
             With dtGeneralNotes
@@ -429,7 +429,7 @@ Public Class clsZUGFeRD
         ' The fallback language follows the company of the logged-in user, not the company in the
         ' key, and is used only when the order has no LANGUAGE_ID.
         Dim DefaultDocLanguage As Languages = Languages.langEnglish
-        If gApp.CurrentZENVIVIAUser.Company.Language = 1 Then 'Default to German for the DE Company
+        If gApp.CurrentFMAUser.Company.Language = 1 Then 'Default to German for the DE Company
             DefaultDocLanguage = Languages.langGerman
         End If
         cmdInv.Parameters.AddWithValue("@DefaultLanguage", DefaultDocLanguage)
@@ -504,11 +504,11 @@ Public Class clsZUGFeRD
         With dvDocData(0)
 
             Dim DocLangZENVIVIA As String = .Item("INVOICE_LANGUAGE")
-            Dim Culture As CultureInfo = LanguageCultureFromZENVIVIALanguageCode(DocLangZENVIVIA)
+            Dim Culture As CultureInfo = LanguageCultureFromFMALanguageCode(DocLangZENVIVIA)
             .Item("INVOICE_LANGUAGE") = DocLangZENVIVIA
 
             Dim DocCo As String = .Item("COMPANY")
-            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetZENVIVIADocsDateFormat(DocCo)
+            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetFMADocsDateFormat(DocCo)
             .Item("COMPANY") = DocCo
 
             With dtGeneralNotes
@@ -664,7 +664,7 @@ WHERE r.COMPANY = @Company
         ' Same rule as for order invoices: a German default when the current user's company
         ' language is 1, otherwise English. Here it is the only language source.
         Dim DefaultDocLanguage As Languages = Languages.langEnglish
-        If gApp.CurrentZENVIVIAUser.Company.Language = 1 Then 'Default to German for the DE Company
+        If gApp.CurrentFMAUser.Company.Language = 1 Then 'Default to German for the DE Company
             DefaultDocLanguage = Languages.langGerman
         End If
         cmdInv.Parameters.AddWithValue("@DefaultLanguage", DefaultDocLanguage)
@@ -753,11 +753,11 @@ WHERE r.COMPANY = @Company
         With dvDocData(0)
 
             Dim DocLangZENVIVIA As String = .Item("INVOICE_LANGUAGE")
-            Dim Culture As CultureInfo = LanguageCultureFromZENVIVIALanguageCode(DocLangZENVIVIA)
+            Dim Culture As CultureInfo = LanguageCultureFromFMALanguageCode(DocLangZENVIVIA)
             .Item("INVOICE_LANGUAGE") = DocLangZENVIVIA
 
             Dim DocCo As String = .Item("COMPANY")
-            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetZENVIVIADocsDateFormat(DocCo)
+            Dim DateFormat As DateTimeFormatInfo = modFormatting.GetFMADocsDateFormat(DocCo)
             .Item("COMPANY") = DocCo
 
             With dtGeneralNotes
@@ -857,8 +857,8 @@ WHERE r.COMPANY = @Company
         Dim BasicTaxType As BasicTaxTypes = dvInvoiceDetails(0).Item("BASIC_TAX_TYPE")
 
         ' Culture for the LGS labels written into line descriptions and the freight reason.
-        Dim LangCulture As CultureInfo = LanguageCultureFromZENVIVIALanguageCode(dvInvoiceDetails(0).Item("INVOICE_LANGUAGE"))
-        Dim DocDateFormat As DateTimeFormatInfo = modFormatting.GetZENVIVIADocsDateFormat(dvInvoiceDetails(0).Item("COMPANY"))
+        Dim LangCulture As CultureInfo = LanguageCultureFromFMALanguageCode(dvInvoiceDetails(0).Item("INVOICE_LANGUAGE"))
+        Dim DocDateFormat As DateTimeFormatInfo = modFormatting.GetFMADocsDateFormat(dvInvoiceDetails(0).Item("COMPANY"))
 
         'PDF Unit Test Sample https://www.pdfa.org/wp-content/uploads/2018/06/ZUGFeRD-infrastructure-test-data-profile-EN16931-V1.1.pdf
 

@@ -123,7 +123,7 @@ Public Class frmContainer
             mdecErrorId = 5D
             ' The panel is shown and DoEvents lets it paint before building the module below keeps
             ' the UI thread busy.
-            lblLoading.Text = LGS("litOpening", "Opening %1", TextSuffixes.NOTHING, strTooltipText)
+            lblLoading.Text = LGS("litOpening", "Opening %1", TextSuffixes.tsNone, strTooltipText)
             pnlLoading.Visible = True
             System.Windows.Forms.Application.DoEvents()
             mdecErrorId = 6D
@@ -336,7 +336,7 @@ Public Class frmContainer
                 ' close handlers log under the page's AccessibleName, which AddTabPage set to that
                 ' same strTabName2, so start and close entries carry one name.
                 modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710,
-                                strTabName2, modLogEvents.EventsStartEnd.START00, "000")
+                                strTabName2, modLogEvents.EventsStartEnd.eseStart, "000")
             Else
                 Select Case ProgramName.ToUpper.Trim
                     Case "ACCNOTES"
@@ -677,7 +677,7 @@ Public Class frmContainer
                     ' Writes one CLOSED09 entry per remaining page, under its program name.
                     For Each ctlTabPage As C1.Win.C1Command.C1DockingTabPage In .TabPages
                         modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710, _
-                         ctlTabPage.AccessibleName, modLogEvents.EventsStartEnd.CLOSED09, "000")
+                         ctlTabPage.AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                     Next
 
                 End With
@@ -816,7 +816,7 @@ Public Class frmContainer
                 If .Controls.Count > 0 Then
                     decErrorId = 4D
                     modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710,
-                     .AccessibleName, modLogEvents.EventsStartEnd.CLOSED09, "000")
+                     .AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                 End If
             End With
             decErrorId = 5D

@@ -203,7 +203,7 @@ Public Class frmContainer2
                 ' A StartScreen Startup event is logged only for newly created tabs, keyed by
                 ' strTabName without the company prefix. c1Tab_TabPageClosing and Me_FormClosing
                 ' log the matching Shutdown.
-                modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.StartScreen, strTabName, modLogEvents.EventsStartEnd.Startup, "000")
+                modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd, strTabName, modLogEvents.EventsStartEnd.eseStart, "000")
             Else
 
                 ' Screens to treat differently if re-showing existing screens
@@ -554,7 +554,7 @@ Public Class frmContainer2
                     For Each ctl As C1.Win.C1Command.C1DockingTabPage In .TabPages
                         ' Logs a Shutdown for every open tab using its AccessibleName, the same
                         ' name its Startup was logged under.
-                        modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.StartScreen, ctl.AccessibleName, modLogEvents.EventsStartEnd.Shutdown, "000")
+                        modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd, ctl.AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                     Next
                 End With
             End If
@@ -681,7 +681,7 @@ Public Class frmContainer2
                 ' them.
                 If .Controls.Count > 0 Then
                     dec = 4
-                    modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.StartScreen, .AccessibleName, modLogEvents.EventsStartEnd.Shutdown, "000")
+                    modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd, .AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                 End If
             End With
 

@@ -78,7 +78,7 @@ Public Class frmDbtrRmdrLettersPreview
         dspPreview.LetterCo() = LetterCo
         With dspPreview
             If .Preview(True) = 0 Then
-                MsgBoxTJ(LanriTra.modLanguage.LGS("litNoItemsSelected", "No Items selected for the Account.", modLanguage.TextSuffixes.None), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MsgBoxTJ(LanriTra.modLanguage.LGS("litNoItemsSelected", "No Items selected for the Account.", modLanguage.TextSuffixes.tsNone), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Me.Close()
             End If
         End With
@@ -94,6 +94,6 @@ Public Class frmDbtrRmdrLettersPreview
         Close()
     End Sub
     Private Sub frmDbtrRmdrLettersPreview_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        modAppPublic.SetBackColour(Me, modAppPublic.ZENVIVIABackColour)
+        modAppPublic.SetBackColour(Me, modAppPublic.FMABackColour)
     End Sub
 End Class

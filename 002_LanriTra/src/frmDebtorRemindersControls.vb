@@ -13,7 +13,7 @@ Public Class frmDebtorRemindersControls
     ''' </summary>
     Private mstrZENVIVIAMenuNumber As String = ""
 
-    Public Property ZENVIVIAMenuNumber() As String
+    Public Property FMAMenuNumber() As String
         Get
             Return mstrZENVIVIAMenuNumber
         End Get
@@ -49,16 +49,16 @@ Public Class frmDebtorRemindersControls
 
         ' SET THE FORM BACKCOLOUR TO MATCH THE COMMAND BUTTONS BACKCOLOUR.
 
-        Call SetBackColour(Me, ZENVIVIABackColour)
+        Call SetBackColour(Me, FMABackColour)
 
         Me.UcDbtrRmdrLettersControls1.InitialiseControl()
 
         ' SET THE CAPTIONS
         Call SetFormCaptionsTJ5(sender, Me.UcDbtrRmdrLettersControls1.ucTJContlsFormHeader, LGS("litReminderLetters", "Reminder Letters"),
-                                LGS("litTemplatesLibrary", "Templates Library"), Me.UcDbtrRmdrLettersControls1.ZENVIVIACompany)
+                                LGS("litTemplatesLibrary", "Templates Library"), Me.UcDbtrRmdrLettersControls1.FMACompany)
 
         ' SET THE STATUS BAR
-        Call SetStatusStripZENVIVIA(Me.stsInfo, ZENVIVIAMenuNumber)
+        Call SetStatusStripFMA(Me.stsInfo, FMAMenuNumber)
 
         ' GET THE WINDOWS PREVIOUS DIMENSIONS
         Call RegLoadWindow()

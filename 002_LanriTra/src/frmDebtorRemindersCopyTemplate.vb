@@ -10,7 +10,7 @@ Public Class frmDebtorRemindersCopyTemplate
 
         ' SET THE FORM BACKCOLOUR TO MATCH THE COMMAND BUTTONS BACKCOLOUR.
 
-        Call SetBackColour(Me, ZENVIVIABackColour)
+        Call SetBackColour(Me, FMABackColour)
 
     End Sub
 

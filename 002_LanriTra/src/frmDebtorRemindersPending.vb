@@ -61,7 +61,7 @@ Public Class frmDebtorRemindersPending
     End Sub
 
     Private Sub frmDebtorRemindersPending_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        modAppPublic.SetBackColour(Me, modAppPublic.ZENVIVIABackColour)
+        modAppPublic.SetBackColour(Me, modAppPublic.FMABackColour)
         ' Runs after SetBackColour. With no stored values, the form keeps its position and takes
         ' its MinimumSize.
         RegLoadWindow()

@@ -39,6 +39,16 @@ Friend Class frmExcelSheets
             mSheets.Add(Sh.XLSheet.Name, Sh)
         Next
     End Sub
+
+    ''' <summary>
+    ''' For frmXLSheets, which lists the sheets by name itself.
+    ''' </summary>
+    Protected Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+    End Sub
 #End Region
 
 #Region "btnCancel_Click"
@@ -51,8 +61,12 @@ Friend Class frmExcelSheets
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         ' The list's text is the selected sheet name, which matches a dictionary key because the
         ' list is filled from those keys.
-        RaiseEvent SheetSelected(mSheets.Item(lstXLSheets.Text))
+        OnSheetSelected()
         Me.Close()
+    End Sub
+
+    Protected Overridable Sub OnSheetSelected()
+        RaiseEvent SheetSelected(mSheets.Item(lstXLSheets.Text))
     End Sub
 #End Region
 

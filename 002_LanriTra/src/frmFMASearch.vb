@@ -405,9 +405,9 @@ Public Class frmFMASearch
         End Get
         Set(value As SearchModes)
             ucFMASearch.SearchMode = value
-            ' A taskbar entry and minimize box appear only for modes above DataNotLoaded.
-            Me.ShowInTaskbar = (value > SearchModes.DataNotLoaded)
-            Me.MinimizeBox = (value > SearchModes.DataNotLoaded)
+            ' A taskbar entry and minimize box appear only for modes above SEARCH_MODE_SELECT.
+            Me.ShowInTaskbar = (value > SearchModes.SEARCH_MODE_SELECT)
+            Me.MinimizeBox = (value > SearchModes.SEARCH_MODE_SELECT)
         End Set
     End Property
 

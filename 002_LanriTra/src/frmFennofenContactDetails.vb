@@ -31,7 +31,7 @@ Public Class frmFennofenContactDetails
 
     Friend ReadOnly Property ZENVIVIACompany As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 

@@ -64,7 +64,7 @@ Public Class frmFennofenItemDetails
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -301,7 +301,7 @@ Public Class frmFennofenItemDetails
     ''' </summary>
     Private Sub tjcboSupplier_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles tjcboSupplier.Validated
         If tjcboSupplier.SelectedValue IsNot Nothing Then
-            tjtxtAccount.Text = tjcboSupplier.GetZENVIVIAValue2("ACCOUNT")
+            tjtxtAccount.Text = tjcboSupplier.GetFMAValue2("ACCOUNT")
             FilterCurrencies()
         Else
             tjtxtAccount.Text = ""
@@ -313,8 +313,8 @@ Public Class frmFennofenItemDetails
     ''' and forced when found, otherwise cleared and left to the user if allowed.
     ''' </summary>
     Private Sub FilterCurrencies()
-        If tjcboSupplier.SelectedValue IsNot Nothing AndAlso tjcboSupplier.ZENVIVIAValidated Then
-            Dim strCannedCur As String = tjcboSupplier.GetZENVIVIAValue2("CURRENCY_CODE")
+        If tjcboSupplier.SelectedValue IsNot Nothing AndAlso tjcboSupplier.FMAValidated Then
+            Dim strCannedCur As String = tjcboSupplier.GetFMAValue2("CURRENCY_CODE")
             If strCannedCur.Equals("99") Then
                 EnableControl(tjcboSupplierApprovedCurrency, FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umItems_Approve_Prices))
             ElseIf strCannedCur.Equals("00") Then
@@ -465,7 +465,7 @@ Public Class frmFennofenItemDetails
                 Return False
             End If
             iStep = 4
-            If Not tjcboItemType.ZENVIVIAValidated Then
+            If Not tjcboItemType.FMAValidated Then
                 MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", , lblType.Text.Replace(":", "")),,, Title)
                 tjcboItemType.SetFocus()
                 Return False
@@ -481,7 +481,7 @@ Public Class frmFennofenItemDetails
             End If
 
             iStep = 6
-            If Not tjcboExpenseType.ZENVIVIAValidated Then
+            If Not tjcboExpenseType.FMAValidated Then
                 MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", , lblExpenseType.Text.Replace(":", "")),,, Title)
                 tjcboExpenseType.SetFocus()
                 Return False
@@ -493,7 +493,7 @@ Public Class frmFennofenItemDetails
         ' A chosen supplier must be valid and, for an existing item, not already linked to it.
         If Not tjcboSupplier.ReadOnly Then
             If tjcboSupplier.SelectedValue IsNot Nothing Then
-                If Not tjcboSupplier.ZENVIVIAValidated Then
+                If Not tjcboSupplier.FMAValidated Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("fennofenSupplier", "Supplier")),,, Title)
                     tjcboSupplier.SetFocus()
                     Return False
@@ -527,7 +527,7 @@ Public Class frmFennofenItemDetails
         iStep = 11
         ' An empty currency passes; only typed text must be a valid entry.
         If Not tjcboSupplierApprovedCurrency.ReadOnly AndAlso tjcboSupplierApprovedCurrency.Text.Trim.Length > 0 Then
-            If Not tjcboSupplierApprovedCurrency.ZENVIVIAValidated Then
+            If Not tjcboSupplierApprovedCurrency.FMAValidated Then
                 MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("fennofenCurrency", "Currency")),,, Title)
                 tjcboSupplierApprovedCurrency.SetFocus()
                 Return False

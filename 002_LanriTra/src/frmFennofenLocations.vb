@@ -40,7 +40,7 @@ Public Class frmFennofenLocations
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -119,7 +119,7 @@ Public Class frmFennofenLocations
             lexcError.Data.Add("TJ_Mode", mMode)
             If AddressId > 0 Then lexcError.Data.Add("TJ_Id", AddressId)
             If lintStep > 0 Then lexcError.Data.Add("TJ_Step", lintStep)
-            MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise") & " (" & lintStep & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, lexcError:=lexcError)
+            MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise") & " (" & lintStep & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=lexcError)
             Exit Sub
         End Try
 
@@ -171,7 +171,7 @@ Public Class frmFennofenLocations
             Me.Close()
 
         Catch lexcError As Exception
-            MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, lexcError:=lexcError)
+            MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=lexcError)
             Exit Sub
         End Try
 
@@ -315,7 +315,7 @@ Public Class frmFennofenLocations
             If mintAddressId > 0 Then lexcError.Data.Add("TJ_Id", mintAddressId)
             If lintStep > 0 Then lexcError.Data.Add("TJ_Step", lintStep)
             If Not mDB Is Nothing Then mDB.SetExData(lexcError)
-            MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, lexcError:=lexcError)
+            MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=lexcError)
             Exit Function
         End Try
 

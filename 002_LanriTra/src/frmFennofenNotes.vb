@@ -93,7 +93,7 @@ Public Class frmFennofenNotes
   End Property
   Friend ReadOnly Property ZENVIVIACompany As String
     Get
-      Return gApp.CurrentZENVIVIAUser.Company.Number
+      Return gApp.CurrentFMAUser.Company.Number
     End Get
   End Property
   Friend ReadOnly Property Title As String
@@ -103,9 +103,9 @@ Public Class frmFennofenNotes
   End Property
 
   Friend Function NoteTypeIsSAC() As Boolean
-    ' Any enum value numerically between ntSACApproved and ntSACExpenseType counts, so this test
+    ' Any enum value numerically between ntSpecialAuthorisationCode_Supplier and ntSpecialAuthorisationCode_ExpenseType counts, so this test
     ' depends on how those members are ordered.
-    Return (mNoteType >= FennofenNoteTypes.ntSACApproved) And (mNoteType <= FennofenNoteTypes.ntSACExpenseType)
+    Return (mNoteType >= FennofenNoteTypes.ntSpecialAuthorisationCode_Supplier) And (mNoteType <= FennofenNoteTypes.ntSpecialAuthorisationCode_ExpenseType)
   End Function
 
   Friend Function GetTypesList() As DataTable
@@ -113,9 +113,9 @@ Public Class frmFennofenNotes
     ' The columns are added without a type, so they hold the integer codes as strings; the combo
     ' is set to treat its values as numeric.
     dtMain.Columns.Add("CODE") : dtMain.Columns.Add("NAME")
-    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSACApproved), LGS("fennofenSupplier", "Supplier"))
-    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSACControlled), LGS("fennofenControlling", "Controlling"))
-    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSACExpenseType), LGS("fennofenExpenseType", "Expense Type"))
+    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSpecialAuthorisationCode_Supplier), LGS("fennofenSupplier", "Supplier"))
+    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSpecialAuthorisationCode_Controlling), LGS("fennofenControlling", "Controlling"))
+    dtMain.Rows.Add(CInt(FennofenNoteTypes.ntSpecialAuthorisationCode_ExpenseType), LGS("fennofenExpenseType", "Expense Type"))
     Return dtMain
   End Function
 
@@ -315,7 +315,7 @@ Public Class frmFennofenNotes
     If NoteTypeIsSAC() Then
       ' Authorisation codes must be unique across all three category types together, not within
       ' each type.
-      strSQL &= " NOTE_TYPE IN (" & FennofenNoteTypes.ntSACApproved & "," & FennofenNoteTypes.ntSACControlled & "," & FennofenNoteTypes.ntSACExpenseType & ") "
+      strSQL &= " NOTE_TYPE IN (" & FennofenNoteTypes.ntSpecialAuthorisationCode_Supplier & "," & FennofenNoteTypes.ntSpecialAuthorisationCode_Controlling & "," & FennofenNoteTypes.ntSpecialAuthorisationCode_ExpenseType & ") "
     Else
       strSQL &= " NOTE_TYPE = ?"
     End If

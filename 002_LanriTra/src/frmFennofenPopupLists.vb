@@ -511,7 +511,7 @@ Public Class frmFennofenPopupLists
             If intStep > 0 Then ex.Data.Add("TJ_Step", intStep)
             MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise") _
                     & " (" & CStr(mListType) & "/" & CStr(intStep) & ")" _
-                    , MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+                    , MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
             Me.Cursor = Cursors.Default
         End Try
 
@@ -543,7 +543,7 @@ Public Class frmFennofenPopupLists
         Catch ex As System.Exception
             ' When the call comes from a double-click the sender is the form, so its caption is
             ' used in the message.
-            MsgBoxTJ("An error occurred in " & sender.text.ToString().Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+            MsgBoxTJ("An error occurred in " & sender.text.ToString().Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
             ' After an error the key is Nothing, and the form still closes.
             mReturnKey = Nothing
         End Try
@@ -601,7 +601,7 @@ Public Class frmFennofenPopupLists
                 .Redraw = True
             End With
         Catch ex As System.Exception
-            MsgBoxTJ("An error occurred in Filter List.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+            MsgBoxTJ("An error occurred in Filter List.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
         End Try
     End Sub
 

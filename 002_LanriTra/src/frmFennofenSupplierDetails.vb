@@ -57,7 +57,7 @@ Public Class frmFennofenSupplierDetails
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany() As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -341,7 +341,7 @@ Public Class frmFennofenSupplierDetails
 
         iStep = 3
         ' A blank expense type is allowed; only a non-blank entry must be a validated combo value.
-        If tjcboExpenseType.Text.Trim.Length > 0 AndAlso (Not tjcboExpenseType.ZENVIVIAValidated) Then
+        If tjcboExpenseType.Text.Trim.Length > 0 AndAlso (Not tjcboExpenseType.FMAValidated) Then
             sMessage = LGS("msgFieldInvalid", "%1 Is invalid.", , lblExpenseType.Text.Replace(":", ""))
             MsgBoxTJ(sMessage, , , Title)
             tjcboExpenseType.SetFocus()
@@ -349,7 +349,7 @@ Public Class frmFennofenSupplierDetails
         End If
 
         iStep = 4
-        If tjcboSACode.Text.Trim.Length > 0 AndAlso (Not tjcboSACode.ZENVIVIAValidated) Then
+        If tjcboSACode.Text.Trim.Length > 0 AndAlso (Not tjcboSACode.FMAValidated) Then
             sMessage = LGS("msgFieldInvalid", "%1 Is invalid.", , lblSpecialAuthorisation.Text.Replace(":", ""))
             MsgBoxTJ(sMessage, , , Title)
             tjcboSACode.SetFocus()
@@ -361,7 +361,7 @@ Public Class frmFennofenSupplierDetails
         ' (the Active value in Add mode).
         If Not tjcboStatus.ReadOnly Then
             If tjcboStatus.Text.Trim.Length > 0 Then
-                If Not tjcboStatus.ZENVIVIAValidated Then
+                If Not tjcboStatus.FMAValidated Then
                     tjcboStatus.SelectedValue = tjcboStatus.Tag
                 End If
             Else

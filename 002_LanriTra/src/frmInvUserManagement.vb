@@ -1,7 +1,7 @@
 Public Class frmInvUserManagement
 
     Private mstrZENVIVIAMenuNumber As String = ""
-    Public Property ZENVIVIAMenuNumber() As String
+    Public Property FMAMenuNumber() As String
         Get
             Return mstrZENVIVIAMenuNumber
         End Get
@@ -12,7 +12,7 @@ Public Class frmInvUserManagement
 
     ''' <summary>
     ''' The panel is initialised here in the constructor, before Load runs, so Load can read the
-    ''' panel's ZENVIVIACompany for the header. The AppStarting cursor shows while that work runs
+    ''' panel's FMACompany for the header. The AppStarting cursor shows while that work runs
     ''' and is reset once it returns.
     ''' </summary>
     Public Sub New()
@@ -37,13 +37,13 @@ Public Class frmInvUserManagement
     End Sub
 
     Private Sub frmInvUserManagement_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        SetBackColour(Me, ZENVIVIABackColour())
+        SetBackColour(Me, FMABackColour())
         SetFormCaptionsTJ5(sender, Me.UcInvUserManagement.uctjFormHeader, LGS("litZENVIVIAInvoiceApprovalProcesses", "ZENVIVIA Invoice Approval Processes"), _
-                           LGS("litUsersAndApprovers", "Users And Approvers"), Me.UcInvUserManagement.ZENVIVIACompany)
+                           LGS("litUsersAndApprovers", "Users And Approvers"), Me.UcInvUserManagement.FMACompany)
 
-        ' ZENVIVIAMenuNumber is read only here, so callers must set it before the form loads;
+        ' FMAMenuNumber is read only here, so callers must set it before the form loads;
         ' otherwise the status strip gets the empty default.
-        SetStatusStripZENVIVIA(stsInfo, ZENVIVIAMenuNumber)
+        SetStatusStripFMA(stsInfo, FMAMenuNumber)
     End Sub
 
 End Class

@@ -93,7 +93,7 @@ Public Class frmPrintEmailSave
 
                     UcPD1 = New uctjProduceDocument
                     UcPD1.Name = "UctjProduceDocument1"
-                    UcPD1.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.Colon, "1")
+                    UcPD1.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.tsColon, "1")
                     UcPD1.Compulsary = False
                     Me.Controls.Add(UcPD1)
                     ' These positions and sizes repeat the designer's, so re-added copies appear
@@ -103,7 +103,7 @@ Public Class frmPrintEmailSave
 
                     UcPD2 = New uctjProduceDocument
                     UcPD2.Name = "UctjProduceDocument2"
-                    UcPD2.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.Colon, "2")
+                    UcPD2.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.tsColon, "2")
                     UcPD2.Compulsary = False
                     Me.Controls.Add(UcPD2)
                     UcPD2.Location = New Point(0, 387)
@@ -187,9 +187,9 @@ Public Class frmPrintEmailSave
 
         Me.Text = GetFormCaption(LGS("litFMASalesInvoicing_Name", "FMA Sales Invoicing"), LGS("litCreateDocuments", "Create Documents"))
 
-        Me.UctjpdMainOutput.TitleText = LGS("litPrintMasterCopy", "GenerateDocument as", TextSuffixes.Colon)
-        Me.UctjProduceDocument1.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.Colon, "1")
-        Me.UctjProduceDocument2.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.Colon, "2")
+        Me.UctjpdMainOutput.TitleText = LGS("litPrintMasterCopy", "GenerateDocument as", TextSuffixes.tsColon)
+        Me.UctjProduceDocument1.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.tsColon, "1")
+        Me.UctjProduceDocument2.TitleText = LGS("litPrintInternalCopy", "Internal Copy %1", TextSuffixes.tsColon, "2")
 
 
         ' Only controls on the form at load time load their settings. After MultiplePrinters is

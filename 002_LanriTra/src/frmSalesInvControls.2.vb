@@ -27,7 +27,7 @@ Partial Public Class frmSalesInvControls
     Friend ReadOnly Property FMACompany() As String
         Get
             If Me.AccessibleDescription Is Nothing Then
-                Return GetFMACompanyForFMAFunction("BSINVH")
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("BSINVH")
             Else
                 Return Me.AccessibleDescription.Substring(0, 3)
             End If

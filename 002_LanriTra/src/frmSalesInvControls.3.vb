@@ -411,7 +411,7 @@ Partial Public Class frmSalesInvControls
 
         If Not tjcboDocLanguage.FMAValidated Then
             tjcboDocLanguage.Focus()
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblDefaultDocLanguage.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblDefaultDocLanguage.Text),
                                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
 
             Return False
@@ -420,7 +420,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboPaymentTerms.FMAValidated Then
             tjcboPaymentTerms.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblPaymentTerms.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblPaymentTerms.Text),
                                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
 
             Return False
@@ -433,7 +433,7 @@ Partial Public Class frmSalesInvControls
                tjcboPaymentTerms.SelectedValue.ToString().Trim().Length = 0 Then
                 tjcboPaymentTerms.Focus()
 
-                Call MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", TextSuffixes.Dots, lblPaymentTerms.Text),
+                Call MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", TextSuffixes.tsNone, lblPaymentTerms.Text),
                                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
 
                 Return False
@@ -446,7 +446,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboVATInlandDefault.FMAValidated Then
             tjcboVATInlandDefault.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblVATInland.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVATInland.Text),
                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
             Return False
 
@@ -455,7 +455,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboVATInlandMulti.FMAValidated Then
             tjcboVATInlandMulti.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblVATInlandMulti.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVATInlandMulti.Text),
                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
             Return False
 
@@ -464,7 +464,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboVATIntraECGoods.FMAValidated Then
             tjcboVATIntraECGoods.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblVATIntraECGoods.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVATIntraECGoods.Text),
                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
             Return False
 
@@ -473,7 +473,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboVATIntraECServices.FMAValidated Then
             tjcboVATIntraECServices.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblVATIntraECServices.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVATIntraECServices.Text),
                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
             Return False
 
@@ -482,7 +482,7 @@ Partial Public Class frmSalesInvControls
         If Not tjcboVATExport.FMAValidated Then
             tjcboVATExport.Focus()
 
-            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.Dots, lblVATExport.Text),
+            Call MsgBoxTJ(LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVATExport.Text),
                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text)
             Return False
 

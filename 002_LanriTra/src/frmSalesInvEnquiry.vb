@@ -12,6 +12,11 @@ Imports GrapeCity.ActiveReports.SectionReportModel
 ''' invoice in arvInvoice.
 ''' </summary>
 Public Class frmSalesInvEnquiry
+    ' OleDbType codes for the ~name,type,size,column~ parameter tokens in RefreshData.
+    Private Const c7 As Integer = OleDbType.Date
+    Private Const c129 As Integer = OleDbType.Char
+    Private Const c131 As Integer = OleDbType.Numeric
+    Private Const c200 As Integer = OleDbType.VarChar
     ''' <summary>
     ''' Holds the result of the last full query, bound to fgData. It stays Nothing until the first
     ''' search, which is why fgData_Resize tests it. A sort-only refresh reuses it instead of
@@ -942,7 +947,7 @@ ErrorHandler:
         ' Makes Enter pick the selected template instead of running a search.
         AcceptButton = btnCopyNew
 
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.etUserMessage, Me.Text & ControlChars.Tab & "LookUpForInvoiceTemplate:- VG=" & VoucherGroup & ControlChars.Tab & Me.Handle.ToString, "1")
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, Me.Text & ControlChars.Tab & "LookUpForInvoiceTemplate:- VG=" & VoucherGroup & ControlChars.Tab & Me.Handle.ToString, "1")
 
         OwnerForm.Enabled = False
         Me.Show(OwnerForm)
@@ -1050,7 +1055,7 @@ ErrorHandler:
 
     Private Sub frmSalesInvEnquiry_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.etUserMessage, "BSINVH", 9, FMAMenuNumber)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "BSINVH", 9, FMAMenuNumber)
 
     End Sub
 

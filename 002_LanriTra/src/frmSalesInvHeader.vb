@@ -141,18 +141,18 @@ Public Class frmSalesInvHeader
 
 
             'LABELS
-            lblCustomer.Text = LGS("litCustomer", "Customer", modLanguage.TextSuffixes.Colon)
-            lblNumber.Text = LGS("litNumber", "Number", modLanguage.TextSuffixes.Colon)
-            lblDate.Text = LGS("litDate", "Date", modLanguage.TextSuffixes.Colon)
+            lblCustomer.Text = LGS("litCustomer", "Customer", modLanguage.TextSuffixes.tsColon)
+            lblNumber.Text = LGS("litNumber", "Number", modLanguage.TextSuffixes.tsColon)
+            lblDate.Text = LGS("litDate", "Date", modLanguage.TextSuffixes.tsColon)
 
-            lblHdrInvoiceAddress.Text = LGS("litInvInvoiceAddress", "Invoice Address", modLanguage.TextSuffixes.Colon)
-            lblAdditioanlHeading.Text = LGS("litInvAdditionalHeading", "Additional Heading", modLanguage.TextSuffixes.Colon)
-            lblHdrFAO.Text = LGS("litInvForTheAttentionOf", "For the Attention of", modLanguage.TextSuffixes.Colon)
-            lblCustomerReference.Text = LGS("litInvCustomerReference", "Customer Reference", modLanguage.TextSuffixes.Colon)
-            lblOurContact.Text = LGS("litInvOurContact", "Our Contact", modLanguage.TextSuffixes.Colon)
+            lblHdrInvoiceAddress.Text = LGS("litInvInvoiceAddress", "Invoice Address", modLanguage.TextSuffixes.tsColon)
+            lblAdditioanlHeading.Text = LGS("litInvAdditionalHeading", "Additional Heading", modLanguage.TextSuffixes.tsColon)
+            lblHdrFAO.Text = LGS("litInvForTheAttentionOf", "For the Attention of", modLanguage.TextSuffixes.tsColon)
+            lblCustomerReference.Text = LGS("litInvCustomerReference", "Customer Reference", modLanguage.TextSuffixes.tsColon)
+            lblOurContact.Text = LGS("litInvOurContact", "Our Contact", modLanguage.TextSuffixes.tsColon)
             lblOurContactTel.Text = LGS("litInvOurContactTel", "Our Contact Tel.")
-            lblOurReference.Text = LGS("litInvOurReference", "Our Reference", modLanguage.TextSuffixes.Colon)
-            lblDespatchDate.Text = LGS("litInvDespatchDate", "Despatch Date", modLanguage.TextSuffixes.Colon)
+            lblOurReference.Text = LGS("litInvOurReference", "Our Reference", modLanguage.TextSuffixes.tsColon)
+            lblDespatchDate.Text = LGS("litInvDespatchDate", "Despatch Date", modLanguage.TextSuffixes.tsColon)
 
             'BUTTONS
             btnSave.Text = LGS("cmdSave", "Save")

@@ -288,7 +288,7 @@ Public Class frmSalesInvNarratives
     Private Sub fgData_BeforeDeleteRow(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgData.BeforeDeleteRow
         ' The prompt names the row by its short code. Any answer other than Yes cancels the
         ' delete.
-        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.None, fgData(e.Row, fgData.Cols("SHORT_CODE").Index).ToString), _
+        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.tsNone, fgData(e.Row, fgData.Cols("SHORT_CODE").Index).ToString), _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> Windows.Forms.DialogResult.Yes Then
             e.Cancel = True
             Return
@@ -491,7 +491,7 @@ Public Class frmSalesInvNarratives
 
         With Me.fgData
             If .Rows(Row)("SHORT_CODE") Is Nothing OrElse .Rows(Row)("SHORT_CODE").ToString.Trim.Length = 0 Then
-                MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, """" & LGS("litInvNarraShortCode", "Short Code") & """"), _
+                MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, """" & LGS("litInvNarraShortCode", "Short Code") & """"), _
                         MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
@@ -522,14 +522,14 @@ Public Class frmSalesInvNarratives
             ' GetView returns the count in its first cell. Any value above zero means the code is
             ' already used, so the row fails.
             If CInt(GetView(cmd)(0)(0)) > 0 Then
-                MsgBoxTJ(LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.None, """" & .Rows(Row)("SHORT_CODE").ToString.Trim & """"), _
+                MsgBoxTJ(LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.tsNone, """" & .Rows(Row)("SHORT_CODE").ToString.Trim & """"), _
                         MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
             ' Narrative is required. On failure the cursor is moved to that column so the user can
             ' fill it in.
             If .Rows(Row)("NARRATIVE") Is Nothing OrElse .Rows(Row)("NARRATIVE").ToString.Trim.Length = 0 Then
-                MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, """" & LGS("litInvNarraNarrative", "Narrative") & """"), _
+                MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, """" & LGS("litInvNarraNarrative", "Narrative") & """"), _
                         MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 .Col = .Cols("NARRATIVE").Index
                 Return False
@@ -665,7 +665,7 @@ Public Class frmSalesInvNarratives
                 ' be left blank, and AfterEdit then removes it.
                 If tx.Text.Length = 0 Then
                     If Not RowIsEmpty(e.Row) Then
-                        MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, """" & LGS("litInvNarraShortCode", "Short Code") & """"), _
+                        MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, """" & LGS("litInvNarraShortCode", "Short Code") & """"), _
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         e.Cancel = True
                     End If
@@ -693,7 +693,7 @@ Public Class frmSalesInvNarratives
                         cmd.Parameters("NarrativeId").Value = .Rows(e.Row)("NARRATIVE_ID")
                     End If
                     If CInt(GetView(cmd)(0)(0)) > 0 Then
-                        MsgBoxTJ(LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.None, """" & tx.Text & """"), _
+                        MsgBoxTJ(LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.tsNone, """" & tx.Text & """"), _
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         e.Cancel = True
                     End If
@@ -705,7 +705,7 @@ Public Class frmSalesInvNarratives
                 ' do. OK keeps them in the cell to correct it. Cancel calls FinishEditing(True)
                 ' and closes the editor.
                 If Not tx.FMAValidated Then
-                    If MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, tx.Text), _
+                    If MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, tx.Text), _
                             MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.OK Then
                         e.Cancel = True
                     Else
@@ -786,7 +786,7 @@ Public Class frmSalesInvNarratives
         If mdtData.Rows.Count > 0 Then
             tsslRecordCount.Text = LGS("litSearchCompleteRecordsFound", _
             "Search completed, %1 record(s) found.", _
-            TextSuffixes.None, CStr(mdtData.Rows.Count))
+            TextSuffixes.tsNone, CStr(mdtData.Rows.Count))
         Else
             tsslRecordCount.Text = LGS("litSearchCompleteNoRecordsFound", _
             "No records found.")
@@ -816,7 +816,7 @@ Public Class frmSalesInvNarratives
             If .MouseRow >= .Rows.Fixed Then
                 If Not .Rows(.MouseRow).IsNew Then
                     If .MouseCol = 0 Then
-                        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.None, fgData(.Row, fgData.Cols("SHORT_CODE").Index).ToString), _
+                        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.tsNone, fgData(.Row, fgData.Cols("SHORT_CODE").Index).ToString), _
                                 MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                             Dim blnRedraw As Boolean = .Redraw
                             ' Redraw is saved and set back after the row is removed. UpdateRecords

@@ -84,7 +84,7 @@ Partial Public Class frmSalesInvNewInvoice
             End With
             ' Row Fixed-1 (row 1) is the lower heading row. Under the Debit caption it holds
             ' "Normal", and "Final" goes in the next column.
-            .Rows(.Rows.Fixed - 1).Item(.Cols("DEBIT_NORMAL_AMOUNT").Index) = LGS("litInvNormal", "Normal", TextSuffixes.None, "", "", False, False, Nothing)
+            .Rows(.Rows.Fixed - 1).Item(.Cols("DEBIT_NORMAL_AMOUNT").Index) = LGS("litInvNormal", "Normal", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Debit final amount column.
             With .Cols("DEBIT_FINAL_AMOUNT")
@@ -92,7 +92,7 @@ Partial Public Class frmSalesInvNewInvoice
                 .TextAlign = TextAlignEnum.RightCenter
                 .Format = CurrencyFormat
             End With
-            .Rows(.Rows.Fixed - 1).Item(.Cols("DEBIT_FINAL_AMOUNT").Index) = LGS("litInvFinal", "Final", TextSuffixes.None, "", "", False, False, Nothing)
+            .Rows(.Rows.Fixed - 1).Item(.Cols("DEBIT_FINAL_AMOUNT").Index) = LGS("litInvFinal", "Final", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Credit normal amount column.
             With .Cols("CREDIT_NORMAL_AMOUNT")
@@ -100,7 +100,7 @@ Partial Public Class frmSalesInvNewInvoice
                 .TextAlign = TextAlignEnum.RightCenter
                 .Format = CurrencyFormat
             End With
-            .Rows(.Rows.Fixed - 1).Item(.Cols("CREDIT_NORMAL_AMOUNT").Index) = LGS("litInvNormal", "Normal", TextSuffixes.None, "", "", False, False, Nothing)
+            .Rows(.Rows.Fixed - 1).Item(.Cols("CREDIT_NORMAL_AMOUNT").Index) = LGS("litInvNormal", "Normal", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Credit final amount column.
             With .Cols("CREDIT_FINAL_AMOUNT")
@@ -108,7 +108,7 @@ Partial Public Class frmSalesInvNewInvoice
                 .TextAlign = TextAlignEnum.RightCenter
                 .Format = CurrencyFormat
             End With
-            .Rows(.Rows.Fixed - 1).Item(.Cols("CREDIT_FINAL_AMOUNT").Index) = LGS("litInvFinal", "Final", TextSuffixes.None, "", "", False, False, Nothing)
+            .Rows(.Rows.Fixed - 1).Item(.Cols("CREDIT_FINAL_AMOUNT").Index) = LGS("litInvFinal", "Final", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Contra Account column.
             With .Cols("CONTRA_ACCOUNT")
@@ -119,7 +119,7 @@ Partial Public Class frmSalesInvNewInvoice
             ' after the merge puts the caption on the whole merged block.
             grRange = .GetCellRange(0, .Cols("CONTRA_ACCOUNT").Index, .Rows.Fixed - 1, .Cols("CONTRA_ACCOUNT").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litInvContraAccount", "Contra Acount", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litInvContraAccount", "Contra Acount", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Project column.
             With .Cols("PROJECT")
@@ -128,7 +128,7 @@ Partial Public Class frmSalesInvNewInvoice
             End With
             grRange = .GetCellRange(0, .Cols("PROJECT").Index, .Rows.Fixed - 1, .Cols("PROJECT").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litProject", "Project", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litProject", "Project", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Cost Center column.
             With .Cols("COST_CENTRE")
@@ -137,7 +137,7 @@ Partial Public Class frmSalesInvNewInvoice
             End With
             grRange = .GetCellRange(0, .Cols("COST_CENTRE").Index, .Rows.Fixed - 1, .Cols("COST_CENTRE").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litCostCentre", "Cost Centre", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litCostCentre", "Cost Centre", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' A_CODE column.
             With .Cols("A_CODE")
@@ -146,7 +146,7 @@ Partial Public Class frmSalesInvNewInvoice
             End With
             grRange = .GetCellRange(0, .Cols("A_CODE").Index, .Rows.Fixed - 1, .Cols("A_CODE").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litACode", "A-Code", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litACode", "A-Code", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Book Text column.
             With .Cols("BOOK_TEXT")
@@ -155,12 +155,12 @@ Partial Public Class frmSalesInvNewInvoice
             End With
             grRange = .GetCellRange(0, .Cols("BOOK_TEXT").Index, .Rows.Fixed - 1, .Cols("BOOK_TEXT").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litBookText", "Book Text", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litBookText", "Book Text", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Debit merged cells for heading.
             grRange = .GetCellRange(0, .Cols("DEBIT_NORMAL_AMOUNT").Index, 0, .Cols("DEBIT_FINAL_AMOUNT").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litDebit", "Debit", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litDebit", "Debit", TextSuffixes.tsNone, "", "", False, False, Nothing)
             ' The Debit and Credit captions share one named style taken from GetCellStyle, so they
             ' always look the same.
             grRange.Style = GetCellStyle("RVDebitCreditHeading", Me.fgPostingRV)
@@ -168,7 +168,7 @@ Partial Public Class frmSalesInvNewInvoice
             ' Credit merged cells for heading.
             grRange = .GetCellRange(0, .Cols("CREDIT_NORMAL_AMOUNT").Index, 0, .Cols("CREDIT_FINAL_AMOUNT").Index)
             .MergedRanges.Add(grRange)
-            grRange.Data = LGS("litCredit", "Credit", TextSuffixes.None, "", "", False, False, Nothing)
+            grRange.Data = LGS("litCredit", "Credit", TextSuffixes.tsNone, "", "", False, False, Nothing)
             grRange.Style = GetCellStyle("RVDebitCreditHeading", Me.fgPostingRV)
 
             ' Reset column widths if grid postings is showing home amounts.

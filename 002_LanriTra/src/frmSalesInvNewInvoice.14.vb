@@ -264,9 +264,9 @@ Partial Public Class frmSalesInvNewInvoice
 
             ' The caption becomes Recalculate once any count has been applied.
             If mlLastAppliedOccurrences = 0 Then
-                btnCalculate.Text = LGS("litInvCalculate", "Calculate", TextSuffixes.Segment, "", "", False, False, Nothing)
+                btnCalculate.Text = LGS("litInvCalculate", "Calculate", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Else
-                btnCalculate.Text = LGS("litInvRecalculate", "Recalculate", TextSuffixes.Segment, "", "", False, False, Nothing)
+                btnCalculate.Text = LGS("litInvRecalculate", "Recalculate", TextSuffixes.tsNone, "", "", False, False, Nothing)
             End If
         End If
 
@@ -501,7 +501,7 @@ Partial Public Class frmSalesInvNewInvoice
             End If
 
         Catch ex As Exception
-            MsgBoxTJ(LGS("MsgFieldRangeValues", "%1 beyond acceptable range.", TextSuffixes.Segment, LGS("litTotal", "Total", TextSuffixes.Segment, "", "", False, False, Nothing), "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+            MsgBoxTJ(LGS("MsgFieldRangeValues", "%1 beyond acceptable range.", TextSuffixes.tsNone, LGS("litTotal", "Total", TextSuffixes.tsNone, "", "", False, False, Nothing), "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
             Return False
         End Try
 

@@ -208,7 +208,7 @@ Partial Public Class frmSalesInvNewInvoice
                     If CType(grd.Editor, clstjtxtFlexgridEditor).FMAValidated = True Then
                         ' Contra account, test if the user can post
                         If IsAccountRangeAllowed("NOM", FMACompany, grd.Editor.Text, "P", Nothing) = False Then
-                            MsgBoxTJ(LGS("litInvAccessDeniedNominal", "Nominal %1 : Access denied", TextSuffixes.CancelTryAgain, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                            MsgBoxTJ(LGS("litInvAccessDeniedNominal", "Nominal %1 : Access denied", TextSuffixes.tsNone, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
                             ' Clearing the text and cancelling keeps the user in the cell with an
                             ' empty editor after the warning.
                             grd.Editor.Text = ""
@@ -220,7 +220,7 @@ Partial Public Class frmSalesInvNewInvoice
                     If CType(grd.Editor, clstjtxtFlexgridEditor).FMAValidated = True Then
                         ' Cost Centre, test if the user can post
                         If IsAccountRangeAllowed("COST", FMACompany, grd.Editor.Text, "P", Nothing) = False Then
-                            MsgBoxTJ(LGS("litInvAccessDeniedCostCentre", "Cost Centre %1 : Access denied", TextSuffixes.CancelTryAgain, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                            MsgBoxTJ(LGS("litInvAccessDeniedCostCentre", "Cost Centre %1 : Access denied", TextSuffixes.tsNone, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
                             grd.Editor.Text = ""
                             e.Cancel = True
                         End If
@@ -230,7 +230,7 @@ Partial Public Class frmSalesInvNewInvoice
                     If CType(grd.Editor, clstjtxtFlexgridEditor).FMAValidated = True Then
                         ' Project, test if the user can post
                         If IsAccountRangeAllowed("PROJ", FMACompany, New String("0"c, 7 - grd.Editor.Text.Length) & grd.Editor.Text, "P", Nothing) = False Then
-                            MsgBoxTJ(LGS("litInvAccessDeniedProject", "Project %1 : Access denied", TextSuffixes.CancelTryAgain, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                            MsgBoxTJ(LGS("litInvAccessDeniedProject", "Project %1 : Access denied", TextSuffixes.tsNone, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
                             grd.Editor.Text = ""
                             e.Cancel = True
                         End If
@@ -240,7 +240,7 @@ Partial Public Class frmSalesInvNewInvoice
                     If CType(grd.Editor, clstjtxtFlexgridEditor).FMAValidated = True Then
                         ' A Code, test if the user can post
                         If IsAccountRangeAllowed("ACOD", FMACompany, grd.Editor.Text, "P", Nothing) = False Then
-                            MsgBoxTJ(LGS("litInvAccessDeniedACode", "A-Code %1 : Access denied", TextSuffixes.CancelTryAgain, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                            MsgBoxTJ(LGS("litInvAccessDeniedACode", "A-Code %1 : Access denied", TextSuffixes.tsNone, grd.Editor.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
                             grd.Editor.Text = ""
                             e.Cancel = True
                         End If

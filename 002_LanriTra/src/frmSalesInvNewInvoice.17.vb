@@ -153,7 +153,7 @@ Partial Public Class frmSalesInvNewInvoice
 				
 				' The narrative table is renamed to CODE and NAME columns before it is handed to
 				' the combo's LoadCombo.
-				Dim rsCombo As DataTable = modZENVIVIASalesInvCachedData.Narratives(True).ToTable
+				Dim rsCombo As DataTable = modFMASalesInvCachedData.Narratives(True).ToTable
 				rsCombo.Columns("SHORT_CODE").ColumnName = "CODE"
 				rsCombo.Columns("NARRATIVE").ColumnName = "NAME"
 				
@@ -162,7 +162,7 @@ Partial Public Class frmSalesInvNewInvoice
 				With cboNarrative
 					.ValueIsHidden = False
 					.ValueIsNumeric = False
-					.LoadCombo(ZENVIVIACompany, "", rsCombo)
+					.LoadCombo(FMACompany, "", rsCombo)
 				End With
 				
 			ElseIf e.Col = fgSender.Cols("VAT_CODE").Index Then
@@ -170,7 +170,7 @@ Partial Public Class frmSalesInvNewInvoice
 				
 				cr = fgSender.GetCellRange(e.Row, e.Col)
 				With CType(fgSender.Editor, clstjcboFlexgridEditor)
-					.LoadCombo(ZENVIVIACompany, "", GetVATdv(True).ToTable)
+					.LoadCombo(FMACompany, "", GetVATdv(True).ToTable)
 					' Preselects the cell's current VAT code after the list has been loaded.
 					.SelectedValue = cr.Data
 				End With
@@ -193,7 +193,7 @@ Partial Public Class frmSalesInvNewInvoice
 				ed = fgSender.Editor
 				fgSender.GetCellRange(e.Row, e.Col)
 				
-				ed.ZENVIVIACompany = ZENVIVIACompany
+				ed.FMACompany = FMACompany
 				ed.ValueIsNumeric = True
 				
 				If fgSender.Cols(e.Col).Name.Equals("F_CODE") Then
@@ -217,7 +217,7 @@ Partial Public Class frmSalesInvNewInvoice
             ' Lists only ledgers whose cost control account matches the row's CONTRA_ACCOUNT. Dots
             ' are removed and quotes are doubled for the filter literal, so "12.34" becomes '1234'
             ' and O'Neil becomes 'O''Neil'.
-            cboAssetLedger.LoadCombo(ZENVIVIACompany, "TFA_ASSET_COST_CONTROL_ACCOUNT = '" & CNullStr(fgSender.Rows(e.Row).Item("CONTRA_ACCOUNT")).Replace(".", "").Replace("'", "''") & "'", Nothing)
+            cboAssetLedger.LoadCombo(FMACompany, "TFA_ASSET_COST_CONTROL_ACCOUNT = '" & CNullStr(fgSender.Rows(e.Row).Item("CONTRA_ACCOUNT")).Replace(".", "").Replace("'", "''") & "'", Nothing)
             cboAssetLedger.SelectedValue = cr.Data
 				
 			ElseIf fgSender.Cols(e.Col).Name.Equals("BOOK_TEXT") Then

@@ -222,7 +222,7 @@ Partial Public Class frmSalesInvNewInvoice
 
                 ' The message names the field by the NARRATIVE column's caption in header row 0,
                 ' wrapped in double quotes.
-                MsgBoxTJ(modLanguage.LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, """" & .Rows(0).Item("NARRATIVE").ToString & """"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MsgBoxTJ(modLanguage.LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, """" & .Rows(0).Item("NARRATIVE").ToString & """"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
                 ' Leaves with the default False, which marks the row invalid.
                 Exit Function

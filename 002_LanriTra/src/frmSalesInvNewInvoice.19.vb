@@ -50,7 +50,7 @@ Partial Public Class frmSalesInvNewInvoice
 
         tjnumSplitCurrent.Value = curCurrentSplitValue
 
-        lblSplitOriginal.Text = LGS("litInvSplitInto", "Split " & tjcboCurrency.SelectedValue & " " & Format(curCurrentSplitValue, "#,##0.00") & " Into", TextSuffixes.Colon, tjcboCurrency.SelectedValue & " " & Format(curCurrentSplitValue, "#,##0.00"), "", False, False, Nothing)
+        lblSplitOriginal.Text = LGS("litInvSplitInto", "Split " & tjcboCurrency.SelectedValue & " " & Format(curCurrentSplitValue, "#,##0.00") & " Into", TextSuffixes.tsColon, tjcboCurrency.SelectedValue & " " & Format(curCurrentSplitValue, "#,##0.00"), "", False, False, Nothing)
 
         With fg
             ' Setting Row records the row being split, and btnSplitOK_Click reads it back from the
@@ -246,7 +246,7 @@ Partial Public Class frmSalesInvNewInvoice
             Dim nstrBaseCurrency As String
 
             ' Check if the currency differs from the base currency
-            nstrBaseCurrency = ZENVIVIAHomeCompany(False)(0)("ZENVIVIA_CO_CURRENCY").ToString
+            nstrBaseCurrency = FMAHomeCompany(False)(0)("FMA_CO_CURRENCY").ToString
             With tjcboCurrency
                 blnForeignCurrency = Not nstrBaseCurrency.Equals(.SelectedValue)
             End With

@@ -78,21 +78,21 @@ Partial Public Class frmSalesInvNewInvoice
 
     ''' <summary>
     ''' Fills in or clears the analysis code named by CodeType in one grid row, based on the row's
-    ''' contra account, using rules read through clsValidZENVIVIABookingCodes. F_CODE on fgPosting
+    ''' contra account, using rules read through clsValidFMABookingCodes. F_CODE on fgPosting
     ''' also keeps the ASSET_LEDGER cell in step. For every other case, only the CodeType cell is
     ''' changed.
     ''' </summary>
     Private Sub UpdateACodes(ByVal CodeType As String, ByVal ContraAccount As String, ByVal GridRow As Integer, ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid)
 
         ' A new rules object is built on each call for the current ZENVIVIA company.
-        Dim oZenviviaBookingCodes As New clsValidZENVIVIABookingCodes(ZENVIVIACompany)
+        Dim oZenviviaBookingCodes As New clsValidFMABookingCodes(FMACompany)
 
 
         'Reset A/F/Fixed Asset Ledger code if the account  does not require it
         With fg
             ' If the account's analysis rule does not allow this code type, the code is blanked,
             ' along with the asset ledger for F_CODE on fgPosting.
-            If Not oZenviviaBookingCodes.AnalysisCodeAllowed(oZenviviaBookingCodes.GetAnalysisTypeEnum(CodeType), oZenviviaBookingCodes.ZENVIVIAAnalysisRule(ContraAccount), "") Then
+            If Not oZenviviaBookingCodes.AnalysisCodeAllowed(oZenviviaBookingCodes.GetAnalysisTypeEnum(CodeType), oZenviviaBookingCodes.FMAAnalysisRule(ContraAccount), "") Then
                 .Rows(GridRow)(CodeType) = ""
                 If CodeType = "F_CODE" And fg.Equals(fgPosting) Then    'only need to deal with fixed asset ledger codes on fgPosting
                     .Rows(GridRow)("ASSET_LEDGER") = ""
@@ -110,7 +110,7 @@ Partial Public Class frmSalesInvNewInvoice
                         ' A code that is not fixed by the account is kept only while the pair
                         ' "ledger.code" is still valid for the contra account; otherwise it is
                         ' replaced below.
-                        If oZenviviaBookingCodes.AnalysisCodeValid(clsValidZENVIVIABookingCodes.AnalysisCodeType.fmaacFixedAsset, _
+                        If oZenviviaBookingCodes.AnalysisCodeValid(clsValidFMABookingCodes.AnalysisCodeType.fmaacFixedAsset, _
                                                     .Rows(GridRow)("ASSET_LEDGER") & "." & .Rows(GridRow)(CodeType), _
                                                     ContraAccount) = False Then
                             'Fixed Asset ledger has been chosen on ZENVIVIA end by another user or the user has manually changed the appropriate cell on the grid
@@ -125,7 +125,7 @@ Partial Public Class frmSalesInvNewInvoice
                                 ' worked out from the cached fixed-asset ledger table.
                                 .Rows(GridRow)(CodeType) = ""
                                 'No default F ledger so reset asset ledger code IF the current contra account does not exist in the default asset ledger
-                                Using oView As DataView = modZENVIVIASalesInvCachedData.ZENVIVIAFixedAssetLedgers(False).ToTable().DefaultView
+                                Using oView As DataView = modFMASalesInvCachedData.FMAFixedAssetLedgers(False).ToTable().DefaultView
                                     ' Dots are removed from the account before filtering, so an
                                     ' account entered as "30.10" is matched against TFA_Contra
                                     ' "3010".

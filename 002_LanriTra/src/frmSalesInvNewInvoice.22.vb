@@ -147,7 +147,7 @@ Partial Public Class frmSalesInvNewInvoice
 		mCnn.Close()
 
 		'Ensure anything to be viewed by the user is viewable...
-		lblHdrTtlInvoiceNo.Text = LGS("litInvoiceNo", "Invoice No.", modLanguage.TextSuffixes.Colon)
+		lblHdrTtlInvoiceNo.Text = LGS("litInvoiceNo", "Invoice No.", modLanguage.TextSuffixes.tsColon)
 		lblHdrInvoiceNo.Text = mstrVoucherGroup & "-" & mstrVoucherNo
 
 		lblHdrTtlInvoiceNo.Visible = True
@@ -300,7 +300,7 @@ Partial Public Class frmSalesInvNewInvoice
 		' "0000", book and voucher dates as yyMMdd, the customer code with its dots removed, and
 		' the 7-character rate string.
 		Dim strVoucherType As String
-		Dim FMAPostingType As FMAPostingTypes
+		Dim FMAPostingType As modAppPublic.FMAPostingTypes
 		Dim blnDiscPercEditable As Boolean = Not tjnumDiscPerc.ReadOnly
 		' Stays -1 unless the discount percentage field is editable and has a value; the discount
 		' amount in the totals row uses the opposite test, so at most one of the two carries a
@@ -319,8 +319,8 @@ Partial Public Class frmSalesInvNewInvoice
 		' Any other voucher type leaves FMAPostingType at its default, so lines then post as
 		' credits.
 		Select Case strVoucherType
-			Case VT_CD, VT_IC : FMAPostingType = FMAPostingTypes.CreditNote
-			Case VT_ID, VT_CC : FMAPostingType = FMAPostingTypes.Invoice
+			Case VT_CD, VT_IC : FMAPostingType = modAppPublic.FMAPostingTypes.fmaPosting_CreditNote
+			Case VT_ID, VT_CC : FMAPostingType = modAppPublic.FMAPostingTypes.fmaPosting_Invoice
 		End Select
 
 		'SORT URRENCY CONVENTIONS (IF REQUIRED
@@ -386,7 +386,7 @@ Partial Public Class frmSalesInvNewInvoice
 		Dim strPostColumn1a As String 'Cost Centre or A-Code or F-Code
 		Dim strPostColumn1b As String
 
-		If FMAPostingType = FMAPostingTypes.CreditNote Then strLineDebitOrCredit = "D" 'customer credit note posted to co/a as a debit
+		If FMAPostingType = modAppPublic.FMAPostingTypes.fmaPosting_CreditNote Then strLineDebitOrCredit = "D" 'customer credit note posted to co/a as a debit
 
 		' Starting at Rows.Fixed skips the grid's header rows.
 		For iCtr = fgPosting.Rows.Fixed To fgPosting.Rows.Count - 1

@@ -300,7 +300,7 @@ Partial Public Class frmSalesInvNewInvoice
             .Command.Parameters("BookDate").Value = mdatBookDate
 
             ' New invoices are always saved with the open status.
-            .Command.Parameters("InvoiceStatus").Value = Enums40.InvoiceStatus.isOpen
+            .Command.Parameters("InvoiceStatus").Value = 1
 
             ' The payment terms text depends on the controls rule: the literal text, or the
             ' localized "Due Date" label followed by the due date in the company's document date

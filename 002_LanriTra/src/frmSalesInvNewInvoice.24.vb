@@ -201,7 +201,7 @@ Partial Public Class frmSalesInvNewInvoice
             End If
 
             If strFieldsNotApplied.Trim().Length > 0 Then
-                modAppPublic.MsgBoxTJ(modLanguage.LGS("litInvFieldsNotApplied", "These fields could not be applied because they are no longer Valid", modLanguage.TextSuffixes.Colon) & strFieldsNotApplied, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                modAppPublic.MsgBoxTJ(modLanguage.LGS("litInvFieldsNotApplied", "These fields could not be applied because they are no longer Valid", modLanguage.TextSuffixes.tsColon) & strFieldsNotApplied, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
             tjtxtCustomer.SetFocus()

@@ -21,7 +21,7 @@ Partial Public Class frmSalesInvNewInvoice
             c1tpHeader.Text = LGS("litCreditNoteHeader", "Credit Note Header")
             c1tpDetails.Text = LGS("litCreditNoteDetails", "Credit Note Details")
             c1tpPosting.Text = LGS("litCreditNotePostings", "Credit Note Posting")
-            lblHdrTtlVoucherDate.Text = LGS("litCreditNoteDate", "Credit Note Date", TextSuffixes.Colon)
+            lblHdrTtlVoucherDate.Text = LGS("litCreditNoteDate", "Credit Note Date", TextSuffixes.tsColon)
         Else
             SetFormCaptionsTJ5(Me, uctjFormHeader, LGS("litFMASalesInvoicing_Name", "FMA Sales Invoicing"), LGS("litInvInvoiceNew", _
                                                                         "Create a New Invoice"), FMACompany)
@@ -30,7 +30,7 @@ Partial Public Class frmSalesInvNewInvoice
             c1tpHeader.Text = LGS("litInvInvoiceHeader", "Invoice Header")
             c1tpDetails.Text = LGS("litInvInvoiceDetails", "Invoice Details")
             c1tpPosting.Text = LGS("litInvInvoicePosting", "Invoice Posting")
-            lblHdrTtlVoucherDate.Text = LGS("litInvInvoiceDate", "Invoice Date", TextSuffixes.Colon)
+            lblHdrTtlVoucherDate.Text = LGS("litInvInvoiceDate", "Invoice Date", TextSuffixes.tsColon)
         End If
         c1tpRecurringVouchers.Text = LGS("litInvRecurringVouchers", "Recurring Vouchers")
         ' The Recurring Vouchers tab is hidden or shown from mstrVoucherGroup, so that field must
@@ -38,15 +38,15 @@ Partial Public Class frmSalesInvNewInvoice
         c1tpRecurringVouchers.TabVisible = RecurringVoucherAllowedForVG(mstrVoucherGroup)
 
         c1tpDocument.Text = LGS("litInvViewDocument", "View Document")
-        lblHdrTtlVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", TextSuffixes.Colon)
-        lblHdrTtlInvoiceNet.Text = LGS("litInvTotalNet", "Net Total", TextSuffixes.Colon)
-        lblHdrTtlInvoiceVAT.Text = LGS("litVAT", "VAT", TextSuffixes.Colon)
-        lblHdrTtlGross.Text = LGS("litTotal", "Total", TextSuffixes.Colon)
+        lblHdrTtlVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", TextSuffixes.tsColon)
+        lblHdrTtlInvoiceNet.Text = LGS("litInvTotalNet", "Net Total", TextSuffixes.tsColon)
+        lblHdrTtlInvoiceVAT.Text = LGS("litVAT", "VAT", TextSuffixes.tsColon)
+        lblHdrTtlGross.Text = LGS("litTotal", "Total", TextSuffixes.tsColon)
         ' Reads the first row of FMAHomeCompany(), so that call must return at least one row. Its
         ' currency code is put before the label, so a home currency of GBP gives "GBP Total:" (or
-        ' whatever colon suffix TextSuffixes.Colon supplies).
-        lblHdrTtlHome.Text = FMAHomeCompany()(0)("FMA_CO_CURRENCY").ToString() & " " & LGS("litTotal", "Total", TextSuffixes.Colon)
-        lblHdrTtlBookDate.Text = LGS("litBookDate", "Book Date", TextSuffixes.Colon)
+        ' whatever colon suffix TextSuffixes.tsColon supplies).
+        lblHdrTtlHome.Text = FMAHomeCompany()(0)("FMA_CO_CURRENCY").ToString() & " " & LGS("litTotal", "Total", TextSuffixes.tsColon)
+        lblHdrTtlBookDate.Text = LGS("litBookDate", "Book Date", TextSuffixes.tsColon)
 
         ' Both the Finish and Next texts are kept in fields, but only the Next text is put on
         ' btnNext here.
@@ -59,33 +59,33 @@ Partial Public Class frmSalesInvNewInvoice
         btnPostingReset.Text = LGS("litInvBtnReset", "&Reset")
         btnPostingRefresh.Text = LGS("litInvBtnRefresh", "R&efresh")
         btnFind.Text = LGS("litInvBtnFind", "Find")
-        lblHdrCustomer.Text = LGS("litCustomer", "Customer", TextSuffixes.Colon)
-        lblVoucher.Text = LGS("litVoucher", "Voucher", TextSuffixes.Colon)
-        lblHdrInvoiceAddress.Text = LGS("litInvInvoiceAddress", "Invoice Address", TextSuffixes.Colon)
-        lblAdditioanlHeading.Text = LGS("litInvAdditionalHeading", "Additional Heading", TextSuffixes.Colon)
-        lblHdrFAO.Text = LGS("litInvForTheAttentionOf", "For the Attention of", TextSuffixes.Colon)
-        lblCustomerReference.Text = LGS("litInvCustomerReference", "Customer Reference", TextSuffixes.Colon)
-        lblHdrVATRegNo.Text = LGS("litInvVATNo", "VAT Number", TextSuffixes.Colon)
-        lblVATStyle.Text = LGS("litInvVATStyle", "VAT Style", TextSuffixes.Colon)
-        lblVATCode.Text = LGS("litInvVATCode", "VAT Code", TextSuffixes.Colon)
-        lblVATRate.Text = LGS("litInvVATRate", "VAT %", TextSuffixes.Colon)
-        lblCurrency.Text = LGS("litCurrency", "Currency", TextSuffixes.Colon)
-        lblCurrencyRate.Text = LGS("litCurrencyRate", "Currency Rate", TextSuffixes.Colon)
-        lblOurContact.Text = LGS("litInvOurContact", "Our Contact", TextSuffixes.Colon)
-        lblOurContactTel.Text = LGS("litInvOurContactTel", "Our Contact Tel.", TextSuffixes.Colon)
-        lblOurReference.Text = LGS("litInvOurReference", "Our Reference", TextSuffixes.Colon)
-        lblDespatchDate.Text = LGS("litInvDespatchDate", "Despatch Date", TextSuffixes.Colon)
-        lblDocLanguage.Text = LGS("litInvInvoiceLanguage", "Invoice Language", TextSuffixes.Colon)
+        lblHdrCustomer.Text = LGS("litCustomer", "Customer", TextSuffixes.tsColon)
+        lblVoucher.Text = LGS("litVoucher", "Voucher", TextSuffixes.tsColon)
+        lblHdrInvoiceAddress.Text = LGS("litInvInvoiceAddress", "Invoice Address", TextSuffixes.tsColon)
+        lblAdditioanlHeading.Text = LGS("litInvAdditionalHeading", "Additional Heading", TextSuffixes.tsColon)
+        lblHdrFAO.Text = LGS("litInvForTheAttentionOf", "For the Attention of", TextSuffixes.tsColon)
+        lblCustomerReference.Text = LGS("litInvCustomerReference", "Customer Reference", TextSuffixes.tsColon)
+        lblHdrVATRegNo.Text = LGS("litInvVATNo", "VAT Number", TextSuffixes.tsColon)
+        lblVATStyle.Text = LGS("litInvVATStyle", "VAT Style", TextSuffixes.tsColon)
+        lblVATCode.Text = LGS("litInvVATCode", "VAT Code", TextSuffixes.tsColon)
+        lblVATRate.Text = LGS("litInvVATRate", "VAT %", TextSuffixes.tsColon)
+        lblCurrency.Text = LGS("litCurrency", "Currency", TextSuffixes.tsColon)
+        lblCurrencyRate.Text = LGS("litCurrencyRate", "Currency Rate", TextSuffixes.tsColon)
+        lblOurContact.Text = LGS("litInvOurContact", "Our Contact", TextSuffixes.tsColon)
+        lblOurContactTel.Text = LGS("litInvOurContactTel", "Our Contact Tel.", TextSuffixes.tsColon)
+        lblOurReference.Text = LGS("litInvOurReference", "Our Reference", TextSuffixes.tsColon)
+        lblDespatchDate.Text = LGS("litInvDespatchDate", "Despatch Date", TextSuffixes.tsColon)
+        lblDocLanguage.Text = LGS("litInvInvoiceLanguage", "Invoice Language", TextSuffixes.tsColon)
 
         btnSplitOK.Text = LGS("cmdOK", "OK")
         btnSplitCancel.Text = LGS("cmdCancel", "Cancel")
         lbllnkClearGrid.Text = LGS("cmdClearGrid", "Delete all detail lines")
-        lblPosAccount.Text = LGS("litAccount", "Account", TextSuffixes.Colon)
-        lblPosBookText.Text = LGS("litBookText", "Book Text", TextSuffixes.Colon)
-        lblPosDisc.Text = LGS("litInvDiscPerc", "Disc %", TextSuffixes.Colon)
-        lblPosDiscAmount.Text = LGS("litInvDiscount", "Discount", TextSuffixes.Colon)
-        lblPosDiscDate.Text = LGS("litInvDiscountDate", "Discount Date", TextSuffixes.Colon)
-        lblPosDueDate.Text = LGS("litDueDate", "Due Date", TextSuffixes.Colon)
+        lblPosAccount.Text = LGS("litAccount", "Account", TextSuffixes.tsColon)
+        lblPosBookText.Text = LGS("litBookText", "Book Text", TextSuffixes.tsColon)
+        lblPosDisc.Text = LGS("litInvDiscPerc", "Disc %", TextSuffixes.tsColon)
+        lblPosDiscAmount.Text = LGS("litInvDiscount", "Discount", TextSuffixes.tsColon)
+        lblPosDiscDate.Text = LGS("litInvDiscountDate", "Discount Date", TextSuffixes.tsColon)
+        lblPosDueDate.Text = LGS("litDueDate", "Due Date", TextSuffixes.tsColon)
         btnCalculate.Text = LGS("litInvCalculate", "Calculate")
 
         optRVLastDayOfPeriod.Text = LGS("litInvLastDayOfPeriod", "Last Day of Period")
@@ -203,7 +203,7 @@ Partial Public Class frmSalesInvNewInvoice
 
         ' The posting heading panel moves only to Posting and the tabs after it. On earlier tabs
         ' it stays where it was.
-        If enumPage >= InvoicePage.Posting Then
+        If enumPage >= InvoicePage.ipPostings Then
             pnlPosingsRVHeading.Parent = objCurrentTab
         End If
 
@@ -213,8 +213,8 @@ Partial Public Class frmSalesInvNewInvoice
         pnlNavButtons.Parent = objCurrentTab
 
         ' Next is disabled only on RecurVou, the last page, and Back only on Header, the first.
-        btnNext.Enabled = (enumPage < InvoicePage.RecurVou)
-        btnBack.Enabled = (enumPage > InvoicePage.Header)
+        btnNext.Enabled = (enumPage < InvoicePage.ipDeferredRevenue)
+        btnBack.Enabled = (enumPage > InvoicePage.ipHeader)
         ' Once either postings flag is set, EnableControlsRelevantToPostings runs in place of
         ' SetNextButtonText.
         If mblnPostingsInitialised = True Or mblnPostingsRVInitialised = True Then
@@ -225,22 +225,22 @@ Partial Public Class frmSalesInvNewInvoice
 
         'set the focus
         Select Case c1tabInvoice.SelectedIndex
-            Case InvoicePage.Header
+            Case InvoicePage.ipHeader
                 tjtxtCustomer.Focus()
-            Case InvoicePage.Detail
+            Case InvoicePage.ipDetails
                 ' Selects the NARRATIVE cell of the last grid row, so typing can go on at the end
                 ' of the details. The grid must have a column named NARRATIVE.
                 Dim intCol As Integer = fgData.Cols("NARRATIVE").Index
                 fgData.Select(fgData.Rows.Count - 1, intCol, True)
                 fgData.Focus()
-            Case InvoicePage.Posting
+            Case InvoicePage.ipPostings
                 ' An empty book text takes focus first. Otherwise focus goes to the posting grid.
                 If tjtxtPosBookText.txtText.TextLength = 0 Then
                     tjtxtPosBookText.Focus()
                 Else
                     fgPosting.Focus()
                 End If
-            Case InvoicePage.RecurVou
+            Case InvoicePage.ipDeferredRevenue
                 tjnumOccurrences.Focus()
         End Select
 

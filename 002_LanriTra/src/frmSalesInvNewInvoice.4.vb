@@ -250,7 +250,7 @@ Partial Public Class frmSalesInvNewInvoice
                             Case dcCol.ColumnName.ToUpper.Equals("INVOICE_ID")
                                 dtRow(dcCol.ColumnName) = -1
                             Case dcCol.ColumnName.ToUpper.Equals("COMPANY")
-                                dtRow(dcCol.ColumnName) = ZENVIVIACompany
+                                dtRow(dcCol.ColumnName) = FMACompany
                             Case dcCol.ColumnName.ToUpper.Equals("VOUCHER_GROUP")
                                 dtRow(dcCol.ColumnName) = mstrVoucherGroup
                             Case dcCol.ColumnName.ToUpper.Equals("VOUCHER_DATE")
@@ -271,7 +271,7 @@ Partial Public Class frmSalesInvNewInvoice
                                         datDueDate = CType(tjdatDueDate.Value, Date)
                                     End If
 
-                                    dtRow(dcCol.ColumnName) = GetCharTrans(LGS("litDueDate", "Due Date", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromZENVIVIALanguageCode(tjcboDocLanguage.SelectedValue)) & " " & datDueDate.ToString(modFormatting.GetZENVIVIADocsDateFormat(ZENVIVIACompany).ShortDatePattern), True)
+                                    dtRow(dcCol.ColumnName) = GetCharTrans(LGS("litDueDate", "Due Date", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromFMALanguageCode(tjcboDocLanguage.SelectedValue)) & " " & datDueDate.ToString(modFormatting.GetFMADocsDateFormat(FMACompany).ShortDatePattern), True)
                                 End If
                             Case dcCol.ColumnName.ToUpper.Equals("USE_GROSS_AMOUNTS")
                                 If mblnGrossValues Then
@@ -292,7 +292,7 @@ Partial Public Class frmSalesInvNewInvoice
 
                 Dim DV As DataView = dtInvoice.DefaultView
 
-                Dim RPT As New clsActiveReports(clsActiveReports.arDocument.ardZENVIVIASalesInvoice, ZENVIVIACompany)
+                Dim RPT As New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, FMACompany)
 
                 ' Uses the same -1 id as the INVOICE_ID placed in the rows, since no invoice
                 ' record exists yet.
@@ -317,7 +317,7 @@ Partial Public Class frmSalesInvNewInvoice
                     ' Puts the cursor on the GL code cell of the first data row, skipping fixed
                     ' header rows, and only when such a row exists.
                     If fgPosting.Rows.Count > fgPosting.Rows.Fixed Then
-                        fgPosting.Select(fgPosting.GetCellRange(fgPosting.Rows.Fixed, ZENVIVIAPostingsGLGridColumnPosition.GLCode), True)
+                        fgPosting.Select(fgPosting.GetCellRange(fgPosting.Rows.Fixed, fgPosting.Cols("CONTRA_ACCOUNT").Index), True)
                     End If
                 Else
                     'Identify the default value and assign to the line 
@@ -371,7 +371,7 @@ Partial Public Class frmSalesInvNewInvoice
 
         If tjcboDocLanguage.SelectedValue Is Nothing Then
             If IsDBNull(vntDefaultLang) Then
-                tjcboDocLanguage.SelectedValue = CInt(gApp.CurrentZENVIVIAUser.Company.Language)
+                tjcboDocLanguage.SelectedValue = CInt(gApp.CurrentFMAUser.Company.Language)
             Else
                 tjcboDocLanguage.SelectedValue = vntDefaultLang
             End If
@@ -479,7 +479,7 @@ Partial Public Class frmSalesInvNewInvoice
             ' filled by the insert, COMPANY, VOUCHER_GROUP, VOUCHER_DATE and BOOK_DATE come from
             ' the form, INVOICE_STATUS (26th) is 1, and UPDATED_AT gets Now. Reordering the SELECT
             ' would misplace them.
-            Dim AddNewEntry() As Object = New Object() {DBNull.Value, ZENVIVIACompany, mstrVoucherGroup, DBNull.Value, mdatVoucherDate, mdatBookDate, _
+            Dim AddNewEntry() As Object = New Object() {DBNull.Value, FMACompany, mstrVoucherGroup, DBNull.Value, mdatVoucherDate, mdatBookDate, _
                                                         DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, _
                                                         DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, _
                                                         DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 1, DBNull.Value, "", Now}

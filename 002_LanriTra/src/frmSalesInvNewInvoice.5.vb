@@ -23,12 +23,12 @@ Partial Public Class frmSalesInvNewInvoice
 		' Each failed check shows its message, focuses the offending control and returns False, so
 		' only the first problem is reported.
 		If tjtxtCustomer.Text.Trim.Length = 0 Then
-			MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblHdrCustomer.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblHdrCustomer.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 			tjtxtCustomer.Focus()
 			Return False
 
 		ElseIf Not tjtxtCustomer.FMAValidated Then
-			MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblHdrCustomer.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblHdrCustomer.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 			tjtxtCustomer.Focus()
 			Return False
 
@@ -38,42 +38,42 @@ Partial Public Class frmSalesInvNewInvoice
 			mdtHeader.Rows(0)("Account_Name") = mdvCustomerDetails(0)("Account_Name")
 
 			If tjcboVATStyle.SelectedValue Is Nothing Then
-				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblVATStyle.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblVATStyle.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboVATStyle.Focus()
 				Return False
 
 			ElseIf Not tjcboVATStyle.FMAValidated Then
-				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblVATStyle.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblVATStyle.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboVATStyle.Focus()
 				Return False
 
 			ElseIf tjcboVATCode.SelectedValue Is Nothing Then
-				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblVATCode.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblVATCode.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboVATCode.Focus()
 				Return False
 
 			ElseIf Not tjcboVATCode.FMAValidated Then
-				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblVATCode.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblVATCode.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboVATCode.Focus()
 				Return False
 
 			ElseIf tjcboCurrency.SelectedValue Is Nothing Then
-				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblCurrency.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblCurrency.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboCurrency.Focus()
 				Return False
 
 			ElseIf Not tjcboCurrency.FMAValidated Then
-				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblCurrency.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblCurrency.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboCurrency.Focus()
 				Return False
 
 			ElseIf tjcboDocLanguage.SelectedValue Is Nothing Then
-				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblDocLanguage.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblDocLanguage.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboDocLanguage.Focus()
 				Return False
 
 			ElseIf Not tjcboDocLanguage.FMAValidated Then
-				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblDocLanguage.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblDocLanguage.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				tjcboDocLanguage.Focus()
 				Return False
 
@@ -95,18 +95,18 @@ Partial Public Class frmSalesInvNewInvoice
 					Return False
 
 				ElseIf tjnumCurrencyRate.ValueIsDbNull AndAlso Not FMAHomeCompany(False)(0)("FMA_CO_CURRENCY").ToString.Equals(tjcboCurrency.SelectedValue) Then
-					MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, LGS("litCurrencyRate", "Currency Rate")), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+					MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, LGS("litCurrencyRate", "Currency Rate")), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 					SetDefaultCurrencyRate()
 					tjnumCurrencyRate.Focus()
 					Return False
 
 				ElseIf tjtxtInvoiceAddress.Text.Trim.Length = 0 Then
-					MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, lblHdrInvoiceAddress.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+					MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblHdrInvoiceAddress.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 					tjtxtInvoiceAddress.Focus()
 					Return False
 
 				ElseIf CountString(tjtxtInvoiceAddress.Text, vbCr) > 7 Then
-					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblHdrInvoiceAddress.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblHdrInvoiceAddress.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 					tjtxtInvoiceAddress.Focus()
 					Return False
 
@@ -118,7 +118,7 @@ Partial Public Class frmSalesInvNewInvoice
 					Return False
 
 				ElseIf Not tjcboContacts.FMAValidated Then
-					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, lblOurContact.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblOurContact.Text), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 					tjcboContacts.Focus()
 					Return False
 
@@ -220,7 +220,7 @@ Partial Public Class frmSalesInvNewInvoice
 		' The user is asked only if the current invoice has changes. The account is shown as its
 		' first character, a dot, then the rest; for example "C1234" becomes "C.1234".
 		If InvoiceHasChanged(False) Then
-			If MsgBoxTJ(LGS("litInvCopyConfirm", "Copy the Invoice Header and Details from Invoice %1, Customer %2", TextSuffixes.None, GetCharTrans(dv(0)("VOUCHER_GROUP"), False) & "-" & dv(0)("VOUCHER_NUMBER"), dv(0)("ACCOUNT").ToString.Substring(0, 1) & "." & dv(0)("ACCOUNT").ToString.Substring(1)), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+			If MsgBoxTJ(LGS("litInvCopyConfirm", "Copy the Invoice Header and Details from Invoice %1, Customer %2", TextSuffixes.tsNone, GetCharTrans(dv(0)("VOUCHER_GROUP"), False) & "-" & dv(0)("VOUCHER_NUMBER"), dv(0)("ACCOUNT").ToString.Substring(0, 1) & "." & dv(0)("ACCOUNT").ToString.Substring(1)), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
 				mlngTemplateId = -1
 				Exit Sub
 			End If
@@ -319,7 +319,7 @@ Partial Public Class frmSalesInvNewInvoice
 		Using dvLines As DataView = GetView("Select * From FMA_INV.INVOICE_LINES Where INVOICE_ID = " & mlngTemplateId.ToString(CultureInfo.InvariantCulture), False)
 			lngLineOffset = 0
 			If mblnVoucherGroupIsCReditNote Then
-				mdtDetails.Rows.Add(DBNull.Value, 1, LGS("litInvCreditInRespectOfInvoice", "Credit in respect of our Invoice %1 dated %2", TextSuffixes.None, mstrTemplateVoucherGroup & "-" & mstrTemplateVoucherNumber, mdatTemplateDate.ToString(GetFMADocsDateFormat(FMACompany).ShortDatePattern), False, False, LanguageCultureFromFMALanguageCode(tjcboDocLanguage.SelectedValue)), DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value)
+				mdtDetails.Rows.Add(DBNull.Value, 1, LGS("litInvCreditInRespectOfInvoice", "Credit in respect of our Invoice %1 dated %2", TextSuffixes.tsNone, mstrTemplateVoucherGroup & "-" & mstrTemplateVoucherNumber, mdatTemplateDate.ToString(GetFMADocsDateFormat(FMACompany).ShortDatePattern), False, False, LanguageCultureFromFMALanguageCode(tjcboDocLanguage.SelectedValue)), DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value)
 				lngLineOffset = 1
 			End If
 			For Each dr As DataRowView In dvLines

@@ -85,11 +85,11 @@ Partial Public Class frmSalesInvNewInvoice
 			Next 
 			
 			Call RecalculateSubtotals()
-			modZENVIVIASalesInvoicing.FGAutoSizeEx(fgData, .Cols("NARRATIVE_ID").Index, -1, False, 0, 50, 0)
-			modZENVIVIASalesInvoicing.FGAutoSizeEx(fgData, .Cols("AMOUNT_NET").Index, .Cols("AMOUNT_GROSS").Index, True, 0, 90, 0)
-			modZENVIVIASalesInvoicing.FGAutoSizeEx(fgData, .Cols("VAT_CODE").Index, -1, False, 0, 130, 0)
-			modZENVIVIASalesInvoicing.FGAutoSizeEx(fgData, .Cols("VAT_RATE").Index, -1, False, 0, 45, 0)
-			modZENVIVIASalesInvoicing.FGAutoSizeEx(fgData, .Cols("AMOUNT_VAT").Index, -1, False, 0, 85, 0)
+			modFMASalesInvoicing.FGAutoSizeEx(fgData, .Cols("NARRATIVE_ID").Index, -1, False, 0, 50, 0)
+			modFMASalesInvoicing.FGAutoSizeEx(fgData, .Cols("AMOUNT_NET").Index, .Cols("AMOUNT_GROSS").Index, True, 0, 90, 0)
+			modFMASalesInvoicing.FGAutoSizeEx(fgData, .Cols("VAT_CODE").Index, -1, False, 0, 130, 0)
+			modFMASalesInvoicing.FGAutoSizeEx(fgData, .Cols("VAT_RATE").Index, -1, False, 0, 45, 0)
+			modFMASalesInvoicing.FGAutoSizeEx(fgData, .Cols("AMOUNT_VAT").Index, -1, False, 0, 85, 0)
 			' With all the columns measured, find out the width we've got left and increase the Narrative column by that amount
 			.Cols("NARRATIVE").Width = .Cols("NARRATIVE").Width + .ScrollableRectangle.Width - (.Cols("AMOUNT_GROSS").Left + .Cols("AMOUNT_GROSS").Width)
 			' The 160 floor keeps Narrative usable when the other columns already fill the visible

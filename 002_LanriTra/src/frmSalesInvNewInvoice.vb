@@ -83,12 +83,6 @@ Partial Public Class frmSalesInvNewInvoice
     Private mstrNextButtonText As String = ""
 
     ''' <summary>
-    ''' This auto-implemented property can be set from anywhere in the assembly and defaults to
-    ''' False.
-    ''' </summary>
-    Friend Property OpenNew As Boolean = False
-
-    ''' <summary>
     ''' InitializeComponent runs first so the designer-built controls exist before anything touches
     ''' them.
     ''' </summary>

@@ -74,16 +74,16 @@ Public Class frmSalesInvRVMaintenance
         btnExport.Text = LGS("litInvBtnExportSummary", "Export Summary")
         btnExportAll.Text = LGS("litInvBtnExportDetails", "Export Details")
 
-        ' TextSuffixes.Colon makes LGS add the colon, so the language tables hold the bare word.
-        chkDates.Text = LGS("litVoucherDate", "Voucher Date", TextSuffixes.Colon)
+        ' TextSuffixes.tsColon makes LGS add the colon, so the language tables hold the bare word.
+        chkDates.Text = LGS("litVoucherDate", "Voucher Date", TextSuffixes.tsColon)
         lblFrom.Text = LGS("litFrom", "from")
         lblDateTo.Text = LGS("litTo", "to")
-        lblVoucherNumber.Text = LGS("litVoucherNumber", "Voucher Number", TextSuffixes.Colon)
-        lblVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", TextSuffixes.Colon)
-        lblCustomer.Text = LGS("litCustomer", "Customer", TextSuffixes.Colon)
-        lblCurrency.Text = LGS("litCurrency", "Currency", TextSuffixes.Colon)
-        lblUser.Text = LGS("litUser", "User", TextSuffixes.Colon)
-        lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.Colon)
+        lblVoucherNumber.Text = LGS("litVoucherNumber", "Voucher Number", TextSuffixes.tsColon)
+        lblVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", TextSuffixes.tsColon)
+        lblCustomer.Text = LGS("litCustomer", "Customer", TextSuffixes.tsColon)
+        lblCurrency.Text = LGS("litCurrency", "Currency", TextSuffixes.tsColon)
+        lblUser.Text = LGS("litUser", "User", TextSuffixes.tsColon)
+        lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.tsColon)
 
         'Set the status strip's section texts
         SetStatusStripFMA(stsInfo, FMAMenuNumber, 0)
@@ -124,7 +124,7 @@ Public Class frmSalesInvRVMaintenance
         vstrFilter = " AND T71_VOUCHER_GROUP IN (Select Distinct INV.Voucher_Group" & _
                      " from EUROBS.REUSE INV" & _
                      " LEFT JOIN EUROBS.ESPPAR E ON INV.Voucher_Group = SUBSTR(E.PAR_DBKEY,9,2)" & _
-                     " AND E.PAR_DBKEY Like '0" & Replace(GetSharedCompany("71", FMACompany), "'", "''") & "71%'" & _
+                     " AND E.PAR_DBKEY Like '0" & Replace(modFMAPDF.GetSharedCompany("71", FMACompany), "'", "''") & "71%'" & _
                      " Where INV.REUSE_DBKEY LIKE '0'||'" & Replace(FMACompany, "'", "''") & "'||'" & "FMAINV%')"
 
         ' The filter limits the groups to those that appear on the company's reuse records whose

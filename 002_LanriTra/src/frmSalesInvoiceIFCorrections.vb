@@ -67,7 +67,7 @@ Public Class frmSalesInvoiceIFCorrections
     End Sub
 
     Private Sub frmSalesInvoiceIFCorrections_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.EventLog, "SINVIF-Corrections " & Me.Handle.ToString, EventsStartEnd.FormClose)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "SINVIF-Corrections " & Me.Handle.ToString, EventsStartEnd.eseEnd)
     End Sub
 
     Private Sub frmInvImpCorrections_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -76,7 +76,7 @@ Public Class frmSalesInvoiceIFCorrections
         SetFormCaptionsTJ5(sender, uciicInvCorrections.UcTJContlsFormHeader, LGS("litFMASalesInvoiceInterface", "FMA Sales Invoice Interface"), LGS("litCorrections", "Corrections"), uciicInvCorrections.FMACompany)
 
         SetStatusStripFMA(stsInfo, FMAMenuNumber)
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.EventLog, "SINVIF-Corrections " & Me.Handle.ToString, EventsStartEnd.FormStart)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "SINVIF-Corrections " & Me.Handle.ToString, EventsStartEnd.eseStart)
     End Sub
 
     Private Sub frmInvImpCorrections_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

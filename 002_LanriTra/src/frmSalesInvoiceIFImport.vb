@@ -16,7 +16,7 @@ Public Class frmSalesInvoiceIFImport
     ''' </summary>
     Private mblnPreventAmountEdit As Boolean = False
     Private mstrZENVIVIAMenuNumber As String = ""
-    Public Property ZENVIVIAMenuNumber() As String
+    Public Property FMAMenuNumber() As String
         Get
             Return mstrZENVIVIAMenuNumber
         End Get
@@ -84,7 +84,7 @@ Public Class frmSalesInvoiceIFImport
             frmCorrections.OnlyPrintInvoices = Me.OnlyPrintInvoices
             frmCorrections.PreventAmountEdit = Me.PreventAmountEdit
             frmCorrections.ImportAllInvoices = Me.ImportAllInvoices
-            frmCorrections.ZENVIVIAMenuNumber = Me.ZENVIVIAMenuNumber
+            frmCorrections.FMAMenuNumber = Me.FMAMenuNumber
             frmCorrections.Text = Me.Text
             frmCorrections.Show()
         Else
@@ -95,17 +95,17 @@ Public Class frmSalesInvoiceIFImport
     Private Sub frmSalesInvoiceIFImport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The text includes the window handle, which matches the start entry written in Load, so
         ' both entries for one window carry the same text.
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentZENVIVIAUser.UserID, "APPS", EventsRecType.Log, "SINVIF-Import " & Me.Handle.ToString, EventsStartEnd.EventEnds)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "SINVIF-Import " & Me.Handle.ToString, EventsStartEnd.eseEnd)
     End Sub
 
     Private Sub frmZENVIVIASalesInvoiceImport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        SetBackColour(Me, ZENVIVIABackColour())
+        SetBackColour(Me, FMABackColour())
         SetFormCaptionsTJ5(sender, Me.ucSalesInvoiceImport.ucFormHeader, LGS("litZENVIVIASalesInvoiceInterface", "ZENVIVIA Sales Invoice Interface"), _
-                           LGS("litProcess", "Process"), Me.ucSalesInvoiceImport.ZENVIVIACompany)
+                           LGS("litProcess", "Process"), Me.ucSalesInvoiceImport.FMACompany)
 
-        SetStatusStripZENVIVIA(stsInfo, ZENVIVIAMenuNumber)
+        SetStatusStripFMA(stsInfo, FMAMenuNumber)
         ' The start entry is written last, after captions and the status strip are set.
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentZENVIVIAUser.UserID, "APPS", EventsRecType.Log, "SINVIF-Import " & Me.Handle.ToString, EventsStartEnd.EventStarts)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "SINVIF-Import " & Me.Handle.ToString, EventsStartEnd.eseStart)
     End Sub
 
     Private Sub frmZENVIVIASalesInvoiceImport_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize

@@ -164,8 +164,8 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
 
                             'Add an event to the events log to indicate that the data is going to be imported
                             modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS",
-                                                        modLogEvents.EventsRecType.Process,
-                                                        "SINVIF-Spreadsheet Import: " & .FileName, modLogEvents.EventsStartEnd.StartAndEnd, "000")
+                                                        modLogEvents.EventsRecType.ertFunctionStartOrEnd,
+                                                        "SINVIF-Spreadsheet Import: " & .FileName, modLogEvents.EventsStartEnd.eseStart, "000")
 
 
                             ' True is also returned when a hash match with a pending invoice
@@ -187,8 +187,8 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
 
         'Add an event to the events log to indicate that the data has been imported
         modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS",
-                                                        modLogEvents.EventsRecType.Process,
-                                                        "SINVIF-Spreadsheet Import Complete.", modLogEvents.EventsStartEnd.Complete, "000")
+                                                        modLogEvents.EventsRecType.ertFunctionStartOrEnd,
+                                                        "SINVIF-Spreadsheet Import Complete.", modLogEvents.EventsStartEnd.eseEnd, "000")
 
 
         ' The completion event above is logged even when the user cancelled without importing any
@@ -236,7 +236,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
         'SALES_INVOICES
         mdicExcelColumns.Add("Voucher Group", New clsColumnInfo(FMACompany, "VOUCHER_GROUP", clsColumnInfo.FieldTypes.ftString, "SALES_INVOICES", True, 2, True))
         mdicExcelColumns.Add("Voucher Date", New clsColumnInfo(FMACompany, "VOUCHER_DATE", clsColumnInfo.FieldTypes.ftDate, "SALES_INVOICES", True))
-        mdicExcelColumns.Add("Customer Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftFMAAccount, "SALES_INVOICES", True, 8))
+        mdicExcelColumns.Add("Customer Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftZENVIVIAAccount, "SALES_INVOICES", True, 8))
         mdicExcelColumns.Add("Customer Name", New clsColumnInfo(FMACompany, "CUSTOMER_NAME", clsColumnInfo.FieldTypes.ftString, "SALES_INVOICES", True, 50))
         mdicExcelColumns.Add("Book Date", New clsColumnInfo(FMACompany, "BOOK_DATE", clsColumnInfo.FieldTypes.ftDate, "SALES_INVOICES"))
         mdicExcelColumns.Add("Book Text", New clsColumnInfo(FMACompany, "BOOK_TEXT", clsColumnInfo.FieldTypes.ftString, "SALES_INVOICES", False, 12))
@@ -260,7 +260,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
         mdicExcelColumns.Add("Tax Type", New clsColumnInfo(FMACompany, "VAT_CODE", clsColumnInfo.FieldTypes.ftDigits, "SALES_INVOICE_LINES", True, 2))
 
         'SALES_INVOICE_POSTING
-        mdicExcelColumns.Add("Income Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftFMAAccount, "SALES_INVOICE_POSTINGS", True, 8, True))
+        mdicExcelColumns.Add("Income Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftZENVIVIAAccount, "SALES_INVOICE_POSTINGS", True, 8, True))
         mdicExcelColumns.Add("Contra Text", New clsColumnInfo(FMACompany, "BOOK_TEXT", clsColumnInfo.FieldTypes.ftString, "SALES_INVOICE_POSTINGS", False, 12))
         mdicExcelColumns.Add("Project", New clsColumnInfo(FMACompany, "PROJECT", clsColumnInfo.FieldTypes.ftDigits, "SALES_INVOICE_POSTINGS", False, 7))
         mdicExcelColumns.Add("Cost Centre", New clsColumnInfo(FMACompany, "COST_CENTRE", clsColumnInfo.FieldTypes.ftDigits, "SALES_INVOICE_POSTINGS", False, 5))
@@ -272,7 +272,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
         mdicExcelColumns.Add("Day of Period", New clsColumnInfo(FMACompany, "DAY_OF_PERIOD", clsColumnInfo.FieldTypes.ftString, "SALES_INVOICE_RVH", True, 2))
 
         'SALES_INVOICE_RVL
-        mdicExcelColumns.Add("Deferred Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftFMAAccount, "SALES_INVOICE_RVL", True, 8, True))
+        mdicExcelColumns.Add("Deferred Account", New clsColumnInfo(FMACompany, "ACCOUNT", clsColumnInfo.FieldTypes.ftZENVIVIAAccount, "SALES_INVOICE_RVL", True, 8, True))
 
     End Sub
 
@@ -482,7 +482,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
                         ' form; empty cells skip it and reach ValueIsValid as Nothing.
                         If Not cellValue Is Nothing Then
                             'Should the account be padded?
-                            If col.FieldType = clsColumnInfo.FieldTypes.ftFMAAccount Then
+                            If col.FieldType = clsColumnInfo.FieldTypes.ftZENVIVIAAccount Then
                                 ' Accounts lose their dots and are right-padded with zeros to
                                 ' seven characters: "1.2345" becomes "12345" and then "1234500".
                                 cellValue = Replace(cellValue, ".", "")
@@ -572,10 +572,10 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
                                     Case clsColumnInfo.ValidationExceptions.veExceededMaxLength
                                         strEx = """" & excelHeader & """ exceeded max length."
 
-                                    Case clsColumnInfo.ValidationExceptions.veFMAAccountNotFound
+                                    Case clsColumnInfo.ValidationExceptions.veZENVIVIAAccountNotFound
                                         strEx = excelHeader & " " & cellValue & " is not found in FMA."
 
-                                    Case clsColumnInfo.ValidationExceptions.veFMAAccountNotActive
+                                    Case clsColumnInfo.ValidationExceptions.veZENVIVIAAccountNotActive
                                         strEx = excelHeader & " " & cellValue & " is not active in FMA."
 
                                     Case clsColumnInfo.ValidationExceptions.veBookDateNotAuthorised
@@ -936,8 +936,8 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
 
             Catch ex As Exception
                 AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserId, "APPS",
-                                modLogEvents.EventsRecType.ProcessError,
-                                "SINVIF-Spreadsheet Import: An error occurred while calling the Invoicing Interface. Please use ""Amend Rejected Invoices"" to retry Importing Invoices." & ex.Message, modLogEvents.EventsStartEnd.All, "000")
+                                modLogEvents.EventsRecType.ertFunctionStartOrEnd,
+                                "SINVIF-Spreadsheet Import: An error occurred while calling the Invoicing Interface. Please use ""Amend Rejected Invoices"" to retry Importing Invoices." & ex.Message, modLogEvents.EventsStartEnd.eseOther, "000")
 
                 MsgBox("An error occurred while calling the Invoicing Interface. Please use ""Amend Rejected Invoices"" to retry Importing Invoices." & ex.Message, MsgBoxStyle.Exclamation)
                 Return False
@@ -961,7 +961,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
                     ShowInvoicingCorrections(Me)
                 Catch ex1 As Exception
                     AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserId, "APPS",
-                                modLogEvents.EventsRecType.ProcessError, "SINVIF-Spreadsheet Import: An error occurred while calling Amend Rejected Sales Invoices." & ex1.Message, modLogEvents.EventsStartEnd.All, "000")
+                                modLogEvents.EventsRecType.ertFunctionStartOrEnd, "SINVIF-Spreadsheet Import: An error occurred while calling Amend Rejected Sales Invoices." & ex1.Message, modLogEvents.EventsStartEnd.eseOther, "000")
 
                     MsgBox("An error occurred while calling Amend Rejected Sales Invoices." & ex1.Message, MsgBoxStyle.Exclamation)
                     Exit Try
@@ -971,7 +971,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
             End If
 
             AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserId, "APPS",
-                           modLogEvents.EventsRecType.ProcessError, "SINVIF-Spreadsheet Import: An error occurred while importing invoices. " & ex.Message, modLogEvents.EventsStartEnd.All, "000")
+                           modLogEvents.EventsRecType.ertFunctionStartOrEnd, "SINVIF-Spreadsheet Import: An error occurred while importing invoices. " & ex.Message, modLogEvents.EventsStartEnd.eseOther, "000")
 
             mExcelBook.Dispose()
             progbar.Value = 0

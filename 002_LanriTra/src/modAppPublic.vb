@@ -461,7 +461,7 @@ Module modAppPublic
 	Public Function RestrctedTextBoxLines_Validate(ByVal txtTextBox As System.Windows.Forms.TextBox, ByVal NoOfLines As Long, Optional ByVal FieldName As String = "") As Boolean
 		If txtTextBox.GetLineFromCharIndex(txtTextBox.Text.Length) >= NoOfLines Then
 			If Len(Trim(FieldName)) > 0 Then
-				MsgBoxTJ(LGS("msgFieldTooManyLines", "%1 has too many lines", TextSuffixes.litNone, FieldName, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+				MsgBoxTJ(LGS("msgFieldTooManyLines", "%1 has too many lines", TextSuffixes.tsNone, FieldName, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			End If
 			
 			txtTextBox.Select(InStrRev(txtTextBox.Text, vbCr) - 1, 0)
@@ -600,9 +600,9 @@ Module modAppPublic
 	
 	Public Function CreditTypeDDRowSourceSQL(ByRef FMACompany As String) As String
         If gApp.HostType = HostTypes.HOST_WINDOWS Then
-            Return "SELECT NULL AS T51_CREDIT_TYPE,'" & LGS("litAll", "All", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION UNION SELECT '  ' AS T51_CREDIT_TYPE,'" & LGS("litAccountsWithNoCreditType", "Accounts With No Credit Type", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION UNION SELECT CASE WHEN LEN(T51_CREDIT_TYPE) = 1 THEN T51_CREDIT_TYPE + ' ' ELSE T51_CREDIT_TYPE END AS T51_CREDIT_TYPE,T51_DESCRIPTION FROM FMAVIEW.T51_VIEW_ALL_CO WHERE T51_CO = '" & FMACompany & "'"
+            Return "SELECT NULL AS T51_CREDIT_TYPE,'" & LGS("litAll", "All", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION UNION SELECT '  ' AS T51_CREDIT_TYPE,'" & LGS("litAccountsWithNoCreditType", "Accounts With No Credit Type", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION UNION SELECT CASE WHEN LEN(T51_CREDIT_TYPE) = 1 THEN T51_CREDIT_TYPE + ' ' ELSE T51_CREDIT_TYPE END AS T51_CREDIT_TYPE,T51_DESCRIPTION FROM FMAVIEW.T51_VIEW_ALL_CO WHERE T51_CO = '" & FMACompany & "'"
         Else
-            Return "SELECT NULL AS T51_CREDIT_TYPE,'" & LGS("litAll", "All", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION FROM DUAL UNION SELECT '  ' AS T51_CREDIT_TYPE,'" & LGS("litAccountsWithNoCreditType", "Accounts With No Credit Type", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION FROM DUAL UNION SELECT FMA_APPS_READ_TRANSLATE(T51_CREDIT_TYPE)||DECODE(LENGTH(FMA_APPS_READ_TRANSLATE(T51_CREDIT_TYPE)),1,' ',''),FMA_APPS_READ_TRANSLATE(T51_DESCRIPTION) FROM FMAVIEW.T51_VIEW_ALL_CO WHERE T51_CO = '" & FMACompany & "'"
+            Return "SELECT NULL AS T51_CREDIT_TYPE,'" & LGS("litAll", "All", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION FROM DUAL UNION SELECT '  ' AS T51_CREDIT_TYPE,'" & LGS("litAccountsWithNoCreditType", "Accounts With No Credit Type", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS T51_DESCRIPTION FROM DUAL UNION SELECT FMA_APPS_READ_TRANSLATE(T51_CREDIT_TYPE)||DECODE(LENGTH(FMA_APPS_READ_TRANSLATE(T51_CREDIT_TYPE)),1,' ',''),FMA_APPS_READ_TRANSLATE(T51_DESCRIPTION) FROM FMAVIEW.T51_VIEW_ALL_CO WHERE T51_CO = '" & FMACompany & "'"
         End If
     End Function
 
@@ -652,7 +652,7 @@ Module modAppPublic
 		End If
 		
 		For intCtr = 3 To Len(strPath)
-			intCtr = InStr(intCtr, strPath, "\")
+			intCtr = InStr(CInt(intCtr), strPath, "\")
 			If intCtr = 0 Then
 				intCtr = Len(strPath) + 1
 			End If
@@ -855,15 +855,15 @@ Error_Renamed:
     Public Function InvoiceVATStyleLanguage(ByRef InvoiceVATStyle As modFMASalesInvoiceImport.VATStyles) As String
         Select Case InvoiceVATStyle
             Case modFMASalesInvoiceImport.VATStyles.dtInland
-                Return LGS("litVATInland", "Inland", TextSuffixes.litNone, "", "", False, False, Nothing)
+                Return LGS("litVATInland", "Inland", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Case modFMASalesInvoiceImport.VATStyles.dtInlandMulti
-                Return LGS("litVATInlandMulti", "Inland Multi-rate", TextSuffixes.litNone, "", "", False, False, Nothing)
+                Return LGS("litVATInlandMulti", "Inland Multi-rate", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Case modFMASalesInvoiceImport.VATStyles.dtIntraECGoods
-                Return LGS("litEC", "EC", TextSuffixes.litNone, "", "", False, False, Nothing) & " - " & LGS("litGoods", "Goods", TextSuffixes.litNone, "", "", False, False, Nothing)
+                Return LGS("litEC", "EC", TextSuffixes.tsNone, "", "", False, False, Nothing) & " - " & LGS("litGoods", "Goods", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Case modFMASalesInvoiceImport.VATStyles.dtIntraECServices
-                Return LGS("litEC", "EC", TextSuffixes.litNone, "", "", False, False, Nothing) & " - " & LGS("litServices", "Services", TextSuffixes.litNone, "", "", False, False, Nothing)
+                Return LGS("litEC", "EC", TextSuffixes.tsNone, "", "", False, False, Nothing) & " - " & LGS("litServices", "Services", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Case modFMASalesInvoiceImport.VATStyles.dtNonEC
-                Return LGS("litNonEC", "Non-EC", TextSuffixes.litNone, "", "", False, False, Nothing)
+                Return LGS("litNonEC", "Non-EC", TextSuffixes.tsNone, "", "", False, False, Nothing)
             Case Else
                 Return ""
         End Select
@@ -1567,7 +1567,7 @@ Error_Renamed:
 
     Public Function GetPayTerms(ByVal Company As String) As System.Data.DataTable
         Dim strSQL As String = "SELECT CODE, NAME FROM ("
-        strSQL &= "Select 1 SORT_TERMS, ' ' AS CODE, '" & LGS("litImmediateNet", "Immediate, net", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS NAME"
+        strSQL &= "Select 1 SORT_TERMS, ' ' AS CODE, '" & LGS("litImmediateNet", "Immediate, net", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS NAME"
         If gApp.HostType = HostTypes.HOST_HPUX Then
             strSQL &= " FROM DUAL"
         End If
@@ -1581,7 +1581,7 @@ Error_Renamed:
         If LedgerDebtor Then
             strSQL &= "SELECT 2 SORT_TYPE, RTRIM(T51_CREDIT_TYPE) CODE, T51_DESCRIPTION NAME FROM FMAVIEW.T51_VIEW_ALL_CO WHERE T51_CO = '" & Company & "'"
         Else
-            strSQL &= "Select 1 SORT_TYPE, '6' AS CODE, '" & LGS("litManual", "Manual", TextSuffixes.litNone, "", "", False, False, Nothing) & "' AS NAME"
+            strSQL &= "Select 1 SORT_TYPE, '6' AS CODE, '" & LGS("litManual", "Manual", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS NAME"
             If gApp.HostType = HostTypes.HOST_HPUX Then
                 strSQL &= " FROM DUAL"
             End If

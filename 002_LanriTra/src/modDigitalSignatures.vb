@@ -26,7 +26,7 @@ Module modDigitalSignatures
             Dim cert1 As PdfCertificate = New PdfCertificate(mstrSignatureFile, mstrSignaturePassword)
             Dim sig1 As PdfSignature = New PdfSignature(doc, doc.Pages(0), cert1, "FMA Signature")
             With sig1
-                .Reason = LGS("msgSignReason", "I am the author of this document.", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
+                .Reason = LGS("msgSignReason", "I am the author of this document.", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
             End With
             sig1.Bounds = New RectangleF(20, 20, 300, 100)
             'Add the text for Appearance of the digital signature 
@@ -78,7 +78,7 @@ Module modDigitalSignatures
             If blnDoSignature Then
                 objSignature.DigitalIDFile = mstrSignatureFile
                 objSignature.Password = mstrSignaturePassword
-                objSignature.Reason = LGS("msgSignReason", "I am the author of this document.", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
+                objSignature.Reason = LGS("msgSignReason", "I am the author of this document.", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
                 objDocument.addDigitalSignature(objSignature)
             End If
             'Encrypt the Document require password for opening 
@@ -132,13 +132,13 @@ Module modDigitalSignatures
 
         If objData.Count Then
             mstrSignatureFile = (GetFilenameWithoutExtension(IO.Path.GetTempFileName)) & ".pfx"
-            bytContractInfo = objData.Table(0)(0)
+            bytContractInfo = objData.Table.Rows(0)(0)
             File.WriteAllBytes(mstrSignatureFile, bytContractInfo)
 
             If FileLen(mstrSignatureFile) = 0 Then
                 mstrSignatureFile = ""
             Else
-                mstrSignaturePassword = PWEncryption(CNullStr(objData.Table(0)(1).ToString))
+                mstrSignaturePassword = PWEncryption(CNullStr(objData.Table.Rows(0)(1).ToString))
             End If
         End If
 

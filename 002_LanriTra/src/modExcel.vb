@@ -165,7 +165,7 @@ Module modExcel
 					Dim headings(2, 0) As String
 					headings(0, 0) = f.Text
 					CreatedOn = ServerDateTime
-					headings(2, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", TextSuffixes.None, FormatDateTime(CreatedOn, DateFormat.ShortDate), FormatDateTime(CreatedOn, DateFormat.ShortTime), False, False, Nothing)
+					headings(2, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", TextSuffixes.tsNone, FormatDateTime(CreatedOn, DateFormat.ShortDate), FormatDateTime(CreatedOn, DateFormat.ShortTime), False, False, Nothing)
 					' Sends a one-grid array with headings on, no indents, subtotals kept, and the
 					' workbook shown rather than saved.
 					SendFlexGridToExcel(fg, headings, True, False, False, Nothing, "", "", "", Nothing, True, False, False, False, False, True, False, False, False)

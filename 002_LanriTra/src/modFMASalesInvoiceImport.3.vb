@@ -49,19 +49,19 @@ Partial Module modFMASalesInvoiceImport
                 ' Defect 1884 (staff a/c can have no Tax type as is in sales and purchase ledgers in FMA)
                 If CountryCode.Equals(modAppPublic.GetFMACompanyVATCountryCode(FMACompany)) Or CountryCode.Equals(" ") Then
                     ' Countries are the same
-                    InvoiceVATStyle = VATStyles.Domestic
+                    InvoiceVATStyle = VATStyles.dtInland
                 ElseIf modAppPublic.IsCountryInEC(CountryCode, FMACompany) And modAppPublic.IsCountryInEC(modAppPublic.GetFMACompanyVATCountryCode(FMACompany), FMACompany) Then
                     'Customer is in EC
                     If VATRegNo.Length > 2 AndAlso Left(VATRegNo, 2) <> modAppPublic.GetFMACompanyVATCountryCode(FMACompany) Then
                         ' Customer VAT Reg No is not blank and is in EC: allowed Price but No VAT
-                        InvoiceVATStyle = VATStyles.PriceButNoVAT
+                        InvoiceVATStyle = VATStyles.dtIntraECServices
                     Else
                         ' Cutomer has not got a VAT registration number: VAT + Price   
-                        InvoiceVATStyle = VATStyles.Domestic
+                        InvoiceVATStyle = VATStyles.dtInland
                     End If
                 Else
                     'Outside EC: no VAT
-                    InvoiceVATStyle = VATStyles.NoVAT
+                    InvoiceVATStyle = VATStyles.dtNonEC
                 End If
                 ' The tax type must be worked out after InvoiceVATStyle, because its validity is
                 ' judged against that style.

@@ -93,25 +93,11 @@ Partial Module modFMASalesInvoiceImport
 #Region "FMA Related tables"
 #Region "Table Adapters"
 
-    ''' <summary>
-    ''' These adapters are not created here. InitialisePostingRVData only assigns their commands, so
-    ''' both must exist before it runs.
-    ''' </summary>
-    Private WithEvents mdaPostingsHeaderRV As OleDbDataAdapter
-    Private WithEvents mdaPostingsLinesRV As OleDbDataAdapter
 
 #End Region
 
 #Region "SQL"
 
-    ''' <summary>
-    ''' InitialisePostingRVData fills these. Each one keeps the connection and transaction objects
-    ''' that mCnn and mdbTrans held at that moment.
-    ''' </summary>
-    Private mSQLSelectCmdPostingsHeaderRV As OleDbCommand
-    Private mSQLInsertCmdPostingsHeaderRV As OleDbCommand
-    Private mSQLSelectCmdPostingsLinesRV As OleDbCommand
-    Private mSQLInsertCmdPostingsLinesRV As OleDbCommand
 
 
 #End Region
@@ -119,12 +105,6 @@ Partial Module modFMASalesInvoiceImport
 
 #Region "DB Connection and Transaction variables"
 
-    ''' <summary>
-    ''' Every command built in this module shares these. Assigning a new connection or transaction
-    ''' later does not reach commands that were already built.
-    ''' </summary>
-    Private mCnn As OleDbConnection
-    Private mdbTrans As OleDbTransaction
 
 #End Region
 

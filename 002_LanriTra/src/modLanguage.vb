@@ -77,7 +77,7 @@ Module modLanguage
         End Select
     End Function
 
-    Public Function LGS(Key As String, DefaultString As String, Optional Suffix As TextSuffixes = TextSuffixes.tsNone, Optional SubVar1 As String = "", Optional SubVar2 As String = "", Optional LineBreak As Boolean = False, Optional UseFMADocumentLanguage As Boolean = False, Optional ByRef TranslationCulture As CultureInfo = Nothing) As String
+    Public Function LGS(Optional Key As String = "", Optional DefaultString As String = "", Optional Suffix As TextSuffixes = TextSuffixes.tsNone, Optional SubVar1 As String = "", Optional SubVar2 As String = "", Optional LineBreak As Boolean = False, Optional UseFMADocumentLanguage As Boolean = False, Optional ByRef TranslationCulture As CultureInfo = Nothing) As String
         ' Any runtime error jumps to lerr, and the function then returns Nothing instead of text.
         On Error GoTo lerr
         Dim sString As String

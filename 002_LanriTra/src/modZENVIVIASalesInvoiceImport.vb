@@ -1,4 +1,4 @@
-Partial Module modZENVIVIASalesInvoiceImport
+Partial Module modFMASalesInvoiceImport
 	''' <summary>
 	''' Stays Nothing until a view is assigned, so customer lookups through it depend on that
 	''' assignment happening first.

@@ -2,7 +2,7 @@ Imports VB = Microsoft.VisualBasic
 Imports C1.Win.C1FlexGrid
 Imports System.Windows.Forms
 
-Module modZENVIVIASalesInvoicing
+Module modFMASalesInvoicing
     Public Const TJApp_NameInternalShort = "FMAI"
     Public Const TJApp_NameShort = "ZENVIVIA Sales Invoicing"
     Public Const TJApp_NameLong = "ZENVIVIA Sales Invoicing"
@@ -329,13 +329,13 @@ Module modZENVIVIASalesInvoicing
         End If
         Select Case GetVoucherType(VoucherGroup)
             Case "ID"
-                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromZENVIVIALanguageCode(LanguageCode))
+                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "CD"
-                strValue = LGS(s & "CreditNote", "CREDIT NOTE", 0, "", "", False, False, LanguageCultureFromZENVIVIALanguageCode(LanguageCode))
+                strValue = LGS(s & "CreditNote", "CREDIT NOTE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "IC"
-                strValue = LGS(s & "DebitNote", "DEBIT NOTE", 0, "", "", False, False, LanguageCultureFromZENVIVIALanguageCode(LanguageCode))
+                strValue = LGS(s & "DebitNote", "DEBIT NOTE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "CC"
-                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromZENVIVIALanguageCode(LanguageCode))
+                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case Else
                 strValue = ""
         End Select
@@ -458,7 +458,7 @@ Module modZENVIVIASalesInvoicing
             If dv.Count > 0 Then
                 ' Works on a ToTable copy, so setting RowFilter here does not change any view held
                 ' elsewhere.
-                Using dvFixedAssetLedgers As DataView = ZENVIVIAFixedAssetLedgers(False).ToTable.DefaultView
+                Using dvFixedAssetLedgers As DataView = FMAFixedAssetLedgers(False).ToTable.DefaultView
                     dvFixedAssetLedgers.RowFilter = "TFA_Contra = '" & Account & "'"
                     If dvFixedAssetLedgers.Count > 0 Then
                         Return False

@@ -141,7 +141,7 @@ Public Class ucDbtrRmdrLetterTemplates
       ' When the control is not hosted yet, the company comes from the company lookup for the
       ' REMINDER function.
       If Me.ParentForm Is Nothing Then
-        Return GetFMACompanyForFMAFunction("REMINDER")
+        Return FMAClient_Interface.GetFMACompanyForFMAFunction("REMINDER")
       Else
         ' Once hosted, the parent form's AccessibleDescription must start with the three-character
         ' company code, because Substring(0, 3) fails on anything shorter.

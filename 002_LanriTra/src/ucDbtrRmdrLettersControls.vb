@@ -49,7 +49,7 @@ Public Class ucDbtrRmdrLettersControls
     Friend ReadOnly Property FMACompany As String
         Get
             If Me.ParentForm Is Nothing Then
-                FMACompany = GetFMACompanyForFMAFunction("REMINDER")
+                FMACompany = FMAClient_Interface.GetFMACompanyForFMAFunction("REMINDER")
             Else
                 FMACompany = Me.ParentForm.AccessibleDescription.Substring(0, 3)
             End If

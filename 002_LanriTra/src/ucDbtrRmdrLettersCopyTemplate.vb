@@ -46,11 +46,11 @@ Public Class ucDbtrRmdrLettersCopyTemplate
 
         ' Captions are replaced through LGS with English fallbacks, so btnCreate reads "Copy"
         ' rather than the designer's "Create" only after Initialise.
-        lblCompany.Text = LGS("litCompany", "Company", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
-        lblTemplate.Text = LGS("litTemplate", "Template", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
-        lblSelectTemplate.Text = LGS("cmdCopyFrom", "Copy From", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
-        btnCreate.Text = LGS("cmdCopy", "Copy", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
-        btnCancel.Text = LGS("cmdCancel", "Cancel", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)
+        lblCompany.Text = LGS("litCompany", "Company", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblTemplate.Text = LGS("litTemplate", "Template", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblSelectTemplate.Text = LGS("cmdCopyFrom", "Copy From", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnCreate.Text = LGS("cmdCopy", "Copy", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnCancel.Text = LGS("cmdCancel", "Cancel", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)
 
     End Sub
 
@@ -101,9 +101,9 @@ Public Class ucDbtrRmdrLettersCopyTemplate
         ' Company is checked before template, and each message names the field by its translated
         ' label text.
         If c1cboCompany.SelectedIndex = -1 Then
-            MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", modLanguage.TextSuffixes.None, lblCompany.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+            MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", modLanguage.TextSuffixes.tsNone, lblCompany.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
         ElseIf c1cboTemplate.SelectedIndex = -1 Then
-            MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", modLanguage.TextSuffixes.None, lblTemplate.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+            MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", modLanguage.TextSuffixes.tsNone, lblTemplate.Text, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
         Else
             ' Passes the company code and LETTER_ID; the copying itself is left to the host.
             RaiseEvent CopyToNewTemplate(c1cboCompany.SelectedValue, c1cboTemplate.SelectedValue)

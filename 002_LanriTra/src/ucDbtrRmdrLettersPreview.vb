@@ -86,7 +86,7 @@ Public Class ucDbtrRmdrLettersPreview
     Friend ReadOnly Property FMACompany As String
         Get
             If Me.ParentForm Is Nothing Then
-                Return GetFMACompanyForFMAFunction("REMINDER")
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("REMINDER")
             Else
                 Return ParentForm.AccessibleDescription.Substring(0, 3)
             End If
@@ -160,7 +160,7 @@ Public Class ucDbtrRmdrLettersPreview
         ' format settings are applied to the current culture again.
         ReportEnhancer.LoadReport(c1rReminderLetters, My.Resources.Reports.ReminderLetters, "Debtor Reminder Letter", FMACompany, System.Threading.Thread.CurrentThread.CurrentCulture)
         ReportEnhancer.SetDbtrRmdrData(c1rReminderLetters)
-        ReportEnhancer.GenerateReminderLetters(c1rReminderLetters)
+        ReportEnhancer.GenerateReminderLetters(c1rReminderLetters, clsReportEnhancer.DocRenderMode.drmShowPDF)
         SetUICultureFormat(Threading.Thread.CurrentThread.CurrentCulture, FMACompany)
 
         Return 1

@@ -43,7 +43,7 @@ Public Class ucDbtrRmdrLettersProdDocs
     Friend ReadOnly Property FMACompany() As String
         Get
             If Me.ParentForm Is Nothing OrElse Me.ParentForm.AccessibleDescription Is Nothing Then
-                Return GetFMACompanyForFMAFunction("REMINDER")
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("REMINDER")
             Else
                 ' A description shorter than three characters makes Substring throw.
                 Return Me.ParentForm.AccessibleDescription.Substring(0, 3)
@@ -76,7 +76,7 @@ Public Class ucDbtrRmdrLettersProdDocs
 
     Friend ReadOnly Property FormCaption() As String
         Get
-            Return GetFormCaption(LGS("litReminderLetters", "Reminder Letters", TextSuffixes.None, "", "", False, False, Nothing), LGS("litReminderLettersGenerateDocs", "Generate Documents", TextSuffixes.None, "", "", False, False, Nothing), Me.FMACompany)
+            Return GetFormCaption(LGS("litReminderLetters", "Reminder Letters", TextSuffixes.tsNone, "", "", False, False, Nothing), LGS("litReminderLettersGenerateDocs", "Generate Documents", TextSuffixes.tsNone, "", "", False, False, Nothing), Me.FMACompany)
         End Get
     End Property
 
@@ -85,12 +85,12 @@ Public Class ucDbtrRmdrLettersProdDocs
     ''' </summary>
     Private Sub ucDbtrRmdrLettersProdDocs_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         'Localisation
-        ucFormHeader.CaptionLeft = LGS("litReminderLetters", "Reminder Letters", TextSuffixes.None, "", "", False, False, Nothing)
-        ucFormHeader.CaptionRight = LGS("litReminderLettersGenerateDocs", "Generate Documents", TextSuffixes.None, "", "", False, False, Nothing)
-        lblImportedText.Text = LGS("litDocumentsCreated", "Documents Created", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblEmailedText.Text = LGS("litEmailed", "E-mailed", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblPrintedText.Text = LGS("litPrinted", "Printed", TextSuffixes.Colon, "", "", False, False, Nothing)
-        btnClose.Text = LGS("cmdClose", "Close", TextSuffixes.None, "", "", False, False, Nothing)
+        ucFormHeader.CaptionLeft = LGS("litReminderLetters", "Reminder Letters", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        ucFormHeader.CaptionRight = LGS("litReminderLettersGenerateDocs", "Generate Documents", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblImportedText.Text = LGS("litDocumentsCreated", "Documents Created", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblEmailedText.Text = LGS("litEmailed", "E-mailed", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblPrintedText.Text = LGS("litPrinted", "Printed", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        btnClose.Text = LGS("cmdClose", "Close", TextSuffixes.tsNone, "", "", False, False, Nothing)
     End Sub
 
     Public Sub Initialise()

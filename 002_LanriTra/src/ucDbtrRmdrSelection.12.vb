@@ -31,18 +31,18 @@ Partial Public Class ucDbtrRmdrSelection
 #Region "Search Account Filters"
 
 #Region "Events"
-    Friend Delegate Sub CaptionRightEventHandler(ByVal value As String)
+    Public Delegate Sub CaptionRightEventHandler(ByVal value As String)
 
-    Friend Delegate Sub EscapeAllowedEventHandler(ByVal value As Boolean)
-    Friend Delegate Sub EscapeClickedEventHandler()
+    Public Delegate Sub EscapeAllowedEventHandler(ByVal value As Boolean)
+    Public Delegate Sub EscapeClickedEventHandler()
 
-    Friend Delegate Sub FindNowClickedEventHandler()
-    Friend Delegate Sub BackToLettersClickedEventHandler()
-    Friend Delegate Sub NewSearchClickedEventHandler()
+    Public Delegate Sub FindNowClickedEventHandler()
+    Public Delegate Sub BackToLettersClickedEventHandler()
+    Public Delegate Sub NewSearchClickedEventHandler()
 
-    Friend Delegate Sub ResizeFormEventHandler(ByVal width As Integer, ByVal height As Integer)
+    Public Delegate Sub ResizeFormEventHandler(ByVal width As Integer, ByVal height As Integer)
 
-    Friend Delegate Sub StatusInfoEventHandler(ByVal text As String)
+    Public Delegate Sub StatusInfoEventHandler(ByVal text As String)
 
 #End Region
 
@@ -134,7 +134,7 @@ Partial Public Class ucDbtrRmdrSelection
 
         ' When the help call returns True, this method returns False without calling the base
         ' handler. Otherwise the base result is returned.
-        If Not hlpREMINDER.ProcessCmdKeyForHelp(keyData, Me.ParentForm, "", "", gApp.ZENVIVIADevMode) Then
+        If Not hlpREMINDER.ProcessCmdKeyForHelp(keyData, Me.ParentForm, "", "", gApp.FMADevMode) Then
             Return MyBase.ProcessCmdKey(msg, keyData)
         End If
 

@@ -262,7 +262,7 @@ Partial Public Class ucDbtrRmdrSelection
                 ' search mode, otherwise the immediate search mode is used.
                 If mstrAccounts.Length > 0 Then
                     '   Re-activate FMA Search checkbox if applicable
-                    rbtnFMASearch.Checked = True
+                    rbtnZENVIVIASearch.Checked = True
                     rbtnFMASearch_Click(Me, Nothing)
                 Else
                     rbtnSearchNow.Checked = True
@@ -359,7 +359,7 @@ Partial Public Class ucDbtrRmdrSelection
         c1cboReminderDays.SelectedValue = DBNull.Value
 
         'Search Method Radio Group
-        rbtnFMASearch.Enabled = True
+        rbtnZENVIVIASearch.Enabled = True
         rbtnSearchNow.Enabled = True
         rbtnSearchNow.Checked = True
         ' Both search modes are re-enabled and the immediate search is made current, again calling

@@ -126,7 +126,7 @@ Partial Public Class ucDbtrRmdrSelection
 
         ' Only Include shows this message, since the reselected items come from the current search
         ' query and may differ from before.
-        If sender.name = "btnInclude" Then MsgBoxTJ(LGS("msgItemsForAccountReselected", "The items for each account have been reselected.", TextSuffixes.NoSuffix, "", "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+        If sender.name = "btnInclude" Then MsgBoxTJ(LGS("msgItemsForAccountReselected", "The items for each account have been reselected.", TextSuffixes.tsNone, "", "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
 
     End Sub
 
@@ -143,7 +143,7 @@ Partial Public Class ucDbtrRmdrSelection
         End If
     End Sub
 
-    Private Sub btnFMASearch_Click(sender As System.Object, e As System.EventArgs) Handles btnFMASearch.Click
+    Private Sub btnFMASearch_Click(sender As System.Object, e As System.EventArgs) Handles btnZENVIVIASearch.Click
         ' One search window is created and reused. It is rebuilt only if it was never made or has
         ' been disposed, and is set up for multi-select debtor sub-ledger search in the current
         ' company.
@@ -194,45 +194,45 @@ Partial Public Class ucDbtrRmdrSelection
     ''' bounds, drawing 1-pixel border lines along the grid edges.
     ''' </summary>
     Private Sub ucDbtrRmdrSelection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Text = GetFormCaption(LGS("litReminderLetters", "Reminder Letters", TextSuffixes.NoSuffix, "", "", False, False, Nothing), LGS("litRemindersSelection", "Reminders Selection", TextSuffixes.NoSuffix, "", "", False, False, Nothing), "")
+        Me.Text = GetFormCaption(LGS("litReminderLetters", "Reminder Letters", TextSuffixes.tsNone, "", "", False, False, Nothing), LGS("litRemindersSelection", "Reminders Selection", TextSuffixes.tsNone, "", "", False, False, Nothing), "")
 
-        btnExclude.Text = LGS("cmdExclude", "&Exclude", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnInclude.Text = LGS("cmdInclude", "&Include", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnUseThisTemplate.Text = LGS("cmdUseThisTemplate", "Use this template", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
+        btnExclude.Text = LGS("cmdExclude", "&Exclude", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnInclude.Text = LGS("cmdInclude", "&Include", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnUseThisTemplate.Text = LGS("cmdUseThisTemplate", "Use this template", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.tsNone, "", "", False, False, Nothing)
         ' vbCrLf is passed along with the %1 placeholder in the default text, so these captions
         ' can break over two lines.
-        btnProduce.Text = LGS("cmdCreateDocuments", "Create%1Documents", TextSuffixes.NoSuffix, vbCrLf, "", False, False, Nothing)
-        btnPreviewTemplate.Text = LGS("cmdPreviewTemplate", "Preview%1Template", TextSuffixes.NoSuffix, vbCrLf, "", False, False, Nothing)
-        btnSelectItems.Text = LGS("cmdSelectItems", "Select Items", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnAbort.Text = LGS("cmdAbort", "Abort", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnBackToLetters.Text = LGS("cmdBack", "Back", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
+        btnProduce.Text = LGS("cmdCreateDocuments", "Create%1Documents", TextSuffixes.tsNone, vbCrLf, "", False, False, Nothing)
+        btnPreviewTemplate.Text = LGS("cmdPreviewTemplate", "Preview%1Template", TextSuffixes.tsNone, vbCrLf, "", False, False, Nothing)
+        btnSelectItems.Text = LGS("cmdSelectItems", "Select Items", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnAbort.Text = LGS("cmdAbort", "Abort", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnBackToLetters.Text = LGS("cmdBack", "Back", TextSuffixes.tsNone, "", "", False, False, Nothing)
         ' Uses the same text key as the Preview Template button, so both show the same caption.
-        btnPreviewLetters.Text = LGS("cmdPreviewTemplate", "Preview%1Template", TextSuffixes.NoSuffix, vbCrLf, "", False, False, Nothing)
-        btnAddAccount.Text = LGS("cmdAddAccount", "Add Account", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        btnRemoveAccount.Text = LGS("cmdRemoveAccount", "Remove Account", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
+        btnPreviewLetters.Text = LGS("cmdPreviewTemplate", "Preview%1Template", TextSuffixes.tsNone, vbCrLf, "", False, False, Nothing)
+        btnAddAccount.Text = LGS("cmdAddAccount", "Add Account", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        btnRemoveAccount.Text = LGS("cmdRemoveAccount", "Remove Account", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
-        rbtnSearchNow.Text = LGS("litSelectAccounts", "Select accounts which have", TextSuffixes.Colon, "", "", False, False, Nothing)
-        rbtnFMASearch.Text = LGS("litSelectIndividualAccounts", "Select individual accounts", TextSuffixes.Colon, "", "", False, False, Nothing)
+        rbtnSearchNow.Text = LGS("litSelectAccounts", "Select accounts which have", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        rbtnZENVIVIASearch.Text = LGS("litSelectIndividualAccounts", "Select individual accounts", TextSuffixes.tsColon, "", "", False, False, Nothing)
 
-        lblLedger.Text = LGS("litLedger", "Ledger", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblCreditType.Text = LGS("litCreditType", "Credit Type", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblReportingCode.Text = LGS("litReportingCode", "Reporting Code", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblAdminCode.Text = LGS("litAdminCode", "Admin Code", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblSelectorA.Text = LGS("litSelectorA", "Selector A", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblSelectorB.Text = LGS("litSelectorB", "Selector B", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblLanguage.Text = LGS("litLanguageCode", "Language Code", TextSuffixes.Colon, "", "", False, False, Nothing)
-        btnFMASearch.Text = LGS("cmdSearchFMA", "FMA Search", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblSelectItems.Text = LGS("litSelectItems", "Select items which are", TextSuffixes.Colon, "", "", False, False, Nothing)
-        chkFromDate.Text = LGS("litVoucherDateFrom", "From Voucher Date", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        chkUptoDate.Text = LGS("litVoucherDateUpto", "Up to Voucher Date", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblOverdueDays.Text = LGS("litOverdueDays", "Overdue days >", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblPrevReminder.Text = LGS("litPreviousReminderNo", "Previous Reminder No", TextSuffixes.Colon, "", "", False, False, Nothing)
-        lblReminderDays.Text = LGS("litDaysSinceReminder", "Days since reminder >", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblAdditionalDate.Text = LGS("litAdditionalDate", "Additional Date", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblAccountFilters.Text = LGS("litAccountFilters", "Account Filters", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblItemFilters.Text = LGS("litItemFilters", "Item Filters", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
-        lblSelectedAccounts.Text = LGS("litSelectedAccounts", "Selected Accounts", TextSuffixes.NoSuffix, "", "", False, False, Nothing)
+        lblLedger.Text = LGS("litLedger", "Ledger", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblCreditType.Text = LGS("litCreditType", "Credit Type", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblReportingCode.Text = LGS("litReportingCode", "Reporting Code", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblAdminCode.Text = LGS("litAdminCode", "Admin Code", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblSelectorA.Text = LGS("litSelectorA", "Selector A", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblSelectorB.Text = LGS("litSelectorB", "Selector B", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblLanguage.Text = LGS("litLanguageCode", "Language Code", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        btnZENVIVIASearch.Text = LGS("cmdSearchFMA", "FMA Search", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblSelectItems.Text = LGS("litSelectItems", "Select items which are", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        chkFromDate.Text = LGS("litVoucherDateFrom", "From Voucher Date", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        chkUptoDate.Text = LGS("litVoucherDateUpto", "Up to Voucher Date", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblOverdueDays.Text = LGS("litOverdueDays", "Overdue days >", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblPrevReminder.Text = LGS("litPreviousReminderNo", "Previous Reminder No", TextSuffixes.tsColon, "", "", False, False, Nothing)
+        lblReminderDays.Text = LGS("litDaysSinceReminder", "Days since reminder >", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblAdditionalDate.Text = LGS("litAdditionalDate", "Additional Date", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblAccountFilters.Text = LGS("litAccountFilters", "Account Filters", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblItemFilters.Text = LGS("litItemFilters", "Item Filters", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        lblSelectedAccounts.Text = LGS("litSelectedAccounts", "Selected Accounts", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
         ' LETTER GRID TOP LEFT
         pnlGridLetters.SetBounds(0, 10, Me.Width, Me.Height)
@@ -297,7 +297,7 @@ Partial Public Class ucDbtrRmdrSelection
         If FMASearch IsNot Nothing Then FMASearch.Close()
     End Sub
 
-    Private Sub rbtnFMASearch_Click(sender As System.Object, e As System.EventArgs) Handles rbtnFMASearch.Click
+    Private Sub rbtnFMASearch_Click(sender As System.Object, e As System.EventArgs) Handles rbtnZENVIVIASearch.Click
         ' All seven account-filter drop-downs are cleared before the filters panel is hidden.
         ClearDDGroup("c1cboLedger")
         ClearDDGroup("c1cboCreditType")

@@ -44,12 +44,12 @@ Partial Public Class ucDbtrRmdrSelection
                         Me.RemPending.UcTJContlsFormHeader,
                         LGS("litReminderLetters", "Reminder Letters"),
                         LGS("litRemindersPendingList", "Reminders Pending List") & " - " & LGS("litAccount", "Account") & " " & .Rows(Row).Item("ACCOUNT_NO").ToString.Trim & " " & .Rows(Row).Item("ACCOUNT_NAME").ToString.Trim,
-                        Me.ZENVIVIACompany
+                        Me.FMACompany
                         )
 
 
                 With Me.RemPending
-                    SetStatusStripZENVIVIA(.stsInfo, DirectCast(Me.ParentForm, LanriTra.frmDebtorRemindersSelection).ZENVIVIAMenuNumber, 1)
+                    SetStatusStripFMA(.stsInfo, DirectCast(Me.ParentForm, LanriTra.frmDebtorRemindersSelection).FMAMenuNumber, 1)
                 End With
 
                 ' The total goes into the window's sub-message as the currency symbol plus the
@@ -297,12 +297,11 @@ Partial Public Class ucDbtrRmdrSelection
         Dim ucPnd As New ucDbtrRmdrPending
         With ucPnd
             ' Export happens only when RefreshData returns True. The title rows appear above the
-            ' grid, frozen and bold.
+            ' grid.
             If .RefreshData(mstrSQL_G04, strPendingList) Then
                 SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {.fgData},
                     arrExportRange, True, False, False, Nothing,
-                    "", "", "",,
-                    ExportRangeTitlesFreeze:=True, ExportRangeTitlesBold:=True, HighlightErrorCells:=False)
+                    "", "", "")
             End If
         End With
 

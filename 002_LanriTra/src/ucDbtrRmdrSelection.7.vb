@@ -135,8 +135,8 @@ Partial Public Class ucDbtrRmdrSelection
         ' Columns are found by the aliases ACCOUNT and ACCOUNT_NAME, so renaming either alias
         ' breaks this block.
         .Cols("ACCOUNT").Width = 60
-        .Cols("ACCOUNT").Caption = LGS("litAccount", "Account", TextSuffixes.None, "", "", False, False, Nothing)
-        .Cols("ACCOUNT_NAME").Caption = LGS("litAccountName", "Account Name", TextSuffixes.None, "", "", False, False, Nothing)
+        .Cols("ACCOUNT").Caption = LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        .Cols("ACCOUNT_NAME").Caption = LGS("litAccountName", "Account Name", TextSuffixes.tsNone, "", "", False, False, Nothing)
       End With
 
     Catch ex As Exception
@@ -231,7 +231,7 @@ Partial Public Class ucDbtrRmdrSelection
     ' Accepts only a 7-character numeric value after trimming, such as 1234567; blank, shorter,
     ' longer or non-numeric input shows the invalid message and returns False.
     If Not (IsNumber(strTempAccount) And value.Trim.Length = 7) Or value.Trim.Length = 0 Then   ' Invalid characters
-      MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, LGS("litAccount", "Account", TextSuffixes.None, "", "", False, False, Nothing), "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+      MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, False, Nothing), "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
       Exit Function
     End If
 
@@ -240,13 +240,13 @@ Partial Public Class ucDbtrRmdrSelection
     strAccount = Mid(value, 1, 1) & "." & Mid(value, 2, 6)
     'Does the account exist?
     If InStr(mstrAccounts, value, CompareMethod.Text) > 0 Then
-      MsgBoxTJ(LGS("msgAccountAlreadySelected", "Account %1 already selected.", TextSuffixes.None, strAccount, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+      MsgBoxTJ(LGS("msgAccountAlreadySelected", "Account %1 already selected.", TextSuffixes.tsNone, strAccount, "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
     Else
       ' The account exists when an ESPG01 key starts with the company code followed by the
       ' account, the same 10-character match used when loading the grid.
       strSQL = "SELECT COUNT(*) FROM EUROBS.ESPG01 WHERE SUBSTR(G01_DBKEY,1,10) = '" & FMACompany & value & "'"
       If CNullLng(GetField(SQLSpecificDB(strSQL), False)) = 0 Then
-        MsgBoxTJ(LGS("msgAccountNonexistent", "ERROR - Nonexistent account", TextSuffixes.None, "", "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+        MsgBoxTJ(LGS("msgAccountNonexistent", "ERROR - Nonexistent account", TextSuffixes.tsNone, "", "", False, False, Nothing), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
         Exit Function
       End If
 
@@ -263,7 +263,7 @@ Partial Public Class ucDbtrRmdrSelection
           strSQL = Replace(strSQL, "||", "+")
         End If
         If GetField(strSQL, False) = 0 Then
-          If MsgBoxTJ(LGS("msgAccountHasNoOpenItems", "Account %1 has no Open Items.", TextSuffixes.None, strAccount, "", False, False, Nothing), MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton)) <> DialogResult.Cancel Then GoTo AddAccount
+          If MsgBoxTJ(LGS("msgAccountHasNoOpenItems", "Account %1 has no Open Items.", TextSuffixes.tsNone, strAccount, "", False, False, Nothing), MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton)) <> DialogResult.Cancel Then GoTo AddAccount
           Exit Function
         End If
 
@@ -274,7 +274,7 @@ Partial Public Class ucDbtrRmdrSelection
           strSQL = Replace(strSQL, "||", "+")
         End If
         If GetField(strSQL, False) = 0 Then
-          If MsgBoxTJ(LGS("msgAccountHasCreditBalance", "Account %1 has a Credit Balance.", TextSuffixes.None, strAccount, "", False, False, Nothing), MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton)) = DialogResult.Cancel Then Exit Function
+          If MsgBoxTJ(LGS("msgAccountHasCreditBalance", "Account %1 has a Credit Balance.", TextSuffixes.tsNone, strAccount, "", False, False, Nothing), MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton)) = DialogResult.Cancel Then Exit Function
         End If
 
 AddAccount:
@@ -307,7 +307,7 @@ AddAccount:
     Dim n As Integer
     Dim strSQL As String = ""
 
-    If rbtnFMASearch.Checked Then
+    If rbtnZENVIVIASearch.Checked Then
 
       'ACCOUNT SEARCH RADIO BUTTON HAS BEEN CHOSEN - ALLOW TO SELECT/DESELECT PARTICULAR FMA'S FROM SEARCH
 

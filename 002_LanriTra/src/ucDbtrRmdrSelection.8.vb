@@ -108,7 +108,7 @@ Partial Public Class ucDbtrRmdrSelection
                                  "AND LETTER_ID = " & LetterId
 
             'If saving for a rerun, do not save if no items selected (the original selection criteria is preserverd)
-            If rbtnFMASearch.Checked Then
+            If rbtnZENVIVIASearch.Checked Then
                 ' Without this condition every saved row of the letter would be deleted. In the
                 ' rerun mode the rows with FIELD_ID 0 survive, while all others are replaced by
                 ' the inserts that follow.
@@ -324,7 +324,7 @@ Partial Public Class ucDbtrRmdrSelection
         If AccountNo.Length > 0 Then
             'For single account values
             strSQL = strSQL & " AND ACCOUNT_NUMBER = '" & Replace(AccountNo, "'", "''") & "'"
-        ElseIf rbtnFMASearch.Checked Then
+        ElseIf rbtnZENVIVIASearch.Checked Then
             'For FMASearch values (Include always selected items even if they fall outside of the selection parameters)
             If mstrAccounts.Length > 0 Then
                 'Uses the pre-existing accounts stored in a variable so further DB calls are no longer necessary

@@ -39,13 +39,6 @@ Partial Public Class ucDbtrRmdrSelection
     Friend WithEvents c1cboOverdueDays As C1.Win.C1List.C1Combo
 
     ''' <summary>
-    ''' As a Private Const, this full key path is fixed at compile time and can be referenced only
-    ''' inside this class. It points under the current-user hive, so anything stored there is kept
-    ''' separately for each Windows user.
-    ''' </summary>
-    Private Const Registry_Key As String = "HKEY_CURRENT_USER\SOFTWARE\TJ Systems\FMA Apps\DbtrRmdr\Selection"
-
-    ''' <summary>
     ''' A Boolean field starts as False, so this flag is off until code sets it.
     ''' </summary>
     Private mblnAllowDoubleClick As Boolean                 'Indicates whether or not to allow the control to deal with mouse/keydown events

@@ -867,7 +867,7 @@ ProcError:
         'Output params: Boolean
         '------------------------------------------------------------------------------------------------------
 
-        Dim strHelpArray() As String = Split(hlpDEBSTATE.HelpKeysFromControlNames(Me.ParentForm, 0), "::")
+        Dim strHelpArray() As String = Strings.Split(hlpDEBSTATE.HelpKeysFromControlNames(Me.ParentForm, 0), "::")
         ' Both parts of the split are used, so the returned key string must contain the "::"
         ' separator.
         If Not hlpDEBSTATE.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpArray(0), strHelpArray(1), gApp.FMADevMode) Then

@@ -351,7 +351,7 @@ Public Class ucDbtrStmtPreview
             ' The report definition comes from the embedded resource, and generation is filtered
             ' to the first account.
             ReportEnhancer.LoadReport(c1rDebtorStatement, My.Resources.Reports.DebtorStatement, "Debtor Statement", strCompany)
-            ReportEnhancer.GenerateReport(c1rDebtorStatement, clsReportEnhancer.DocRenderMode.ViewInPreviewControl, strCompany, "ACC_NO = '" & strAccountNo & "'", True)
+            ReportEnhancer.GenerateReport(c1rDebtorStatement, clsReportEnhancer.DocRenderMode.drmShowPDF, strCompany, "ACC_NO = '" & strAccountNo & "'", True)
 
             myCI = Thread.CurrentThread.CurrentCulture
             SetUICultureFormat(myCI, FMACompany)
@@ -474,7 +474,7 @@ Public Class ucDbtrStmtPreview
                     strSelectClause = strSelectClause & " OR ACC_NO = '" & mdvAccounts(CInt(ndxAccount2))("ACCOUNT_NUMBER").ToString & "'"
                     ndxAccount2 = ndxAccount2 + 1
                 Loop
-                ReportEnhancer.GenerateReport(c1rStatements, clsReportEnhancer.DocRenderMode.SendToPrinter, FMACompany, strSelectClause, mblnPrintLetterheads)
+                ReportEnhancer.GenerateReport(c1rStatements, clsReportEnhancer.DocRenderMode.drmPrintDirectly, FMACompany, strSelectClause, mblnPrintLetterheads)
                 ' ndxAccount2 is one past the last printed index, so it equals the number of
                 ' accounts printed so far.
                 tspbDocumentProgress.Value = CInt(ndxAccount2)
@@ -538,7 +538,7 @@ Public Class ucDbtrStmtPreview
                 ' and it is deleted once the email call returns.
                 Dim strOutputFile As String = System.IO.Path.GetTempFileName
                 gstrAttachFilePath = strOutputFile
-                ReportEnhancer.GenerateReport(c1rStatements, clsReportEnhancer.DocRenderMode.ViewInPreviewControl, FMACompany, "ACC_NO = '" & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString & "'", True)
+                ReportEnhancer.GenerateReport(c1rStatements, clsReportEnhancer.DocRenderMode.drmShowPDF, FMACompany, "ACC_NO = '" & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString & "'", True)
 
                 ' The outline built during generation is cleared before export, as in
                 ' btnPDF_Click.

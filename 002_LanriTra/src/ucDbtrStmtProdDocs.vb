@@ -463,10 +463,10 @@ PROC_ERR:
     ''' four stay identical.
     ''' </summary>
     Private Sub FormLanguageSetup()
-        Me.lblAsAtDate.Text = LGS("litAsAtDate", """As at"" Date", TextSuffixes.Colon)
-        Me.rbtAccountRange.Text = LGS("litAccountRange", "Account Range", TextSuffixes.Colon)
-        Me.lblFrom1.Text = LGS("litFrom", "from", TextSuffixes.Colon)
-        Me.lblTo1.Text = LGS("litTo", "to", TextSuffixes.Colon)
+        Me.lblAsAtDate.Text = LGS("litAsAtDate", """As at"" Date", TextSuffixes.tsColon)
+        Me.rbtAccountRange.Text = LGS("litAccountRange", "Account Range", TextSuffixes.tsColon)
+        Me.lblFrom1.Text = LGS("litFrom", "from", TextSuffixes.tsColon)
+        Me.lblTo1.Text = LGS("litTo", "to", TextSuffixes.tsColon)
 
         Me.lblFrom2.Text = Me.lblFrom1.Text
         Me.lblTo2.Text = Me.lblTo1.Text
@@ -478,8 +478,8 @@ PROC_ERR:
         ' %1 is filled with the company's home currency from T90_VIEW, replacing the fixed GBP
         ' caption.
         Me.chkAllowAccountBalance.Text = LGS("litAccountBalanceCurrency", "Account Balance (%1)", , GetField("SELECT T90_HOME_CURRENCY FROM FMAVIEW.T90_VIEW WHERE T90_CO = '" + Me.FMACompany.Replace("'", "''") + "'", False))
-        Me.lblCreditType.Text = LGS("litCreditType", "Credit Type", TextSuffixes.Colon)
-        Me.rbtAccountSingle.Text = LGS("litSingleAccount", "Single Account", TextSuffixes.Colon)
+        Me.lblCreditType.Text = LGS("litCreditType", "Credit Type", TextSuffixes.tsColon)
+        Me.rbtAccountSingle.Text = LGS("litSingleAccount", "Single Account", TextSuffixes.tsColon)
         Me.btnProduceDocuments.Text = LGS("cmdNext", "Next")
         Me.btnCancel.Text = LGS("cmdCancel", "Cancel")
 

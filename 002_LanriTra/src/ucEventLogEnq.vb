@@ -923,7 +923,7 @@ ErrTrap:
 
         ' The help keys come back as two parts joined by "::" and both are used below, so the
         ' string must contain the separator.
-        Dim strHelpKeys As String() = Split(hlpEVENTLOG.HelpKeysFromControlNames(Me.ParentForm), "::")
+        Dim strHelpKeys As String() = Strings.Split(hlpEVENTLOG.HelpKeysFromControlNames(Me.ParentForm), "::")
 
         ' Keys the help handler does not consume fall through to normal command-key processing.
         If Not hlpEVENTLOG.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) Then

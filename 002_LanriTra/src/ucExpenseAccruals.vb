@@ -75,11 +75,11 @@ Public Class ucExpenseAccruals
         Try
             SetBackColour(Me, Nothing)
 
-            AccessibleDescription = LGS("litUnapprovedInvoiceVouchers", "Unapproved Invoice Vouchers", TextSuffixes.None, "", "", False, False, Nothing)
+            AccessibleDescription = LGS("litUnapprovedInvoiceVouchers", "Unapproved Invoice Vouchers", TextSuffixes.tsNone, "", "", False, False, Nothing)
             HeaderText = AccessibleDescription
-            lblInvDateUpto.Text = LGS("litInvoiceDateUpto", "Up to Invoice Date", TextSuffixes.Colon, "", "", False, False, Nothing)
-            btnRefresh.Text = LGS("cmdlblSearch", "Search", TextSuffixes.None, "", "", False, False, Nothing)
-            btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.None, "", "", False, False, Nothing)
+            lblInvDateUpto.Text = LGS("litInvoiceDateUpto", "Up to Invoice Date", TextSuffixes.tsColon, "", "", False, False, Nothing)
+            btnRefresh.Text = LGS("cmdlblSearch", "Search", TextSuffixes.tsNone, "", "", False, False, Nothing)
+            btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Single quotes in the company number are doubled so it stays inside the SQL string
             ' literal.
@@ -362,7 +362,7 @@ Public Class ucExpenseAccruals
             .Redraw = 1
         End With
 
-        RaiseEvent StatusChange(LGS("litRecordsFound", "%1 record(s) found.", TextSuffixes.None, CStr(mdvData.Count), "", False, False, Nothing))
+        RaiseEvent StatusChange(LGS("litRecordsFound", "%1 record(s) found.", TextSuffixes.tsNone, CStr(mdvData.Count), "", False, False, Nothing))
         Call SetFilterSummary()
         ' Export is enabled only while the grid, including its two header rows, has fewer than
         ' 65534 rows.
@@ -422,7 +422,7 @@ PROC_ERR:
             .Cols(i).TextAlign = TextAlignEnum.CenterCenter
             .Cols(i).Format = System.Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = Replace(LGS("litInvoiceDateHeader", "Invoice Date", TextSuffixes.None, "", "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litInvoiceDateHeader", "Invoice Date", TextSuffixes.tsNone, "", "", False, False, Nothing), " ", vbLf, 1, 1)
             cr.StyleNew.TextAlign = TextAlignEnum.CenterCenter
 
             i = i + 1
@@ -430,42 +430,42 @@ PROC_ERR:
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litVoucherGroupAbrev", "VG", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litVoucherGroupAbrev", "VG", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "VOUCHER_NUMBER"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = Replace(LGS("litVoucherNumberHeader", "Voucher Number", TextSuffixes.None, "", "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litVoucherNumberHeader", "Voucher Number", TextSuffixes.tsNone, "", "", False, False, Nothing), " ", vbLf, 1, 1)
 
             i = i + 1
             c = "ACCOUNT_NO"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litCreditor", "Creditor", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litCreditor", "Creditor", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "ACCOUNT_NAME"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litName", "Name", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litName", "Name", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i += 1
             c = "TEXT"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litText", "Text", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litText", "Text", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "REFERENCE"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litReference", "Reference", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litReference", "Reference", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "CURRENCY_SYMBOL"
@@ -473,7 +473,7 @@ PROC_ERR:
             .Cols(i).AllowMerging = True
             .Cols(i).TextAlign = TextAlignEnum.RightCenter
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litCurrency", "Currency", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litCurrency", "Currency", TextSuffixes.tsNone, "", "", False, False, Nothing)
             cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
 
             i = i + 1
@@ -483,7 +483,7 @@ PROC_ERR:
             .Cols(i).Format = "###,##0.00;(###,##0.00)"
             .Cols(i).TextAlign = TextAlignEnum.RightCenter
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = Replace(LGS("litCurrencyGross", "Currency Gross", TextSuffixes.None, "", "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litCurrencyGross", "Currency Gross", TextSuffixes.tsNone, "", "", False, False, Nothing), " ", vbLf, 1, 1)
             cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
 
             i = i + 1
@@ -503,7 +503,7 @@ PROC_ERR:
             .Cols(i).Format = "###,##0.00;(###,##0.00)"
             .Cols(i).TextAlign = TextAlignEnum.RightCenter
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litVAT", "VAT", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litVAT", "VAT", TextSuffixes.tsNone, "", "", False, False, Nothing)
             cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
 
             i = i + 1
@@ -511,28 +511,28 @@ PROC_ERR:
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litContra", "Contra", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litContra", "Contra", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "CONTRA_NAME"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litContraName", "Contra Name", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litContraName", "Contra Name", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             i = i + 1
             c = "COST_CENTRE"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = Replace(LGS("litCostCentre", "Cost Centre", TextSuffixes.None, "", "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litCostCentre", "Cost Centre", TextSuffixes.tsNone, "", "", False, False, Nothing), " ", vbLf, 1, 1)
 
             i = i + 1
             c = "PROJECT"
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litProject", "Project", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litProject", "Project", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Optional columns are placed only when ShowColumn finds a value; when one is skipped,
             ' i does not advance and the following columns close up.
@@ -542,7 +542,7 @@ PROC_ERR:
                 .Cols(c).Move(i)
                 .Cols(i).AllowMerging = True
                 cr = .GetCellRange(0, i, 1, i)
-                cr.Data = LGS("litACode", "A-code", TextSuffixes.None, "", "", False, False, Nothing)
+                cr.Data = LGS("litACode", "A-code", TextSuffixes.tsNone, "", "", False, False, Nothing)
             End If
 
             i = i + 1
@@ -554,7 +554,7 @@ PROC_ERR:
             cr = .GetCellRange(0, i, 1, i)
             ' The caption takes the home currency as its %1 argument, so with a home currency of
             ' GBP it reads Cost then GBP on two lines.
-            cr.Data = Replace(LGS("litCostCurrency", "Cost %1", TextSuffixes.None, mstrHomeCurrency, "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litCostCurrency", "Cost %1", TextSuffixes.tsNone, mstrHomeCurrency, "", False, False, Nothing), " ", vbLf, 1, 1)
             cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
 
             If ShowColumn("OPEN_AMOUNT_DIFF") Then
@@ -565,7 +565,7 @@ PROC_ERR:
                 .Cols(i).Format = "###,##0.00;(###,##0.00)"
                 .Cols(i).TextAlign = TextAlignEnum.RightCenter
                 cr = .GetCellRange(0, i, 1, i)
-                cr.Data = LGS("litDiff", "Diff.", TextSuffixes.None, "", "", False, False, Nothing)
+                cr.Data = LGS("litDiff", "Diff.", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
             End If
 
@@ -577,7 +577,7 @@ PROC_ERR:
                 .Cols(i).Format = "###,##0.00;(###,##0.00)"
                 .Cols(i).TextAlign = TextAlignEnum.RightCenter
                 cr = .GetCellRange(0, i, 1, i)
-                cr.Data = LGS("litNrTax", "NR Tax.", TextSuffixes.None, "", "", False, False, Nothing)
+                cr.Data = LGS("litNrTax", "NR Tax.", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 cr.StyleNew.TextAlign = TextAlignEnum.RightCenter
             End If
 
@@ -588,7 +588,7 @@ PROC_ERR:
             .Cols(i).TextAlign = TextAlignEnum.CenterCenter
             .Cols(i).Format = System.Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = Replace(LGS("litEntryDateHeader", "Entry Date", TextSuffixes.None, "", "", False, False, Nothing), " ", vbLf, 1, 1)
+            cr.Data = Replace(LGS("litEntryDateHeader", "Entry Date", TextSuffixes.tsNone, "", "", False, False, Nothing), " ", vbLf, 1, 1)
             cr.StyleNew.TextAlign = TextAlignEnum.CenterCenter
 
             i = i + 1
@@ -596,7 +596,7 @@ PROC_ERR:
             .Cols(c).Move(i)
             .Cols(i).AllowMerging = True
             cr = .GetCellRange(0, i, 1, i)
-            cr.Data = LGS("litApprover", "Approver", TextSuffixes.None, "", "", False, False, Nothing)
+            cr.Data = LGS("litApprover", "Approver", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
             ' Everything after APPROVER is hidden: the company number, raw contra account, contra
             ' tax and any optional column that was not placed.
@@ -677,7 +677,7 @@ PROC_ERR:
         arrData(0, 0) = Me.AccessibleDescription & " - " & FMACompany & " " & FMACompanyName
         arrData(1, 0) = mstrFilterSummary
         Dim datServer As Date = ServerDateTime
-        arrData(2, 0) = LGS("litOnDateTime", "On %1 %2", TextSuffixes.None, FormatDateTime(datServer, DateFormat.ShortDate), FormatDateTime(datServer, DateFormat.ShortTime), False, False, Nothing)
+        arrData(2, 0) = LGS("litOnDateTime", "On %1 %2", TextSuffixes.tsNone, FormatDateTime(datServer, DateFormat.ShortDate), FormatDateTime(datServer, DateFormat.ShortTime), False, False, Nothing)
 
         With Me.fgData
             .Redraw = False

@@ -579,7 +579,7 @@ Public Class ucFAFlexible
                 If tjnumData(iCount).Value IsNot DBNull.Value Then
                     If tjnumData(iCount).Value > mdblFlexMax(iCount) Or tjnumData(iCount).Value < mdblFlexMin(iCount) Then
                         tjnumData(iCount).Focus()
-                        Msg = LGS("MsgFieldRangeValues", "%1 is not within the acceptable range of values.", TextSuffixes.None, mstrFlexName(iCount), "", False, False, Nothing)
+                        Msg = LGS("MsgFieldRangeValues", "%1 is not within the acceptable range of values.", TextSuffixes.tsNone, mstrFlexName(iCount), "", False, False, Nothing)
                         Return False
                     End If
                 End If

@@ -44,7 +44,7 @@ Public Class ucFAColumns
 
         With Me.c1FlexGrid
 
-            .Styles.Alternate.BackColor = ZENVIVIAGridAltColour(30)
+            .Styles.Alternate.BackColor = FMAGridAltColour(30)
 
             .Rows(0).Height = 28
 
@@ -59,13 +59,13 @@ Public Class ucFAColumns
                 Me.pnlGridLineLeft.Visible = True
                 Me.btnMoveLeft.BringToFront()
                 Me.btnMoveLeft.Visible = True
-                Me.btnMoveLeft.BackColor = ZENVIVIAGridColour()
+                Me.btnMoveLeft.BackColor = FMAGridColour()
                 Me.btnMoveUp.BringToFront()
                 Me.btnMoveUp.Visible = True
-                Me.btnMoveUp.BackColor = ZENVIVIAGridColour()
+                Me.btnMoveUp.BackColor = FMAGridColour()
                 Me.btnMoveDown.BringToFront()
                 Me.btnMoveDown.Visible = True
-                Me.btnMoveDown.BackColor = ZENVIVIAGridColour()
+                Me.btnMoveDown.BackColor = FMAGridColour()
 
             Else
 
@@ -78,7 +78,7 @@ Public Class ucFAColumns
 
                 Me.btnMoveRight.BringToFront()
                 Me.btnMoveRight.Visible = True
-                Me.btnMoveRight.BackColor = ZENVIVIAGridColour()
+                Me.btnMoveRight.BackColor = FMAGridColour()
 
             End If
 

@@ -112,7 +112,7 @@ Partial Public Class ucFMAFAMaster
         btnSave.Enabled = False
 
         EnableControls(False)
-        EnableControl(tjtxtAssetKey)
+        EnableControl(tjtxtAssetKey, True)
         mClass.ColChanged("ASS_KEY")
 
         tjtxtAssetKey.Tag = "ASS_KEY"
@@ -221,10 +221,10 @@ Partial Public Class ucFMAFAMaster
         Else
           RefreshData()
 
-          ucFANotes.RefreshData(mClass.AssKey)
+          ucFANotes.RefreshData(mClass.AssKey, "")
 
           If Not FAFlexible Is Nothing Then
-            FAFlexible.RefreshData(mClass.AssKey)
+            FAFlexible.RefreshData(mClass.AssKey, "")
           End If
         End If
       End If
@@ -382,7 +382,7 @@ Partial Public Class ucFMAFAMaster
 
         modAppPublic.MostRecentlyUsed_Set(modAppPublic.MostRecentlyUsedTypes.mruAssetLedger, .Text.Trim)
 
-        EnableControl(tjtxtAsset)
+        EnableControl(tjtxtAsset, True)
         tjtxtAsset.Reset()
         tjtxtAsset.AssetLedger = mClass.LedgerNo
         tjtxtAsset.Text = ""

@@ -80,12 +80,12 @@ Partial Public Class ucFMAFAMaster
                 Val = .Text.Trim
                 If Len(Val) = 0 Then
                     .Focus()
-                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                     Return False
                 End If
                 If mClass.AssetExists(Val) Then
                     .Focus()
-                    Msg = LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.None, Name)
+                    Msg = LGS("msgAlreadyExists", "%1 already exists.", TextSuffixes.tsNone, Name)
                     Return False
                 End If
             End With
@@ -95,7 +95,7 @@ Partial Public Class ucFMAFAMaster
         With tjtxtDescription
             If .Text.Trim.Length = 0 Then
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -104,7 +104,7 @@ Partial Public Class ucFMAFAMaster
         With tjdatAcquisition
             If .Value Is System.DBNull.Value Then
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -116,12 +116,12 @@ Partial Public Class ucFMAFAMaster
             If .SelectedValue IsNot Nothing Then
                 If Not .FMAValidated Then
                     .Focus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                     Return False
                 End If
             ElseIf mClass.AssetType Then
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -132,12 +132,12 @@ Partial Public Class ucFMAFAMaster
             If .SelectedValue IsNot Nothing Then
                 If Not .FMAValidated Then
                     .Focus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                     Return False
                 End If
             Else
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -149,7 +149,7 @@ Partial Public Class ucFMAFAMaster
             If .Text.Length > 0 Then
                 If Not .FMAValidated Then
                     .Focus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                     Return False
                 End If
             ElseIf CCMsg.Length = 0 Then
@@ -162,7 +162,7 @@ Partial Public Class ucFMAFAMaster
             ' Location is optional; only a chosen value that fails validation is an error.
             If .SelectedValue IsNot Nothing AndAlso Not .FMAValidated Then
                 .Focus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -174,7 +174,7 @@ Partial Public Class ucFMAFAMaster
             If .Text.Length > 0 AndAlso Not .FMAValidated Then
                 If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                 .Focus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                 Return False
             End If
         End With
@@ -188,7 +188,7 @@ Partial Public Class ucFMAFAMaster
                     If .SelectedValue IsNot Nothing Then
                         If Not .FMAValidated Then
                             If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
-                            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                             Return False
                         ' Methods above NoDepreciation need further figures, while
                         ' NoDepreciation itself passes with no life, percent or dates.
@@ -204,7 +204,7 @@ Partial Public Class ucFMAFAMaster
                             If DepLife = 0 AndAlso .SelectedValue = mDepMethods.RegressiveD Then
                                 If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                 tjnumDepLife(i).Focus()
-                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                                 Return False
                             End If
                             Name = lblPercent.Text.Replace(":", "")
@@ -213,7 +213,7 @@ Partial Public Class ucFMAFAMaster
                                 If tjnumDepPercent(i).Value > 100 Then
                                     If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                     tjnumDepPercent(i).Focus()
-                                    Msg = LGS("FALimit100", "Can not be greater than 100.00", TextSuffixes.None, Name)
+                                    Msg = LGS("FALimit100", "Can not be greater than 100.00", TextSuffixes.tsNone, Name)
                                     Return False
                                 Else
                                     DepPercent = tjnumDepPercent(i).Value
@@ -230,12 +230,12 @@ Partial Public Class ucFMAFAMaster
                                 .SelectedValue = mDepMethods.Constant Or .SelectedValue = mDepMethods.RegressiveD) Then
                                 If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                 tjnumDepPercent(i).Focus()
-                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                                 Return False
                             ElseIf DepLife = 0 And DepPercent = 0 AndAlso .SelectedValue = mDepMethods.Linear Then
                                 If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                 tjnumDepPercent(i).Focus()
-                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                                 Return False
                             Else
                                 Name = lblStartDate.Text.Replace(":", "")
@@ -244,7 +244,7 @@ Partial Public Class ucFMAFAMaster
                                 If tjdatDepStart(i).Value Is System.DBNull.Value Then
                                     If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                     tjdatDepStart(i).Focus()
-                                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                                     Return False
                                 End If
                                 Name = lblEndDate.Text.Replace(":", "")
@@ -258,14 +258,14 @@ Partial Public Class ucFMAFAMaster
                                                     .SelectedValue = mDepMethods.RemainLifeD Then
                                         If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                         tjdatDepEnd(i).Focus()
-                                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                                         Return False
                                     End If
                                 ElseIf tjdatDepEnd(i).Value < tjdatDepStart(i).Value Then
                                     If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                                     tjdatDepEnd(i).Focus()
                                     Msg = LGS("msgInvDateTooEarly", "%1 cannot be earlier than %2.", _
-                                        TextSuffixes.None, Name, lblStartDate.Text.Replace(":", ""))
+                                        TextSuffixes.tsNone, Name, lblStartDate.Text.Replace(":", ""))
                                     Return False
                                 End If
                             End If
@@ -275,7 +275,7 @@ Partial Public Class ucFMAFAMaster
                         ' holds the Method caption here.
                         If c1tabData.SelectedIndex > 0 Then c1tabData.SelectedIndex = 0
                         .Focus()
-                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                         Return False
                     End If
                 End With
@@ -292,7 +292,7 @@ Partial Public Class ucFMAFAMaster
                     If Not .FMAValidated Then
                         If c1tabData.SelectedIndex <> 1 Then c1tabData.SelectedIndex = 1
                         .Focus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                         Return False
                     End If
                 End With
@@ -302,12 +302,12 @@ Partial Public Class ucFMAFAMaster
                     If .Text.Length = 0 Then
                         If c1tabData.SelectedIndex <> 1 Then c1tabData.SelectedIndex = 1
                         .Focus()
-                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, Name)
+                        Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, Name)
                         Return False
                     ElseIf Not .FMAValidated Then
                         If c1tabData.SelectedIndex <> 1 Then c1tabData.SelectedIndex = 1
                         .Focus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, Name)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, Name)
                         Return False
                     End If
                 End With
@@ -358,7 +358,7 @@ Partial Public Class ucFMAFAMaster
                                 ' acquisition year instead.
                                 If DatePart("yyyy", tjdatDepStart(i).Value) > _
                                     DatePart("yyyy", CDate(Val)) + 2 Then
-                                    If MsgBoxTJ(LGS("MsgStartLaterLastDep", "Warning: Start Date much later than last depreciation", TextSuffixes.None), _
+                                    If MsgBoxTJ(LGS("MsgStartLaterLastDep", "Warning: Start Date much later than last depreciation", TextSuffixes.tsNone), _
                                             MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, Me.Title) = DialogResult.Cancel Then
                                         If c1tabData.SelectedIndex <> 1 Then c1tabData.SelectedIndex = 1
                                         tjdatDepStart(i).Focus()

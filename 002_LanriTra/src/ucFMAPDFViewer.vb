@@ -63,10 +63,10 @@ Public Class ucFMAPDFViewer
         ' Top Header
         uctjFormHeader.HelpButton = True
         ' Each LGS call passes a lookup key and the English text used in the designer.
-        uctjFormHeader.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.tsTN)
-        uctjFormHeader.CaptionLeft = LGS("litViewDocument", "View Document", TextSuffixes.tsTN)
+        uctjFormHeader.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.tsNone)
+        uctjFormHeader.CaptionLeft = LGS("litViewDocument", "View Document", TextSuffixes.tsNone)
 
-        btnClose.Text = LGS("cmdClose", "Close", TextSuffixes.tsTN)
+        btnClose.Text = LGS("cmdClose", "Close", TextSuffixes.tsNone)
 
     End Sub
 
@@ -85,7 +85,7 @@ Public Class ucFMAPDFViewer
         FormLanguageSetup()
 
         ' general styles
-        SetBackColour(Me, ZENVIVIABackColour())
+        SetBackColour(Me, FMABackColour())
 
         ' only show the email button for fixed format ZENVIVIA merged docuemnts
         uctjPDFPreview.ShowEmailButton = ZENVIVIAFixedFormatFilename(System.IO.Path.GetFileName(FilePath))
@@ -214,7 +214,7 @@ Public Class ucFMAPDFViewer
 
         ' The result decides whether ProcessCmdKey and ProcessKeyPreview still pass F1 on to the
         ' base handling.
-        Return hlpVIEWPDF.ProcessCmdKeyForHelp(Keys.F1, Me.ParentForm, strParentNames(0), strParentNames(1), gApp.ZENVIVIADevMode)
+        Return hlpVIEWPDF.ProcessCmdKeyForHelp(Keys.F1, Me.ParentForm, strParentNames(0), strParentNames(1), gApp.FMADevMode)
 
     End Function
 

@@ -181,7 +181,7 @@ Partial Public Class ucFMASearch
                         .SetBounds(.Left, pnlAccountSearchRange.Top + pnlAccountSearchRange.Height, .Width, .Height)
                     End With
 
-                    lblSearchString.Text = LGS("cmdlblFor", "&For", TextSuffixes.Colon)
+                    lblSearchString.Text = LGS("cmdlblFor", "&For", TextSuffixes.tsColon)
 
                     With pnlAccountSubLedgerPCodePhone
                         .SetBounds(.Left, pnlSearchString.Top + pnlSearchString.Height, .Width, .Height)
@@ -291,7 +291,7 @@ Partial Public Class ucFMASearch
                         .SetBounds(.Left, .Top, .Width, pnlStatus.Top + pnlStatus.Height + 3)
                     End With
 
-                    lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.Colon)
+                    lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.tsColon)
                     Call RegLoadOptions(Value)
                 Case SearchTypes.SEARCH_TYPE_COSTCENTRE
                     Text = LGS("litFMASearchCostCentre", "FMA Cost Centre Search")
@@ -336,7 +336,7 @@ Partial Public Class ucFMASearch
                     .SetBounds(.Left, .Top, .Width, pnlStatus.Top + pnlStatus.Height + 3)
                 End With
 
-                lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.Colon)
+                lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.tsColon)
                 Call RegLoadOptions(SearchTypes.SEARCH_TYPE_NONE)
 
             ElseIf intControlWidth = 2 Then 'fixed asset (9 or 12)
@@ -359,7 +359,7 @@ Partial Public Class ucFMASearch
                     .SetBounds(.Left, .Top, .Width, pnlStatus.Top + pnlStatus.Height + 3)
                 End With
 
-                lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.Colon)
+                lblSearchString.Text = LGS("cmdlblSearchFor", "Search &for", TextSuffixes.tsColon)
                 Call RegLoadOptions(SearchTypes.SEARCH_TYPE_NONE)
 
             End If

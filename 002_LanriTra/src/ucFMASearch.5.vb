@@ -20,11 +20,11 @@ Partial Public Class ucFMASearch
 		If Not Me.DesignMode Then
 			btnFindNow.Text = LGS("cmdSearchNow", "Search Now")
 			btnNewSearch.Text = LGS("cmdSearchNew", "Ne&w Search")
-			lblSublegders.Text = LGS("litSubledgers", "Subledgers", TextSuffixes.Colon)
+			lblSublegders.Text = LGS("litSubledgers", "Subledgers", TextSuffixes.tsColon)
 			chkAccountCreditors.Text = LGS("cmdchkCreditors", "&Creditors")
 			chkAccountDebtors.Text = LGS("cmdchkDebtors", "&Debtors")
-			lblAssLedger.Text = LGS("cmdlblAssetLedger", "Asset &Ledger", TextSuffixes.Colon)
-			lblSearch.Text = LGS("cmdlblSearch", "Search", TextSuffixes.Colon)
+			lblAssLedger.Text = LGS("cmdlblAssetLedger", "Asset &Ledger", TextSuffixes.tsColon)
+			lblSearch.Text = LGS("cmdlblSearch", "Search", TextSuffixes.tsColon)
 			optAccountSearchWithin_0.Text = LGS("cmdlblName", "Na&me")
 			optAccountSearchWithin_1.Text = LGS("cmdlblNameAndAddress", "Name and &Address")
 			With optAccountSearchWithin_1
@@ -37,7 +37,7 @@ Partial Public Class ucFMASearch
 			With optAccountType_1
 				.SetBounds(optAccountType_0.Left + optAccountType_0.Width + 10, .Top, .Width, .HasChildren)
 			End With
-			lblStatus.Text = LGS("cmdlblStatus", "Stat&us", TextSuffixes.Colon)
+			lblStatus.Text = LGS("cmdlblStatus", "Stat&us", TextSuffixes.tsColon)
 			chkStatus_1.Text = LGS("litFMAStatusActive", "Active")
 			chkStatus_2.Text = LGS("litFMAStatusClosed", "Closed")
 			chkStatus_3.Text = LGS("litFMAStatusInactive", "Inactive")
@@ -48,9 +48,9 @@ Partial Public Class ucFMASearch
 			With chkStatus_2
 				.SetBounds(chkStatus_3.Left + chkStatus_3.Width + 10, .Top, .Width, .HasChildren)
 			End With
-			lblPostcode.Text = LGS("cmdlblPostcode", "&Postcode", TextSuffixes.Colon)
-			lblTelephone.Text = LGS("cmdlblTelephone", "&Telephone", TextSuffixes.Colon)
-			lblVAT.Text = LGS("cmdlblVATNo", "&V.A.T. No.", TextSuffixes.Colon)
+			lblPostcode.Text = LGS("cmdlblPostcode", "&Postcode", TextSuffixes.tsColon)
+			lblTelephone.Text = LGS("cmdlblTelephone", "&Telephone", TextSuffixes.tsColon)
+			lblVAT.Text = LGS("cmdlblVATNo", "&V.A.T. No.", TextSuffixes.tsColon)
 			' Right-aligns the telephone box with the right edge of the search text box, so both
 			' end at the same x.
 			With tjtxtAccountPhone
@@ -426,9 +426,9 @@ PROC_ERR:
         If mSearchType = SearchTypes.SEARCH_TYPE_NONE Then SearchTypeToUse = mSubSearchType
         With My.Computer.Registry
             Select Case SearchTypeToUse
-                ' The subledger, SL address and SL postcode searches all share the ledger and
+                ' The subledger account, debtor and creditor searches all share the ledger and
                 ' search-within settings.
-                Case SearchTypes.SEARCH_TYPE_SUBLEDGERACCOUNT, SearchTypes.SEARCH_TYPE_SLADDRESS, SearchTypes.SEARCH_TYPE_SLPOSTCODE
+                Case SearchTypes.SEARCH_TYPE_SUBLEDGERACCOUNT, SearchTypes.SEARCH_TYPE_SUBLEDGER_DEBTORS, SearchTypes.SEARCH_TYPE_SUBLEDGER_CREDITORS
                     If Len(mstrSubLedgersAllowed) = 0 Then
                         Dim AccountLedgers As New clsControls
                         Dim i As Integer

@@ -2,13 +2,13 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class ucFMASearch
 	Inherits System.Windows.Forms.UserControl
 
-	Friend Delegate Sub EscapeAllowedEventHandler(ByVal value As Boolean)
-	Friend Delegate Sub EscapeClickedEventHandler()
-	Friend Delegate Sub FindNowClickedEventHandler()
-	Friend Delegate Sub NewSearchClickedEventHandler()
-	Friend Delegate Sub ResizeFormEventHandler(ByVal width As Integer, ByVal height As Integer)
-	Friend Delegate Sub ReturnFieldEventHandler(ByVal value As String)
-	Friend Delegate Sub StatusInfoEventHandler(ByVal text As String)
+	Public Delegate Sub EscapeAllowedEventHandler(ByVal value As Boolean)
+	Public Delegate Sub EscapeClickedEventHandler()
+	Public Delegate Sub FindNowClickedEventHandler()
+	Public Delegate Sub NewSearchClickedEventHandler()
+	Public Delegate Sub ResizeFormEventHandler(ByVal width As Integer, ByVal height As Integer)
+	Public Delegate Sub ReturnFieldEventHandler(ByVal value As String)
+	Public Delegate Sub StatusInfoEventHandler(ByVal text As String)
 
 	''' <summary>
 	''' Leaving the pop-up address box hides it and tells the host that Escape may be used again.

@@ -25,7 +25,6 @@ Partial Public Class ucFMASearch
 
 
     ' internal variables to remember certain settings (NB not all constants)
-    Const Registry_Key As String = "HKEY_CURRENT_USER\SOFTWARE\VELMENEX Systems\FMA Apps\Searches\Search "
     ''' <summary>
     ''' Being Nothing by default, this string has to be assigned before any check against it can
     ''' pass.

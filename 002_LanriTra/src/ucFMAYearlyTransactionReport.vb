@@ -840,7 +840,7 @@ Public Class ucFMAYearlyTransactionReport
         Dim blnHandled As Boolean
         Dim varHelpKeys As String()
 
-        varHelpKeys = Split(hlpFRTRANS.HelpKeysFromControlNames(Me.ParentForm), "::")
+        varHelpKeys = Strings.Split(hlpFRTRANS.HelpKeysFromControlNames(Me.ParentForm), "::")
 
         If Not hlpFRTRANS.ProcessCmdKeyForHelp(keyData, Me.ParentForm, varHelpKeys(0), varHelpKeys(1), gApp.FMADevMode) Then
             If Not msg = Nothing Then blnHandled = MyBase.ProcessCmdKey(msg, keyData)

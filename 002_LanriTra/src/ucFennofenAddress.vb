@@ -41,7 +41,7 @@ Public Class ucFennofenAddress
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany As String
         Get
-            ZENVIVIACompany = gApp.CurrentZENVIVIAUser.Company.Number
+            ZENVIVIACompany = gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -315,8 +315,8 @@ Public Class ucFennofenAddress
             Return False
         End If
         iStep = 60
-        ' Non-empty text is not enough; the combo's own ZENVIVIAValidated flag must also be true.
-        If tjcboCountry.ZENVIVIAValidated = False Then
+        ' Non-empty text is not enough; the combo's own FMAValidated flag must also be true.
+        If tjcboCountry.FMAValidated = False Then
             Msg = LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblCountry.Text.Replace(":", ""))
             tjcboCountry.SetFocus()
             Return False
@@ -439,7 +439,7 @@ Public Class ucFennofenAddress
         ' A non-blank ZENVIVIA_EC_ADDRESS_FORMAT value for the chosen country puts the postcode
         ' above the town (postcode 160, town 190); otherwise the town comes first. Only the Top
         ' values move, so the tab order stays town then postcode.
-        If Len(Trim(CNullStr(tjcboCountry.GetZENVIVIAValue2("ZENVIVIA_EC_ADDRESS_FORMAT")))) > 0 Then
+        If Len(Trim(CNullStr(tjcboCountry.GetFMAValue2("ZENVIVIA_EC_ADDRESS_FORMAT")))) > 0 Then
             tjtxtPostcode.Top = 160
             tjtxtTown.Top = 190
         Else

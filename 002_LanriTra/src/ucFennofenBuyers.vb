@@ -1442,7 +1442,7 @@ Public Class ucFennofenBuyers
 
         If IsNumber(Id) Then
             mfEditPopup = New frmFennofenBuyerDetails
-            mfEditPopup.Updated(ContactFormOpenMode.cfomNew, Id)
+            mfEditPopup.Updated(ContactFormOpenMode.cfomAdd, Id)
             DirectCast(Me.ParentForm, frmFMAFennofen).ShowPopup(mfEditPopup)
 
         Else

@@ -30,9 +30,9 @@ Public Class ucFennofenLocations
     Friend ReadOnly Property ZENVIVIACompany(Optional CaptionRight As Boolean = False) As String
         Get
             If CaptionRight Then
-                ZENVIVIACompany = gApp.CurrentZENVIVIAUser.Company.Number & " " & gApp.CurrentZENVIVIAUser.Company.Name
+                ZENVIVIACompany = gApp.CurrentFMAUser.Company.Number & " " & gApp.CurrentFMAUser.Company.Name
             Else
-                ZENVIVIACompany = gApp.CurrentZENVIVIAUser.Company.Number
+                ZENVIVIACompany = gApp.CurrentFMAUser.Company.Number
             End If
         End Get
     End Property
@@ -479,7 +479,7 @@ Public Class ucFennofenLocations
 
             mfAddEditPopup = New frmFennofenLocations
             mfAddEditPopup.Updated(ContactFormOpenMode.cfomAdd)
-            CType(Me.ParentForm, frmZENVIVIAFennofen).ShowPopup(Me.mfAddEditPopup)
+            CType(Me.ParentForm, frmFMAFennofen).ShowPopup(Me.mfAddEditPopup)
 
         Catch ex As System.Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex)
@@ -499,7 +499,7 @@ Public Class ucFennofenLocations
                 ' The hidden identifier of the selected row is passed, and the form opens
                 ' read-only for enquiry users.
                 mfAddEditPopup.Updated(FormMode, .Rows(.Row).Item(mColName_Id))
-                CType(Me.ParentForm, frmZENVIVIAFennofen).ShowPopup(Me.mfAddEditPopup)
+                CType(Me.ParentForm, frmFMAFennofen).ShowPopup(Me.mfAddEditPopup)
             End With
 
         Catch ex As System.Exception

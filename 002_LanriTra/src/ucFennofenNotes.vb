@@ -62,9 +62,9 @@ Public Class ucFennofenNotes
             ' With CaptionRight the number is followed by a space and the company name; queries
             ' use the default form, which is the bare number only.
             If CaptionRight Then
-                Return gApp.CurrentZENVIVIAUser.Company.Number & " " & gApp.CurrentZENVIVIAUser.Company.Name
+                Return gApp.CurrentFMAUser.Company.Number & " " & gApp.CurrentFMAUser.Company.Name
             Else
-                Return gApp.CurrentZENVIVIAUser.Company.Number
+                Return gApp.CurrentFMAUser.Company.Number
             End If
         End Get
     End Property
@@ -537,7 +537,7 @@ Public Class ucFennofenNotes
             mfAddEditPopup.NoteType = NoteType
 
             mfAddEditPopup.Updated(ContactFormOpenMode.cfomAdd, Nothing)
-            CType(ParentForm, frmZENVIVIAFennofen).ShowPopup(mfAddEditPopup)
+            CType(ParentForm, frmFMAFennofen).ShowPopup(mfAddEditPopup)
 
         Catch Ex As Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, , , Ex)
@@ -560,7 +560,7 @@ Public Class ucFennofenNotes
                 ' for enquiry users, in enquiry mode.
                 mfAddEditPopup.Updated(tmpOpenMode, .Rows(.Row).Item(mColName_Id))
 
-                CType(ParentForm, frmZENVIVIAFennofen).ShowPopup(mfAddEditPopup)
+                CType(ParentForm, frmFMAFennofen).ShowPopup(mfAddEditPopup)
             End With
 
         Catch Ex As Exception

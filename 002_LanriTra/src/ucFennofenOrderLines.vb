@@ -28,7 +28,7 @@ Public Class ucFennofenOrderLines
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany(Optional ByVal CaptionRight As Boolean = False) As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
     ''' <summary>
@@ -352,14 +352,14 @@ Public Class ucFennofenOrderLines
                     ' Group level 0 with group-on -1 adds one grand-total row above the data. Its
                     ' caption is the company currency followed by the localized "Total", and the
                     ' sums cover the ordered, received and invoiced values.
-                    .Subtotal(AggregateEnum.Sum, 0, -1, .Cols("Ordered_Value").Index, GetZENVIVIACoCurrency(ZENVIVIACompany) & " " & LGS("fennofenTotal", "Total"))
+                    .Subtotal(AggregateEnum.Sum, 0, -1, .Cols("Ordered_Value").Index, GetFMACoCurrency(ZENVIVIACompany) & " " & LGS("fennofenTotal", "Total"))
                     .Subtotal(AggregateEnum.Sum, 0, -1, .Cols("Received_Value").Index)
                     .Subtotal(AggregateEnum.Sum, 0, -1, .Cols("Matched_Value").Index)
 
                     lngStep = 10
                     ' Subtotal0 is the style of the level-0 total rows created above.
                     With .Styles("Subtotal0")
-                        .BackColor = ZENVIVIAGridSubColour(90)
+                        .BackColor = FMAGridSubColour(90)
                         .ForeColor = Color.Black
                     End With
                 ElseIf Index = 1 Then

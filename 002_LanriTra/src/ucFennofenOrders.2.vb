@@ -27,9 +27,9 @@ Partial Public Class ucFennofenOrders
             ' without it only the number is returned, which is the form passed to every LoadCombo
             ' and lookup call below.
             If CaptionRight Then
-                Return gApp.CurrentZENVIVIAUser.Company.Number & " " & gApp.CurrentZENVIVIAUser.Company.Name
+                Return gApp.CurrentFMAUser.Company.Number & " " & gApp.CurrentFMAUser.Company.Name
             Else
-                Return gApp.CurrentZENVIVIAUser.Company.Number
+                Return gApp.CurrentFMAUser.Company.Number
             End If
         End Get
     End Property
@@ -171,7 +171,7 @@ Partial Public Class ucFennofenOrders
                 Me.lblProject.Visible = True
                 Me.tjcboProject.AllowPopup = True
                 Me.tjcboProject.Visible = True
-                Me.tjcboProject.LoadCombo(ZENVIVIACompany, , GetZENVIVIAProjects(ZENVIVIACompany).ToTable)
+                Me.tjcboProject.LoadCombo(ZENVIVIACompany, , GetFMAProjects(ZENVIVIACompany).ToTable)
 
             End If
 
@@ -210,7 +210,7 @@ Partial Public Class ucFennofenOrders
                 Me.lblDescription.Visible = True
                 Me.tjtxtNarrative.Visible = True
             Else
-                Me.tjcboCurrency.ZENVIVIACompany = ZENVIVIACompany
+                Me.tjcboCurrency.FMACompany = ZENVIVIACompany
             End If
 
             'statuses

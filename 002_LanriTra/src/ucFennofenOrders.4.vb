@@ -13,7 +13,6 @@ Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Input
 Imports C1.Win.C1Command
 Imports GrapeCity.ActiveReports.Viewer.Win
-Imports System.ComponentModel.INotifyPropertyChanged
 
 
 Partial Public Class ucFennofenOrders
@@ -23,7 +22,7 @@ Partial Public Class ucFennofenOrders
 #Region " Button Events - Search, Search Again and Export "
 
     ''' <summary>
-    ''' Each filter combo that holds text must pass its own ZENVIVIAValidated check before the
+    ''' Each filter combo that holds text must pass its own FMAValidated check before the
     ''' search runs. Blank combos are skipped, so an empty filter never blocks the search. The
     ''' checks run in screen order, and the first one that fails shows a message, takes focus and
     ''' ends the handler. If every check passes, the handler clears the invoice-status id list and
@@ -34,7 +33,7 @@ Partial Public Class ucFennofenOrders
         Try
 
             If tjcboLocations.Text.Trim.Length > 0 Then
-                If tjcboLocations.ZENVIVIAValidated = False Then
+                If tjcboLocations.FMAValidated = False Then
                     ' The field name in the message comes from the label with its colon removed,
                     ' so a label of "Supplier:" fills %1 with "Supplier".
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblLocation.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
@@ -44,7 +43,7 @@ Partial Public Class ucFennofenOrders
             End If
 
             If tjcboSupplier.Text.Trim.Length > 0 Then
-                If tjcboSupplier.ZENVIVIAValidated = False Then
+                If tjcboSupplier.FMAValidated = False Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblSupplier.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
                     tjcboSupplier.SetFocus()
                     Exit Sub
@@ -52,7 +51,7 @@ Partial Public Class ucFennofenOrders
             End If
 
             If tjcboExpenseType.Text.Trim.Length > 0 Then
-                If tjcboExpenseType.ZENVIVIAValidated = False Then
+                If tjcboExpenseType.FMAValidated = False Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblExpenseType.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
                     tjcboExpenseType.SetFocus()
                     Exit Sub
@@ -60,7 +59,7 @@ Partial Public Class ucFennofenOrders
             End If
 
             If tjcboBuyer.Text.Trim.Length > 0 Then
-                If tjcboBuyer.ZENVIVIAValidated = False Then
+                If tjcboBuyer.FMAValidated = False Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblBuyer.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
                     tjcboBuyer.SetFocus()
                     Exit Sub
@@ -68,7 +67,7 @@ Partial Public Class ucFennofenOrders
             End If
 
             If tjcboAuthoriser.Text.Trim.Length > 0 Then
-                If tjcboAuthoriser.ZENVIVIAValidated = False Then
+                If tjcboAuthoriser.FMAValidated = False Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblAuthoriser.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
                     tjcboAuthoriser.SetFocus()
                     Exit Sub
@@ -76,7 +75,7 @@ Partial Public Class ucFennofenOrders
             End If
 
             If tjcboItem.Text.Trim.Length > 0 Then
-                If tjcboItem.ZENVIVIAValidated = False Then
+                If tjcboItem.FMAValidated = False Then
                     MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", , lblItem.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
                     tjcboItem.SetFocus()
                     Exit Sub

@@ -50,7 +50,7 @@ Partial Public Class ucFennofenOrders
                     Exit Sub
                 End If
 
-                If tjcboSetMatchingStatus.ZENVIVIAValidated = False Then
+                If tjcboSetMatchingStatus.FMAValidated = False Then
                     Exit Sub
                 End If
 
@@ -350,7 +350,7 @@ Partial Public Class ucFennofenOrders
 
             ElseIf sender.equals(tjcboProject) Then
 
-                dv = GetZENVIVIAProjects(Company(False))
+                dv = GetFMAProjects(Company(False))
                 With tjcboProject
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -361,11 +361,11 @@ Partial Public Class ucFennofenOrders
 
             End If
 
-            ' A fresh popup is built on each click; ParentForm must be a frmZENVIVIAFennofen, or the
+            ' A fresh popup is built on each click; ParentForm must be a frmFMAFennofen, or the
             ' CType throws and the Catch below reports it.
             mfFennofenPopupList = New frmFennofenPopupLists()
             mfFennofenPopupList.Initialised(lngType, varDefaultId, 0, 0, dv)
-            CType(ParentForm, frmZENVIVIAFennofen).ShowPopup(mfFennofenPopupList)
+            CType(ParentForm, frmFMAFennofen).ShowPopup(mfFennofenPopupList)
 
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)

@@ -1144,7 +1144,7 @@ Public Class ucFennofenSuppliers
             mfAddEditContactPopup = New frmFennofenContactDetails
             ' The new contact belongs to mintSupplierId, so Add is enabled only once a supplier is
             ' selected.
-            mfAddEditContactPopup.Updated(ContactFormOpenMode.cfomNew, , mintSupplierId)
+            mfAddEditContactPopup.Updated(ContactFormOpenMode.cfomAdd, , mintSupplierId)
             CType(ParentForm, frmFMAFennofen).ShowPopup(mfAddEditContactPopup)
 
         Catch ex As Exception

@@ -39,7 +39,7 @@ Public Class ucFennofenUserSecurity
 #Region "Control Properties"
   Friend ReadOnly Property ZENVIVIACompany As String
     Get
-      Return gApp.CurrentZENVIVIAUser.Company.Number
+      Return gApp.CurrentFMAUser.Company.Number
     End Get
   End Property
   Friend ReadOnly Property Title As String
@@ -124,7 +124,7 @@ Public Class ucFennofenUserSecurity
         Return True
       End If
     Catch ex As Exception
-      MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise"), , , Title, errex:=ex)
+      MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise"), , , Title, exMsg:=ex)
     End Try
     Return False
   End Function
@@ -337,7 +337,7 @@ Public Class ucFennofenUserSecurity
       If iRow > 0 Then ex.Data.Add("TJ_Row", iRow)
       If iCol > 0 Then ex.Data.Add("TJ_Col", iCol)
       If sColName.Length > 0 Then ex.Data.Add("TJ_ColKey", sColName)
-      MsgBoxTJ(LGS("msgErrorSearching", "An error occurred whilst searching."), , , Title, errex:=ex)
+      MsgBoxTJ(LGS("msgErrorSearching", "An error occurred whilst searching."), , , Title, exMsg:=ex)
     End Try
 
     ' Runs on success and failure alike, so the wait cursor and status text are always cleared.
@@ -369,7 +369,7 @@ Public Class ucFennofenUserSecurity
         .Focus()
       End With
     Catch ex As Exception
-      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, errex:=ex)
+      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, exMsg:=ex)
     End Try
   End Sub
 
@@ -379,7 +379,7 @@ Public Class ucFennofenUserSecurity
       ' shows what was saved; if saving fails, the grid stays in edit mode with its ticks intact.
       If SaveData() Then btnCancel_Click(Me, Nothing)
     Catch ex As Exception
-      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, errex:=ex)
+      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, exMsg:=ex)
     End Try
   End Sub
 
@@ -400,7 +400,7 @@ Public Class ucFennofenUserSecurity
       mblnEdit = False
       Call RefreshData()
     Catch ex As Exception
-      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, errex:=ex)
+      MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, exMsg:=ex)
     End Try
   End Sub
 
@@ -623,7 +623,7 @@ Public Class ucFennofenUserSecurity
       If iRow > 0 Then ex.Data.Add("TJ_Row", iRow)
       If i > 0 Then ex.Data.Add("TJ_Step", i)
       If Not (mDB Is Nothing) Then mDB.SetExData(ex, "TJ", "")
-      MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Warning, Title, errex:=ex)
+      MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Warning, Title, exMsg:=ex)
     End Try
 
     Application.DoEvents()

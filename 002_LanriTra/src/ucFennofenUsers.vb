@@ -8,7 +8,7 @@ Imports C1.Win.C1FlexGrid
 ''' view or deactivate them, or set a password. RefreshData queries through mDB, binds the resulting
 ''' DataView to fgData, relabels the headers, reapplies the sort and selects a row by id. Selecting
 ''' that row raises RowColChange, which sets which buttons are enabled for it. Add and edit open
-''' frmFennofenUserDetails through the parent frmZENVIVIAFennofen, and its SaveSuccessful event calls
+''' frmFennofenUserDetails through the parent frmFMAFennofen, and its SaveSuccessful event calls
 ''' RefreshData with the saved id. Deletion and password changes each run in their own transaction
 ''' on a new clsFennofenDBHandler, and IsEnquiry decides which buttons are shown at all.
 ''' </summary>
@@ -59,7 +59,7 @@ Public Class ucFennofenUsers
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany As String
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -471,14 +471,14 @@ Public Class ucFennofenUsers
 
     ''' <summary>
     ''' A new details popup opens in add mode with id 0; the grid is refreshed when it raises
-    ''' SaveSuccessful. The cast requires the parent form to be frmZENVIVIAFennofen.
+    ''' SaveSuccessful. The cast requires the parent form to be frmFMAFennofen.
     ''' </summary>
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Try
             mfAddEditPopup = New frmFennofenUserDetails
             mfAddEditPopup.Updated(ContactFormOpenMode.cfomAdd, 0)
 
-            CType(Me.ParentForm, frmZENVIVIAFennofen).ShowPopup(mfAddEditPopup)
+            CType(Me.ParentForm, frmFMAFennofen).ShowPopup(mfAddEditPopup)
 
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0L, "", ex, CType(-1, MessageBoxDefaultButton))
@@ -503,7 +503,7 @@ Public Class ucFennofenUsers
                 mfAddEditPopup = New frmFennofenUserDetails
                 mfAddEditPopup.Updated(eMode, .Rows(.Row).Item(mColName_Id))
 
-                CType(Me.ParentForm, frmZENVIVIAFennofen).ShowPopup(mfAddEditPopup)
+                CType(Me.ParentForm, frmFMAFennofen).ShowPopup(mfAddEditPopup)
 
             End With
 
@@ -630,7 +630,7 @@ Public Class ucFennofenUsers
                 mfAddEditPasswordPopup = New frmFennofenUserPassword
                 mfAddEditPasswordPopup.Initialised()
 
-                CType(Me.ParentForm, frmZENVIVIAFennofen).ShowPopup(mfAddEditPasswordPopup)
+                CType(Me.ParentForm, frmFMAFennofen).ShowPopup(mfAddEditPasswordPopup)
 
             End With
 

@@ -28,7 +28,7 @@ Public Class ucFennofenViewDoc
     ''' </summary>
     Friend ReadOnly Property ZENVIVIACompany() As String                         ' For ZENVIVIA database lookup
         Get
-            Return gApp.CurrentZENVIVIAUser.Company.Number
+            Return gApp.CurrentFMAUser.Company.Number
         End Get
     End Property
 
@@ -92,13 +92,13 @@ Public Class ucFennofenViewDoc
             tStep = 5
             ' Switches the thread culture to the order's language before the layout loads, because
             ' LoadReport and SetFennofenDocData format with this culture.
-            Threading.Thread.CurrentThread.CurrentCulture = LanguageCultureFromZENVIVIALanguageCode(iLanguage)
+            Threading.Thread.CurrentThread.CurrentCulture = LanguageCultureFromFMALanguageCode(iLanguage)
             With Threading.Thread.CurrentThread
-                SetZENVIVIADocsCultureFormat(.CurrentCulture, ZENVIVIACompany)
+                SetFMADocsCultureFormat(.CurrentCulture, ZENVIVIACompany)
             End With
             ' Reapplies the language's own long date pattern after the company formats, so that
-            ' pattern wins over whatever SetZENVIVIADocsCultureFormat set.
-            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongDatePattern = LanguageCultureFromZENVIVIALanguageCode(iLanguage).DateTimeFormat.LongDatePattern
+            ' pattern wins over whatever SetFMADocsCultureFormat set.
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongDatePattern = LanguageCultureFromFMALanguageCode(iLanguage).DateTimeFormat.LongDatePattern
 
             tStep = 6
             ReportEnhancer.LoadReport(c1rFennofenDoc, reportFileName, REPORT_SECTION, ZENVIVIACompany, Threading.Thread.CurrentThread.CurrentCulture)

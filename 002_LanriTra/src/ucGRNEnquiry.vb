@@ -144,11 +144,11 @@ Public Class ucGRNEnquiry
             ' accounts.
             tjtxtAccount.FMACompany = Me.FMACompany
 
-            lblPO.Text = LGS("litPurchaseOrder", "PurchaseOrder", TextSuffixes.Colon)
-            lblGRN.Text = LGS("litGRN", "GRN", TextSuffixes.Colon)
-            lblAccount.Text = LGS("litSupplier", "Supplier", TextSuffixes.Colon)
-            lblBuyer.Text = LGS("litBuyer", "Buyer", TextSuffixes.Colon)
-            chkGRNDate.Text = LGS("litGRNDate", "GRN Date", TextSuffixes.Colon)
+            lblPO.Text = LGS("litPurchaseOrder", "PurchaseOrder", TextSuffixes.tsColon)
+            lblGRN.Text = LGS("litGRN", "GRN", TextSuffixes.tsColon)
+            lblAccount.Text = LGS("litSupplier", "Supplier", TextSuffixes.tsColon)
+            lblBuyer.Text = LGS("litBuyer", "Buyer", TextSuffixes.tsColon)
+            chkGRNDate.Text = LGS("litGRNDate", "GRN Date", TextSuffixes.tsColon)
             lblTo.Text = LGS("litTo", "To")
             ' Builds the status list as a query of literal rows with codes 1 to 5. Each localised
             ' name has its apostrophes doubled, so a translation containing one stays a valid SQL
@@ -161,7 +161,7 @@ Public Class ucGRNEnquiry
                     & "' as NAME UNION SELECT 5 as CODE,'" & LGS("litProvMatched", "Prov. Matched").Replace("'", "''") _
                     & "' as NAME"
             tjcboStatus.LoadCombo(FMACompany, "", GetView(strSQL, False).ToTable)
-            lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.Colon)
+            lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.tsColon)
 
             btnSearchNow.Text = LGS("cmdSearchNow", "Search Now")
             btnNewSearch.Text = LGS("cmdSearchNew", "New Search")
@@ -217,7 +217,7 @@ Public Class ucGRNEnquiry
 
         If tjtxtAccount.Text.Trim.Length > 0 Then
             If Not tjtxtAccount.FMAValidated Then
-                strWarning = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Null, lblAccount.Text.Replace(":", ""))
+                strWarning = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, lblAccount.Text.Replace(":", ""))
             End If
         End If
         If strWarning.Length = 0 Then
@@ -303,7 +303,7 @@ Public Class ucGRNEnquiry
             ' The "Created on ... at ..." line uses the server's clock, formatted with the short
             ' date and short time patterns.
             dtmToday = ServerDateTime
-            asHeaderText(1, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", TextSuffixes.Null,
+            asHeaderText(1, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", TextSuffixes.tsNone,
                                      FormatDateTime(dtmToday, DateFormat.ShortDate), FormatDateTime(dtmToday, DateFormat.ShortTime))
 
             With fgData(lngHeaderRow)

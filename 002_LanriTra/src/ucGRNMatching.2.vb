@@ -115,7 +115,7 @@ Partial Public Class ucGRNMatching
         '
 
         '2) Set the language text.
-        Me.lblAccount.Text = LGS("litAccount", "Account", TextSuffixes.ColonSpace)
+        Me.lblAccount.Text = LGS("litAccount", "Account", TextSuffixes.tsColon)
         Me.lblVoucher.Text = LGS("litVoucher", "Voucher")
         Me.lblVoucherRef.Text = LGS("litReference", "Reference")
         Me.lblVoucherDate.Text = LGS("litVoucherDate", "Voucher Date")
@@ -123,23 +123,23 @@ Partial Public Class ucGRNMatching
         Me.lblBookText.Text = LGS("litText", "Text")
         ' No suffix is added here because InitialiseControl appends " " plus the currency code and
         ' a colon to this text.
-        Me.lblInvoiceAmount.Text = LGS("litInvoiceNet", "Invoice Amount", TextSuffixes.None)
+        Me.lblInvoiceAmount.Text = LGS("litInvoiceNet", "Invoice Amount", TextSuffixes.tsNone)
         Me.lblSelectGRNsValue.Text = LGS("litSelectedGRNsValue", "Selected GRNs Value")
         Me.lblOutstanding.Text = LGS("litDifferencePlusMinus", "Difference +/-")
-        Me.lblPONumber.Text = LGS("litPONumber", "PO Number", TextSuffixes.None)
-        Me.btnSearch.Text = LGS("cmdlblSearch", "Search", TextSuffixes.None)
-        Me.chSelected.Text = LGS("cmdShowSelected", "Show ""selected"" GRNs only", TextSuffixes.None)
-        Me.lblDetails.Text = LGS("litDetails", "Details", TextSuffixes.None)
-        Me.lblExpProdCost.Text = LGS("litProductCost", "Product Cost", TextSuffixes.None)
-        Me.lblProdVar.Text = LGS("litVariance", "Variance", TextSuffixes.None)
-        Me.lblInvGRNProdCost.Text = LGS("litInvoiceLower", "Invoiced", TextSuffixes.None)
+        Me.lblPONumber.Text = LGS("litPONumber", "PO Number", TextSuffixes.tsNone)
+        Me.btnSearch.Text = LGS("cmdlblSearch", "Search", TextSuffixes.tsNone)
+        Me.chSelected.Text = LGS("cmdShowSelected", "Show ""selected"" GRNs only", TextSuffixes.tsNone)
+        Me.lblDetails.Text = LGS("litDetails", "Details", TextSuffixes.tsNone)
+        Me.lblExpProdCost.Text = LGS("litProductCost", "Product Cost", TextSuffixes.tsNone)
+        Me.lblProdVar.Text = LGS("litVariance", "Variance", TextSuffixes.tsNone)
+        Me.lblInvGRNProdCost.Text = LGS("litInvoiceLower", "Invoiced", TextSuffixes.tsNone)
         Me.lblInvOtherCharges.Text = LGS("litOtherInvoiceAmounts", "Other Invoice Amounts")
-        Me.btnRegisterOnly.Text = LGS("litRegisterForApproval", "Register for Approval", TextSuffixes.None)
-        Me.btnInvoiceApproved.Text = LGS("litInvoiceApproved", "Invoice Approved", TextSuffixes.None)
+        Me.btnRegisterOnly.Text = LGS("litRegisterForApproval", "Register for Approval", TextSuffixes.tsNone)
+        Me.btnInvoiceApproved.Text = LGS("litInvoiceApproved", "Invoice Approved", TextSuffixes.tsNone)
         Me.lblApprovePassword.Text = LGS("litApprovalPassword", "Approval Password")
-        Me.btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.None)
-        Me.btnCancel.Text = LGS("cmdCancel", "Cancel", TextSuffixes.None)
-        Me.UcTJHelpButton.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.None)
+        Me.btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.tsNone)
+        Me.btnCancel.Text = LGS("cmdCancel", "Cancel", TextSuffixes.tsNone)
+        Me.UcTJHelpButton.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.tsNone)
         '
 
         '-----------------------------------------------------------------------------------------------------
@@ -247,7 +247,7 @@ Partial Public Class ucGRNMatching
             ' Removal has no case here because it has already left the method.
             Select Case mmmMode
                 Case MatchingMode.mmApproval
-                    btnRegisterOnly.Text = LGS("litInvoiceNotApproved", "Invoice Not Approved", TextSuffixes.None)
+                    btnRegisterOnly.Text = LGS("litInvoiceNotApproved", "Invoice Not Approved", TextSuffixes.tsNone)
                     mblnShowLargeDetailsGrid = True
                     txtPONumberSearch.Text = Trim(mstrPONumber)
                     ' "Selected only" is ticked only when no PO number was passed and matched keys
@@ -256,10 +256,10 @@ Partial Public Class ucGRNMatching
                 Case MatchingMode.mmNew
                     txtPONumberSearch.Text = Trim(mstrPONumber)
                     chSelected.Checked = False                      ' by default
-                Case MatchingMode.mmViewing
+                Case MatchingMode.mmRegistration
                     txtPONumberSearch.Text = Trim(mstrPONumber)
                     chSelected.Checked = (txtPONumberSearch.Text.Trim.Length = 0 And mstrGRNKeyMatched.Trim.Length > 1)
-                    ' Viewing mode cannot approve the invoice.
+                    ' Registration mode cannot approve the invoice.
                     btnInvoiceApproved.Enabled = False
             End Select
 

@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.IO
-Imports ValmeLin.clsEmail.ResponseCodes
 
 Partial Public Class ucGRNMatching
     Inherits System.Windows.Forms.UserControl

@@ -279,7 +279,7 @@ Partial Public Class ucGRNMatching
             strActives(1) = Me.Name
 
         End If
-        Return hlpGRNMATCH.ProcessCmdKeyForHelp(Keys.F1, Me.ParentForm, strActives(0), strActives(1), gApp.ZENVIVIADevMode)
+        Return hlpGRNMATCH.ProcessCmdKeyForHelp(Keys.F1, Me.ParentForm, strActives(0), strActives(1), gApp.FMADevMode)
     End Function
 
     Private Sub UcTJHelpButton_HelpClicked() Handles UcTJHelpButton.HelpClicked
@@ -293,7 +293,7 @@ Partial Public Class ucGRNMatching
 #Region " Functions "
     Private Sub ucGRNMatching_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' The shared application back colour is applied once, when the control loads.
-        SetBackColour(Me, ZENVIVIABackColour())
+        SetBackColour(Me, FMABackColour())
     End Sub
 
     Private Sub btnSearch_QueryContinueDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.QueryContinueDragEventArgs) Handles btnSearch.QueryContinueDrag

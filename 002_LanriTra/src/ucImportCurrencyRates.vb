@@ -143,8 +143,8 @@ Public Class ucImportCurrencyRates
             HeaderText = AccessibleDescription
             fgData.Tag = AccessibleDescription
 
-            btnImport.Text = LGS("cmdImport", "Import", TextSuffixes.None, "", "", False, False, Nothing)
-            btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.None, "", "", False, False, Nothing)
+            btnImport.Text = LGS("cmdImport", "Import", TextSuffixes.tsNone, "", "", False, False, Nothing)
+            btnExport.Text = LGS("cmdExport", "Export", TextSuffixes.tsNone, "", "", False, False, Nothing)
             btnUpdate.Text = "Update"
 
             If IsNumber(Parameters) Then
@@ -194,14 +194,14 @@ Public Class ucImportCurrencyRates
 
                 .Cols.Item(Col).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
                 rng = .GetCellRange(0, Col, .Rows.Fixed - 1, Col)
-                rng.Data = LGS("litCurrency", "Currency", TextSuffixes.None, "", "", False, False, Nothing)
+                rng.Data = LGS("litCurrency", "Currency", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 rng.StyleNew.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
 
                 Col += 1
 
                 .Cols.Item(Col).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
                 rng = .GetCellRange(0, Col, .Rows.Fixed - 1, Col)
-                rng.Data = LGS("litDescription", "Description", TextSuffixes.None, "", "", False, False, Nothing)
+                rng.Data = LGS("litDescription", "Description", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 rng.StyleNew.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
 
                 Col += 1
@@ -294,14 +294,14 @@ Public Class ucImportCurrencyRates
 
                 .Cols.Item(Col).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
                 rng = .GetCellRange(0, Col, .Rows.Fixed - 1, Col)
-                rng.Data = LGS("litCurrency", "Currency", TextSuffixes.None, "", "", False, False, Nothing)
+                rng.Data = LGS("litCurrency", "Currency", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 rng.StyleNew.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
 
                 Col += 1
 
                 .Cols.Item(Col).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
                 rng = .GetCellRange(0, Col, .Rows.Fixed - 1, Col)
-                rng.Data = LGS("litDescription", "Description", TextSuffixes.None, "", "", False, False, Nothing)
+                rng.Data = LGS("litDescription", "Description", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 rng.StyleNew.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
 
                 Col += 1
@@ -556,7 +556,7 @@ Public Class ucImportCurrencyRates
             If .Rows.Count > .Rows.Fixed Then ResetHeaders()
 
             If .Rows.Count = .Rows.Fixed Then
-                Msg = LGS("LitNoDataFound", "No data found on this spreadsheet.", TextSuffixes.None, "", "", False, False, Nothing)
+                Msg = LGS("LitNoDataFound", "No data found on this spreadsheet.", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 ImportFromExcel = False
                 Exit Function
             End If

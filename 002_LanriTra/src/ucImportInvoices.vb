@@ -115,7 +115,7 @@ Public Class ucImportInvoices
             ' ResetHeaders consumes the first data row, so a sheet with one non-blank row also
             ' ends here with no data rows left.
             If .Rows.Count = .Rows.Fixed Then
-                Msg = LGS("LitNoDataFound", "No data found on this spreadsheet.", TextSuffixes.None, "", "", False, False, Nothing)
+                Msg = LGS("LitNoDataFound", "No data found on this spreadsheet.", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 Return False
             End If
 

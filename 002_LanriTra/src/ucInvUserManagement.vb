@@ -327,18 +327,18 @@ Public Class ucInvUserManagement
                         (Not cbFMAUsers.Columns("FMA_USER_NAME").CellText(cbFMAUsers.SelectedIndex).Trim = _
                          cbFMAApprovers.Columns("FMA_APPROVER_NAME").CellText(cbFMAApprovers.SelectedIndex).Trim)) Then
             If MsgBoxTJ(LGS("msgPleaseConfirmUserLink", "Please confirm" & vbCrLf _
-                            & LGS("litFMAUser", "FMA User", TextSuffixes.tsSuffix) & " " _
+                            & LGS("litFMAUser", "FMA User", TextSuffixes.tsNone) & " " _
                             & cbFMAUsers.Text.Trim & " " _
                             & cbFMAUsers.Columns("FMA_USER_NAME").CellText(cbFMAUsers.SelectedIndex).Trim _
                             & vbCrLf & "is to be linked to" & vbCrLf _
-                            & LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsSuffix) & " " _
+                            & LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsNone) & " " _
                             & cbFMAApprovers.Text.Trim & " " _
                             & cbFMAApprovers.Columns("FMA_APPROVER_NAME").CellText(cbFMAApprovers.SelectedIndex).Trim, _
                             , _
-                            LGS("litFMAUser", "FMA User", TextSuffixes.tsSuffix) & " " _
+                            LGS("litFMAUser", "FMA User", TextSuffixes.tsNone) & " " _
                             & cbFMAUsers.Text.Trim & " " _
                             & cbFMAUsers.Columns("FMA_USER_NAME").CellText(cbFMAUsers.SelectedIndex).Trim, _
-                            LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsSuffix) & " " _
+                            LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsNone) & " " _
                             & cbFMAApprovers.Text.Trim & " " _
                             & cbFMAApprovers.Columns("FMA_APPROVER_NAME").CellText(cbFMAApprovers.SelectedIndex).Trim), _
                             MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then
@@ -353,7 +353,7 @@ Public Class ucInvUserManagement
             With fgUsers
                 If cbFMAUsers.Text.Length > 0 _
                     AndAlso Not fgUsers.Rows(fgUsers.Row)("NAME").ToString.Trim = cbFMAUsers.Columns("FMA_USER_NAME").CellText(cbFMAUsers.SelectedIndex).Trim Then
-                    strPleaseConfirmLink = LGS("litFMAUser", "FMA User", TextSuffixes.tsSuffix) & " " _
+                    strPleaseConfirmLink = LGS("litFMAUser", "FMA User", TextSuffixes.tsNone) & " " _
                             & cbFMAUsers.Text.Trim & " " _
                             & cbFMAUsers.Columns("FMA_USER_NAME").CellText(cbFMAUsers.SelectedIndex).Trim
                 End If
@@ -363,7 +363,7 @@ Public Class ucInvUserManagement
                     If strPleaseConfirmLink.Length > 0 Then
                         strPleaseConfirmLink = strPleaseConfirmLink & vbCrLf
                     End If
-                    strPleaseConfirmLink = strPleaseConfirmLink & LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsSuffix) & " " _
+                    strPleaseConfirmLink = strPleaseConfirmLink & LGS("litFMAApprover", "FMA Approver", TextSuffixes.tsNone) & " " _
                             & cbFMAApprovers.Text.Trim & " " _
                             & cbFMAApprovers.Columns("FMA_APPROVER_NAME").CellText(cbFMAApprovers.SelectedIndex).Trim
                 End If
@@ -638,7 +638,7 @@ Public Class ucInvUserManagement
     End Function
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        Dim strHelpKeyInfo() As String = Split(hlpPINVA.HelpKeysFromControlNames(Me.ParentForm, 0), "::")
+        Dim strHelpKeyInfo() As String = Strings.Split(hlpPINVA.HelpKeysFromControlNames(Me.ParentForm, 0), "::")
 
         If Not hlpPINVA.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpKeyInfo(0), strHelpKeyInfo(1), gApp.FMADevMode) Then
             If Not msg = Nothing Then

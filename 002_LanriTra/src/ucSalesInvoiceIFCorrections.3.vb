@@ -15,10 +15,10 @@ Partial Public Class ucSalesInvoiceIFCorrections
             ' ORIGINAL_ACCOUNT and INVOICE_VAT_STYLE_CODE keep the raw account and numeric style
             ' beside the visible ACCOUNT and the translated INVOICE_VAT_STYLE text. The company
             ' value has its single quotes doubled so it stays inside the literal.
-            Dim strSQL As String = "SELECT INVOICE_ID, ACCOUNT AS ORIGINAL_ACCOUNT, INVOICE_VAT_STYLE AS INVOICE_VAT_STYLE_CODE, VOUCHER_GROUP, VOUCHER_DATE, CUSTOMER_NAME, ACCOUNT, FAO, CUSTOMER_EMAIL, BOOK_DATE, BOOK_TEXT, ADDITIONAL_HEADING, CUSTOMER_REFERENCE, PAYMENT_DUE_DATE, INVOICE_AMOUNT, CURRENCY_CODE, CURRENCY_CONV_RATE, VAT_REG_NO, " & VATStyleSQL() & ", VAT_CODE, VAT_RATE, OUR_REFERENCE, " & TranslateStatusCodes() & " FROM FMAIF.SALES_INVOICES WHERE COMPANY = '" & Replace(Me.ZENVIVIACompany, "'", "''") & "'"
+            Dim strSQL As String = "SELECT INVOICE_ID, ACCOUNT AS ORIGINAL_ACCOUNT, INVOICE_VAT_STYLE AS INVOICE_VAT_STYLE_CODE, VOUCHER_GROUP, VOUCHER_DATE, CUSTOMER_NAME, ACCOUNT, FAO, CUSTOMER_EMAIL, BOOK_DATE, BOOK_TEXT, ADDITIONAL_HEADING, CUSTOMER_REFERENCE, PAYMENT_DUE_DATE, INVOICE_AMOUNT, CURRENCY_CODE, CURRENCY_CONV_RATE, VAT_REG_NO, " & VATStyleSQL() & ", VAT_CODE, VAT_RATE, OUR_REFERENCE, " & TranslateStatusCodes() & " FROM FMAIF.SALES_INVOICES WHERE COMPANY = '" & Replace(Me.FMACompany, "'", "''") & "'"
             ' When ImportAllInvoices is False, only rows whose IMPORTED_BY equals the current
             ' user's UserID are kept.
-            If Not Me.ImportAllInvoices Then strSQL = strSQL & " AND IMPORTED_BY ='" & Replace(CStr(gApp.CurrentZENVIVIAUser.UserID), "'", "''") & "'"
+            If Not Me.ImportAllInvoices Then strSQL = strSQL & " AND IMPORTED_BY ='" & Replace(CStr(gApp.CurrentFMAUser.UserID), "'", "''") & "'"
             .DataSource = GetView(strSQL, False)
 
             .Cols("INVOICE_ID").Visible = False

@@ -44,10 +44,10 @@ Partial Public Class ucSalesInvoiceIFCorrections
             .Cols("INVOICE_LINE_ID").Visible = False
             .Cols("INVOICE_POSTING_ID").Visible = False
 
-            .Cols("ACCOUNT").Caption = LGS("litContraAccount", "Contra Account", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("ACCOUNT").Caption = LGS("litContraAccount", "Contra Account", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
             .Cols("ACCOUNT").Width = 100
 
-            .Cols("AMOUNT_NET_ACTUAL").Caption = LGS("litNetAmount", "Net Amount", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("AMOUNT_NET_ACTUAL").Caption = LGS("litNetAmount", "Net Amount", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
             CurrencyColumn(.Cols("AMOUNT_NET_ACTUAL"))
             ' Sizes only the net amount column, across every row from row 0, so the caption and
             ' all amounts fit.
@@ -60,20 +60,20 @@ Partial Public Class ucSalesInvoiceIFCorrections
                 .Cols("AMOUNT_NET_ACTUAL").Width = c1fgInvoices.Cols("INVOICE_AMOUNT").Width
             End If
 
-            .Cols("PROJECT").Caption = LGS("litProject", "Project", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("PROJECT").Caption = LGS("litProject", "Project", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
             .Cols("PROJECT").Width = 75
 
-            .Cols("COST_CENTRE").Caption = LGS("litCostCentre", "Cost Centre", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("COST_CENTRE").Caption = LGS("litCostCentre", "Cost Centre", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
             .Cols("COST_CENTRE").Width = 75
 
-            .Cols("BOOK_TEXT").Caption = LGS("litBookText", "Book Text", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("BOOK_TEXT").Caption = LGS("litBookText", "Book Text", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
             .Cols("BOOK_TEXT").Width = 75
 
-            .Cols("STATUS").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+            .Cols("STATUS").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
 
             If PostingsTableHasDeferredRVCol() Then
                 .Cols("DEFERRED_RV").Width = 75
-                .Cols("DEFERRED_RV").Caption = LGS("litDeferredRevenueAbr", "Def.Rv.", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+                .Cols("DEFERRED_RV").Caption = LGS("litDeferredRevenueAbr", "Def.Rv.", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
 
                 ' Only a real data row (at or below the fixed rows) whose deferred flag is true
                 ' loads a schedule; every other case clears the schedule grid.
@@ -129,14 +129,14 @@ Partial Public Class ucSalesInvoiceIFCorrections
                 .Cols("INVOICE_LINE_ID").Visible = False
                 .Cols("INVOICE_POSTING_ID").Visible = False
                 .Cols("INVOICE_RVL_ID").Visible = False
-                .Cols("OCCURRENCES").Caption = LGS("litOccurrences", "Occurrences", modLanguage.TextSuffixes.None, "", "", False, False, Nothing) 'translated
+                .Cols("OCCURRENCES").Caption = LGS("litOccurrences", "Occurrences", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing) 'translated
                 .Cols("OCCURRENCES").Width = 100
-                .Cols("DAY_OF_PERIOD").Caption = LGS("litDayOfPeriod", "Day of Period", modLanguage.TextSuffixes.None, "", "", False, False, Nothing) 'translated
+                .Cols("DAY_OF_PERIOD").Caption = LGS("litDayOfPeriod", "Day of Period", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing) 'translated
                 .Cols("DAY_OF_PERIOD").Width = 100
-                .Cols("STATUS_RVH").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.None, "", "", False, False, Nothing) 'translated
-                .Cols("ACCOUNT").Caption = LGS("litContraAccount", "Contra Account", modLanguage.TextSuffixes.None, "", "", False, False, Nothing)  'translated
+                .Cols("STATUS_RVH").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing) 'translated
+                .Cols("ACCOUNT").Caption = LGS("litContraAccount", "Contra Account", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing)  'translated
                 .Cols("ACCOUNT").Width = 75
-                .Cols("AMOUNT_NET_ACTUAL").Caption = LGS("litNetAmount", "Net Amount", modLanguage.TextSuffixes.None, "", "", False, False, Nothing) 'translated
+                .Cols("AMOUNT_NET_ACTUAL").Caption = LGS("litNetAmount", "Net Amount", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing) 'translated
                 CurrencyColumn(.Cols("AMOUNT_NET_ACTUAL"))
                 ' Same sizing rule as in the postings grid, so both net amount columns line up.
                 .AutoSizeCols(0, .Cols("AMOUNT_NET_ACTUAL").Index, .Rows.Count - 1, .Cols("AMOUNT_NET_ACTUAL").Index, 0, AutoSizeFlags.SameSize)
@@ -144,7 +144,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                 If .Cols("AMOUNT_NET_ACTUAL").Width < c1fgInvoices.Cols("INVOICE_AMOUNT").Width Then
                     .Cols("AMOUNT_NET_ACTUAL").Width = c1fgInvoices.Cols("INVOICE_AMOUNT").Width
                 End If
-                .Cols("STATUS_RVL").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.None, "", "", False, False, Nothing) 'translated
+                .Cols("STATUS_RVL").Caption = LGS("litReasonForRejection", "Reason For Rejection", modLanguage.TextSuffixes.tsNone, "", "", False, False, Nothing) 'translated
                 .Redraw = True
             End With
 

@@ -105,7 +105,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
        & "' WHEN " & CStr(333) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAnalysisCode", "Project")), "'", "''") _
        & "' WHEN " & CStr(350) & " THEN '" _
-       & Replace(LGS("MsgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89)."), "'", "''") _
+       & Replace(LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89)."), "'", "''") _
        & "' WHEN " & CStr(400) & " THEN '" _
        & Replace(LGS("msgNoDeferredRevenueRecords", "There are no deferred revenue records to import."), "'", "''") _
        & "' WHEN " & CStr(410) & " THEN '" _

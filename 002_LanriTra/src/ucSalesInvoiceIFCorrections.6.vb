@@ -152,7 +152,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     Case .Cols("ACCOUNT").Index
                         'Account is to be validated as per imprt process.
                         strCurrencyCode = CNullStr(.Item(e.Row, .Cols("CURRENCY_CODE").Index))
-                        If GetCustomerAccountInfo(.Editor.Text, FMACompany, strCurrencyCode, strCustomerAccountName, strCustomerVATNumber, strVATCode, strVATStyleCode, modFMA.AccountStatus.Active) Then
+                        If GetCustomerAccountInfo(.Editor.Text, FMACompany, strCurrencyCode, strCustomerAccountName, strCustomerVATNumber, strVATCode, strVATStyleCode, modFMA.AccountStatus.asNormal) Then
                             ' Example: the row holds GBP and the account lookup returns EUR, so
                             ' the cell becomes EUR and the exchange rate is refreshed below.
                             If CNullStr(.Item(e.Row, .Cols("CURRENCY_CODE").Index)) <> strCurrencyCode Then

@@ -74,7 +74,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     strSQL = "UPDATE FMAIF.SALES_INVOICES SET  UPDATED_BY = @UserId, UPDATED_AT = getdate()" & strSQL & " WHERE INVOICE_ID = @INVOICE_ID"
                     cmdDb.CommandText = strSQL
                     ' The audit user comes from the application's current user, not from the grid.
-                    cmdDb.Parameters.AddWithValue("@UserId", gApp.CurrentZENVIVIAUser.UserID)
+                    cmdDb.Parameters.AddWithValue("@UserId", gApp.CurrentFMAUser.UserID)
                     cmdDb.Parameters.AddWithValue("@INVOICE_ID", .Item(e.Row, .Cols("INVOICE_ID").Index))
                     ' If the save fails, the user sees the message but the edited value stays in
                     ' the cell, so the grid can differ from the database until it is reloaded.

@@ -50,7 +50,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                         ' rethrown; the edited value stays in the cell either way.
                         ExecuteSQL(cmdSave, Nothing, True)
                     Catch ex As Exception
-                        MsgBoxTJ(LGS("msgFailSave", "Unable to save data.", TextSuffixes.Description) _
+                        MsgBoxTJ(LGS("msgFailSave", "Unable to save data.", TextSuffixes.tsNone) _
                                  & vbCrLf & vbCrLf & ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End Try
                 End If
@@ -85,18 +85,18 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     ' the lookup.
                     If .Editor.Text.Length = 0 Then
                         MsgBoxTJ(LGS("msgFieldReqd", "Account is required.", _
-                                     TextSuffixes.Description, .Cols("ACCOUNT").Caption),
+                                     TextSuffixes.tsNone, .Cols("ACCOUNT").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     Else
                         ' Checks run in order, existence first and then currency, so the user only
                         ' sees the first failure.
                         If Not objFMABookingCodes.ValidContraAccount(.Editor.Text) Then
-                            MsgBoxTJ(LGS("MsgFieldNotFound", "%1 not found.", TextSuffixes.Description, LGS("litContraAccount", "Contra Account", TextSuffixes.Description)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MsgBoxTJ(LGS("MsgFieldNotFound", "%1 not found.", TextSuffixes.tsNone, LGS("litContraAccount", "Contra Account", TextSuffixes.tsNone)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             e.Cancel = True
                         Else
                             If Not objFMABookingCodes.ValidContraAccountCurrency(.Editor.Text, strCurrency) Then
-                                MsgBoxTJ(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency.", TextSuffixes.Description), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                MsgBoxTJ(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency.", TextSuffixes.tsNone), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
                         End If
@@ -121,7 +121,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                             If Not objFMABookingCodes.AnalysisCodeValid(clsValidFMABookingCodes.AnalysisCodeType.fmaacProject, .Editor.Text, strAccount) Or _
                                 Not objFMABookingCodes.AnalysisCodeAllowed(clsValidFMABookingCodes.AnalysisCodeType.fmaacProject, strAnalysisRule) Then
                                 MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                             TextSuffixes.Description, LGS("litProject", "Project", TextSuffixes.Description)),
+                                             TextSuffixes.tsNone, LGS("litProject", "Project", TextSuffixes.tsNone)),
                                              MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
@@ -130,7 +130,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                             ' one.
                             If objFMABookingCodes.AnalysisCodeRequired(clsValidFMABookingCodes.AnalysisCodeType.fmaacProject, strAnalysisRule) Then
                                 MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", _
-                                             TextSuffixes.Description, LGS("litProject", "Project", TextSuffixes.Description)),
+                                             TextSuffixes.tsNone, LGS("litProject", "Project", TextSuffixes.tsNone)),
                                              MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
@@ -148,14 +148,14 @@ Partial Public Class ucSalesInvoiceIFCorrections
                             If Not objFMABookingCodes.AnalysisCodeValid(clsValidFMABookingCodes.AnalysisCodeType.fmaacCostCentre, .Editor.Text, strAccount) Or _
                                 Not objFMABookingCodes.AnalysisCodeAllowed(clsValidFMABookingCodes.AnalysisCodeType.fmaacCostCentre, strAnalysisRule) Then
                                 MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                             TextSuffixes.Description, LGS("litCostCentre", "Cost Centre", TextSuffixes.Description)),
+                                             TextSuffixes.tsNone, LGS("litCostCentre", "Cost Centre", TextSuffixes.tsNone)),
                                              MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
                         Else
                             If objFMABookingCodes.AnalysisCodeRequired(clsValidFMABookingCodes.AnalysisCodeType.fmaacCostCentre, strAnalysisRule) Then
                                 MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", _
-                                             TextSuffixes.Description, LGS("litCostCentre", "Cost Centre", TextSuffixes.Description)),
+                                             TextSuffixes.tsNone, LGS("litCostCentre", "Cost Centre", TextSuffixes.tsNone)),
                                              MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
@@ -173,17 +173,17 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     ' first failure.
                     If .Editor.Text.Length = 0 Then
                         MsgBoxTJ(LGS("msgFieldReqd", "Amount is required.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     ElseIf Not IsNumericTJ(.Editor.Text) Then
                         MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     ElseIf Val(.Editor.Text) = 0 Then
                         MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     End If
@@ -249,7 +249,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
                         ' postings save.
                         ExecuteSQL(cmdSave, Nothing, True)
                     Catch ex As Exception
-                        MsgBoxTJ(LGS("msgFailSave", "Unable to save data.", TextSuffixes.Description) _
+                        MsgBoxTJ(LGS("msgFailSave", "Unable to save data.", TextSuffixes.tsNone) _
                                  & vbCrLf & vbCrLf & ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End Try
                 End If
@@ -292,18 +292,18 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     strCurrency = CNullStr(c1fgInvoices(c1fgInvoices.Row, c1fgInvoices.Cols("CURRENCY_CODE").Index))
                     If .Editor.Text.Length = 0 Then
                         MsgBoxTJ(LGS("msgFieldReqd", "Account is required.", _
-                                     TextSuffixes.Description, .Cols("ACCOUNT").Caption),
+                                     TextSuffixes.tsNone, .Cols("ACCOUNT").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     Else
                         ' The account must exist first, then be valid for that currency; only the
                         ' first failing check is reported.
                         If Not objFMABookingCodes.ValidContraAccount(.Editor.Text) Then
-                            MsgBoxTJ(LGS("MsgFieldNotFound", "%1 not found.", TextSuffixes.Description, LGS("litContraAccount", "Contra Account", TextSuffixes.Description)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MsgBoxTJ(LGS("MsgFieldNotFound", "%1 not found.", TextSuffixes.tsNone, LGS("litContraAccount", "Contra Account", TextSuffixes.tsNone)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             e.Cancel = True
                         Else
                             If Not objFMABookingCodes.ValidContraAccountCurrency(.Editor.Text, strCurrency) Then
-                                MsgBoxTJ(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency.", TextSuffixes.Description), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                MsgBoxTJ(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency.", TextSuffixes.tsNone), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 e.Cancel = True
                             End If
                         End If
@@ -320,17 +320,17 @@ Partial Public Class ucSalesInvoiceIFCorrections
                     ' refused but "-12.50" passes.
                     If .Editor.Text.Length = 0 Then
                         MsgBoxTJ(LGS("msgFieldReqd", "Amount is required.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     ElseIf Not IsNumericTJ(.Editor.Text) Then
                         MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     ElseIf Val(.Editor.Text) = 0 Then
                         MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", _
-                                     TextSuffixes.Description, .Cols("AMOUNT_NET_ACTUAL").Caption),
+                                     TextSuffixes.tsNone, .Cols("AMOUNT_NET_ACTUAL").Caption),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         e.Cancel = True
                     End If

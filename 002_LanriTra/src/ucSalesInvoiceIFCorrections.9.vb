@@ -4,7 +4,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
     ''' <summary>
     ''' btnReSubmit_Click always raises this with ReSubmit set to True.
     ''' </summary>
-    Friend Delegate Sub CloseWindowEventHandler(ByVal ReSubmit As Boolean)
+    Public Delegate Sub CloseWindowEventHandler(ByVal ReSubmit As Boolean)
 
     Private Sub btnReSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReSubmit.Click
         'close the form and open a new SICM frm

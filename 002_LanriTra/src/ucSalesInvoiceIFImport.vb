@@ -28,7 +28,7 @@ Public Class ucSalesInvoiceIFImport
     Friend ReadOnly Property FMACompany() As String
         Get
             If (Me.ParentForm Is Nothing OrElse Me.ParentForm.AccessibleDescription Is Nothing) Then
-                Return GetFMACompanyForFMAFunction("SINVIF")
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("SINVIF")
             Else
                 Return Me.ParentForm.AccessibleDescription.Substring(0, 3)
             End If
@@ -122,11 +122,11 @@ Public Class ucSalesInvoiceIFImport
         ucFormHeader.CaptionLeft = LGS("litFMASalesInvoiceInterface", "FMA Sales Invoice Interface")
         ucFormHeader.CaptionRight = LGS("litProcess", "Process")
 
-        Me.lblInvoicestoImportText.Text = LGS("litAvailable", "Available", TextSuffixes.Colon)
-        Me.lblImportedText.Text = LGS("litCompleted", "Completed", TextSuffixes.Colon)
-        Me.lblRejectedText.Text = LGS("litRejected", "Rejected", TextSuffixes.Colon)
-        Me.lblEmailedText.Text = LGS("litEmailed", "E-mailed", TextSuffixes.Colon)
-        Me.lblPrintedText.Text = LGS("litPrinted", "Printed", TextSuffixes.Colon)
+        Me.lblInvoicestoImportText.Text = LGS("litAvailable", "Available", TextSuffixes.tsColon)
+        Me.lblImportedText.Text = LGS("litCompleted", "Completed", TextSuffixes.tsColon)
+        Me.lblRejectedText.Text = LGS("litRejected", "Rejected", TextSuffixes.tsColon)
+        Me.lblEmailedText.Text = LGS("litEmailed", "E-mailed", TextSuffixes.tsColon)
+        Me.lblPrintedText.Text = LGS("litPrinted", "Printed", TextSuffixes.tsColon)
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click

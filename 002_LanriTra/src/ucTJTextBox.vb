@@ -889,6 +889,29 @@ Public Class ucTJTextBox
         End If
     End Sub
 
+    ''' <summary>
+    ''' Fills the six MRU items from the host's most recently used entries of this box's kind
+    ''' (mMRU): one value, or a list of values, newest first. Unused items stay hidden.
+    ''' </summary>
+    Private Sub ListRecentlyUsed()
+        Dim oRecent As Object = gApp.MostRecentlyUsed(mMRU)
+        Dim lstValues As New List(Of String)
+        If TypeOf oRecent Is String Then
+            lstValues.Add(oRecent)
+        ElseIf TypeOf oRecent Is IEnumerable Then
+            For Each oValue As Object In oRecent
+                If oValue IsNot Nothing Then lstValues.Add(oValue.ToString)
+            Next
+        End If
+        For i As Integer = 0 To 5
+            mnuMRU(i).Visible = (i < lstValues.Count AndAlso lstValues(i).Length > 0)
+            If mnuMRU(i).Visible Then
+                mnuMRU(i).Text = lstValues(i)
+                mnuMRU(i).Tag = lstValues(i)
+            End If
+        Next
+    End Sub
+
     Friend Function mnuMRU(Index As Integer) As ToolStripMenuItem
         ' Maps indexes 0 to 5 to the six menu items; any other index returns Nothing.
         Select Case Index

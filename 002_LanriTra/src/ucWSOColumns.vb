@@ -116,7 +116,7 @@ Public Class ucWSOColumns
         Else
 
             mnuSaveProfile.Text = LGS("litSaveProfile", "Save Profile")
-            mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.Spaces)
+            mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.tsEllipsis)
 
         End If
 
@@ -536,7 +536,7 @@ Public Class ucWSOColumns
                     intItem = .UserData(intRow)
 
                     If (Not IsColumn(intItem)) And (.IsRange(intRow) Or (intItem > 1 And mParent.ForBalances)) Then
-                        strMsg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, mParent.mItems(intItem).Text)
+                        strMsg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, mParent.mItems(intItem).Text)
 
                         Call modAppPublic.MsgBoxTJ(strMsg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, strTitle)
                         Return False

@@ -78,7 +78,7 @@ Public Class ucWSODataGrid
         End If
         objGridItem = Nothing
 
-        mnuExportData.Text = LGS("litSaveData", "Save Data", TextSuffixes.None, "", "", False, False, Nothing)
+        mnuExportData.Text = LGS("litSaveData", "Save Data", TextSuffixes.tsNone, "", "", False, False, Nothing)
         ' Balances mode hides the profile items and returns before translating their captions,
         ' since they are never shown.
         If mParent.ForBalances Then
@@ -87,8 +87,8 @@ Public Class ucWSODataGrid
             mnuSaveProfileAs.Visible = False
             Exit Sub
         End If
-        mnuSaveProfile.Text = LGS("litSaveProfile", "Save Profile", TextSuffixes.None, "", "", False, False, Nothing)
-        mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.Ellipsis, "", "", False, False, Nothing)
+        mnuSaveProfile.Text = LGS("litSaveProfile", "Save Profile", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.tsEllipsis, "", "", False, False, Nothing)
 
     End Sub
 
@@ -266,7 +266,7 @@ DataLoaded_Error:
                     iAdIndex = iIndex - mParent.tjfgColumns(1).ColsCount
                     ' Money columns become Decimal and use the item's own format when it has one,
                     ' otherwise the home currency format.
-                    If mParent.mAdditionalItems(iAdIndex).DataType = DataTypes.Money Then
+                    If mParent.mAdditionalItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTCurrency Then
                         .Cols(iIndex).DataType = GetType(System.Decimal)
                         If Len(mParent.mAdditionalItems(iAdIndex).ColFormat) > 0 Then
                             .Cols(iIndex).Format = mParent.mAdditionalItems(iAdIndex).ColFormat
@@ -274,7 +274,7 @@ DataLoaded_Error:
                             .Cols(iIndex).Format = mParent.tjfgDataSets.HomeCurrencyFormat
                         End If
 
-                    ElseIf mParent.mAdditionalItems(iAdIndex).DataType = DataTypes.TJPercentage Then
+                    ElseIf mParent.mAdditionalItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTDecimal Then
                         .Cols(iIndex).DataType = GetType(System.Decimal)
                         'FSS 3 Meeting 3 - Agreed points - percentages to be presented to 2 decimal places - add to format
                         If Len(mParent.mAdditionalItems(iAdIndex).ColFormat) > 0 Then
@@ -285,7 +285,7 @@ DataLoaded_Error:
                             .Cols(iIndex).Format = "###,##0.00;(###,##0.00)"
                         End If
 
-                    ElseIf mParent.mAdditionalItems(iAdIndex).DataType = DataTypes.UIDate Then
+                    ElseIf mParent.mAdditionalItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTDate Then
                         .Cols(iIndex).DataType = GetType(System.DateTime)
                     Else
                         .Cols(iIndex).DataType = GetType(System.String)
@@ -302,14 +302,14 @@ DataLoaded_Error:
 
                 Else
                     iAdIndex = mParent.mCols(iIndex).Item
-                    If mParent.mItems(iAdIndex).DataType = DataTypes.Money Then
+                    If mParent.mItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTCurrency Then
                         .Cols(iIndex).DataType = GetType(System.Decimal)
                         If Len(mParent.mItems(iAdIndex).ColFormat) > 0 Then
                             .Cols(iIndex).Format = mParent.mItems(iAdIndex).ColFormat
                         Else
                             .Cols(iIndex).Format = mParent.tjfgDataSets.HomeCurrencyFormat
                         End If
-                    ElseIf mParent.mItems(iAdIndex).DataType = DataTypes.TJPercentage Then
+                    ElseIf mParent.mItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTDecimal Then
                         ' Main-list percentage columns keep their bound type. Fields containing
                         ' PERCENT_DISPLAY get no format, and the others default to whole numbers
                         ' with bracketed negatives.
@@ -320,7 +320,7 @@ DataLoaded_Error:
                                 .Cols(iIndex).Format = "###,##0;(###,##0)"
                             End If
                         End If
-                    ElseIf mParent.mItems(iAdIndex).DataType = DataTypes.UIDate Then
+                    ElseIf mParent.mItems(iAdIndex).DataType = ucWSODataSets.DataTypes.flexDTDate Then
                         .Cols(iIndex).DataType = GetType(System.DateTime)
                     Else
                         .Cols(iIndex).DataType = GetType(System.String)
@@ -481,7 +481,7 @@ DataLoaded_Error:
                     If mParent.mItems(lngItem).ColFormat = "0.000000" AndAlso IsNumericTJ(e.Text) And Len(e.Text) = 7 Then
                         e.Text = DecodeAccountNumber(e.Text)
                     End If
-                    If mParent.mItems(lngItem).DataType = DataTypes.UIDate Then
+                    If mParent.mItems(lngItem).DataType = ucWSODataSets.DataTypes.flexDTDate Then
                         intPos = InStr(1, e.Text, " ")
                         ' For a date value whose text after the first space is exactly eight
                         ' characters, such as hh:mm:ss, the last three are dropped, leaving hh:mm.

@@ -30,7 +30,7 @@ Partial Public Class ucWSODataSets
 
         mnuOpenProfile.Text = LGS("litOpenProfile", "Open Profile")
         mnuSaveProfile.Text = LGS("litSaveProfile", "Save Profile")
-        mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.Ellipsis)
+        mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.tsEllipsis)
     End Sub
 
     ''' <summary>

@@ -72,7 +72,7 @@ Public Class ucWSOFilters
             mnuSaveProfileAs.Visible = False
         Else
             mnuSaveProfile.Text = LGS("litSaveProfile", "Save Profile")
-            mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.Ellipsis)
+            mnuSaveProfileAs.Text = LGS("litSaveProfileAs", "Save Profile As", TextSuffixes.tsEllipsis)
         End If
         mstrDateFormat = GetUIDateFormatstr(False)
 
@@ -85,7 +85,7 @@ Public Class ucWSOFilters
     Friend ReadOnly Property FMACompany() As String
         Get
             If ParentForm Is Nothing OrElse ParentForm.AccessibleDescription Is Nothing Then
-                Return GetFMACompanyForFMAFunction("FMAWSO")
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("FMAWSO")
             Else
                 Return ParentForm.AccessibleDescription.Substring(0, 3)
             End If

@@ -1,4 +1,4 @@
-Partial Public Class ucZENVIVIAAccountMaster
+Partial Public Class ucFMAAccountMaster
     Inherits System.Windows.Forms.UserControl
 
     Public Delegate Sub AcceptButtonEventHandler(btn As Button)
@@ -56,7 +56,7 @@ Partial Public Class ucZENVIVIAAccountMaster
                 .Focus()
                 Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sLbl, "", False, False, Nothing)
                 Return False
-            ElseIf Not .ZENVIVIAValidated Then
+            ElseIf Not .FMAValidated Then
                 .SetFocus()
                 Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
                 Return False
@@ -103,7 +103,7 @@ Partial Public Class ucZENVIVIAAccountMaster
             ' Currency, tax country and bank country are optional: each is validated only when
             ' something is selected.
             If .SelectedValue IsNot Nothing Then
-                If Not .ZENVIVIAValidated Then
+                If Not .FMAValidated Then
                     .SetFocus()
                     Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
                     Return False
@@ -115,7 +115,7 @@ Partial Public Class ucZENVIVIAAccountMaster
 
         With tjcboTaxCountry_0
             If .SelectedValue IsNot Nothing Then
-                If Not .ZENVIVIAValidated Then
+                If Not .FMAValidated Then
                     .SetFocus()
                     Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
                     Return False
@@ -134,7 +134,7 @@ Partial Public Class ucZENVIVIAAccountMaster
 
         With tjcboBankCountry_0
             If .SelectedValue IsNot Nothing Then
-                If Not .ZENVIVIAValidated Then
+                If Not .FMAValidated Then
                     .SetFocus()
                     Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
                     Return False
@@ -319,7 +319,7 @@ Partial Public Class ucZENVIVIAAccountMaster
                                     ' sets the warning flag.
                                     If Len(strVal) > 0 Then
                                         .Text = strVal
-                                        If Not .ZENVIVIAValidated Then
+                                        If Not .FMAValidated Then
                                             blnWarning = True
                                         End If
                                     Else
@@ -338,7 +338,7 @@ Partial Public Class ucZENVIVIAAccountMaster
                                 If Len(strVal) > 0 Then
                                     .SelectedValue = strVal
 
-                                    If Not .ZENVIVIAValidated Then
+                                    If Not .FMAValidated Then
                                         blnWarning = True
                                     End If
                                 Else
@@ -782,7 +782,7 @@ Partial Public Class ucZENVIVIAAccountMaster
     ''' </summary>
     Private Sub lblVewAccountNotes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblVewAccountNotes.LinkClicked
         Dim ProgCode = "ACCNOTES"
-        Dim strKey As String = ZENVIVIACompany & AccountNo
+        Dim strKey As String = FMACompany & AccountNo
 
         Dim hlpACCNOTES1 As clsHelp = Nothing
         If hlpACCNOTES IsNot Nothing Then hlpACCNOTES1 = hlpACCNOTES

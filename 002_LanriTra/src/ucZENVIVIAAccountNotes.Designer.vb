@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ucZENVIVIAAccountNotes
+Partial Class ucFMAAccountNotes
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.
@@ -22,7 +22,7 @@ Partial Class ucZENVIVIAAccountNotes
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucZENVIVIAAccountNotes))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucFMAAccountNotes))
         Me.pnlData = New System.Windows.Forms.Panel()
         Me.pnlBottom = New System.Windows.Forms.Panel()
         Me.txtNotes = New System.Windows.Forms.TextBox()

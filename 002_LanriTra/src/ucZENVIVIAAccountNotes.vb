@@ -10,7 +10,7 @@ Imports C1.Win.C1FlexGrid
 ''' handler passes the text to SaveData. A delete moves from fgData_MouseDown into SaveData, and
 ''' both paths end with a refresh.
 ''' </summary>
-Public Class ucZENVIVIAAccountNotes
+Public Class ucFMAAccountNotes
     ''' <summary>
     ''' The value sent to the query is the enum's integer: Deleted is 0 and Active is 1.
     ''' </summary>
@@ -29,7 +29,7 @@ Public Class ucZENVIVIAAccountNotes
     ''' </summary>
     Private mEx As Exception = Nothing
 
-    Private mClass As clsZENVIVIAAccountNotes
+    Private mClass As clsFMAAccountNotes
 
     Private WithEvents mfInputBox As frmInputBox
 
@@ -111,15 +111,15 @@ Public Class ucZENVIVIAAccountNotes
             SetBackColour(Me, Nothing)
 
 
-            mClass = New clsZENVIVIAAccountNotes
+            mClass = New clsFMAAccountNotes
             ' Must happen before any save or delete, because SaveData uses mClass.
             mClass.Initialise(Me, ZENVIVIACompany)
 
             AccessibleDescription = LGS("litZENVIVIAAccountNotes", "ZENVIVIA Account Notes")
             HeaderText = AccessibleDescription
 
-            lblAccount.Text = LGS("litAccount", "Account", mTextSuffix:=TextSuffixes.Colon)
-            lblDateFrom.Text = LGS("litDisplayFrom", "Display From", mTextSuffix:=TextSuffixes.Colon)
+            lblAccount.Text = LGS("litAccount", "Account", TextSuffixes.tsColon)
+            lblDateFrom.Text = LGS("litDisplayFrom", "Display From", TextSuffixes.tsColon)
             btnSearchNow.Text = LGS("cmdSearchNow", "Search Now")
             btnAddNew.Text = LGS("cmdNewEntry", "&New Entry")
             btnSave.Text = LGS("cmdSave", "Save")
@@ -127,7 +127,7 @@ Public Class ucZENVIVIAAccountNotes
 
             ' Set before AccountNo, so the validation started by the parameter already knows the
             ' company.
-            tjtxtAccount.ZENVIVIACompany = ZENVIVIACompany
+            tjtxtAccount.FMACompany = ZENVIVIACompany
 
             AccountNo = Parameters
 
@@ -252,7 +252,7 @@ Public Class ucZENVIVIAAccountNotes
             End With
 
             ' The count comes from the bound view, so it matches the number of rows in the grid.
-            RaiseEvent StatusChange(LGS("litRecordsFound", "%1 record(s) found.", mTextSuffix:=TextSuffixes.Pamarameters, mParamaters:=mDv.ToTable.Rows.Count))
+            RaiseEvent StatusChange(LGS("litRecordsFound", "%1 record(s) found.", TextSuffixes.tsNone, mDv.ToTable.Rows.Count))
 
             Cursor = Cursors.Default
             Return True
@@ -282,7 +282,7 @@ Public Class ucZENVIVIAAccountNotes
                 mEx = mClass.SaveData(tjtxtAccount.Text, Note)
 
             ElseIf AccNoteId > 0 Then
-                mEx = mClass.SaveData(mAccNoteId:=AccNoteId)
+                mEx = mClass.SaveData(AccNoteId:=AccNoteId)
 
             End If
 
@@ -314,7 +314,7 @@ Public Class ucZENVIVIAAccountNotes
         Dim mStr As String = ""
 
         If tjtxtAccount.Text.Trim.Length > 0 Then
-            If tjtxtAccount.ZENVIVIAValidated Then
+            If tjtxtAccount.FMAValidated Then
                 If sender.Equals(btnSearchNow) Then
                     RefreshData()
                     Exit Sub
@@ -331,11 +331,11 @@ Public Class ucZENVIVIAAccountNotes
 
 
             Else
-                mStr = LGS("msgFieldInvalid", "%1 is invalid.", mParamaters:=lblAccount.Text.Replace(":", ""))
+                mStr = LGS("msgFieldInvalid", "%1 is invalid.", SubVar1:=lblAccount.Text.Replace(":", ""))
             End If
 
         Else
-            mStr = LGS("msgFieldReqd", "%1 is required.", mParamaters:=lblAccount.Text.Replace(":", ""))
+            mStr = LGS("msgFieldReqd", "%1 is required.", SubVar1:=lblAccount.Text.Replace(":", ""))
         End If
 
         If mStr.Length > 0 Then
@@ -390,8 +390,8 @@ Public Class ucZENVIVIAAccountNotes
 
     Private Sub tjtxtAccount_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles tjtxtAccount.Validated
         If tjtxtAccount.Text.Trim.Length > 0 Then
-            If tjtxtAccount.ZENVIVIAValidated Then
-                MostRecentlyUsed_Set(MostRecentlyUsedTypes.mruAccount, tjtxtAccount.Text.Trim, tjtxtAccount.ZENVIVIADescription)
+            If tjtxtAccount.FMAValidated Then
+                MostRecentlyUsed_Set(MostRecentlyUsedTypes.mruAccount, tjtxtAccount.Text.Trim, tjtxtAccount.FMADescription)
             Else
                 ' An invalid account shorter than 7 characters leaves the label as it is.
                 If tjtxtAccount.Text.Trim.Length >= 7 Then
@@ -411,7 +411,7 @@ Public Class ucZENVIVIAAccountNotes
     ''' </summary>
     Private Sub tjtxtAccount_EnterPressed() Handles tjtxtAccount.EnterPressed
         If tjtxtAccount.Text.Trim.Length > 0 Then
-            If tjtxtAccount.ZENVIVIAValidated Then
+            If tjtxtAccount.FMAValidated Then
                 btnTop_Click(btnSearchNow, Nothing)
             End If
         End If

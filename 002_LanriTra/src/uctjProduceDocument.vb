@@ -182,13 +182,13 @@ Public Class uctjProduceDocument
     End Sub
 
     Private Sub frmPrintEmailSave_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lblPrinter.Text = LGS("litPrinter", "Printer", TextSuffixes.ColonIfPopulated)
-        lblTray.Text = LGS("litPrinterTray", "Tray", TextSuffixes.ColonIfPopulated)
-        lblFolder.Text = LGS("litFileFolder", "Folder", TextSuffixes.ColonIfPopulated)
+        lblPrinter.Text = LGS("litPrinter", "Printer", TextSuffixes.tsColon)
+        lblTray.Text = LGS("litPrinterTray", "Tray", TextSuffixes.tsColon)
+        lblFolder.Text = LGS("litFileFolder", "Folder", TextSuffixes.tsColon)
 
         rbtEmail.Text = LGS("litEmail", "Email")
-        rbtPrint.Text = LGS("litPrint", "Print", TextSuffixes.ColonIfPopulated)
-        rbtSaveAsPDF.Text = LGS("litPDF", "PDF", TextSuffixes.ColonIfPopulated)
+        rbtPrint.Text = LGS("litPrint", "Print", TextSuffixes.tsColon)
+        rbtSaveAsPDF.Text = LGS("litPDF", "PDF", TextSuffixes.tsColon)
 
         btnFolder.Text = LGS("litSelectFolder", "Select Folder")
         btnSelectPrinter.Text = LGS("litSelectPrinter", "Select Printer")

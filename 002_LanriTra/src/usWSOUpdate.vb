@@ -1320,7 +1320,7 @@ Public Class usWSOUpdate
     Dim strWhere As String = ""
     Dim strValue As String = ""
 
-    strWhere = InputBox(LGS("litFindWhat", "Find what", modLanguage.TextSuffixes.Colon), mnuQuickFind.Text)
+    strWhere = InputBox(LGS("litFindWhat", "Find what", modLanguage.TextSuffixes.tsColon), mnuQuickFind.Text)
 
     If strWhere.Trim().Length = 0 Then
       Exit Sub
@@ -1344,7 +1344,7 @@ Public Class usWSOUpdate
 
                 .ShowCell(.Row, .Col)
 
-                mParent.RefreshStatus(LGS("litFind", "Find", modLanguage.TextSuffixes.Colon) & " " & strWhere)
+                mParent.RefreshStatus(LGS("litFind", "Find", modLanguage.TextSuffixes.tsColon) & " " & strWhere)
 
                 Exit Sub
 
@@ -1359,7 +1359,7 @@ Public Class usWSOUpdate
 
     ' not found
     '
-    mParent.RefreshStatus(LGS("litNotFound", "The following was not found", modLanguage.TextSuffixes.Colon) & " " & strWhere)
+    mParent.RefreshStatus(LGS("litNotFound", "The following was not found", modLanguage.TextSuffixes.tsColon) & " " & strWhere)
 
   End Sub
 
