@@ -173,7 +173,7 @@ Namespace C1.Win.C1FlexGrid
                         Next
                     End If
                 End If
-                If caption IsNot Nothing Then
+                If Not String.IsNullOrEmpty(caption) Then
                     Dim capCol As Integer = If(groupFrom >= 0, groupFrom, If(mTree.Column >= 0, mTree.Column, mCols.Fixed))
                     If capCol >= 0 AndAlso capCol < mCols.Count Then
                         Dim groupValue As Object = If(groupFrom >= 0, GetData(dataSource.mIndex, groupFrom), Nothing)

@@ -509,11 +509,20 @@ Namespace C1.Win.C1FlexGrid
                     inner = Rectangle.FromLTRB(ir.Right + 2, inner.Top, inner.Right, inner.Bottom)
                 End If
             End If
+            If text.Length = 0 AndAlso row < mRows.Count AndAlso mRows(row).mIsNew AndAlso NewRowWatermark <> "" AndAlso col = NextVisibleCol(mCols.Fixed - 1, 1) Then
+                TextRenderer.DrawText(g, NewRowWatermark, style.Font, inner, SystemColors.GrayText, TextFormatFlags.SingleLine Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
+            End If
             If text.Length > 0 AndAlso style.Display <> DisplayEnum.ImageOnly Then
                 Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis
                 If style.WordWrap Then flags = flags Or TextFormatFlags.WordBreak Else flags = flags Or TextFormatFlags.SingleLine
                 flags = flags Or AlignFlags(style.TextAlign, GetData(row, col), isFixed)
                 TextRenderer.DrawText(g, text, style.Font, inner, style.ForeColor, flags)
+            End If
+            If row = mRow AndAlso col = mCol AndAlso mCols(col).ComboList = "..." AndAlso AllowEditing Then
+                ' The cell button that raises CellButtonClick.
+                Dim btn As Rectangle = Rectangle.FromLTRB(Math.Max(rc.Left, rc.Right - 18), rc.Top, rc.Right - 1, rc.Bottom - 1)
+                ControlPaint.DrawButton(g, btn, ButtonState.Normal)
+                TextRenderer.DrawText(g, "...", Font, btn, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             End If
             If row = mRow AndAlso col = mCol AndAlso FocusRect <> FocusRectEnum.None AndAlso Focused AndAlso row >= mRows.Fixed Then
                 ControlPaint.DrawFocusRectangle(g, Rectangle.FromLTRB(rc.Left, rc.Top, rc.Right - 1, rc.Bottom - 1))
@@ -605,14 +614,17 @@ Namespace C1.Win.C1FlexGrid
                         If SelectionMode = SelectionModeEnum.ListBox AndAlso (ModifierKeys And Keys.Control) <> 0 Then
                             SetRowSelected(mRows(ht.Row), Not mSelectedRows.Contains(mRows(ht.Row)))
                             mListBoxKeep = True
+                            mSelChangeRaised = False
                             [Select](ht.Row, col, False)
                             mListBoxKeep = False
+                            ListBoxPicked(False)
                         ElseIf (ModifierKeys And Keys.Shift) <> 0 AndAlso mRow >= mRows.Fixed Then
                             If SelectionMode = SelectionModeEnum.ListBox Then
                                 For r As Integer = Math.Min(mRow, ht.Row) To Math.Max(mRow, ht.Row)
                                     mSelectedRows.Add(mRows(r))
                                 Next
                                 Invalidate()
+                                ListBoxPicked(True)
                             Else
                                 [Select](mRow, mCol, ht.Row, col, True)
                             End If
@@ -779,7 +791,7 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             If e.Handled OrElse Char.IsControl(e.KeyChar) OrElse mRow < mRows.Fixed OrElse mCol < 0 Then Return
-            If AllowEditing AndAlso mCols(mCol).AllowEditing AndAlso e.KeyChar <> " "c Then
+            If AllowEditing AndAlso mCols(mCol).AllowEditing AndAlso e.KeyChar <> " "c AndAlso GetCellCheck(mRow, mCol) = CheckEnum.None Then
                 StartEditing(mRow, mCol, e.KeyChar)
                 e.Handled = True
             ElseIf AutoSearch <> AutoSearchEnum.None Then

@@ -66,7 +66,17 @@ Namespace C1.Win.C1FlexGrid
         Public Property BorderStyle As Util.BaseControls.BorderStyleEnum = Util.BaseControls.BorderStyleEnum.Fixed3D
         Public Property ClipSeparators As String = vbTab & vbCr
         Public Property DrawMode As DrawModeEnum
+        ''' <summary>Manual: the grid accepts drops and raises the drag events for the code to handle.</summary>
         Public Property DropMode As DropModeEnum
+            Get
+                Return mDropMode
+            End Get
+            Set(value As DropModeEnum)
+                mDropMode = value
+                AllowDrop = value <> DropModeEnum.None
+            End Set
+        End Property
+        Private mDropMode As DropModeEnum
         Public Property EditOptions As EditFlags
         Public Property ExtendLastCol As Boolean
         Public Property FocusRect As FocusRectEnum = FocusRectEnum.Light
@@ -489,17 +499,33 @@ Namespace C1.Win.C1FlexGrid
             If Not r.mIsNew Then Return
             r.mIsNew = False
             If mView IsNot Nothing Then
-                Dim drv As DataRowView = mView.AddNew()
-                For Each kv In r.Values
-                    If kv.Key.Field IsNot Nothing Then drv(kv.Key.Field) = If(kv.Value Is Nothing OrElse (TypeOf kv.Value Is String AndAlso CStr(kv.Value) = "" AndAlso kv.Key.DataType IsNot GetType(String)), DBNull.Value, kv.Value)
-                Next
+                Dim drv As DataRowView
                 mListChangedBusy = True
                 Try
-                    drv.EndEdit()
+                    drv = mView.AddNew()
+                    Try
+                        For Each kv In r.Values
+                            If kv.Key.Field Is Nothing Then Continue For
+                            Dim v As Object = kv.Value
+                            If v Is Nothing OrElse (TypeOf v Is String AndAlso CStr(v) = "" AndAlso kv.Key.DataType IsNot GetType(String)) Then v = DBNull.Value
+                            drv(kv.Key.Field) = v
+                        Next
+                        drv.EndEdit()
+                    Catch
+                        drv.CancelEdit()
+                        r.mIsNew = True
+                        Throw
+                    End Try
                 Finally
                     mListChangedBusy = False
                 End Try
-                r.mDataSource = drv
+                ' The rows are read again from the view, which now holds the new data row.
+                LoadViewRows()
+                For i As Integer = mRows.Fixed To mRows.Count - 1
+                    If mRows(i).mDataSource IsNot Nothing AndAlso mRows(i).mDataSource.Row Is drv.Row Then mRow = i : mRowSel = i : Exit For
+                Next
+                RaiseEvent AfterAddRow(Me, New RowColEventArgs(mRow, mCol))
+                Return
             End If
             UpdateNewRow()
             RaiseEvent AfterAddRow(Me, New RowColEventArgs(r.Index, mCol))
@@ -720,6 +746,7 @@ Namespace C1.Win.C1FlexGrid
             If cellChange Then
                 RaiseEvent AfterRowColChange(Me, New RangeEventArgs(oldRange, newRange))
             End If
+            mSelChangeRaised = True
             RaiseEvent AfterSelChange(Me, New RangeEventArgs(oldRange, newRange))
             If cellChange Then OnRowColChange()
         End Sub
@@ -730,6 +757,13 @@ Namespace C1.Win.C1FlexGrid
         ' Rows picked in ListBox mode.
         Private ReadOnly mSelectedRows As New HashSet(Of Row)
         Private mListBoxKeep As Boolean
+        Private mSelChangeRaised As Boolean
+        ''' <summary>After a ListBox pick that left the cursor where it was: AfterSelChange still tells of the new set of rows.</summary>
+        Private Sub ListBoxPicked(raisedBefore As Boolean)
+            If mSelChangeRaised AndAlso Not raisedBefore Then Return
+            Dim sel As CellRange = Selection
+            RaiseEvent AfterSelChange(Me, New RangeEventArgs(sel, sel))
+        End Sub
         Friend Function IsRowSelected(r As Row) As Boolean
             If SelectionMode = SelectionModeEnum.ListBox Then Return mSelectedRows.Contains(r)
             Return r.Index >= Math.Min(mRow, mRowSel) AndAlso r.Index <= Math.Max(mRow, mRowSel) AndAlso r.Index >= mRows.Fixed
