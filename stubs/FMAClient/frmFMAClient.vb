@@ -35,15 +35,25 @@ Public Class frmFMAClient
         End If
     End Sub
 
-    ''' <summary>Starts the applications on first use, as the host does, and sends one code.</summary>
-    Private Sub SendCode(Parameters As String)
+    ''' <summary>Starts the applications on first use, as the host does, sends one code and
+    ''' returns their reply.</summary>
+    Public Function SendCode(Parameters As String) As String
         If mFMAApps Is Nothing Then
             mFMAApps = New LanriTra.FMAClient_Interface
             mFMAApps.Initialise(New clsFMACApp(Me))
             Log("Initialise", If(mFMAApps.IsRunning, "running", "failed"))
         End If
-        Log("Communicate " & Parameters, mFMAApps.Communicate(True, Parameters))
-    End Sub
+        Dim Reply As String = mFMAApps.Communicate(True, Parameters)
+        Log("Communicate " & Parameters, Reply)
+        Return Reply
+    End Function
+
+    ''' <summary>The FMA applications' interface object, once started.</summary>
+    Public ReadOnly Property FMAApps As Object
+        Get
+            Return mFMAApps
+        End Get
+    End Property
 
     Private Sub btnSend_Click(sender As Object, e As EventArgs) Handles btnSend.Click
         SendCode(txtCode.Text)

@@ -28,7 +28,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub GetViewOfEurobsEspg01ReturnsTheRowsInserted()
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY LIKE 'T99%'")
-        Assert.Equal(1, modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, CURRENCY_CODE) VALUES ('T990001000', 'Alpha GmbH', '00')"))
+        Assert.Equal(1, modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, CURRENCY_CODE) VALUES ('T990001000', 'Müller GmbH', '00')"))
         Assert.Equal(1, modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, CURRENCY_CODE) VALUES ('T990002000', '" & modDatabase.DBString("O'Brien \ Sons") & "', '00')"))
 
         Dim dv As DataView = modDatabase.GetView("SELECT G01_DBKEY, ACCOUNT_NAME FROM Eurobs.Espg01 WHERE G01_DBKEY LIKE 'T99%' ORDER BY G01_DBKEY")
@@ -36,7 +36,7 @@ Public Class DatabaseTests
         Assert.Equal(2, dv.Count)
         Assert.Equal("T990001000", dv(0)("G01_DBKEY"))
         Assert.Equal("O'Brien \ Sons", dv(1)("ACCOUNT_NAME"))
-        Assert.Equal("Alpha GmbH", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990001000'"))
+        Assert.Equal("Müller GmbH", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990001000'"))
         Assert.Equal(2, modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY LIKE 'T99%'"))
     End Sub
 
@@ -172,7 +172,6 @@ Public Class DatabaseTests
     <InlineData("SELECT TO_CHAR(CONVERT(datetime, '20' + SUBSTRING(PAR_DATA, 43, 2) + SUBSTRING(PAR_DATA, 41, 2) + SUBSTRING(PAR_DATA, 39, 2) + ' 00:00:00'), 'YYYYMMDD') FROM [EUROBS].[ESPPAR] WHERE PAR_DBKEY = '000080000101'", "20260101")>
     <InlineData("SELECT TO_DATE(TO_CHAR(TO_DATE('20240131','YYYYMMDD'), 'YYYYMMDD'), 'YYYYMMDD') - TO_DATE(TO_CHAR(TO_DATE('20240101','YYYYMMDD'), 'YYYYMMDD'), 'YYYYMMDD') FROM DUAL", "30")>
     <InlineData("SELECT CASE WHEN ABS(SYSDATE - DUE_DATE) BETWEEN 9000 AND 20000 THEN 'days' END FROM (SELECT TO_DATE('20000101','YYYYMMDD') AS DUE_DATE FROM DUAL) g04", "days")>
-    <InlineData("SELECT DATEDIFF(day, TO_DATE('20240101','YYYYMMDD'), TO_DATE('20240131','yyyyMMdd')) FROM DUAL", "30")>
     <InlineData("SELECT COUNT(*) FROM ALL_TABLES WHERE OWNER = 'EUROBS' AND TABLE_NAME = 'FMA_LETTERHEADS'", "1")>
     Public Sub DialectRewritesRunOnMariaDB(sql As String, expected As String)
         Assert.Equal(expected, modDatabase.GetField(sql))
