@@ -533,6 +533,7 @@ Public Class clsEmail
 			' Waiting matters because the cleanup below moves the attachment back, and the helper
 			' must read it first.
 			myProcess.WaitForExit()
+			Email_Batch_Send = True
 		End If
 
 		' Only a run that reaches here without a jump keeps the plain step log; errors replace it
@@ -553,7 +554,9 @@ Email_Exit:
 		End If
 
 		' Cleanup always runs. It moves the attachment back to the caller's path, and any errors
-		' from Rename or RmDir are ignored.
+		' from Rename or RmDir are ignored; after a jump to Email_Exit the active handler is reset
+		' first, as an error inside it would otherwise reach the caller.
+		On Error GoTo -1
 		On Error Resume Next
 
 		If Len(AttachPath) <> 0 And Len(AttachName) <> 0 Then
@@ -597,7 +600,9 @@ Email_Exit:
 
 		If mEmailSendMethod = EMAILSENDMETHODS.ESM_Auto Or mEmailSendMethod = EMAILSENDMETHODS.ESM_LotusNotes Then
 			' Creating the session succeeds only if Notes is registered for COM. Success switches
-			' the method to Notes right away, so Outlook is not tried.
+			' the method to Notes right away, so Outlook is not tried. An error left by the registry
+			' check is cleared first, so that only the CreateObject result is tested.
+			Err.Clear()
 			mobjNotesSession = CreateObject("Notes.NotesSession")
 
 			If Err.Number = 0 Then
