@@ -165,10 +165,10 @@ Friend Class clsCreditorInvoiceDocuments
 
         strFilePath = IO.Path.GetDirectoryName(DocFileName)
         strFile = IO.Path.GetFileName(DocFileName)
-        If strFilePath.EndsWith("\Processing") Then
-            ' Removes the 11 characters of "\Processing", so C:\Scans\Processing\a.pdf is filed as
-            ' C:\Scans\Processed\a.pdf.
-            strFilePath = strFilePath.Substring(0, strFilePath.Length - 11)
+        If IO.Path.GetFileName(strFilePath).Equals("Processing") Then
+            ' The parent folder is taken by name, whatever the path separator, so
+            ' C:\Scans\Processing\a.pdf is filed as C:\Scans\Processed\a.pdf.
+            strFilePath = IO.Path.GetDirectoryName(strFilePath)
         End If
 
         If Not IO.Directory.Exists(strFilePath & "\Processed") Then

@@ -88,7 +88,7 @@ Public Class frmFennofenContactDetails
 
                 Me.btnCancel.Text = LGS("cmdClose", "Close")
 
-                Fennofen_DisablePanel(Me.pnlData)
+                Fennofen_DisablePanel(Me.pnlData, False)
 
             ElseIf mMode = ContactFormOpenMode.cfomAdd Then
                 Me.AccessibleName &= " Add"

@@ -562,7 +562,7 @@ Public Class frmFennofenItemDetails
                     mDB.SetData(.AccessibleName, .Text)
                     ' The code is the first 20 characters of the description, trimmed: "Stainless
                     ' steel bolts M8" gives "Stainless steel bolt".
-                    mDB.SetData("ITEM_CODE", Left(.Text, 20).Trim)
+                    mDB.SetData("ITEM_CODE", Strings.Left(.Text, 20).Trim)
                 End With
 
                 iStep = 4

@@ -95,7 +95,7 @@ Public Class frmFennofenPopupLists
     ''' names a row to preselect on the way in.
     ''' </summary>
     Friend Function Initialised(ByVal ListType As ListTypes _
-            , ByRef ReturnKey As Object _
+            , Optional ByRef ReturnKey As Object = Nothing _
             , Optional ByVal ParentId As Integer = 0 _
             , Optional ByVal ParentId2 As Integer = 0 _
             , Optional ByVal dv As DataView = Nothing) As Boolean

@@ -148,7 +148,7 @@ Public Class frmFennofenSupplierDetails
 
             ' Status
             iStep = 6
-            tjcboStatus.LoadCombo(ZENVIVIACompany, , GetFennofenStatus().ToTable)
+            tjcboStatus.LoadCombo(ZENVIVIACompany, , GetFennofenStatus(0).ToTable)
 
             '(7) Set Values
 

@@ -230,7 +230,7 @@ Partial Class frmSalesInvNewInvoice
 
     Private WithEvents ActiveReports As clsActiveReports
     Private mdecTotalHome As Decimal?
-    Private mstrFMAMenuNumber As String
+    Private mstrFMAMenuNumber As String = ""
     Private mstrVoucherNo As String
     Private _OpenNew As Boolean
 End Class

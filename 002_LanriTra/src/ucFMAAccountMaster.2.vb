@@ -155,13 +155,13 @@ Partial Public Class ucFMAAccountMaster
             ' The first matching check wins in this order: nominal, subledger, creditor, debtor.
             ' An account reporting more than one type is therefore recorded under the earliest.
             If IsNominal Then
-                intType = modAppPublic.MostRecentlyUsedTypes.Nominal
+                intType = modAppPublic.MostRecentlyUsedTypes.mruAccountNominal
             ElseIf IsSubledger Then
-                intType = modAppPublic.MostRecentlyUsedTypes.Subledger
+                intType = modAppPublic.MostRecentlyUsedTypes.mruAccountSubledger
             ElseIf IsCreditor Then
-                intType = modAppPublic.MostRecentlyUsedTypes.Creditor
+                intType = modAppPublic.MostRecentlyUsedTypes.mruAccountCreditor
             ElseIf IsDebtor Then
-                intType = modAppPublic.MostRecentlyUsedTypes.Debtor
+                intType = modAppPublic.MostRecentlyUsedTypes.mruAccountDebtor
             End If
             ' CStr turns a Nothing code into an empty string. The last argument is always passed
             ' as an empty string.

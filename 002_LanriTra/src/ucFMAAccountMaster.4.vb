@@ -156,7 +156,7 @@ Partial Public Class ucFMAAccountMaster
 
                             'Account already exists
                             strMessage = LGS("msgAlreadyExists", "%1 already exists.",
-                                             TextSuffixes.None, strAccrualAccount)
+                                             TextSuffixes.tsNone, strAccrualAccount)
                             MsgBoxTJ(strMessage, MessageBoxButtons.OK, MessageBoxIcon.Information, Title)
 
                         Else
@@ -383,7 +383,7 @@ Partial Public Class ucFMAAccountMaster
                         'Cannot use 000000 to 000009
                         If CInt(.Text) >= 0 And CInt(.Text) < 10 Then
                             .SetFocus()
-                            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid", TextSuffixes.None, strAccountNo), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
+                            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid", TextSuffixes.tsNone, strAccountNo), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
                             Return
                         End If
 
@@ -391,7 +391,7 @@ Partial Public Class ucFMAAccountMaster
                         'Cannot use 9.999999
                         If CDbl(mClass.LedgerNo) = 9 And CInt(.Text) = 999999 Then
                             .SetFocus()
-                            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid", TextSuffixes.None, strAccountNo), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
+                            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid", TextSuffixes.tsNone, strAccountNo), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
                             Return
                         End If
                     End If
@@ -414,7 +414,7 @@ Partial Public Class ucFMAAccountMaster
 
                         'Account already exists
                         MsgBoxTJ(LGS("msgAlreadyExists", "already exists.",
-                                     TextSuffixes.None,
+                                     TextSuffixes.tsNone,
                                      LGS("litAccount", "Account") & " " &
                                      mClass.LedgerNo & "." & strAccountNo),
                                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
@@ -531,7 +531,7 @@ Partial Public Class ucFMAAccountMaster
 
                                 'New Account selected
                                 mClass.AccountNo = .Text.Trim
-                                Me(.FMADescription) = .Text.Trim
+                                MostRecentlyUsed(.FMADescription) = .Text.Trim
 
                             Else
 

@@ -24,7 +24,7 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjtxtAccountName_1
             If .Text.Trim.Length = 0 Then
                 .SetFocus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sField)
                 Return False
             End If
         End With
@@ -36,12 +36,12 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjcboStatus_1
             If .SelectedValue Is Nothing Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             ElseIf Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             End If
@@ -55,7 +55,7 @@ Partial Public Class ucFMAAccountMaster
             ' rule.
             If Not .SelectedValue Is Nothing AndAlso Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             End If
@@ -66,7 +66,7 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjcboRevaluation
             If Not .SelectedValue Is Nothing AndAlso Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
             End If
         End With
@@ -76,7 +76,7 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjcboAnalysisRule
             If Not .SelectedValue Is Nothing AndAlso Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
             End If
         End With
@@ -86,7 +86,7 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjcboAnalysisType
             If Not .SelectedValue Is Nothing AndAlso Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
             End If
         End With
@@ -101,18 +101,18 @@ Partial Public Class ucFMAAccountMaster
             With Me.tjtxtProject
                 If .Text.Length = 0 Then
                     .SetFocus()
-                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sField)
                     Return False
                 ElseIf Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                     Return False
                 ' The STATUS value comes from the control's looked-up record. A closed project
                 ' blocks the save. An inactive project only fills slot 0, and checking goes on to
                 ' the next field.
                 ElseIf .GetFMAValue("STATUS") = mStatus.Closed Then
                     .SetFocus()
-                    Msg = LGS("W57-IS-CLOSED", "%1 is closed", TextSuffixes.None, sField)
+                    Msg = LGS("W57-IS-CLOSED", "%1 is closed", TextSuffixes.tsNone, sField)
                     Return False
                 ElseIf .GetFMAValue("STATUS") = mStatus.Inactive Then
                     sFVals(0) = "WARNING - Project is inactive"
@@ -128,11 +128,11 @@ Partial Public Class ucFMAAccountMaster
             With Me.tjtxtCostCentre
                 If .Text.Length = 0 Then
                     .SetFocus()
-                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sField)
                     Return False
                 ElseIf Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                     Return False
                 ElseIf .GetFMAValue("STATUS") = mStatus.Closed Then
                     .SetFocus()
@@ -150,12 +150,12 @@ Partial Public Class ucFMAAccountMaster
             With Me.tjtxtACode
                 If .Text.Length = 0 Then
                     .Focus()
-                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sField)
                     Return False
 
                 ElseIf Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                     Return False
 
                 ElseIf .GetFMAValue("STATUS") = mStatus.Closed Then
@@ -180,17 +180,17 @@ Partial Public Class ucFMAAccountMaster
             With Me.tjtxtFixedAsset
                 If .Text.Length = 0 Then
                     .Focus()
-                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sField)
                     Return False
 
                 ElseIf Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                     Return False
 
                 ElseIf .GetFMAValue("STATUS") > 1 Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is inactive or closed.", TextSuffixes.None, sField)
+                    Msg = LGS("msgFieldInvalid", "%1 is inactive or closed.", TextSuffixes.tsNone, sField)
                     Return False
                 End If
             End With
@@ -201,7 +201,7 @@ Partial Public Class ucFMAAccountMaster
         With Me.tjcboYearEndExcept
             If Not .SelectedValue Is Nothing AndAlso Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
             End If
         End With
@@ -213,12 +213,12 @@ Partial Public Class ucFMAAccountMaster
             ' GetRowCount shows the combo has rows to pick from. An empty list adds no note.
             If .SelectedValue Is Nothing Then
                 If .GetRowCount > 0 Then
-                    sFVals(4) = LGS("W53-REP-LINE-NOTE", "NOTE: Reporting line has not been assigned", TextSuffixes.None, "")
+                    sFVals(4) = LGS("W53-REP-LINE-NOTE", "NOTE: Reporting line has not been assigned", TextSuffixes.tsNone, "")
                 End If
 
             ElseIf Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             End If
@@ -241,7 +241,7 @@ Partial Public Class ucFMAAccountMaster
                 End If
             ElseIf Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             End If
@@ -255,7 +255,7 @@ Partial Public Class ucFMAAccountMaster
             ' field.
             If .Text.Trim.Length > 0 AndAlso Not .Text.Trim.StartsWith("0") Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sField)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sField)
                 Return False
 
             End If

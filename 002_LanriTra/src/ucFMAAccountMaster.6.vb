@@ -29,7 +29,7 @@ Partial Public Class ucFMAAccountMaster
             tjtxtAccountName_2.SetFocus()
             ' The label text, with its colon removed, is passed to fill the %1 in the message, so
             ' the user sees the caption of the field that failed.
-            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsColon, strLabel)
             Return False
         End If
 
@@ -38,22 +38,22 @@ Partial Public Class ucFMAAccountMaster
         ' as FMAValidated gives "invalid" instead.
         If tjcboCountry_2.SelectedValue Is Nothing Then
             tjcboCountry_2.Focus()
-            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsColon, strLabel)
             Return False
         ElseIf tjcboCountry_2.FMAValidated = False Then
             tjcboCountry_2.SetFocus()
-            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
             Return False
         End If
 
         strLabel = lblName_2.Text.Replace(":", "").Replace("&&", "&")
         If tjtxtAddressLine_1.Text.Trim.Length = 0 Then
             tjtxtAddressLine_1.Focus()
-            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsColon, strLabel)
             Return False
         ElseIf tjtxtAddressLine_1.Text.Contains(":") Then
             tjtxtAddressLine_1.SetFocus()
-            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
             Return False
         End If
 
@@ -63,7 +63,7 @@ Partial Public Class ucFMAAccountMaster
                 If .Text.Trim.Length <> 0 Then
                     If .Text.Contains(":") Then
                         .SetFocus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     End If
                 End If
@@ -75,11 +75,11 @@ Partial Public Class ucFMAAccountMaster
         ' give the same message.
         If tjcboStatus_2.SelectedValue Is Nothing Then
             tjcboStatus_2.SetFocus()
-            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
             Return False
         ElseIf tjcboStatus_2.FMAValidated = False Then
             tjcboStatus_2.SetFocus()
-            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+            Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
             Return False
         End If
         '
@@ -91,7 +91,7 @@ Partial Public Class ucFMAAccountMaster
         If tjcboCurrency_2.SelectedValue IsNot Nothing Then
             If tjcboCurrency_2.FMAValidated = False Then
                 tjcboCurrency_2.SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                 Return False
             End If
         End If
@@ -100,7 +100,7 @@ Partial Public Class ucFMAAccountMaster
         If tjcboLanguage.SelectedValue IsNot Nothing Then
             If tjcboLanguage.FMAValidated = False Then
                 tjcboLanguage.SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                 Return False
             End If
         End If
@@ -112,7 +112,7 @@ Partial Public Class ucFMAAccountMaster
             If .Text.Length Then
                 If .FMAValidated = False Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 ' An account code whose first character is "0" is refused as nominal. For example,
                 ' "01234" fails and "10234" passes.
@@ -132,7 +132,7 @@ Partial Public Class ucFMAAccountMaster
                 If .Text.Length Then
                     If .FMAValidated = False Then
                         .SetFocus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     ElseIf .Text.Chars(0) = "0" Then
                         .SetFocus()
@@ -176,7 +176,7 @@ Partial Public Class ucFMAAccountMaster
                 ' "invalid" on the country.
                 If (strNoteTaxType = "E" Or strNoteTaxType = "F") AndAlso .GetFMAValue("POSTCODE_EU") <> "Y" Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
 
@@ -200,7 +200,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 0
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -216,7 +216,7 @@ Partial Public Class ucFMAAccountMaster
                             c1tabData.SelectedIndex = 0
                         End If
                         .SetFocus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     End If
                 End If
@@ -233,7 +233,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 0
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 ElseIf .Text.Chars(0) = "0" Then
                     If c1tabData.SelectedIndex > 0 Then
@@ -255,7 +255,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 0
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -274,7 +274,7 @@ Partial Public Class ucFMAAccountMaster
                             c1tabData.SelectedIndex = 0
                         End If
                         .SetFocus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     End If
                 End If
@@ -292,7 +292,7 @@ Partial Public Class ucFMAAccountMaster
                             c1tabData.SelectedIndex = 0
                         End If
                         .SetFocus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     ElseIf .GetFMAValue("STATUS") = mStatus.Closed Then
                         If c1tabData.SelectedIndex > 0 Then
@@ -320,7 +320,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 1
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -334,7 +334,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 1
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -348,7 +348,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 1
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -362,7 +362,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 1
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     Return False
                 End If
             End If
@@ -378,11 +378,11 @@ Partial Public Class ucFMAAccountMaster
                     ' while 100 and 99999900 go on to the next test.
                     If .Value < 100 Or .Value > 99999900 Then
                         .Focus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     ElseIf Not .Value.ToString.EndsWith("00") Then
                         .Focus()
-                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                        Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                         Return False
                     End If
                 End If
@@ -402,7 +402,7 @@ Partial Public Class ucFMAAccountMaster
                         c1tabData.SelectedIndex = 1
                     End If
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.Colon, strLabel)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsColon, strLabel)
                     If strEmailValid.Length > 0 Then
                         Msg &= Chr(13) & Chr(10) & Chr(34) & strEmailValid & Chr(34)
                     End If

@@ -126,11 +126,11 @@ Public Class ucFMAAnalysisCodeMaster
             ' The checks are tried in order, and MRUType stays 0 when none of the three flags is
             ' set.
             If IsCostCentre Then
-                MRUType = MostRecentlyUsedTypes.e_CostCentre
+                MRUType = MostRecentlyUsedTypes.mruCostCentre
             ElseIf IsProject Then
-                MRUType = MostRecentlyUsedTypes.e_Project
+                MRUType = MostRecentlyUsedTypes.mruProject
             ElseIf IsACode Then
-                MRUType = MostRecentlyUsedTypes.e_ACode
+                MRUType = MostRecentlyUsedTypes.mruACode
             End If
             ' Stores the code as text together with its description, so the lookup box can offer
             ' it again later.
@@ -218,15 +218,15 @@ Public Class ucFMAAnalysisCodeMaster
         ' of the three types applies.
         If IsCostCentre Then
             Me.AccessibleDescription = LGS("litCostCentreMaster", "COST CENTRE MASTER DATA")
-            lblAnalysisCode.Text = LGS("litCostCentre", "Cost Centre", TextSuffixes.Colon)
+            lblAnalysisCode.Text = LGS("litCostCentre", "Cost Centre", TextSuffixes.tsColon)
         End If
         If IsProject Then
             Me.AccessibleDescription = LGS("litProjectMaster", "PROJECT MASTER DATA")
-            lblAnalysisCode.Text = LGS("litProject", "Project", TextSuffixes.Colon)
+            lblAnalysisCode.Text = LGS("litProject", "Project", TextSuffixes.tsColon)
         End If
         If IsACode Then
             Me.AccessibleDescription = LGS("litACodeMaster", "A-CODE MASTER DATA")
-            lblAnalysisCode.Text = LGS("litACode", "A-Code", TextSuffixes.Colon)
+            lblAnalysisCode.Text = LGS("litACode", "A-Code", TextSuffixes.tsColon)
         End If
         ' The three lookup boxes need the company for their searches and validation, even though
         ' only one of them is ever shown.
@@ -236,8 +236,8 @@ Public Class ucFMAAnalysisCodeMaster
 
 
         ''Get the translations for the labels 
-        lblTitle.Text = LGS("litTitle", "Title", TextSuffixes.Colon)
-        lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.Colon)
+        lblTitle.Text = LGS("litTitle", "Title", TextSuffixes.tsColon)
+        lblStatus.Text = LGS("litStatus", "Status", TextSuffixes.tsColon)
 
         'Initialise controls
         Me.tjcboStatus.LoadCombo(FMACompany, "", Nothing)

@@ -270,6 +270,14 @@ Partial Public Class ucFMAAnalysisCodeTabs
     End Sub
 
     ''' <summary>
+    ''' The cells that are always editable (percentages, account ranges) are locked on a row marked
+    ''' deleted (negative sequence) until it is restored.
+    ''' </summary>
+    Private Function CurrentCellNotEditable(ByVal sender As C1FlexGrid, ByVal Row As Integer) As Boolean
+        Return IsDeleted(sender, Row)
+    End Function
+
+    ''' <summary>
     ''' Decides which cells Tab may stop on. Identifying columns, such as account, analysis code,
     ''' cycle and unit, are editable only on new rows. The percent and account-range columns listed
     ''' are always editable. Every other column returns False.

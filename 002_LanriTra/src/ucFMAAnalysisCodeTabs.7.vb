@@ -38,7 +38,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
 				End If
 			End If
 			If COMBOX_PRICE IsNot Nothing Then
-				COMBOX_PRICE.CharacterCasing = CharacterCasing.Upper
+				COMBOX_PRICE.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
 				' The cell's stored value is selected after the list is loaded, so the drop-down
 				' opens on the existing entry. Validation, which StartEdit created as delayed, is
 				' switched back on here.

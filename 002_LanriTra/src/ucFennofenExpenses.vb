@@ -843,7 +843,7 @@ Public Class ucFennofenExpenses
         Try
             btnAddNominal.Enabled = False
             mfAddNominalPopup = New frmFennofenPopupLists
-            mfAddNominalPopup.Initialised(frmFennofenPopupLists.ListTypes.lisAccount, False, mintExpenseTypeId)
+            mfAddNominalPopup.Initialised(frmFennofenPopupLists.ListTypes.ltExpType, False, mintExpenseTypeId)
             CType(Me.ParentForm, frmFMAFennofen).ShowPopup(mfAddNominalPopup)
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, , , ex)

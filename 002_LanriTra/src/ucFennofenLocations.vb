@@ -478,7 +478,7 @@ Public Class ucFennofenLocations
         Try
 
             mfAddEditPopup = New frmFennofenLocations
-            mfAddEditPopup.Updated(ContactFormOpenMode.cfomAdd)
+            mfAddEditPopup.Updated(ContactFormOpenMode.cfomAdd, 0)
             CType(Me.ParentForm, frmFMAFennofen).ShowPopup(Me.mfAddEditPopup)
 
         Catch ex As System.Exception

@@ -133,7 +133,7 @@ Partial Public Class ucFennofenOrders
 
             intPOL = 2
 
-            strPOSQL &= " WHERE PO.COMPANY = '" & Me(False) & "'"
+            strPOSQL &= " WHERE PO.COMPANY = '" & ZENVIVIACompany(False) & "'"
 
             If mIndex = mEnquiries.poLineAnalysis Then
                 strPOSQL &= " AND PO_Status >= " & 30

@@ -505,7 +505,7 @@ Partial Public Class ucFennofenOrders
                         If mIndex = mEnquiries.poNotInvoiced Then
                             ' In not-invoiced mode the range ends at the last period end date read
                             ' from the database. Other modes end at the current time.
-                            datTemp.Value = GetLastPeriodEndDate(Me.sqlConnectionString)
+                            datTemp.Value = GetLastPeriodEndDate(ZENVIVIACompany)
                         Else
                             datTemp.Value = Now()
                         End If
@@ -532,7 +532,7 @@ Partial Public Class ucFennofenOrders
     Private Sub chkAuthoriser_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAuthoriser.CheckedChanged
         Try
             tjcboAuthoriser.SelectedValue = Nothing
-            tjcboAuthoriser.LoadCombo(Me.sqlConnectionString, "", GetFennofenUsers(Me.sqlConnectionString, chkAuthoriser.Checked).ToTable)
+            tjcboAuthoriser.LoadCombo(ZENVIVIACompany, "", GetFennofenUsers(ZENVIVIACompany, chkAuthoriser.Checked).ToTable)
             tjcboAuthoriser.AllowPopup = True
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & Me.chkAuthoriser.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)
@@ -545,7 +545,7 @@ Partial Public Class ucFennofenOrders
     Private Sub chkBuyer_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkBuyer.CheckedChanged
         Try
             tjcboBuyer.SelectedValue = Nothing
-            tjcboBuyer.LoadCombo(Me.sqlConnectionString, "", GetFennofenUsers(Me.sqlConnectionString, chkBuyer.Checked).ToTable)
+            tjcboBuyer.LoadCombo(ZENVIVIACompany, "", GetFennofenUsers(ZENVIVIACompany, chkBuyer.Checked).ToTable)
             tjcboBuyer.AllowPopup = True
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & Me.chkBuyer.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)

@@ -23,7 +23,7 @@ Partial Public Class ucFennofenOrders
     Public Delegate Sub AcceptButtonEventHandler(ByVal btn As Button)
     Public Delegate Sub CancelButtonEventHandler(ByVal btn As Button)
 
-    Private Enum mEnquiries As Integer
+    Friend Enum mEnquiries As Integer
         poEnquiry = 1
         poLineAnalysis = 2
         poNotInvoiced = 4
@@ -140,7 +140,7 @@ Partial Public Class ucFennofenOrders
                 mDB.ResetData()
                 ' The note fields are set by column name, without @, because UpdateData builds the
                 ' NOTES row itself instead of running a SQL string.
-                mDB.SetData("COMPANY", Company(False))
+                mDB.SetData("COMPANY", ZENVIVIACompany(False))
                 mDB.SetData("NOTE_TYPE", NoteType)
                 mDB.SetData("STATUS", 1)
                 mDB.SetData("NOTE", Note)
@@ -251,7 +251,7 @@ Partial Public Class ucFennofenOrders
         If strSQL.Length > 0 Then
             ' GetView runs the SELECT of literals to build a CODE/NAME table for the combo, and
             ' the first option is preselected so the button can be used at once.
-            tjcboSetMatchingStatus.LoadCombo(Company(False), "", GetView(strSQL, False).ToTable)
+            tjcboSetMatchingStatus.LoadCombo(ZENVIVIACompany(False), "", GetView(strSQL, False).ToTable)
             tjcboSetMatchingStatus.SelectedIndex = 0
             pnlSetMatchingStatus.Visible = True
         Else
@@ -283,7 +283,7 @@ Partial Public Class ucFennofenOrders
             ' Each branch loads that list's rows, focuses its combo and passes the combo's current
             ' value as the popup's default selection.
             If sender.equals(tjcboItem) Then
-                dv = GetFennofenItems(Company(False))
+                dv = GetFennofenItems(ZENVIVIACompany(False))
                 With tjcboItem
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -293,7 +293,7 @@ Partial Public Class ucFennofenOrders
                 lngType = frmFennofenPopupLists.ListTypes.ltItems
 
             ElseIf sender.equals(tjcboLocations) Then
-                dv = GetFennofenAddresses(Company(False), False)
+                dv = GetFennofenAddresses(ZENVIVIACompany(False), False)
                 With tjcboLocations
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -304,7 +304,7 @@ Partial Public Class ucFennofenOrders
 
             ElseIf sender.equals(tjcboExpenseType) Then
 
-                dv = GetFennofenExpenseTypes(Company(False), True)
+                dv = GetFennofenExpenseTypes(ZENVIVIACompany(False), True)
                 With tjcboExpenseType
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -316,7 +316,7 @@ Partial Public Class ucFennofenOrders
             ElseIf sender.equals(tjcboBuyer) Then
 
                 ' The chkBuyer state is passed through as the second argument of GetFennofenUsers.
-                dv = GetFennofenUsers(Company(False), chkBuyer.Checked, False)
+                dv = GetFennofenUsers(ZENVIVIACompany(False), chkBuyer.Checked, False)
                 With tjcboBuyer
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -328,7 +328,7 @@ Partial Public Class ucFennofenOrders
             ElseIf sender.equals(tjcboAuthoriser) Then
 
                 ' The chkAuthoriser state is passed to GetFennofenUsers the same way.
-                dv = GetFennofenUsers(Company(False), chkAuthoriser.Checked, False)
+                dv = GetFennofenUsers(ZENVIVIACompany(False), chkAuthoriser.Checked, False)
                 With tjcboAuthoriser
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -339,7 +339,7 @@ Partial Public Class ucFennofenOrders
 
             ElseIf sender.equals(tjcboSupplier) Then
 
-                dv = GetFennofenSuppliers(Company(False), True)
+                dv = GetFennofenSuppliers(ZENVIVIACompany(False), True)
                 With tjcboSupplier
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then
@@ -350,7 +350,7 @@ Partial Public Class ucFennofenOrders
 
             ElseIf sender.equals(tjcboProject) Then
 
-                dv = GetFMAProjects(Company(False))
+                dv = GetFMAProjects(ZENVIVIACompany(False))
                 With tjcboProject
                     .SetFocus()
                     If .SelectedValue IsNot Nothing Then

@@ -242,9 +242,9 @@ Public Class ucFennofenSuppliers
 
             ' Turns the numeric status into localised text inside the query, so the grid shows and
             ' sorts words rather than codes; any other value becomes NULL.
-            strSelect1 &= "CASE VS.STATUS_FMA WHEN " & CInt(FennofenStatuses.stFENNOFENActive) & " THEN '" & LGS("fennofenStatusActive", "Active") & "' " &
-                                     "WHEN " & CInt(FennofenStatuses.stFENNOFENInactive) & " THEN '" & LGS("fennofenStatusInactive", "Inactive") & "' " &
-                                     "WHEN " & CInt(FennofenStatuses.stFENNOFENClosed) & " THEN '" & LGS("fennofenStatusClosed", "Closed") & "' " &
+            strSelect1 &= "CASE VS.STATUS_FMA WHEN " & CInt(FennofenFMAStatuses.stFMAActive) & " THEN '" & LGS("fennofenStatusActive", "Active") & "' " &
+                                     "WHEN " & CInt(FennofenFMAStatuses.stFMAInactive) & " THEN '" & LGS("fennofenStatusInactive", "Inactive") & "' " &
+                                     "WHEN " & CInt(FennofenFMAStatuses.stFMAClosed) & " THEN '" & LGS("fennofenStatusClosed", "Closed") & "' " &
                                      "ELSE NULL END as STATUS_FMA,"
 
 
@@ -688,7 +688,7 @@ Public Class ucFennofenSuppliers
         Try
 
             mfAddPopup = New frmFennofenPopupLists
-            mfAddPopup.Initialised(frmFennofenPopupLists.ListTypes.ltSupplierDetails)
+            mfAddPopup.Initialised(frmFennofenPopupLists.ListTypes.ltSupplier)
             CType(ParentForm, frmFMAFennofen).ShowPopup(mfAddPopup)
 
         Catch ex As Exception
@@ -1144,7 +1144,7 @@ Public Class ucFennofenSuppliers
             mfAddEditContactPopup = New frmFennofenContactDetails
             ' The new contact belongs to mintSupplierId, so Add is enabled only once a supplier is
             ' selected.
-            mfAddEditContactPopup.Updated(ContactFormOpenMode.cfomAdd, , mintSupplierId)
+            mfAddEditContactPopup.Updated(ContactFormOpenMode.cfomAdd, 0, mintSupplierId)
             CType(ParentForm, frmFMAFennofen).ShowPopup(mfAddEditContactPopup)
 
         Catch ex As Exception
@@ -1400,7 +1400,7 @@ Public Class ucFennofenSuppliers
 
         If IsNumber(Id) Then
             mfEditPopup = New frmFennofenSupplierDetails
-            mfEditPopup.Updated(, , Id)
+            mfEditPopup.Updated(ContactFormOpenMode.cfomAdd, 0, Id)
             CType(ParentForm, frmFMAFennofen).ShowPopup(mfEditPopup)
         End If
 

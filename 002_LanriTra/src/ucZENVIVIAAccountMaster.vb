@@ -40,7 +40,7 @@ Partial Public Class ucFMAAccountMaster
         With tjtxtAccountName_0
             If .Text.Trim.Length = 0 Then
                 .SetFocus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                 Return False
             End If
         End With
@@ -54,11 +54,11 @@ Partial Public Class ucFMAAccountMaster
             ' as missing.
             If .SelectedValue Is Nothing Then
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                 Return False
             ElseIf Not .FMAValidated Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                 Return False
             End If
 
@@ -73,11 +73,11 @@ Partial Public Class ucFMAAccountMaster
         With tjtxtAddressLine_10
             If .Text.Trim.Length = 0 Then
                 .Focus()
-                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                Msg = LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                 Return False
             ElseIf .Text.Contains(":") Then
                 .SetFocus()
-                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                 Return False
             End If
         End With
@@ -91,7 +91,7 @@ Partial Public Class ucFMAAccountMaster
             With tjtxtAddressLine(i, 10)
                 If .Text.Trim.Length <> 0 AndAlso .Text.Contains(":") Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                     Return False
                 End If
             End With
@@ -105,7 +105,7 @@ Partial Public Class ucFMAAccountMaster
             If .SelectedValue IsNot Nothing Then
                 If Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                     Return False
                 End If
             End If
@@ -117,7 +117,7 @@ Partial Public Class ucFMAAccountMaster
             If .SelectedValue IsNot Nothing Then
                 If Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                     Return False
                 End If
 
@@ -125,7 +125,7 @@ Partial Public Class ucFMAAccountMaster
                 ' the check fail.
                 If tjtxtTaxNumber_0.Text.Trim.Length = 0 Then
                     ' v.a.t. number not entered
-                    vWarning(1) = LGS("W53-WARN-NO-VAT", "WARNING: v.a.t. registration number required", TextSuffixes.None, "", "", False, False, Nothing)
+                    vWarning(1) = LGS("W53-WARN-NO-VAT", "WARNING: v.a.t. registration number required", TextSuffixes.tsNone, "", "", False, False, Nothing)
                 End If
             End If
         End With
@@ -136,7 +136,7 @@ Partial Public Class ucFMAAccountMaster
             If .SelectedValue IsNot Nothing Then
                 If Not .FMAValidated Then
                     .SetFocus()
-                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.None, sLbl, "", False, False, Nothing)
+                    Msg = LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, sLbl, "", False, False, Nothing)
                     Return False
                 End If
             End If

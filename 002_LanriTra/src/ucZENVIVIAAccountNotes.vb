@@ -141,7 +141,7 @@ Public Class ucFMAAccountNotes
 
             Initialised = True
         Catch ex As Exception
-            MsgBoxTJ("An error occurred while loading tab.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+            MsgBoxTJ("An error occurred while loading tab.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
         End Try
     End Function
 
@@ -257,7 +257,7 @@ Public Class ucFMAAccountNotes
             Cursor = Cursors.Default
             Return True
         Catch ex As Exception
-            MsgBoxTJ("An error occurred while searching for Account Notes.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+            MsgBoxTJ("An error occurred while searching for Account Notes.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
             Cursor = Cursors.Default
         End Try
     End Function
@@ -276,9 +276,9 @@ Public Class ucFMAAccountNotes
                 AddToEventsLog(gApp.SessionNumber,
                                gApp.CurrentZENVIVIAUser.UserID,
                                "APPS",
-                               EventsRecType.Maintenance,
+                               EventsRecType.ertFunctionStartOrEnd,
                                mLogDescription,
-                               EventsStartEnd.Neither)
+                               EventsStartEnd.eseOther)
                 mEx = mClass.SaveData(tjtxtAccount.Text, Note)
 
             ElseIf AccNoteId > 0 Then
@@ -302,7 +302,7 @@ Public Class ucFMAAccountNotes
 
             Return True
         Catch ex As Exception
-            MsgBoxTJ("An error occurred while saving Account Notes.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, ex:=ex)
+            MsgBoxTJ("An error occurred while saving Account Notes.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=ex)
         End Try
     End Function
 

@@ -149,6 +149,14 @@ Namespace C1.Win.C1FlexGrid
                 End If
             Next
             close(existing)
+            ' A grand total stands over no data rows too (total 0): one node row, reused by later calls.
+            If groups.Count = 0 AndAlso groupFrom < 0 Then
+                Dim nodeRow As Integer = -1
+                For r As Integer = mRows.Fixed To lastData
+                    If mRows(r).mIsNode AndAlso mRows(r).mLevel = level Then nodeRow = r
+                Next
+                groups.Add({lastData + 1, lastData, nodeRow})
+            End If
             ' Work from the bottom up so inserted rows do not move the groups still to do.
             For g As Integer = groups.Count - 1 To 0 Step -1
                 Dim first As Integer = groups(g)(0), last As Integer = groups(g)(1), nodeIndex As Integer = groups(g)(2)
@@ -156,8 +164,8 @@ Namespace C1.Win.C1FlexGrid
                 For r As Integer = first To last
                     If Not mRows(r).mIsNode Then dataRow = r : Exit For
                 Next
-                If dataRow < 0 Then Continue For
-                Dim dataSource As Row = mRows(dataRow)
+                If dataRow < 0 AndAlso groupFrom >= 0 Then Continue For
+                Dim dataSource As Row = If(dataRow >= 0, mRows(dataRow), Nothing)
                 Dim node As Row
                 If nodeIndex >= 0 Then
                     node = mRows(nodeIndex)

@@ -599,6 +599,11 @@ Namespace C1.Win.C1FlexGrid
                 Return mStyles("Highlight")
             End Get
         End Property
+        Public ReadOnly Property EmptyArea As CellStyle
+            Get
+                Return mStyles("EmptyArea")
+            End Get
+        End Property
         ''' <summary>Adds a style of that name (or returns the one already there), optionally with BasedOn's settings.</summary>
         Public Function Add(name As String) As CellStyle
             Return Add(name, Nothing)

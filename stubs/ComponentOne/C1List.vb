@@ -305,6 +305,18 @@ Namespace C1.Win.C1List
 
         ''' <summary>Rebuilds Columns and Splits(0).DisplayColumns from the bound data's columns.</summary>
         Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            RebuildColumns()
+            MyBase.OnDataSourceChanged(e)
+        End Sub
+
+        ''' <summary>Binding a source selects its first row before DataSourceChanged is raised: the
+        ''' columns are there for the selection's handlers too.</summary>
+        Protected Overrides Sub OnSelectedValueChanged(e As EventArgs)
+            RebuildColumns()
+            MyBase.OnSelectedValueChanged(e)
+        End Sub
+
+        Private Sub RebuildColumns()
             Dim names As New List(Of String)
             Dim props As PropertyDescriptorCollection = Nothing
             Dim typed As ITypedList = TryCast(BoundList(), ITypedList)
@@ -324,7 +336,6 @@ Namespace C1.Win.C1List
                     mSplits(0).DisplayColumns.List.Add(New C1DisplayColumn(Me, c))
                 Next
             End If
-            MyBase.OnDataSourceChanged(e)
         End Sub
 
         ''' <summary>The bound list: a DataView for a DataTable, or the list itself.</summary>

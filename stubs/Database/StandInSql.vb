@@ -5,8 +5,8 @@
 ' or would read otherwise: Oracle (+) outer joins, CAST AS NUMBER/NUMERIC, TO_CHAR of a number,
 ' one-argument TO_DATE, date minus date in days, BEGIN INSERT ... RETURNING c INTO ?; END; and,
 ' for the SQL Server paths, @name parameters, TOP n, [names], ISNULL(a, b), CONVERT(type, x),
-' SET ? = SCOPE_IDENTITY() and + joining strings. What MariaDB lacks as functions (TO_DATE,
-' TRANSLATE, GETDATE, LEN, ...) start-db.sh creates instead.
+' SET ? = SCOPE_IDENTITY(), + joining strings and BEGIN/COMMIT TRANSACTION. What MariaDB lacks
+' as functions (TO_DATE, TRANSLATE, GETDATE, LEN, ...) start-db.sh creates instead.
 Imports System.Data.Common
 Imports System.Data.Odbc
 Imports System.Text
@@ -245,6 +245,7 @@ Namespace Global.System.Data.OleDb
             Dim ordinal As Integer = 0
             Dim tokens As List(Of SqlToken) = Tokenize(sql, 0, ordinal, named)
             RewriteScope(tokens, connection)
+            Transactions(tokens)
             ReturningInto(tokens, plan)
             ScopeIdentity(tokens, plan)
             Dim sb As New StringBuilder()
@@ -406,7 +407,7 @@ Namespace Global.System.Data.OleDb
             OuterJoins(tokens, connection)
         End Sub
 
-        ''' <summary>Function-call forms: CAST AS NUMBER/NUMERIC, TO_CHAR of a number, TO_DATE with
+        ''' <summary>Function-call forms: CAST AS NUMBER/NUMERIC/BIT, TO_CHAR of a number, TO_DATE with
         ''' one argument, ISNULL with two, CONVERT(type, x).</summary>
         Private Shared Sub Functions(tokens As List(Of SqlToken))
             For i As Integer = 0 To tokens.Count - 1
@@ -425,6 +426,8 @@ Namespace Global.System.Data.OleDb
                             g.Items(s(k + 1)).Text = If(hasSize, "DECIMAL", If(g.Items(s(k + 1)).IsWord("NUMBER"), "DECIMAL(38,10)", "DECIMAL(38)"))
                         ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("VARCHAR", "NVARCHAR") AndAlso Not (k + 2 < s.Count AndAlso g.Items(s(k + 2)).Kind = "G"c) Then
                             g.Items(s(k + 1)).Text = "CHAR"
+                        ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("BIT") Then
+                            g.Items(s(k + 1)).Text = "UNSIGNED"
                         End If
                     Next
                 ElseIf t.IsWord("TO_CHAR") AndAlso args.Count = 2 AndAlso Sig(args(1)).Count = 1 AndAlso args(1)(Sig(args(1))(0)).Kind = "S"c AndAlso
@@ -494,6 +497,21 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         ''' <summary>SELECT TOP n ... becomes SELECT ... LIMIT n (at the end of that statement).</summary>
+        ''' <summary>A T-SQL batch's BEGIN TRANSACTION ... COMMIT TRANSACTION becomes START TRANSACTION; ... COMMIT.</summary>
+        Private Shared Sub Transactions(tokens As List(Of SqlToken))
+            Dim s As List(Of Integer) = Sig(tokens)
+            For k As Integer = 0 To s.Count - 2
+                If tokens(s(k + 1)).IsWord("TRANSACTION", "TRAN") Then
+                    If tokens(s(k)).IsWord("BEGIN") Then
+                        tokens(s(k)).Text = "START"
+                        tokens(s(k + 1)).Text = "TRANSACTION;"
+                    ElseIf tokens(s(k)).IsWord("COMMIT") Then
+                        tokens(s(k + 1)).Text = ""
+                    End If
+                End If
+            Next
+        End Sub
+
         Private Shared Sub Top(tokens As List(Of SqlToken))
             Dim s As List(Of Integer) = Sig(tokens)
             For k As Integer = 0 To s.Count - 3

@@ -1,0 +1,194 @@
+Imports System.Reflection
+Imports LanriTra
+
+''' <summary>
+''' The enquiry and master-data jobs: the host starts each through its function code and the screen
+''' does its main work against the database stand-in (stubs/Database/start-db.sh, company 001).
+''' </summary>
+<Collection("gApp")>
+Public Class EnquiryJobsTests
+
+    ''' <summary>What the host has written to its log (replies, SendDataToFMA, SendDataToFMAPrompt).</summary>
+    Private Shared Function HostLog(host As FMAClient.frmFMAClient) As String
+        Return host.Controls.OfType(Of TextBox)().Single(Function(t) t.Multiline).Text
+    End Function
+
+    Private Shared Sub Click(parent As Control, buttonName As String)
+        CType(parent.Controls.Find(buttonName, True).Single(), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub PreLoadFMAAppsPreparesEveryMethodInTheBackground()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            host.FMAApps.PreLoadFMAApps()
+            ' The pre-load thread walks every type of the assembly: all of them must load.
+            Assert.NotEmpty(GetType(FMAClient_Interface).Assembly.GetTypes())
+            Threading.Thread.Sleep(2000)
+            Assert.True(host.FMAApps.IsRunning)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TestCommunicateRunsTheDeveloperPanel()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            Dim shown As Form = Nothing
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        shown = Application.OpenForms.OfType(Of frmFMATest)().FirstOrDefault()
+                                        If shown IsNot Nothing Then closer.Stop() : shown.Close()
+                                    End Sub
+            closer.Start()
+            host.FMAApps.Test_Communicate()
+            Assert.NotNull(shown)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnknownCodeOpensNothingAndRepliesOne()
+        Dim host = StartHost()
+        Try
+            Dim before As Integer = Application.OpenForms.Count
+            Assert.Equal("1", host.SendCode("CHISTC"))
+            Assert.Equal(before, Application.OpenForms.Count)
+            Assert.True(host.FMAApps.IsRunning)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SearchReturnsTheChosenAccountToTheFMAPrompt()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("SEARCH00001            Widget"))
+            Dim search = WaitFor(Of ucFMASearch)()
+            Assert.NotNull(search)
+            Assert.Equal("Widget", search.SearchString)
+            search.btnFindNow_Click(search, EventArgs.Empty)
+            Application.DoEvents()
+            Assert.True(search.fgData.Rows.Count > search.fgData.Rows.Fixed)
+            GetType(ucFMASearch).GetMethod("SendField", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(search, Nothing)
+            Assert.Contains("SendDataToFMAPrompt: 1000205 (mode 0, type 0)", HostLog(host))
+            Assert.False(search.FindForm().Visible)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorksheetOrganiserOffersTheBalanceDataSets()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FMAWSO  DB"))
+            Dim wso = WaitFor(Of ucWSODataSets)()
+            Assert.NotNull(wso)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedExportSendsTheChosenColumnsBackToFMA()
+        Dim host = StartHost()
+        Try
+            Dim columns As String = "003" &
+                "Company                       001001" &
+                "Company Name                  002002" &
+                "Account Number                003003" & "002"
+            Assert.Equal("", host.SendCode("ADVEXPT 001" & New String("h"c, 80) & columns))
+            Assert.NotNull(WaitFor(Of ucFMAAdvancedExport)())
+            Assert.Equal("1", host.SendCode("ADVEXPT 002"))
+            Assert.Contains("SendDataToFMA: 002E", HostLog(host))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub YearlyTransactionReportOffersTheCompanysYears()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FRTRANS D"))
+            Dim report = WaitFor(Of ucFMAYearlyTransactionReport)()
+            Assert.NotNull(report)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ViewPdfShowsTheVouchersDocument()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("VIEWPDF 907280001807000083920221029"))
+            Assert.NotNull(WaitFor(Of ucFMAPDFViewer)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FixedAssetMasterOpens()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FAMAST  A"))
+            Assert.NotNull(WaitFor(Of ucFMAFAMaster)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FixedAssetAdditionalDataControlOpens()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FAMASTF A"))
+            Assert.NotNull(WaitFor(Of ucFMAFAFlexData)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FixedAssetImportOpens()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FAMASTS  "))
+            Assert.NotNull(WaitFor(Of ucFMAFAImport)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MasterDataLogEnquiryOpens()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("LGMAST"))
+            Assert.NotNull(WaitFor(Of ucLogEnquiry)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyRateImportOpens()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("CURRIMP   4 "))
+            Assert.NotNull(WaitFor(Of ucImportCurrencyRates)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,91 @@
+Imports LanriTra
+
+''' <summary>
+''' The master-data jobs through their screens and the screens' data classes: account master
+''' (ACMAST, ucFMAAccountMaster + clsFMAAccountMaster), analysis codes (ANMAST,
+''' ucFMAAnalysisCodeMaster + clsFMAAnalysisCodeMaster) and account notes (ACCNOTES,
+''' ucFMAAccountNotes + clsFMAAccountNotes). Needs the database stand-in (stubs/Database/start-db.sh)
+''' and its seeded company 001.
+''' </summary>
+<Collection("gApp")>
+Public Class MasterDataTests
+
+    Private Const Company As String = "001"
+
+    Public Sub New()
+        modAppPublic.gApp = New StatementControlTestApp
+    End Sub
+
+    ''' <summary>The company object the container puts in a screen's Tag.</summary>
+    Public Class MasterDataCompany
+        Public Number As String = Company
+        Public Name As String = "Stand-in Company Ltd"
+        Public DecimalPlaces As Integer = 2
+    End Class
+
+    ''' <summary>The screen's data class, as the screen made it in Initialised.</summary>
+    Private Shared Function DataClass(Of T)(Screen As Control) As T
+        Return CType(Screen.GetType().GetField("mClass", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Screen), T)
+    End Function
+
+    <Fact>
+    Public Sub ANewNominalAccountIsSavedAndReadBack()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
+        Dim screen As New ucFMAAccountMaster With {.Tag = New MasterDataCompany}
+        Assert.True(screen.Initialised(False, "", "N", "000"))
+        Dim account As clsFMAAccountMaster = DataClass(Of clsFMAAccountMaster)(screen)
+
+        account.NewAccount = True
+        account.LedgerNo = "0"
+        account.AccountNo = "0.999901"
+        screen.tjtxtAccountName_1.Text = "Travel expenses"
+        Assert.Null(account.SaveData())
+
+        account.NewAccount = False
+        account.AccountNo = "0999901"
+        Assert.Equal("Travel expenses", account.GetOrigValue("ACCOUNT_NAME"))
+        Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901' AND DATA_FIELD = 'ACCOUNT_NAME'"))
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
+        modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901'")
+    End Sub
+
+    <Fact>
+    Public Sub ANewCostCentreIsSavedUnderItsKeyAndFoundAgain()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       99901'")
+        Dim screen As New ucFMAAnalysisCodeMaster With {.Tag = New MasterDataCompany}
+        Assert.True(screen.Initialised(False, "", "C", "000"))
+        Dim code As clsFMAAnalysisCodeMaster = DataClass(Of clsFMAAnalysisCodeMaster)(screen)
+
+        code.NewCode = True
+        screen.tjtxtAnalysisCode.Text = "99901"
+        screen.tjtxtAnalysisName.Text = "Workshop"
+        Assert.Null(code.SaveData())
+
+        Assert.True(code.CodeExists("99901"))
+        Assert.Equal("Workshop", modDatabase.GetField("SELECT ANALYSIS_CD_NAME FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       99901'").Trim())
+        Assert.Equal("99901", modDatabase.GetField("SELECT SUBSTR(G03_DBKEY,12,5) FROM EUROBS.ESPG03D WHERE SUBSTR(ANALYSIS_TYPE_ST,1,1) = 'C' AND ANALYSIS_CD_NAME LIKE 'Workshop%'"))
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       99901'")
+    End Sub
+
+    <Fact>
+    Public Sub ANoteIsSavedActiveUnderTheAccountWithoutDots()
+        modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1999901'")
+        Dim screen As New ucFMAAccountNotes With {.Tag = New MasterDataCompany}
+        Dim notes As New clsFMAAccountNotes
+        notes.Initialise(screen, Company)
+
+        Assert.Null(notes.SaveData("1.999901", "Call back on Monday"))
+
+        Dim saved As DataView = modDatabase.GetView("SELECT NOTE, STATUS, CREATED_BY, ACCOUNT_NOTE_ID FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1999901'")
+        Assert.Equal(1, saved.Count)
+        Assert.Equal("Call back on Monday", saved(0)("NOTE"))
+        Assert.Equal(CInt(ucFMAAccountNotes.mStatus.Active), CInt(saved(0)("STATUS")))
+        Assert.Equal("TST", CStr(saved(0)("CREATED_BY")).Trim())
+
+        ' Deleting marks the note deleted and keeps it.
+        Assert.Null(notes.SaveData(AccNoteId:=CInt(saved(0)("ACCOUNT_NOTE_ID"))))
+        Assert.Equal(CStr(CInt(ucFMAAccountNotes.mStatus.Deleted)), modDatabase.GetField("SELECT STATUS FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1999901'"))
+        modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1999901'")
+    End Sub
+
+End Class
