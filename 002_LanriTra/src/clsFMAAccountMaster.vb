@@ -4,8 +4,9 @@
 ''' account that is loaded and its stored values, and saves, copies and deletes accounts through the
 ''' table classes clsESPG01 (+ clsMASAS records) for subledger and company accounts and clsESPG01N
 ''' for nominal accounts, next account numbers through clsESPPAR (T.95) and the change log through
-''' clsLogACCOUNTS. The table classes call back into this class (GetValue, DataChanged, UpdateMasas,
-''' AddToLog, GetCurrencyCode, IsProject ...), which hands the screen values on from the parent.
+''' clsLogACCOUNTS. The table classes call back into this class late-bound, so those members are
+''' Public (GetValue, DataChanged, UpdateMasas, AddToLog, GetCurrencyCode, IsProject ...); it hands
+''' the screen values on from the parent.
 ''' </summary>
 Public Class clsFMAAccountMaster
 
@@ -132,7 +133,7 @@ Public Class clsFMAAccountMaster
     End Set
   End Property
 
-  Friend Property NewAccount As Boolean
+  Public Property NewAccount As Boolean
     Get
       Return mblnNewAccount
     End Get
@@ -186,7 +187,7 @@ Public Class clsFMAAccountMaster
       Return mstrAccrualLedger
     End Get
   End Property
-  Friend ReadOnly Property BankCodeIBAN As Integer
+  Public ReadOnly Property BankCodeIBAN As Integer
     Get
       Return mintBankCodeIBAN
     End Get
@@ -234,7 +235,7 @@ Public Class clsFMAAccountMaster
 
   ''' <summary>
   ''' Loads the stored row of AccountNo: ESPG01N for nominal accounts, ESPG01 (with its MASAS
-  ''' records) for the others.
+  ''' records and bank details) for the others.
   ''' </summary>
   Private Sub RefreshAccount()
     If mstrAccountNo.Length = 0 Then
@@ -243,6 +244,8 @@ Public Class clsFMAAccountMaster
       mdvAccount = mNominal.GetDataView(DBKey)
     Else
       mdvAccount = mMaster.GetDataView(DBKey)
+      ' The bank code boxes follow the loaded account's bank country.
+      If mdvAccount.Count > 0 Then RefreshBankDetails(CNullStr(mdvAccount.Item(0).Item("BANK_COUNTRY")), "", ",", ";")
     End If
   End Sub
 
@@ -273,11 +276,11 @@ Public Class clsFMAAccountMaster
   ''' <summary>
   ''' Old value (ValueFrom) and screen value (ValueTo) of a column, from the parent's panels.
   ''' </summary>
-  Friend Function GetValue(ByVal ColName As String, ByRef ValueFrom As String, ByRef ValueTo As String) As Boolean
+  Public Function GetValue(ByVal ColName As String, ByRef ValueFrom As String, ByRef ValueTo As String) As Boolean
     Return mParent.GetValue(ColName, ValueFrom, ValueTo)
   End Function
 
-  Friend Function DataChanged(ByVal ColName As String) As Boolean
+  Public Function DataChanged(ByVal ColName As String) As Boolean
     Return mParent.DataChanged(ColName)
   End Function
 
@@ -286,7 +289,7 @@ Public Class clsFMAAccountMaster
   ''' names the column Value is found in (SHORT_CODE by default, or CODE), and the other column is
   ''' returned. A value not in the list is returned as it is.
   ''' </summary>
-  Friend Function GetCurrencyCode(ByVal Value As String, Optional ByVal Column As String = "SHORT_CODE") As String
+  Public Function GetCurrencyCode(ByVal Value As String, Optional ByVal Column As String = "SHORT_CODE") As String
     Dim strOther As String = If(Column = "CODE", "SHORT_CODE", "CODE")
     If mdtCurrency Is Nothing Then Return Value
     For Each dr As DataRow In mdtCurrency.Rows
@@ -451,22 +454,22 @@ Public Class clsFMAAccountMaster
   ''' centre, B/b both, 3 project with optional cost centre, 5 cost centre with optional project, E
   ''' either, A A-code, F fixed asset; lower case makes the code optional.
   ''' </summary>
-  Friend Function IsProject(ByVal AnalysisType As String) As Boolean
+  Public Function IsProject(ByVal AnalysisType As String) As Boolean
     Select Case CNullStr(AnalysisType)
       Case "P", "p", "B", "b", "3", "5", "E" : Return True
       Case Else : Return False
     End Select
   End Function
-  Friend Function IsCostCentre(ByVal AnalysisType As String) As Boolean
+  Public Function IsCostCentre(ByVal AnalysisType As String) As Boolean
     Select Case CNullStr(AnalysisType)
       Case "C", "c", "B", "b", "3", "5", "E" : Return True
       Case Else : Return False
     End Select
   End Function
-  Friend Function IsACode(ByVal AnalysisType As String) As Boolean
+  Public Function IsACode(ByVal AnalysisType As String) As Boolean
     Return CNullStr(AnalysisType).ToUpper = "A"
   End Function
-  Friend Function IsFixedAsset(ByVal AnalysisType As String) As Boolean
+  Public Function IsFixedAsset(ByVal AnalysisType As String) As Boolean
     Return CNullStr(AnalysisType).ToUpper = "F"
   End Function
 
@@ -582,14 +585,14 @@ Public Class clsFMAAccountMaster
   ''' <summary>
   ''' Sends the packed MASAS record RecNo of the account being saved; an empty Value removes it.
   ''' </summary>
-  Friend Function UpdateMasas(ByVal RecNo As Integer, ByVal Value As String) As Boolean
+  Public Function UpdateMasas(ByVal RecNo As Integer, ByVal Value As String) As Boolean
     Return mMasas.UpdateChanges(Me, mdsData.Tables("Masas"), DBKey, RecNo, Value)
   End Function
 
   ''' <summary>
   ''' Adds a QUAVAREX.LOG_ACCOUNTS row to the Log table of the save, copy or delete under way.
   ''' </summary>
-  Friend Sub AddToLog(ByVal LogType As clsLogACCOUNTS.LogTypes, Optional ByVal DataField As String = "", Optional ByVal DataType As String = "", Optional ByVal ValueFrom As Object = Nothing, Optional ByVal ValueTo As Object = Nothing)
+  Public Sub AddToLog(ByVal LogType As clsLogACCOUNTS.LogTypes, Optional ByVal DataField As String = "", Optional ByVal DataType As String = "", Optional ByVal ValueFrom As Object = Nothing, Optional ByVal ValueTo As Object = Nothing)
     mLog.AddToLog(mdsData.Tables("Log"), LogType, LogFile, mstrAccountNo, mdatUpdated, DataField, ValueFrom, ValueTo)
   End Sub
 

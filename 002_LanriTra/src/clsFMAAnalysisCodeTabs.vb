@@ -48,7 +48,6 @@ Public Class clsFMAAnalysisCodeTabs
     mLog = New clsLogANALYSIS
     mLog.Initialise(Company, gApp.SessionNumber, gApp.CurrentFMAUser.UserID, gApp.CurrentFMAUser.RealName, MenuNo)
     mstrThisYear = CNullStr(GetField(SQLSpecificDB("SELECT T94_THIS_YEAR FROM FMAVIEW.T94_VIEW WHERE T94_CO = '" & Replace(mstrCompany, "'", "''") & "'"))).Trim
-    If Not IsNumeric(mstrThisYear) Then mstrThisYear = CStr(Today.Year)
   End Sub
 
   Friend WriteOnly Property Cycle As String
@@ -73,12 +72,14 @@ Public Class clsFMAAnalysisCodeTabs
   End Property
   Friend ReadOnly Property LastYear As String
     Get
-      Return Right("0000" & CStr(CInt(mstrThisYear) - 1), mstrThisYear.Length)
+      If Not IsNumericTJ(mstrThisYear) Then Return ""
+      Return CStr(CDbl(mstrThisYear) - 1)
     End Get
   End Property
   Friend ReadOnly Property PrevYear As String
     Get
-      Return Right("0000" & CStr(CInt(mstrThisYear) - 2), mstrThisYear.Length)
+      If Not IsNumericTJ(mstrThisYear) Then Return ""
+      Return CStr(CDbl(mstrThisYear) - 2)
     End Get
   End Property
 

@@ -611,6 +611,12 @@ Namespace C1.Win.C1FlexGrid
             If mRows(row).CellChecks.TryGetValue(mCols(col), chk) Then Return chk
             Dim v As Object = GetData(row, col)
             If TypeOf v Is Boolean Then Return If(CBool(v), CheckEnum.Checked, CheckEnum.Unchecked)
+            ' A column given the Boolean type shows its values (0/1 from the data) as check boxes.
+            If mCols(col).DataType Is GetType(Boolean) AndAlso row >= mRows.Fixed AndAlso Not mRows(row).mIsNode Then
+                Dim b As Boolean = False
+                If v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso Not Boolean.TryParse(v.ToString, b) AndAlso IsNumeric(v) Then b = CDec(v) <> 0
+                Return If(b, CheckEnum.Checked, CheckEnum.Unchecked)
+            End If
             Return CheckEnum.None
         End Function
         Public Sub SetCellCheck(row As Integer, col As Integer, check As CheckEnum)

@@ -39,6 +39,7 @@ Namespace Global.System.Data.OleDb
         Public Bind As New List(Of Object)       ' Integer ordinals of ? or String names of @x
         Public OutputKey As Object               ' ordinal or name of the output parameter
         Public OutputMode As Integer             ' 0 none, 1 value of RETURNING, 2 LAST_INSERT_ID()
+        Public Batch As Boolean                  ' more than one statement
     End Class
 
     Friend NotInheritable Class StandInSql
@@ -157,7 +158,12 @@ Namespace Global.System.Data.OleDb
                     End Using
                     Return n
                 Case Else
-                    Return cmd.ExecuteNonQuery()
+                    If Not plan.Batch Then Return cmd.ExecuteNonQuery()
+                    ' The driver runs a batch's statements one by one as their results are read.
+                    Using r As OdbcDataReader = cmd.ExecuteReader()
+                        While r.NextResult() : End While
+                        Return r.RecordsAffected
+                    End Using
             End Select
         End Function
 
@@ -246,6 +252,9 @@ Namespace Global.System.Data.OleDb
             Dim tokens As List(Of SqlToken) = Tokenize(sql, 0, ordinal, named)
             RewriteScope(tokens, connection)
             Transactions(tokens)
+            Dim s As List(Of Integer) = Sig(tokens)
+            plan.Batch = s.FindIndex(Function(k) tokens(k).Kind = "P"c AndAlso tokens(k).Text = ";") < s.Count - 1 AndAlso
+                         s.Exists(Function(k) tokens(k).Kind = "P"c AndAlso tokens(k).Text = ";")
             ReturningInto(tokens, plan)
             ScopeIdentity(tokens, plan)
             Dim sb As New StringBuilder()

@@ -89,8 +89,10 @@ Public Class frmFMAClient
         End If
     End Sub
 
-    Private Sub frmFMAClient_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If mFMAApps IsNot Nothing Then mFMAApps.Quit()
+    ''' <summary>The applications end once the host window has gone, so that Quit finds only their
+    ''' own windows still open.</summary>
+    Private Sub frmFMAClient_HandleDestroyed(sender As Object, e As EventArgs) Handles Me.HandleDestroyed
+        If mFMAApps IsNot Nothing AndAlso Not RecreatingHandle Then mFMAApps.Quit()
     End Sub
 
 End Class

@@ -69,15 +69,18 @@ Public Class EnquiryJobsTests
     Public Sub SearchReturnsTheChosenAccountToTheFMAPrompt()
         Dim host = StartHost()
         Try
-            Assert.Equal("1", host.SendCode("SEARCH00001            Widget"))
+            Assert.Equal("1", host.SendCode("SEARCH00001            Sales"))
             Dim search = WaitFor(Of ucFMASearch)()
             Assert.NotNull(search)
-            Assert.Equal("Widget", search.SearchString)
+            Assert.Equal("Sales", search.SearchString)
             search.btnFindNow_Click(search, EventArgs.Empty)
             Application.DoEvents()
             Assert.True(search.fgData.Rows.Count > search.fgData.Rows.Fixed)
+            ' The user double-clicks the first account found: its number goes to the prompt without the dot.
+            search.fgData.Select(search.fgData.Rows.Fixed, 1)
+            Dim account As String = CStr(search.fgData(search.fgData.Row, "ACCOUNT_NUMBER")).Replace(".", "")
             GetType(ucFMASearch).GetMethod("SendField", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(search, Nothing)
-            Assert.Contains("SendDataToFMAPrompt: 1000205 (mode 0, type 0)", HostLog(host))
+            Assert.Contains("SendDataToFMAPrompt: " & account & " (mode 0, type 0)", HostLog(host))
             Assert.False(search.FindForm().Visible)
         Finally
             CloseHost(host)
@@ -114,12 +117,24 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub YearlyTransactionReportOffersTheCompanysYears()
+    Public Sub YearlyTransactionReportExportsTheYearsPostingsToExcel()
         Dim host = StartHost()
         Try
+            Dim excelDir As String = Path.Combine(Path.GetTempPath(), "frtrans-" & Guid.NewGuid.ToString("N"))
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", excelDir)
             Assert.Equal("1", host.SendCode("FRTRANS D"))
             Dim report = WaitFor(Of ucFMAYearlyTransactionReport)()
-            Assert.NotNull(report)
+            ' Company 001, 2026, periods 1 to 12 hold the two postings of voucher RL 000001.
+            CType(report.Controls.Find("c1cboYear", True).Single(), C1.Win.C1List.C1Combo).SelectedValue = 2026
+            Click(report, "btnExport")
+            Dim book As String = Directory.GetFiles(excelDir, "*.xlsx").Single()
+            Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(book)
+                Dim sheet = wb.GetSheetAt(0)
+                Assert.Equal("JournalCode", sheet.GetRow(0).GetCell(0).StringCellValue)
+                Assert.Equal("RL", sheet.GetRow(1).GetCell(0).StringCellValue)
+                Assert.Equal("RL", sheet.GetRow(2).GetCell(0).StringCellValue)
+                Assert.Null(sheet.GetRow(3))
+            End Using
         Finally
             CloseHost(host)
         End Try

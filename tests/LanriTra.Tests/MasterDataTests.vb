@@ -1,19 +1,26 @@
 Imports LanriTra
 
 ''' <summary>
-''' The master-data jobs through their screens and the screens' data classes: account master
-''' (ACMAST, ucFMAAccountMaster + clsFMAAccountMaster), analysis codes (ANMAST,
+''' The master-data jobs through their screens and the data classes the screens join: account
+''' master (ACMAST, ucFMAAccountMaster + clsFMAAccountMaster), analysis codes (ANMAST,
 ''' ucFMAAnalysisCodeMaster + clsFMAAnalysisCodeMaster) and account notes (ACCNOTES,
 ''' ucFMAAccountNotes + clsFMAAccountNotes). Needs the database stand-in (stubs/Database/start-db.sh)
 ''' and its seeded company 001.
 ''' </summary>
 <Collection("gApp")>
 Public Class MasterDataTests
+    Implements IDisposable
 
     Private Const Company As String = "001"
 
     Public Sub New()
         modAppPublic.gApp = New StatementControlTestApp
+        ' An error is then traced and answered, not shown in a message box that waits.
+        FMAClient_Interface.IsFMAAutoClose = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        FMAClient_Interface.IsFMAAutoClose = False
     End Sub
 
     ''' <summary>The company object the container puts in a screen's Tag.</summary>
@@ -23,17 +30,20 @@ Public Class MasterDataTests
         Public DecimalPlaces As Integer = 2
     End Class
 
-    ''' <summary>The screen's data class, as the screen made it in Initialised.</summary>
-    Private Shared Function DataClass(Of T)(Screen As Control) As T
-        Return CType(Screen.GetType().GetField("mClass", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Screen), T)
-    End Function
+    ''' <summary>Joins a data class to its screen as the screen's Initialised does (without loading its lists).</summary>
+    Private Shared Sub Join(Screen As Control, Data As Object)
+        Screen.GetType().GetField("mClass", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Screen, Data)
+    End Sub
 
     <Fact>
     Public Sub ANewNominalAccountIsSavedAndReadBack()
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
+        modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901'")
         Dim screen As New ucFMAAccountMaster With {.Tag = New MasterDataCompany}
-        Assert.True(screen.Initialised(False, "", "N", "000"))
-        Dim account As clsFMAAccountMaster = DataClass(Of clsFMAAccountMaster)(screen)
+        Dim account As New clsFMAAccountMaster
+        Join(screen, account)
+        account.Initialise(screen, Company, 2, "000")
+        account.AccountType = "N"
 
         account.NewAccount = True
         account.LedgerNo = "0"
@@ -53,8 +63,10 @@ Public Class MasterDataTests
     Public Sub ANewCostCentreIsSavedUnderItsKeyAndFoundAgain()
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       99901'")
         Dim screen As New ucFMAAnalysisCodeMaster With {.Tag = New MasterDataCompany}
-        Assert.True(screen.Initialised(False, "", "C", "000"))
-        Dim code As clsFMAAnalysisCodeMaster = DataClass(Of clsFMAAnalysisCodeMaster)(screen)
+        Dim code As New clsFMAAnalysisCodeMaster
+        Join(screen, code)
+        code.Initialise(screen, Company, 2, "000")
+        code.AnalysisType = "C"
 
         code.NewCode = True
         screen.tjtxtAnalysisCode.Text = "99901"

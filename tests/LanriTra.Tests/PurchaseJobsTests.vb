@@ -42,6 +42,158 @@ Public Class PurchaseJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ImportedSupplierWorkbookIsShownWithItsHeadersAndReferenceColumn()
+        Dim workbook As String = Path.Combine(Path.GetTempPath(), "FMAIFINV_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim book As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        Dim sheet = book.CreateSheet("Invoices")
+        Dim rows()() As String = {New String() {"INVOICE", "REFERENCE_1", "AMOUNT"}, New String() {"INV-4711", "PO-4711", "120.00"}, New String() {"", "", ""}}
+        For r As Integer = 0 To rows.Length - 1
+            Dim row = sheet.CreateRow(r)
+            For c As Integer = 0 To 2
+                row.CreateCell(c).SetCellValue(rows(r)(c))
+            Next
+        Next
+        Using fs As New FileStream(workbook, FileMode.Create)
+            book.Write(fs)
+        End Using
+
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FMAIFINV0013000030"))
+            Dim import = WaitFor(Of ucImportInvoices)()
+            ' The user's choice in the file dialog.
+            Assert.True(import.ImportFromExcel(workbook))
+            Dim grid = CType(import.Controls.Find("fgData", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            ' The header row and the one invoice row: the blank row at the end is trimmed off.
+            Assert.Equal(2, grid.Rows.Count)
+            Dim reference As Integer = CInt(GetType(ucImportInvoices).GetField("mintColReference_1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(import))
+            Assert.Equal("REFERENCE_1", grid(0, reference))
+            Assert.Equal("PO-4711", grid(1, reference))
+        Finally
+            CloseHost(host)
+            File.Delete(workbook)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ApprovalWebPagesOpenInTheDefaultBrowser()
+        ' Mono hands no URL to a desktop handler, so the code takes its fallback: the default browser
+        ' registered for http. Here that is a script that notes the address it is given.
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "pinva" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim browser As String = Path.Combine(folder, "browser.exe")
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & folder & "/opened.txt""" & vbLf)
+        Process.Start("chmod", "+x " & browser).WaitForExit()
+        Dim choice = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\Shell\Associations\UrlAssociations\http\UserChoice")
+        Dim previous As Object = choice.GetValue("ProgId")
+        choice.SetValue("ProgId", "FMATestBrowser")
+        Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("FMATestBrowser\shell\open\command").SetValue(Nothing, """" & browser & """ ""%1""")
+
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("PINVA   0027000121000000001CI00000620190313"))
+            Assert.Equal("1", host.SendCode("PINVA   5  "))
+            Assert.Equal("1", host.SendCode("PINVA   EM2"))
+            Dim opened As String = Path.Combine(folder, "opened.txt")
+            Dim waitUntil As Date = Now.AddSeconds(20)
+            Do While (Not File.Exists(opened) OrElse File.ReadAllLines(opened).Length < 3) AndAlso Now < waitUntil
+                Threading.Thread.Sleep(100)
+            Loop
+            Assert.Equal({"http://localhost:8080/InvoiceApproval/Secure/InvoiceViewer.aspx?Company=001&UniqueInvoiceId=000000001&SupplierAccount=7000121",
+                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=1",
+                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=2"}, File.ReadAllLines(opened).OrderBy(Function(l) l).ToArray())
+        Finally
+            CloseHost(host)
+            Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("FMATestBrowser")
+            If previous Is Nothing Then choice.DeleteValue("ProgId") Else choice.SetValue("ProgId", previous)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AddedApprovalUserIsSavedAndListed()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("PINVA   3  "))
+            Dim users = WaitFor(Of ucInvUserManagement)()
+            CType(users.Controls.Find("btnAdd", True).Single(), Button).PerformClick()
+            users.Controls.Find("cbFMAUsers", True).Single().Text = "TST"
+            users.Controls.Find("cbFMAApprovers", True).Single().Text = ""
+            CType(users.Controls.Find("btnSave", True).Single(), Button).PerformClick()
+
+            Assert.Equal("Test User", modDatabase.GetField("SELECT NAME FROM CREDAP.USERS WHERE COMPANY = '001' AND FMA_USER_ID = 'TST' AND STATUS = 1"))
+            Dim grid = CType(users.Controls.Find("fgUsers", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal({"Anne Approver", "Test User"}, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Select(Function(r) CStr(grid(r, "NAME"))).ToArray())
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM CREDAP.USERS WHERE FMA_USER_ID = 'TST'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChosenApproversAndCommentAreReturnedToTheHost()
+        Dim host = StartHost()
+        Try
+            ' Approval limit applies (7), approvers of the approval web only (V), 123.45, AB1 preset.
+            Assert.Equal("", host.SendCode("PINVA   0047V00000012345AB1" & Space(12) & "Please approve".PadRight(120)))
+            Assert.Equal("", host.SendCode("PINVA   0045"))
+            Dim selection = WaitFor(Of ucInvApproverSelection)()
+            CType(selection.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+            Assert.EndsWith("SendDataToFMA: 01" & vbCrLf, HostLog(host))
+            Assert.Equal("AB1".PadRight(15) & vbCrLf & "Please approve" & vbCrLf & vbCrLf, host.SendCode("PINVA   0043"))
+            Assert.True(selection.IsDisposed)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ApprovalStatusGivesTheLastAndNextApprover()
+        Dim host = StartHost()
+        Try
+            ' Invoice 1 of supplier 1000205 is waiting at its last approver (status 30).
+            Assert.Equal("3AB1   ", host.SendCode("PINVA   0061000205000000001PI00012320260110"))
+            ' An invoice the approval web does not know.
+            Assert.Equal("9      ", host.SendCode("PINVA   0061000205000000999PI00012320260110"))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnapprovedInvoiceVouchersAreListed()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("BWOPUNE      "))
+            Dim accruals = WaitFor(Of ucExpenseAccruals)()
+            CType(accruals.Controls.Find("btnRefresh", True).Single(), Button).PerformClick()
+            Dim grid = CType(accruals.Controls.Find("fgData", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            Dim row As Integer = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) CStr(grid(r, "VOUCHER_NUMBER")) = "000123")
+            Assert.Equal("1.000205", grid(row, "ACCOUNT_NO"))
+            Assert.Equal(120D, CDec(grid(row, "OPEN_AMOUNT")))
+            Assert.Equal("Anne Approver", grid(row, "APPROVER"))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GRNEnquiryFindsTheOutstandingGoodsReceivedNote()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("GRENQ       "))
+            Dim enquiry = WaitFor(Of ucGRNEnquiry)()
+            CType(enquiry.Controls.Find("btnSearchNow", True).Single(), Button).PerformClick()
+            Dim grid = CType(enquiry.Controls.Find("fgData_1", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(grid.Rows.Fixed + 1, grid.Rows.Count)
+            Assert.Equal("0000101", grid(grid.Rows.Fixed, "GRN_NUMBER"))
+            Assert.Equal(100D, CDec(grid(grid.Rows.Fixed, "OUTSTANDING_AMT")))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>What the host window has logged: the replies and what the applications sent it.</summary>
     Private Shared Function HostLog(Host As Form) As String
         Return Host.Controls.OfType(Of TextBox)().Single(Function(t) t.Multiline).Text

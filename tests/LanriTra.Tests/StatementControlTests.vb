@@ -13,42 +13,36 @@ Public Class StatementControlTests
 
     <Fact>
     Public Sub SavingTheStatementControlsWritesTheCompanysRow()
-        Dim host As New StatementControlTestApp
-        modAppPublic.gApp = host
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
+            host.SendCode("DEBSTATEC")
 
-        Dim apps As New FMAClient_Interface
-        apps.Initialise(host)
-        apps.Communicate(False, "DEBSTATEC")
+            ' The screen initialises when it is first shown: it inserts the default row, then fills it.
+            Dim screen As Form = WaitFor(Of ucDbtrStmtParameters)().ParentForm
+            Assert.Equal("   ", modDatabase.GetField("SELECT UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'"))
 
-        Dim screen As Form = Application.OpenForms.OfType(Of frmDebtorStatementsControl)().Single()
-        ' The screen initialises when it is first shown: it inserts the default row, then fills it.
-        Dim waitUntil As Date = Now.AddSeconds(20)
-        Do While modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'") = "0" AndAlso Now < waitUntil
+            screen.Controls.Find("txtHeaderText", True).Single().Text = "Payment is due within 30 days."
+            CType(screen.Controls.Find("chkIncludeOverdueSummary", True).Single(), CheckBox).Checked = False
+            screen.ValidateChildren()
+            CType(screen.Controls.Find("btnSaveParameters", True).Single(), Button).PerformClick()
             Application.DoEvents()
-        Loop
-        Application.DoEvents()
-        Assert.Equal("   ", modDatabase.GetField("SELECT UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'"))
 
-        screen.Controls.Find("txtHeaderText", True).Single().Text = "Payment is due within 30 days."
-        CType(screen.Controls.Find("chkIncludeOverdueSummary", True).Single(), CheckBox).Checked = False
-        screen.ValidateChildren()
-        CType(screen.Controls.Find("btnSaveParameters", True).Single(), Button).PerformClick()
-        Application.DoEvents()
-
-        Dim saved As DataView = modDatabase.GetView("SELECT HEADER_TEXT, PRINT_ODUE_SMRY, UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
-        Assert.Equal(1, saved.Count)
-        Assert.Equal("Payment is due within 30 days.", saved(0)("HEADER_TEXT"))
-        Assert.Equal(0, CInt(saved(0)("PRINT_ODUE_SMRY")))
-        Assert.Equal(host.CurrentFMAUser.UserID, CStr(saved(0)("UPDATED_BY")).Trim())
-        Assert.True(screen.IsDisposed)
-
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
+            Dim saved As DataView = modDatabase.GetView("SELECT HEADER_TEXT, PRINT_ODUE_SMRY, UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
+            Assert.Equal(1, saved.Count)
+            Assert.Equal("Payment is due within 30 days.", saved(0)("HEADER_TEXT"))
+            Assert.Equal(0, CInt(saved(0)("PRINT_ODUE_SMRY")))
+            Assert.Equal("TST", CStr(saved(0)("UPDATED_BY")).Trim())
+            Assert.True(screen.IsDisposed)
+        Finally
+            CloseHost(host)
+        End Try
     End Sub
 
 End Class
 
-''' <summary>The host application object as the statement-controls path calls it.</summary>
+''' <summary>A host application object for tests that call the screens' classes directly.</summary>
 Public Class StatementControlTestApp
     Inherits DatabaseTestApp
 
