@@ -62,6 +62,18 @@ Partial Public Class DebtorStatementsControl
             "ACCOUNTS_FROM_1", "ACCOUNTS_TO_1", "ACCOUNTS_FROM_2", "ACCOUNTS_TO_2",
             "ACCOUNTS_FROM_3", "ACCOUNTS_TO_3", "ACCOUNTS_FROM_4", "ACCOUNTS_TO_4",
             "CREDIT_TYPE", "EMAIL_SUBJECT", "EMAIL_MESSAGE", "UPDATED_BY"}
+
+        ''' <summary>
+        ''' A row given back the values it already holds is unchanged: under Mono a closing form
+        ''' validates its controls and every binding writes its value into the row again.
+        ''' </summary>
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            If e.Action = Global.System.Data.DataRowAction.Change AndAlso e.Row.RowState = Global.System.Data.DataRowState.Modified AndAlso
+               Me.Columns.Cast(Of Global.System.Data.DataColumn)().All(Function(c) Equals(e.Row(c, Global.System.Data.DataRowVersion.Original), e.Row(c))) Then
+                e.Row.AcceptChanges()
+            End If
+            MyBase.OnRowChanged(e)
+        End Sub
     End Class
 
 End Class

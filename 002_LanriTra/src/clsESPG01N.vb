@@ -313,9 +313,8 @@ Public Class clsESPG01N
 	End Sub
 
 	''' <summary>
-	''' For a new account the entered value is ignored: numeric columns get 0, default-zero columns
-	''' get all zeros, and the three derived columns are built from the stored key. Other columns
-	''' keep whatever Value already held.
+	''' For a new account numeric columns first get 0 and default-zero columns all zeros, and the
+	''' three derived columns are built from the stored key; the other columns take the entered value.
 	''' </summary>
 	Sub DataSaveToSource(ColName As String, ValueIn As String, ByRef Value As Object)
 		Dim iSize As Integer = GetSize(ColName)
@@ -335,12 +334,14 @@ Public Class clsESPG01N
 				Case "COMPANY_LEDGER"
 					' Characters 1 to 4 and 5 to 10 of the key passed to InsertAccount.
 					Value = Mid(mstrG01_DBKey, 1, 4)
+					Exit Sub
 				Case "ACCOUNT_2_7"
 					Value = Mid(mstrG01_DBKey, 5, 6)
+					Exit Sub
 				Case "T89_VALUE"
 					Value = GetCombinationsValue(mstrCompanyNo, "N", mstrAccountNo, mstrAnalysisRule)
+					Exit Sub
 			End Select
-			Exit Sub
 		End If
 
 		If GetColType(ColName) = OleDbType.Numeric Then Exit Sub

@@ -2197,7 +2197,9 @@ Error_Renamed:
     Public Function PDFSelectionMoveFileBack(ByRef PDFFile As String) As Boolean
         If PDFFile.Length > 0 AndAlso System.IO.File.Exists(PDFFile) Then
             Dim strPath As String = System.IO.Path.GetDirectoryName(PDFFile)
-            If strPath.EndsWith("\Processing") Then
+            ' The folder is matched by name, whatever the path separator, so C:\Scans\Processing\a.pdf
+            ' goes back to C:\Scans\a.pdf.
+            If System.IO.Path.GetFileName(strPath).Equals("Processing") Then
                 strPath = strPath.Substring(0, strPath.Length - 10)
                 Dim strFilename As String = System.IO.Path.GetFileName(PDFFile)
                 If FileExists(strPath & System.IO.Path.GetFileName(PDFFile)) Then

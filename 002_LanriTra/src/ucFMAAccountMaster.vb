@@ -87,11 +87,9 @@ Partial Public Class ucFMAAccountMaster
     'flag indicating whether the record has been updated
     Private mblnUpdated As Boolean
     ''' <summary>
-    ''' mstrAccountNo is Nothing until assigned. Calling an instance method such as Trim on it while
-    ''' it is Nothing throws NullReferenceException, although VB's = comparison treats a Nothing
-    ''' string as equal to an empty one.
+    ''' The account in the selector; empty until one is chosen (the company record is "0000000").
     ''' </summary>
-    Private mstrAccountNo As String
+    Private mstrAccountNo As String = ""
     ''' <summary>
     ''' mstrSwitch is also Nothing until assigned, and because it is a String rather than an
     ''' enumeration, the compiler does not limit what values it can hold.

@@ -221,6 +221,7 @@ Namespace C1.Win.C1List
         Private ReadOnly mSplits As New SplitCollection
         Private mComboStyle As ComboStyleEnum = ComboStyleEnum.DropdownCombo
         Private mOpening As Boolean
+        Private mBinding As Boolean
 
         Public Property AddItemSeparator As Char = ";"c
         Public Property AutoCompletion As Boolean
@@ -309,11 +310,52 @@ Namespace C1.Win.C1List
             MyBase.OnDataSourceChanged(e)
         End Sub
 
-        ''' <summary>Binding a source selects its first row before DataSourceChanged is raised: the
-        ''' columns are there for the selection's handlers too.</summary>
+        ''' <summary>A newly bound list has no row chosen: the box stays empty until a value is set
+        ''' or the user picks one.</summary>
+        Public Shadows Property DataSource As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(value As Object)
+                mBinding = True
+                Try
+                    MyBase.DataSource = value
+                Finally
+                    mBinding = False
+                End Try
+                RebuildColumns()
+                If value IsNot Nothing AndAlso SelectedIndex >= 0 Then SelectedIndex = -1
+            End Set
+        End Property
+
+        ''' <summary>The framework's combo box selects the first row while it binds: that is no
+        ''' selection of the user's, so it raises no events.</summary>
         Protected Overrides Sub OnSelectedValueChanged(e As EventArgs)
-            RebuildColumns()
-            MyBase.OnSelectedValueChanged(e)
+            If Not mBinding Then MyBase.OnSelectedValueChanged(e)
+        End Sub
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            If Not mBinding Then MyBase.OnSelectedIndexChanged(e)
+        End Sub
+        ''' <summary>Nor does it choose a row when the display or value column is set.</summary>
+        Protected Overrides Sub OnDisplayMemberChanged(e As EventArgs)
+            Dim keep As Integer = SelectedIndex
+            mBinding = True
+            Try
+                MyBase.OnDisplayMemberChanged(e)
+            Finally
+                mBinding = False
+            End Try
+            If SelectedIndex <> keep Then SelectedIndex = keep
+        End Sub
+        Protected Overrides Sub OnValueMemberChanged(e As EventArgs)
+            Dim keep As Integer = SelectedIndex
+            mBinding = True
+            Try
+                MyBase.OnValueMemberChanged(e)
+            Finally
+                mBinding = False
+            End Try
+            If SelectedIndex <> keep Then SelectedIndex = keep
         End Sub
 
         Private Sub RebuildColumns()

@@ -3,7 +3,7 @@
 ' MariaDB ODBC driver (odbc-mariadb) through System.Data.Odbc, runs the commands there, and
 ' rewrites only those constructs of the code's SQL that MariaDB (sql_mode ORACLE) cannot parse
 ' or would read otherwise: Oracle (+) outer joins, CAST AS NUMBER/NUMERIC, TO_CHAR of a number,
-' one-argument TO_DATE, date minus date in days, BEGIN INSERT ... RETURNING c INTO ?; END; and,
+' one-argument TO_DATE, date minus date in days, an alias MariaDB reserves (AS USAGE), BEGIN INSERT ... RETURNING c INTO ?; END; and,
 ' for the SQL Server paths, @name parameters, TOP n, [names], ISNULL(a, b), CONVERT(type, x),
 ' SET ? = SCOPE_IDENTITY(), + joining strings and BEGIN/COMMIT TRANSACTION. What MariaDB lacks
 ' as functions (TO_DATE, TRANSLATE, GETDATE, LEN, ...) start-db.sh creates instead.
@@ -39,7 +39,7 @@ Namespace Global.System.Data.OleDb
         Public Bind As New List(Of Object)       ' Integer ordinals of ? or String names of @x
         Public OutputKey As Object               ' ordinal or name of the output parameter
         Public OutputMode As Integer             ' 0 none, 1 value of RETURNING, 2 LAST_INSERT_ID()
-        Public Batch As Boolean                  ' more than one statement
+        Public Parts As List(Of SqlPlan)         ' the statements of a T-SQL batch, else Nothing
     End Class
 
     Friend NotInheritable Class StandInSql
@@ -158,12 +158,20 @@ Namespace Global.System.Data.OleDb
                     End Using
                     Return n
                 Case Else
-                    If Not plan.Batch Then Return cmd.ExecuteNonQuery()
-                    ' The driver runs a batch's statements one by one as their results are read.
-                    Using r As OdbcDataReader = cmd.ExecuteReader()
-                        While r.NextResult() : End While
-                        Return r.RecordsAffected
-                    End Using
+                    If plan.Parts Is Nothing Then Return cmd.ExecuteNonQuery()
+                    ' The driver runs only the first statement of a batch with parameters, so each
+                    ' statement runs on its own, in the command's connection and transaction.
+                    Dim n As Integer = 0
+                    For Each part In plan.Parts
+                        Using one As New OdbcCommand(part.Text, cmd.Connection, cmd.Transaction)
+                            one.CommandTimeout = cmd.CommandTimeout
+                            For Each key In part.Bind
+                                one.Parameters.Add(ToOdbc(Find(parameters, key)))
+                            Next
+                            n += Math.Max(0, one.ExecuteNonQuery())
+                        End Using
+                    Next
+                    Return n
             End Select
         End Function
 
@@ -252,14 +260,35 @@ Namespace Global.System.Data.OleDb
             Dim tokens As List(Of SqlToken) = Tokenize(sql, 0, ordinal, named)
             RewriteScope(tokens, connection)
             Transactions(tokens)
-            Dim s As List(Of Integer) = Sig(tokens)
-            plan.Batch = s.FindIndex(Function(k) tokens(k).Kind = "P"c AndAlso tokens(k).Text = ";") < s.Count - 1 AndAlso
-                         s.Exists(Function(k) tokens(k).Kind = "P"c AndAlso tokens(k).Text = ";")
             ReturningInto(tokens, plan)
             ScopeIdentity(tokens, plan)
             Dim sb As New StringBuilder()
             Emit(tokens, sb, plan)
             plan.Text = sb.ToString()
+            Dim s As List(Of Integer) = Sig(tokens)
+            If plan.OutputMode = 0 AndAlso s.Count > 0 AndAlso Not tokens(s(0)).IsWord("BEGIN", "DECLARE") Then
+                ' Statements separated by ; at the top level (an anonymous block stays whole).
+                Dim parts As New List(Of SqlPlan)
+                Dim cur As New List(Of SqlToken)
+                Dim close As Action = Sub()
+                                          If Sig(cur).Count = 0 Then Return
+                                          Dim part As New SqlPlan()
+                                          Dim b As New StringBuilder()
+                                          Emit(cur, b, part)
+                                          part.Text = b.ToString()
+                                          parts.Add(part)
+                                      End Sub
+                For Each t In tokens
+                    If t.Kind = "P"c AndAlso t.Text = ";" Then
+                        close()
+                        cur = New List(Of SqlToken)
+                    Else
+                        cur.Add(t)
+                    End If
+                Next
+                close()
+                If parts.Count > 1 Then plan.Parts = parts
+            End If
             Return plan
         End Function
 
@@ -290,7 +319,9 @@ Namespace Global.System.Data.OleDb
                 ElseIf (c = "-"c AndAlso pos + 1 < s.Length AndAlso s(pos + 1) = "-"c) OrElse (c = "/"c AndAlso pos + 1 < s.Length AndAlso s(pos + 1) = "*"c) Then
                     Dim e As Integer = If(c = "-"c, s.IndexOf(vbLf, pos), s.IndexOf("*/", pos + 2))
                     pos = If(e < 0, s.Length, If(c = "-"c, e, e + 2))
-                    list.Add(New SqlToken(" "c, s.Substring(start, pos - start)))
+                    ' A comment stays as white space; MariaDB only takes -- followed by a space, so a
+                    ' line comment's text (--Fully matched) is left out.
+                    list.Add(New SqlToken(" "c, If(c = "-"c, " ", s.Substring(start, pos - start))))
                 ElseIf Char.IsWhiteSpace(c) Then
                     While pos < s.Length AndAlso Char.IsWhiteSpace(s(pos)) : pos += 1 : End While
                     list.Add(New SqlToken(" "c, s.Substring(start, pos - start)))
@@ -405,19 +436,133 @@ Namespace Global.System.Data.OleDb
             Return Tokenize(text, 0, o, False)
         End Function
 
+        ''' <summary>
+        ''' SQL Server lets a derived table refer to the columns of the query around it; MariaDB does
+        ''' not. A derived table after FROM whose WHERE holds col = OUTER.col (OUTER named outside it)
+        ''' loses that condition and returns col instead (added to its GROUP BY too); the query around
+        ''' it gets alias.col = OUTER.col, and so on outwards.
+        ''' </summary>
+        Private Shared Sub Decorrelate(tokens As List(Of SqlToken))
+            Dim s As List(Of Integer) = Sig(tokens)
+            For k As Integer = 1 To s.Count - 2
+                Dim g As SqlToken = tokens(s(k))
+                If g.Kind <> "G"c OrElse Not tokens(s(k - 1)).IsWord("FROM") OrElse tokens(s(k + 1)).Kind <> "W"c Then Continue For
+                Dim aname As String = tokens(s(k + 1)).Text
+                If tokens(s(k + 1)).IsWord("AS") AndAlso k + 2 < s.Count Then aname = tokens(s(k + 2)).Text
+                Dim gs As List(Of Integer) = Sig(g.Items)
+                If gs.Count = 0 OrElse Not g.Items(gs(0)).IsWord("SELECT") Then Continue For
+                Dim names As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+                Named(g.Items, names)
+                Dim wi As Integer = ClauseAt(g.Items, 0, "WHERE")
+                If wi < 0 Then Continue For
+                Dim we As Integer = ClauseAt(g.Items, wi + 1, "GROUP", "ORDER", "HAVING", "UNION")
+                If we < 0 Then we = g.Items.Count
+                Dim parts As New List(Of List(Of SqlToken)), cur As New List(Of SqlToken)
+                For i As Integer = wi + 1 To we - 1
+                    If g.Items(i).IsWord("AND") Then parts.Add(cur) : cur = New List(Of SqlToken) Else cur.Add(g.Items(i))
+                Next
+                parts.Add(cur)
+                Dim kept As New List(Of List(Of SqlToken)), moved As New List(Of List(Of SqlToken))
+                For Each p In parts
+                    Dim c As List(Of SqlToken) = p.Where(Function(t) t.Kind <> " "c).ToList()
+                    If c.Count = 1 AndAlso c(0).Kind = "G"c Then c = c(0).Items.Where(Function(t) t.Kind <> " "c).ToList()
+                    Dim eq As Integer = c.FindIndex(Function(t) t.Kind = "P"c AndAlso t.Text = "=")
+                    Dim inner As List(Of SqlToken) = Nothing, outer As List(Of SqlToken) = Nothing
+                    If eq > 0 Then
+                        Dim l As List(Of SqlToken) = c.GetRange(0, eq), r As List(Of SqlToken) = c.GetRange(eq + 1, c.Count - eq - 1)
+                        If IsOuter(r, names) AndAlso IsColumn(l) AndAlso Not IsOuter(l, names) Then inner = l : outer = r
+                        If IsOuter(l, names) AndAlso IsColumn(r) AndAlso Not IsOuter(r, names) Then inner = r : outer = l
+                    End If
+                    If inner Is Nothing Then kept.Add(p) : Continue For
+                    moved.Add(New List(Of SqlToken)(Words(" " & aname & "." & inner.Last().Text & " = ")).Concat(outer).ToList())
+                    Dim fi As Integer = ClauseAt(g.Items, 0, "FROM")
+                    If Not (fi = gs(1) + 1 AndAlso g.Items(gs(1)).Text = "*") Then g.Items.InsertRange(fi, Words(", " & String.Join("", inner.Select(Function(t) t.Text)) & " "))
+                    Dim gb As Integer = ClauseAt(g.Items, 0, "GROUP")
+                    If gb >= 0 Then
+                        Dim ge As Integer = ClauseAt(g.Items, gb + 1, "HAVING", "ORDER", "UNION")
+                        g.Items.InsertRange(If(ge < 0, g.Items.Count, ge), Words(", " & String.Join("", inner.Select(Function(t) t.Text)) & " "))
+                    End If
+                Next
+                If moved.Count = 0 Then Continue For
+                wi = ClauseAt(g.Items, 0, "WHERE")
+                we = ClauseAt(g.Items, wi + 1, "GROUP", "ORDER", "HAVING", "UNION")
+                If we < 0 Then we = g.Items.Count
+                Dim clause As New List(Of SqlToken)
+                For Each p In kept
+                    clause.AddRange(Words(If(clause.Count = 0, " WHERE ", " AND ")))
+                    clause.AddRange(p)
+                Next
+                clause.Add(New SqlToken(" "c, " "))
+                g.Items.RemoveRange(wi, we - wi)
+                g.Items.InsertRange(wi, clause)
+                ' The conditions go to the WHERE of the query around the derived table.
+                Dim pw As Integer = ClauseAt(tokens, s(k), "WHERE")
+                Dim cond As New List(Of SqlToken)
+                For Each m In moved
+                    cond.AddRange(m)
+                    cond.AddRange(Words(" AND "))
+                Next
+                If pw >= 0 Then
+                    tokens.InsertRange(pw + 1, cond)
+                Else
+                    cond.RemoveRange(cond.Count - 3, 3)
+                    Dim pe As Integer = ClauseAt(tokens, s(k), "GROUP", "ORDER", "HAVING", "UNION")
+                    tokens.InsertRange(If(pe < 0, tokens.Count, pe), New List(Of SqlToken)(Words(" WHERE ")).Concat(cond).Concat(Words(" ")))
+                End If
+                Decorrelate(tokens)
+                Return
+            Next
+        End Sub
+
+        ''' <summary>Index of the first of the words at this level from start, or -1.</summary>
+        Private Shared Function ClauseAt(tokens As List(Of SqlToken), start As Integer, ParamArray words() As String) As Integer
+            For i As Integer = Math.Max(start, 0) To tokens.Count - 1
+                If tokens(i).IsWord(words) Then Return i
+            Next
+            Return -1
+        End Function
+
+        ''' <summary>The words of a query that name a table, alias or column (not followed by a dot).</summary>
+        Private Shared Sub Named(tokens As List(Of SqlToken), names As HashSet(Of String))
+            Dim s As List(Of Integer) = Sig(tokens)
+            For k As Integer = 0 To s.Count - 1
+                Dim t As SqlToken = tokens(s(k))
+                If t.Kind = "G"c Then Named(t.Items, names)
+                If t.Kind = "W"c AndAlso Not (k + 1 < s.Count AndAlso tokens(s(k + 1)).Text = ".") Then names.Add(t.Text)
+            Next
+        End Sub
+
+        Private Shared Function IsColumn(c As List(Of SqlToken)) As Boolean
+            Return (c.Count = 1 AndAlso c(0).Kind = "W"c) OrElse (c.Count = 3 AndAlso c(0).Kind = "W"c AndAlso c(1).Text = "." AndAlso c(2).Kind = "W"c)
+        End Function
+
+        Private Shared Function IsOuter(c As List(Of SqlToken), names As HashSet(Of String)) As Boolean
+            Return c.Count = 3 AndAlso IsColumn(c) AndAlso Not names.Contains(c(0).Text)
+        End Function
+
         Private Shared Sub RewriteScope(tokens As List(Of SqlToken), connection As OdbcConnection)
             For Each t In tokens
                 If t.Kind = "G"c Then RewriteScope(t.Items, connection)
             Next
+            Decorrelate(tokens)
             Functions(tokens)
             DateDifference(tokens)
             Top(tokens)
             Concatenation(tokens)
             OuterJoins(tokens, connection)
+            ReservedAliases(tokens)
         End Sub
 
-        ''' <summary>Function-call forms: CAST AS NUMBER/NUMERIC/BIT, TO_CHAR of a number, TO_DATE with
-        ''' one argument, ISNULL with two, CONVERT(type, x).</summary>
+        ''' <summary>A column alias that is a reserved word in MariaDB (AS USAGE) is quoted.</summary>
+        Private Shared Sub ReservedAliases(tokens As List(Of SqlToken))
+            Dim s As List(Of Integer) = Sig(tokens)
+            For k As Integer = 1 To s.Count - 1
+                If tokens(s(k - 1)).IsWord("AS") AndAlso tokens(s(k)).IsWord("USAGE") Then tokens(s(k)).Text = """USAGE"""
+            Next
+        End Sub
+
+        ''' <summary>Function-call forms: CAST AS NUMBER/NUMERIC/BIT/BIGINT, TO_CHAR of a number, TO_DATE with
+        ''' one argument, ISNULL with two, NCHAR(code), CONVERT(type, x).</summary>
         Private Shared Sub Functions(tokens As List(Of SqlToken))
             For i As Integer = 0 To tokens.Count - 1
                 Dim t As SqlToken = tokens(i)
@@ -437,6 +582,8 @@ Namespace Global.System.Data.OleDb
                             g.Items(s(k + 1)).Text = "CHAR"
                         ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("BIT") Then
                             g.Items(s(k + 1)).Text = "UNSIGNED"
+                        ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("BIGINT", "INT", "INTEGER") Then
+                            g.Items(s(k + 1)).Text = "SIGNED"
                         End If
                     Next
                 ElseIf t.IsWord("TO_CHAR") AndAlso args.Count = 2 AndAlso Sig(args(1)).Count = 1 AndAlso args(1)(Sig(args(1))(0)).Kind = "S"c AndAlso
@@ -455,6 +602,10 @@ Namespace Global.System.Data.OleDb
                     g.Items.AddRange(Words(", NULL"))
                 ElseIf t.IsWord("ISNULL") AndAlso args.Count = 2 Then
                     t.Text = "NVL"
+                ElseIf t.IsWord("NCHAR") AndAlso args.Count = 1 Then
+                    ' SQL Server's NCHAR(code) is the character of that code point: NCHAR(10003) is a tick.
+                    t.Text = "CHAR"
+                    g.Items.AddRange(Words(" USING ucs2"))
                 ElseIf t.IsWord("CONVERT") AndAlso args.Count >= 2 AndAlso Sig(args(0)).Count >= 1 AndAlso
                        args(0)(Sig(args(0))(0)).IsWord("DATETIME", "SMALLDATETIME", "DATE", "VARCHAR", "NVARCHAR", "CHAR", "NCHAR", "INT", "INTEGER", "BIGINT", "DECIMAL", "NUMERIC", "FLOAT", "MONEY") Then
                     Dim typeTokens As List(Of SqlToken) = args(0)
@@ -509,11 +660,12 @@ Namespace Global.System.Data.OleDb
         ''' <summary>A T-SQL batch's BEGIN TRANSACTION ... COMMIT TRANSACTION becomes START TRANSACTION; ... COMMIT.</summary>
         Private Shared Sub Transactions(tokens As List(Of SqlToken))
             Dim s As List(Of Integer) = Sig(tokens)
-            For k As Integer = 0 To s.Count - 2
+            For k As Integer = s.Count - 2 To 0 Step -1
                 If tokens(s(k + 1)).IsWord("TRANSACTION", "TRAN") Then
                     If tokens(s(k)).IsWord("BEGIN") Then
                         tokens(s(k)).Text = "START"
-                        tokens(s(k + 1)).Text = "TRANSACTION;"
+                        tokens(s(k + 1)).Text = "TRANSACTION"
+                        tokens.Insert(s(k + 1) + 1, New SqlToken("P"c, ";"))
                     ElseIf tokens(s(k)).IsWord("COMMIT") Then
                         tokens(s(k + 1)).Text = ""
                     End If

@@ -42,6 +42,11 @@ Public Class frmFMAClient
             mFMAApps = New LanriTra.FMAClient_Interface
             mFMAApps.Initialise(New clsFMACApp(Me))
             Log("Initialise", If(mFMAApps.IsRunning, "running", "failed"))
+            ' The signed-on users (this session only) for the user list (USERSFMA).
+            With ConfigurationManager.AppSettings
+                mFMAApps.AddUserToList("", "", "", "", "", "", "", "", "", "")
+                mFMAApps.AddUserToList(.Item("UserID"), .Item("RealName"), "", .Item("SessionNumber"), Now.ToString("ddMMyy"), Now.ToString("HHmmss"), "FMACLIENT", Environment.UserName, "FMA", "1")
+            End With
         End If
         Dim Reply As String = mFMAApps.Communicate(True, Parameters)
         Log("Communicate " & Parameters, Reply)

@@ -1,60 +1,167 @@
 Imports LanriTra
-Imports System.Reflection
 
+''' <summary>
+''' The debtor jobs (statements, debtor item matching, reminder letters), the event log and user
+''' list enquiries, and the interface's start, status and end: the host starts each through the
+''' program's own entry points against the database stand-in (company 001, debtor 2000060 with two
+''' open invoices).
+''' </summary>
 <Collection("gApp")>
 Public Class DebtorJobsTests
 
+    ''' <summary>What the host has written to its log (replies, SendDataToFMA, AccessTerminalStream).</summary>
+    Private Shared Function HostLog(host As FMAClient.frmFMAClient) As String
+        Return host.Controls.OfType(Of TextBox)().Single(Function(t) t.Multiline).Text
+    End Function
+
     <Fact>
-    Public Sub Scratch()
+    Public Sub DebtorItemMatchingSendsTheOpenItemsToTheTerminal()
         Dim host = StartHost()
         Try
-            host.SendCode("CHISTC")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.STMT_CONTROL WHERE COMPANY = '001'")
-            host.SendCode("DEBSTATEC")
-            Dim uc = WaitFor(Of ucDbtrStmtParameters)()
-            Dim screen As Form = uc.ParentForm
-            Dim ds As DataSet = uc.dsDebtorStatementsControl
-            Console.WriteLine("A HasChanges=" & ds.HasChanges & " state=" & ds.Tables(0).Rows(0).RowState)
-            screen.Controls.Find("txtHeaderText", True).Single().Text = "Payment is due within 30 days."
-            CType(screen.Controls.Find("chkIncludeOverdueSummary", True).Single(), CheckBox).Checked = False
-            screen.ValidateChildren()
-            Console.WriteLine("B HasChanges=" & ds.HasChanges & " state=" & ds.Tables(0).Rows(0).RowState)
-            Dim closer As New Timer With {.Interval = 500}
-            AddHandler closer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms
-                                            If f.GetType().Name.Contains("MessageBox") Then Dump(ds, uc) : Console.WriteLine("MSGBOX " & f.Text & " " & String.Join("|", f.Controls.Cast(Of Control).Select(Function(c) c.Text))) : f.Close() : Exit For
-                                        Next
-                                    End Sub
-            closer.Start()
-            Dim btn = CType(screen.Controls.Find("btnSaveParameters", True).Single(), Button)
-            Console.WriteLine("btn visible=" & btn.Visible & " enabled=" & btn.Enabled & " canselect=" & btn.CanSelect)
-            Console.WriteLine("chk before=" & CType(screen.Controls.Find("chkAllowAccountBalance", True).Single(), CheckBox).Checked & " row=" & ds.Tables(0).Rows(0)("ALLOW_ACCOUNT_BALANCE").ToString)
-            If False Then AddHandler ds.Tables(0).ColumnChanged, Sub(o, ev) Console.WriteLine("COLCHANGED " & ev.Column.ColumnName & "=" & ev.ProposedValue.ToString & vbLf & Environment.StackTrace.Substring(0, 2500))
-            btn.PerformClick()
-            Application.DoEvents()
-            Console.WriteLine("disposed=" & screen.IsDisposed)
-            Dim r As DataRow = ds.Tables(0).Rows(0)
-            Console.WriteLine("C HasChanges=" & ds.HasChanges & " state=" & r.RowState & " proposed=" & r.HasVersion(DataRowVersion.Proposed))
-            uc.STMTCONTROLBindingSource.EndEdit()
-            Console.WriteLine("D HasChanges=" & ds.HasChanges & " state=" & r.RowState)
-            For Each c As DataColumn In ds.Tables(0).Columns
-                If r.RowState = DataRowState.Modified AndAlso Not Equals(r(c, DataRowVersion.Original), r(c, DataRowVersion.Current)) Then Console.WriteLine("  diff " & c.ColumnName & ": " & CStr(r(c, DataRowVersion.Original).ToString) & " -> " & r(c, DataRowVersion.Current).ToString)
-            Next
-            Console.WriteLine("DB=" & modDatabase.GetField("SELECT HEADER_TEXT FROM EUROBS.STMT_CONTROL WHERE COMPANY = '001'"))
-            FMAClient_Interface.IsFMAAutoClose = True
-            screen.Close()
-            FMAClient_Interface.IsFMAAutoClose = False
+            Assert.Equal("1", host.SendCode("DEBTORIM2000060"))
+            Dim sent As String = HostLog(host)
+            Assert.Contains("AccessTerminalStream", sent)
+            Assert.Contains("Debtor Example GmbH", sent)
+            Assert.Contains("Invoice 101", sent)
+            Assert.Contains("Invoice 102", sent)
         Finally
             CloseHost(host)
         End Try
     End Sub
-    Sub Dump(ds As DataSet, uc As Object)
-        Dim r As DataRow = ds.Tables(0).Rows(0)
-        Console.WriteLine("DUMP HasChanges=" & ds.HasChanges & " state=" & r.RowState & " proposed=" & r.HasVersion(DataRowVersion.Proposed) & " new=" & CStr(GetType(ucDbtrStmtParameters).GetField("blnNewCompany", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(uc)))
-        If r.HasVersion(DataRowVersion.Original) Then
-        For Each c As DataColumn In ds.Tables(0).Columns
-            If Not Equals(r(c, DataRowVersion.Original), r(c, DataRowVersion.Current)) Then Console.WriteLine("  diff " & c.ColumnName & ": " & r(c, DataRowVersion.Original).ToString & " -> " & r(c, DataRowVersion.Current).ToString)
-        Next
-        End If
+
+    <Fact>
+    Public Sub InitialiseRunsTheApplicationsAndQuitClosesTheirWindows()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            Dim apps As FMAClient_Interface = host.FMAApps
+            Assert.True(apps.IsRunning)
+            Assert.True(apps.IsActive)
+            Dim screen As Form = WaitFor(Of ucEventLogEnq)().ParentForm
+            Assert.Contains(screen.Text, apps.ActiveFormsList)
+            ' Initialise logged the applications' version row for the session.
+            Assert.NotEqual("0", modDatabase.GetField("SELECT COUNT(*) FROM LOGS.EVENTS WHERE SESSION_NO = '1' AND PROGNAME = 'APPS' AND DATA LIKE 'LanriTra-%'"))
+        Finally
+            CloseHost(host)
+        End Try
+        Assert.Empty(Application.OpenForms.OfType(Of frmFMAEventsLogEnquiry)())
+        Assert.Null(modAppPublic.gApp)
     End Sub
+
+    <Fact>
+    Public Sub EventLogSearchListsTheEventsOfTheChosenFunction()
+        Dim host = StartHost()
+        Try
+            host.SendCode("DEBTORIM2000060")
+            host.SendCode("EVENTLOG")
+            Dim enquiry = WaitFor(Of ucEventLogEnq)()
+            enquiry.txtData.Text = "debtorim"
+            enquiry.btnRefresh.PerformClick()
+            Dim rows As DataView = CType(enquiry.fgData.DataSource, DataView)
+            ' Start and end of the item matching just sent, today, newest first.
+            Assert.True(rows.Count >= 2)
+            Assert.All(rows.Cast(Of DataRowView)(), Sub(r) Assert.Equal("DEBTORIM", CStr(r("DATA")).Trim()))
+            Assert.Equal(Today, CDate(rows(0)("UPDATED_AT")).Date)
+            Assert.True(enquiry.btnExport.Enabled)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UserListShowsTheUsersTheHostAdded()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            host.FMAApps.AddUserToList("TS2", "Second User", "", "7", "170326", "081500", "FMACLIENT", "second", "FMA", "2")
+            host.SendCode("USERSFMA")
+            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = Application.OpenForms.OfType(Of frmFMAUsers)().Single().fgData
+            ' The host's own user (Initialise), then the one added; the heading row first.
+            Assert.Equal(3, grid.Rows.Count)
+            Assert.Equal("TST", grid(1, 0))
+            Assert.Equal("Second User", grid(2, 1))
+            Assert.StartsWith(New Date(2026, 3, 17).ToShortDateString(), CStr(grid(2, 2)))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds or 60 seconds pass.</summary>
+    Private Shared Function WaitUntil(condition As Func(Of Boolean)) As Boolean
+        Dim until As Date = Now.AddSeconds(60)
+        Do Until condition()
+            If Now > until Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>The company's statement controls: statements e-mailed, subject with the account.</summary>
+    Private Shared Sub SetStatementControls()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.STMT_CONTROL WHERE COMPANY = '001'")
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.STMT_CONTROL (COMPANY, BOOK_DATES, OVERDUE_MARKER, PRINT_LETTERHEADS, INCLUDE_PRINTED_ON_DATE, PRINT_ODUE_SMRY, INCLUDE_AS_AT_DATE, HEADER_TEXT, PRINT_ODUE_SMRY_HOME_CURR, ALLOW_ACCOUNT_BALANCE, ACCOUNT_BALANCE, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
+                               "VALUES ('001', 1, '!', 0, 1, 1, 1, 'Payment is due within 30 days.', 0, 0, 0, 1, 'Statement Account #', 'Your statement is attached.', 'TST')")
+    End Sub
+
+    <Fact>
+    Public Sub StatementRunEmailsTheDebtorsStatementAsPdf()
+        Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            SetStatementControls()
+            ' Blank first character: the statement run; 6: e-mails are not sent automatically.
+            host.SendCode("DEBSTATE 6")
+            Dim docs = WaitFor(Of ucDbtrStmtProdDocs)()
+            Assert.True(WaitUntil(Function() Not CStr(docs.Invoke(Function() docs.Version.Text)).Contains("{")))
+            docs.Invoke(Sub()
+                            docs.rbtAccountSingle.Checked = True
+                            docs.tjtxtAccountSingle.Text = "2000060"
+                            docs.btnProduceDocuments.PerformClick()
+                        End Sub)
+            Assert.True(CBool(docs.Invoke(Function() docs.dsPreview.Visible)))
+            Assert.Equal("Send", CStr(docs.Invoke(Function() docs.dsPreview.btnOK.Text)))
+            docs.Invoke(Sub() docs.dsPreview.btnOK.PerformClick())
+
+            ' The run ends back at the selection, its documents produced.
+            Assert.False(CBool(docs.Invoke(Function() docs.dsPreview.Visible)))
+            Dim drafts As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml")
+            Dim message As String = File.ReadAllText(Assert.Single(drafts))
+            Assert.Contains("accounts@debtor.example", message)
+            Assert.Contains("Statement Account 2.000060", message)
+            Assert.Contains(".pdf", message)
+        Finally
+            CloseHost(host)
+            Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewReminderTemplateIsSavedAndListed()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_NAME = 'First reminder'")
+            host.SendCode("REMINDER C")
+            Dim library = WaitFor(Of ucDbtrRmdrLettersControls)()
+            library.btnNewTemplate.PerformClick()
+            Dim template = WaitFor(Of ucDbtrRmdrLetterTemplates)()
+            Assert.True(WaitUntil(Function() Not template.Version.Text.Contains("{")))
+            template.txtLetterName.Text = "First reminder"
+            template.txtHeaderText.Text = "Our records show these items as overdue."
+            template.btnSaveParameters.PerformClick()
+            Application.DoEvents()
+
+            Dim saved As DataView = modDatabase.GetView("SELECT LETTER_ID, HEADER_TEXT, UPDATED_BY FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_NAME = 'First reminder'")
+            Assert.Equal(1, saved.Count)
+            Assert.Equal("Our records show these items as overdue.", CStr(saved(0)("HEADER_TEXT")))
+            Assert.Equal("TST", CStr(saved(0)("UPDATED_BY")).Trim())
+            Assert.True(template.IsDisposed)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
 End Class

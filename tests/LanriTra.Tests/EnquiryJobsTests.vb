@@ -125,7 +125,7 @@ Public Class EnquiryJobsTests
             Assert.Equal("1", host.SendCode("FRTRANS D"))
             Dim report = WaitFor(Of ucFMAYearlyTransactionReport)()
             ' Company 001, 2026, periods 1 to 12 hold the two postings of voucher RL 000001.
-            CType(report.Controls.Find("c1cboYear", True).Single(), C1.Win.C1List.C1Combo).SelectedValue = 2026
+            CType(report.Controls.Find("c1cboYear", True).Single(), C1.Win.C1List.C1Combo).SelectedValue = "2026"
             Click(report, "btnExport")
             Dim book As String = Directory.GetFiles(excelDir, "*.xlsx").Single()
             Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(book)
@@ -152,11 +152,19 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub FixedAssetMasterOpens()
+    Public Sub FixedAssetMasterSavesANewAsset()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("FAMAST  A"))
-            Assert.NotNull(WaitFor(Of ucFMAFAMaster)())
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'")
+            Dim master = WaitFor(Of ucFMAFAMaster)()
+            master.tjcboLedger.SelectedValue = "FA1"
+            Application.DoEvents()
+            Assert.True(master.btnAdd.Enabled)
+            Click(master, "btnAdd")
+            master.tjtxtDescription.Text = "Office desk"
+            Click(master, "btnSave")
+            Assert.Equal("Office desk", modDatabase.GetField("SELECT DESCRIPTION FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'"))
         Finally
             CloseHost(host)
         End Try

@@ -100,9 +100,9 @@ Public Class PurchaseJobsTests
             Do While (Not File.Exists(opened) OrElse File.ReadAllLines(opened).Length < 3) AndAlso Now < waitUntil
                 Threading.Thread.Sleep(100)
             Loop
-            Assert.Equal({"http://localhost:8080/InvoiceApproval/Secure/InvoiceViewer.aspx?Company=001&UniqueInvoiceId=000000001&SupplierAccount=7000121",
-                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=1",
-                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=2"}, File.ReadAllLines(opened).OrderBy(Function(l) l).ToArray())
+            Assert.Equal({"http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=1",
+                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceEnquiry.aspx?Company=001&EnquiryMode=2",
+                          "http://localhost:8080/InvoiceApproval/Secure/InvoiceViewer.aspx?Company=001&UniqueInvoiceId=000000001&SupplierAccount=7000121"}, File.ReadAllLines(opened).OrderBy(Function(l) l).ToArray())
         Finally
             CloseHost(host)
             Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("FMATestBrowser")
