@@ -398,7 +398,8 @@ Module modDatabase
             'Oracle Server
             'substring -> substr
             SQLSpecificDB = Replace(SQLSpecificDB, "SUBSTRING(", "SUBSTR(", , , vbTextCompare)
-            'upper -> nls_upper
+            'upper -> nls_upper (an nls_upper already written stays one)
+            SQLSpecificDB = Replace(SQLSpecificDB, "NLS_UPPER(", "UPPER(", , , vbTextCompare)
             SQLSpecificDB = Replace(SQLSpecificDB, "UPPER(", "NLS_UPPER(", , , vbTextCompare)
             SQLSpecificDB = Replace(SQLSpecificDB, " @@ ", " || ", , , vbTextCompare)
             'ISNULL to Oracle NVL

@@ -151,6 +151,7 @@ Public Class DebtorJobsTests
             Assert.True(WaitUntil(Function() Not template.Version.Text.Contains("{")))
             template.txtLetterName.Text = "First reminder"
             template.txtHeaderText.Text = "Our records show these items as overdue."
+            template.ParentForm.ValidateChildren()
             template.btnSaveParameters.PerformClick()
             Application.DoEvents()
 

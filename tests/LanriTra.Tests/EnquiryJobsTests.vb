@@ -163,6 +163,9 @@ Public Class EnquiryJobsTests
             Assert.True(master.btnAdd.Enabled)
             Click(master, "btnAdd")
             master.tjtxtDescription.Text = "Office desk"
+            master.tjdatAcquisition.Value = New Date(2026, 1, 15)
+            master.tjtxtCostCentre.Text = "10000"
+            master.tjdatDepStart_1.Value = New Date(2026, 2, 1)
             Click(master, "btnSave")
             Assert.Equal("Office desk", modDatabase.GetField("SELECT DESCRIPTION FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'"))
         Finally
@@ -171,11 +174,25 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub FixedAssetAdditionalDataControlOpens()
+    Public Sub FixedAssetAdditionalDataDefinesAField()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("FAMASTF A"))
-            Assert.NotNull(WaitFor(Of ucFMAFAFlexData)())
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '001' AND ASSET_LEDGER = 'FA1'")
+            Dim flexData = WaitFor(Of ucFMAFAFlexData)()
+            ' A text field "Room" of 20 characters, first on the FA1 asset screens.
+            Click(flexData, "btnAdd")
+            flexData.tjcboAssetLedger.SelectedValue = "FA1"
+            flexData.tjcboFlexType.SelectedValue = "C"
+            flexData.tjtxtFlexName.Text = "Room"
+            flexData.tjnumSequence.Value = 1
+            flexData.tjnumDataLength.Value = 20
+            Click(flexData, "btnSave")
+            Dim saved As DataView = modDatabase.GetView("SELECT ASSET_FLEX_TYPE, ASSET_FLEX_SEQ, ASSET_FLEX_LEN, STATUS FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '001' AND ASSET_LEDGER = 'FA1' AND ASSET_FLEX_NAME = 'Room'")
+            Assert.Equal(1, saved.Count)
+            Assert.Equal("C", CStr(saved(0)("ASSET_FLEX_TYPE")))
+            Assert.Equal(20, CInt(saved(0)("ASSET_FLEX_LEN")))
+            Assert.Equal(1, CInt(saved(0)("STATUS")))
         Finally
             CloseHost(host)
         End Try
@@ -193,22 +210,40 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub MasterDataLogEnquiryOpens()
+    Public Sub MasterDataLogEnquiryFindsAnAssetAmendment()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("LGMAST"))
-            Assert.NotNull(WaitFor(Of ucLogEnquiry)())
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.LOG_ASSETS (COMPANY, ASSET_LEDGER, ASSET_NUMBER, DATA_FIELD, DATA_OR_FLEX, DATA_TYPE, TO_DATA, UPDATED_AT, UPDATED_BY_ID, UPDATED_BY_NAME, UPDATE_TYPE, UPDATED_TJ) " &
+                                   "VALUES ('001', 'FA1', '000099', 'DESCRIPTION', 0, 'C', 'Log enquiry desk', SYSDATE, 'TST', 'FMA Test User', 1, 0)")
+            Dim enquiry = WaitFor(Of ucLogEnquiry)()
+            ' Fixed assets, over the default last six months; the vendor's own amendments (UPDATED_TJ) stay hidden.
+            enquiry.tjcboMasterData.SelectedValue = "3"
+            Click(enquiry, "btnFindNow")
+            Dim found As Boolean = False
+            For r As Integer = enquiry.fgData.Rows.Fixed To enquiry.fgData.Rows.Count - 1
+                If CStr(enquiry.fgData(r, "TO_DATA")) = "Log enquiry desk" Then found = True
+            Next
+            Assert.True(found)
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.LOG_ASSETS WHERE ASSET_NUMBER = '000099'")
         Finally
             CloseHost(host)
         End Try
     End Sub
 
     <Fact>
-    Public Sub CurrencyRateImportOpens()
+    Public Sub CurrencyRatesUpdateTheCompanysRateRecord()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("CURRIMP   4 "))
-            Assert.NotNull(WaitFor(Of ucImportCurrencyRates)())
+            Dim rates = WaitFor(Of ucImportCurrencyRates)()
+            ' The seeded US dollar rate (1.085) is listed; a new rate goes into its T56 record.
+            Dim row As Integer = rates.fgData.FindRow("USD", rates.fgData.Rows.Fixed, rates.fgData.Cols("CURRENCY").Index, False, True, False)
+            Assert.Equal(1.085D, CDec(rates.fgData(row, "CURR_RATE")))
+            rates.fgData(row, "NEW_RATE") = "1.1"
+            Assert.True(rates.UpdateData())
+            Assert.Equal("1.1      150126", CStr(modDatabase.GetField("SELECT PAR_DATA FROM EUROBS.ESPPAR WHERE PAR_DBKEY = '000156USD'")).TrimEnd())
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
         Finally
             CloseHost(host)
         End Try

@@ -100,4 +100,60 @@ Public Class MasterDataTests
         modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1999901'")
     End Sub
 
+    ''' <summary>Enters a value in a lookup box as the user does: typed, then validated (which looks it up).</summary>
+    Private Shared Sub Enter(Box As ucTJTextBox, Value As String)
+        Box.txtText.Text = Value
+        GetType(ucTJTextBox).GetMethod("txtText_Validated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Box, {Box.txtText, EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub AccountMasterOpensFromTheHostAndShowsTheChosenNominalAccount()
+        Dim host = StartHost()
+        Try
+            host.SendCode("ACMAST  AN")
+            Dim screen = WaitFor(Of ucFMAAccountMaster)()
+            Assert.NotNull(screen)
+            Enter(screen.tjtxtAccount, "4000000")
+            Assert.Equal("Sales", screen.tjtxtAccountName_1.Text.Trim())
+            Assert.True(screen.btnEdit.Enabled)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnalysisCodeMasterOpensFromTheHostAndShowsTheChosenCostCentre()
+        Dim host = StartHost()
+        Try
+            host.SendCode("ANMAST  AC")
+            Dim screen = WaitFor(Of ucFMAAnalysisCodeMaster)()
+            Assert.NotNull(screen)
+            Enter(screen.tjtxtCostCentre, "10000")
+            Assert.Equal("Head office", screen.tjtxtAnalysisName.Text)
+            Assert.True(screen.btnEdit.Enabled)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccountNotesOpenFromTheHostWithTheAccountsActiveNotes()
+        modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1000205'")
+        Dim host = StartHost()
+        Try
+            Dim notes As New clsFMAAccountNotes
+            notes.Initialise(New ucFMAAccountNotes With {.Tag = New MasterDataCompany}, Company)
+            Assert.Null(notes.SaveData("1.000205", "Prefers e-mail"))
+            host.SendCode("ACCNOTES0011000205")
+            Dim screen = WaitFor(Of ucFMAAccountNotes)()
+            Assert.NotNull(screen)
+            Assert.Equal(screen.fgData.Rows.Fixed + 1, screen.fgData.Rows.Count)
+            Assert.Equal("Prefers e-mail", CStr(screen.fgData(screen.fgData.Rows.Fixed, "Note")))
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1000205'")
+            CloseHost(host)
+        End Try
+    End Sub
+
 End Class

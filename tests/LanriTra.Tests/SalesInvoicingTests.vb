@@ -93,4 +93,191 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>A staged invoice for customer 1234567 of one line (net 100, VAT 2) posted to nominal 0400000.</summary>
+    Private Shared Sub StageInvoice(invoiceAmount As Decimal)
+        DeleteStagedInvoice()
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE, TAX_TYPE) VALUES ('001123456700', 'Customer Ltd', 'Customer Ltd:1 Main Street:London', 'EC1 1AA', 'GB', '1', '00', 'V1')")
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01N (G01_DBKEY, ACCOUNT_NAME, STATUS, CURRENCY_CODE) VALUES ('001040000000', 'Sales', '1', '00')")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '2026-12-01', DATE '2026-12-01', '1234567', 'V1', 2, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, AMOUNT_GROSS_ACTUAL, VAT_CODE, VAT_RATE, STATUS) VALUES (9001, 1, 'Consulting services December', 100, 2, 102, 'V1', 2, 0)")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_POSTINGS (INVOICE_ID, INVOICE_LINE_ID, INVOICE_POSTING_ID, ACCOUNT, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, BOOK_TEXT, STATUS) VALUES (9001, 1, 1, '0400000', 100, 2, 'Consulting', 0)")
+    End Sub
+
+    Private Shared Sub DeleteStagedInvoice()
+        For Each table As String In {"SALES_INVOICE_POSTINGS", "SALES_INVOICE_LINES", "SALES_INVOICES"}
+            modDatabase.ExecuteSQL("DELETE FROM FMAIF." & table & " WHERE INVOICE_ID = 9001")
+        Next
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001123456700'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001040000000'")
+        modDatabase.ExecuteSQL("DELETE FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID IN (SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567')")
+        modDatabase.ExecuteSQL("DELETE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
+    End Sub
+
+    ''' <summary>The text a PDF's pages show (PDFsharp writes Latin text as literal strings).</summary>
+    Private Shared Function PdfText(pdf As Byte()) As String
+        Using doc As SP.PdfDocument = SP.IO.PdfReader.Open(New MemoryStream(pdf), SP.IO.PdfDocumentOpenMode.Import)
+            Dim content As String = String.Concat(doc.Pages.Cast(Of SP.PdfPage).SelectMany(Function(p) p.Contents.Elements.OfType(Of SP.Advanced.PdfReference)).Select(
+                Function(r) Text.Encoding.GetEncoding(1252).GetString(DirectCast(r.Value, SP.PdfDictionary).Stream.UnfilteredValue)))
+            Return String.Join(vbLf, Text.RegularExpressions.Regex.Matches(content, "\(((?:\\.|[^\\)])*)\)\s*Tj").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
+        End Using
+    End Function
+
+    ''' <summary>Job 15: SINVIF imports the staged invoice into FMA (invoice, posting transfer, voucher
+    ''' number) and empties the staging tables; the invoice's document carries its narrative.</summary>
+    <Fact>
+    Public Sub SinvifImportsTheStagedInvoiceAndItsDocumentShowsTheNarrative()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            StageInvoice(100)
+
+            Assert.Equal("1", host.SendCode("SINVIF   N"))
+
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.SALES_INVOICES WHERE INVOICE_ID = 9001"))
+            Dim inv As DataView = modDatabase.GetView("SELECT INVOICE_ID, VOUCHER_GROUP, VOUCHER_NUMBER, ACCOUNT_NAME, CUSTOMER_REFERENCE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
+            Assert.Equal(1, inv.Count)
+            Assert.Equal("RL", CStr(inv(0)("VOUCHER_GROUP")).Trim)
+            Assert.Equal(6, CStr(inv(0)("VOUCHER_NUMBER")).Trim.Length)
+            Assert.Equal("Customer Ltd", CStr(inv(0)("ACCOUNT_NAME")).Trim)
+            Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.TRANS_INV_HEADER WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
+
+            Dim rpt = New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, "001").GetReportDocument(CInt(inv(0)("INVOICE_ID")))
+            rpt.Run()
+            Dim pdf As New MemoryStream
+            Call New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport().Export(rpt.Document, pdf)
+            Assert.Contains("Consulting services December", PdfText(pdf.ToArray))
+        Finally
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 16: an invoice whose lines do not add up to its amount is rejected (210) and the
+    ''' corrections screen opens with it.</summary>
+    <Fact>
+    Public Sub SinvifRejectsAnInvoiceWhoseLinesDoNotMatchItsAmountAndOpensTheCorrections()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            StageInvoice(102)
+
+            host.SendCode("SINVIF   N")
+
+            Assert.Equal("210", modDatabase.GetField("SELECT STATUS FROM FMAIF.SALES_INVOICES WHERE INVOICE_ID = 9001"))
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'"))
+            Dim corrections = WaitFor(Of ucSalesInvoiceIFCorrections)()
+            Assert.NotNull(corrections)
+            Assert.Equal(2, corrections.c1fgInvoices.Rows.Count)
+            Assert.Equal("1234567", CStr(corrections.c1fgInvoices(1, "ACCOUNT")).Trim)
+        Finally
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 33: BSINVH with "1" opens a new invoice for the voucher group and dates given.</summary>
+    <Fact>
+    Public Sub BsinvhOneOpensANewInvoiceForTheVoucherGroupAndDates()
+        Dim host = StartHost()
+        Try
+            host.SendCode("BSINVH  1RL2020081720200817")
+            Dim frm = WaitFor(Of frmSalesInvNewInvoice)()
+            Assert.NotNull(frm)
+            Assert.Equal("RL", frm.lblHdrVoucherGroup.Text)
+            Assert.Equal(Format(New Date(2020, 8, 17), GetUIDateFormatstr), frm.lblHdrVoucherDate.Text)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>An invoice in FMA of customer 1234567 (voucher RL 900001) and, when asked, its
+    ''' deferred-revenue voucher in the RV register.</summary>
+    Private Shared Function InsertFMAInvoice(withVoucher As Boolean) As String
+        DeleteStagedInvoice()
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', SYSDATE, SYSDATE, '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 'TST', SYSDATE)")
+        Dim id As String = modDatabase.GetField("SELECT MAX(INVOICE_ID) FROM FMA_INV.INVOICES WHERE ACCOUNT = '1234567'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
+        If withVoucher Then
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSE (REUSE_DBKEY, VOUCHER_GROUP, POSTED_VOU_NO, CURRENCY, START_BOOK_DATE, OCCURRENCES, OCCURRENCES_USED, DAY_OF_PERIOD, FREQUENCY_DAYS, TOTAL_DEBITS, CUMUL_DEBITS, CREATED_BY_S) VALUES ('0001FMAINV" & id.PadLeft(10, "0"c) & "', 'RL', '900001', 'EUR', '20261201', '12', '01', '99', '00', 120000, 10000, 'TST')")
+        End If
+        Return id
+    End Function
+
+    ''' <summary>Job 34: 2BSINVH finds the customer's invoice of the last months.</summary>
+    <Fact>
+    Public Sub BsinvhTwoFindsTheInvoice()
+        Dim host = StartHost()
+        Try
+            InsertFMAInvoice(False)
+            host.SendCode("2BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvEnquiry)()
+            Assert.NotNull(frm)
+            frm.btnSearch.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(frm.fgData.Rows.Fixed + 1, frm.fgData.Rows.Count)
+            Assert.Contains("900001", CStr(frm.fgData(frm.fgData.Rows.Fixed, "VOUCHER_NUMBER")))
+        Finally
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 35: 3BSINVH lists the company's standard narratives.</summary>
+    <Fact>
+    Public Sub BsinvhThreeListsTheStandardNarratives()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTCONS'")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, NARRATIVE_ID, SHORT_CODE, NARRATIVE, ACCOUNT, BOOK_TEXT, UPDATED_BY) VALUES ('001', 99001, 'TSTCONS', 'Consulting services', '0400000', 'Consulting', 'TST')")
+            host.SendCode("3BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvNarratives)()
+            Assert.NotNull(frm)
+            Dim row As Integer = frm.fgData.FindRow("TSTCONS", frm.fgData.Rows.Fixed, frm.fgData.Cols("SHORT_CODE").Index, False, True, False)
+            Assert.True(row >= frm.fgData.Rows.Fixed)
+            Assert.Equal("Consulting services", CStr(frm.fgData(row, "NARRATIVE")))
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTCONS'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 36: 4BSINVH saves the company's invoicing parameters.</summary>
+    <Fact>
+    Public Sub BsinvhFourSavesTheInvoicingControls()
+        Dim host = StartHost()
+        Try
+            host.SendCode("4BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvControls)()
+            Assert.NotNull(frm)
+            frm.tjtxtEmailSubjectNew.Text = "Your invoice"
+            frm.btnSave.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Your invoice", modDatabase.GetField("SELECT EMAIL_SUBJECT_NEW FROM FMA_INV.CONTROL WHERE COMPANY = '001'"))
+        Finally
+            modDatabase.ExecuteSQL("UPDATE FMA_INV.CONTROL SET EMAIL_SUBJECT_NEW = NULL WHERE COMPANY = '001'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 37: 5BSINVH lists the running deferred-revenue voucher of an invoice.</summary>
+    <Fact>
+    Public Sub BsinvhFiveListsTheRunningRevenueVoucher()
+        Dim host = StartHost()
+        Try
+            InsertFMAInvoice(True)
+            host.SendCode("5BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
+            Assert.NotNull(frm)
+            frm.btnSearch.PerformClick()
+            Application.DoEvents()
+            Dim row As Integer = frm.fgData.FindRow("900001", frm.fgData.Rows.Fixed, frm.fgData.Cols("POSTED_VOU_NO").Index, False, True, False)
+            Assert.True(row >= frm.fgData.Rows.Fixed)
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
 End Class

@@ -67,9 +67,18 @@ Public Class ZZFenExplore
         apps.Communicate(False, "FENNOFEN    C   ")
         Dim window As Form = Application.OpenForms.OfType(Of frmFMAFennofen)().Single()
         Known.Add(window)
-        Tmr = New Timer With {.Interval = 300}
-        AddHandler Tmr.Tick, AddressOf Tick
-        Tmr.Start()
+        Dim stopIt As Boolean = False
+        Dim th As New Threading.Thread(Sub()
+                                           While Not stopIt
+                                               Threading.Thread.Sleep(400)
+                                               Try
+                                                   window.BeginInvoke(New Action(Sub() Tick(Nothing, Nothing)))
+                                               Catch
+                                               End Try
+                                           End While
+                                       End Sub)
+        th.IsBackground = True
+        th.Start()
         Dim tabs As TabControl = window.Controls.OfType(Of TabControl)().Single()
         Dim script As String = If(Environment.GetEnvironmentVariable("FENX"), "")
         Dim items = window.MainMenuStrip.Items.Cast(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).ToList()
@@ -103,7 +112,7 @@ Public Class ZZFenExplore
             End Try
             Log.Add("  tabs=" & String.Join(",", tabs.TabPages.Cast(Of TabPage).Select(Function(t) t.Name)))
         Next
-        Tmr.Stop()
+        stopIt = True
         window.Close()
         File.WriteAllLines("/tmp/fenx/log.txt", Log)
     End Sub
