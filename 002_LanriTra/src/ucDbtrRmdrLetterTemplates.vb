@@ -350,6 +350,8 @@ Public Class ucDbtrRmdrLetterTemplates
       ' comes back.
       .Fill(dsReminderLetters)
     End With
+    RemoveHandler dsReminderLetters.Tables(0).RowChanged, AddressOf RowChangedToSameValues
+    AddHandler dsReminderLetters.Tables(0).RowChanged, AddressOf RowChangedToSameValues
 
     ' ============================ Setup any FMA Language text ====================================
     ' For other than browser, set the Fixed Text from the Language Text
@@ -811,6 +813,17 @@ ErrorHandler:
   ''' <param name="sender"></param>
   ''' <param name="e"></param>
   ''' <remarks></remarks>
+  ''' <summary>
+  ''' A row given back the values it already holds is unchanged: under Mono a closing form
+  ''' validates its controls and every binding writes its value into the row again.
+  ''' </summary>
+  Private Sub RowChangedToSameValues(sender As Object, e As DataRowChangeEventArgs)
+    If e.Action = DataRowAction.Change AndAlso e.Row.RowState = DataRowState.Modified AndAlso
+       e.Row.Table.Columns.Cast(Of DataColumn)().All(Function(c) Equals(e.Row(c, DataRowVersion.Original), e.Row(c))) Then
+      e.Row.AcceptChanges()
+    End If
+  End Sub
+
   Private Sub mDataAdapter_RowUpdating(ByVal sender As Object, _
                                        ByVal e As System.Data.OleDb.OleDbRowUpdatingEventArgs) Handles mDataAdapter.RowUpdating
 

@@ -561,7 +561,7 @@ Public Class ucFennofenBuyers
 
         Try
             mfAddPopup = New frmFennofenPopupLists
-            mfAddPopup.Initialised(frmFennofenPopupLists.ListTypes.ltBuyers, 0)
+            mfAddPopup.Initialised(frmFennofenPopupLists.ListTypes.ltBuyer, 0)
 
             DirectCast(Me.ParentForm, frmFMAFennofen).ShowPopup(mfAddPopup)
 

@@ -25,7 +25,7 @@ Public Class clsFMACApp
 
     Private ReadOnly mHost As frmFMAClient
     Private ReadOnly mMostRecentlyUsed As New Dictionary(Of Integer, String)
-    Private ReadOnly mControlWindow As New Form
+    Private mControlWindow As Form
 
     Public CurrentFMAUser As New clsUser
     Public SessionNumber As String
@@ -49,7 +49,6 @@ Public Class clsFMACApp
             SessionNumber = .Item("SessionNumber")
             DBConnectString = .Item("DBConnectString")
         End With
-        mControlWindow.Text = "FMA Apps"
     End Sub
 
     Public ReadOnly Property CurrentZENVIVIAUser As clsUser
@@ -96,6 +95,7 @@ Public Class clsFMACApp
 
     ''' <summary>The control window is a small window of the host that holds one control.</summary>
     Public Sub FMAAppsControlWindow_Add(WindowControl As Control, Caption As Object)
+        If mControlWindow Is Nothing OrElse mControlWindow.IsDisposed Then mControlWindow = New Form
         mControlWindow.Controls.Clear()
         mControlWindow.ClientSize = WindowControl.Size
         WindowControl.Dock = DockStyle.Fill
@@ -111,9 +111,11 @@ Public Class clsFMACApp
         mControlWindow.Hide()
     End Sub
 
+    ''' <summary>The window goes with its control.</summary>
     Public Sub FMAAppsControlWindow_Remove()
         mControlWindow.Controls.Clear()
-        mControlWindow.Hide()
+        mControlWindow.Close()
+        mControlWindow.Dispose()
     End Sub
 
     Public Sub OpenFMASearch(SearchMode As Integer, SearchType As Integer)

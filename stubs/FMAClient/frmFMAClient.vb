@@ -97,7 +97,9 @@ Public Class frmFMAClient
     ''' <summary>The applications end once the host window has gone, so that Quit finds only their
     ''' own windows still open.</summary>
     Private Sub frmFMAClient_HandleDestroyed(sender As Object, e As EventArgs) Handles Me.HandleDestroyed
-        If mFMAApps IsNot Nothing AndAlso Not RecreatingHandle Then mFMAApps.Quit()
+        If RecreatingHandle Then Return
+        tmrAutoClose.Stop()
+        If mFMAApps IsNot Nothing Then mFMAApps.Quit()
     End Sub
 
 End Class

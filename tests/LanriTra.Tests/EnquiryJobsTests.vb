@@ -88,12 +88,35 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub WorksheetOrganiserOffersTheBalanceDataSets()
+    Public Sub WorksheetOrganiserBuildsANominalBalancesWorksheet()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("FMAWSO  DB"))
-            Dim wso = WaitFor(Of ucWSODataSets)()
-            Assert.NotNull(wso)
+            Dim wso = WaitFor(Of ucFMAWSO)()
+            ' Nominal account balances: account number, name and period 1 for the year 2026 of company 001.
+            Dim sets = wso.tjfgDataSets.fgDataSets
+            sets.Row = sets.FindRow("Nominal Account Balances", sets.Rows.Fixed, 0, False, True, False)
+            wso.btnNext_Click(wso, EventArgs.Empty)
+            Dim avail = wso.tjfgColumns(0).c1FlexGrid
+            For Each item As String In {"Account Number", "Account Name", "Period 1 Balance"}
+                avail.Row = avail.FindRow(item, avail.Rows.Fixed, 0, False, True, False)
+                GetType(ucWSOColumns).GetMethod("c1FlexGrid_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wso.tjfgColumns(0), {avail, EventArgs.Empty})
+            Next
+            Dim include = wso.tjfgFilters(1).c1FlexGrid
+            Dim yearRow As Integer = include.FindRow("Financial Year", include.Rows.Fixed, 0, False, True, False)
+            include(yearRow, ucWSOFilters.mCols.ValueFrom) = "2026"
+            include(yearRow, ucWSOFilters.mCols.ValueTo) = "2026"
+            wso.btnNext_Click(wso, EventArgs.Empty)
+            ' The worksheet is built in the background, then shown in the balances grid.
+            Dim balances = wso.tjfgUpdate.c1FlexGrid
+            Dim until As Date = Now.AddSeconds(20)
+            Do While balances.Rows.Count <= balances.Rows.Fixed AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.Equal(balances.Rows.Fixed + 1, balances.Rows.Count)
+            Assert.Equal("4.000000", CStr(balances(balances.Rows.Fixed, "ACCOUNT_NUMBER")))
+            Assert.Equal(-119D, CDec(balances(balances.Rows.Fixed, "PERIOD_1_MOVEMENT")))
         Finally
             CloseHost(host)
         End Try
@@ -181,13 +204,13 @@ Public Class EnquiryJobsTests
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '001' AND ASSET_LEDGER = 'FA1'")
             Dim flexData = WaitFor(Of ucFMAFAFlexData)()
             ' A text field "Room" of 20 characters, first on the FA1 asset screens.
-            Click(flexData, "btnAdd")
+            flexData.btnAdd.PerformClick()
             flexData.tjcboAssetLedger.SelectedValue = "FA1"
             flexData.tjcboFlexType.SelectedValue = "C"
             flexData.tjtxtFlexName.Text = "Room"
-            flexData.tjnumSequence.Value = 1
             flexData.tjnumDataLength.Value = 20
-            Click(flexData, "btnSave")
+            flexData.ValidateChildren()
+            flexData.btnSave.PerformClick()
             Dim saved As DataView = modDatabase.GetView("SELECT ASSET_FLEX_TYPE, ASSET_FLEX_SEQ, ASSET_FLEX_LEN, STATUS FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '001' AND ASSET_LEDGER = 'FA1' AND ASSET_FLEX_NAME = 'Room'")
             Assert.Equal(1, saved.Count)
             Assert.Equal("C", CStr(saved(0)("ASSET_FLEX_TYPE")))
@@ -199,11 +222,26 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub FixedAssetImportOpens()
+    Public Sub FixedAssetImportCreatesATemplateWorkbook()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("FAMASTS  "))
-            Assert.NotNull(WaitFor(Of ucFMAFAImport)())
+            Dim import = WaitFor(Of ucFMAFAImport)()
+            ' Create a Template offers the asset master data items to choose from.
+            Click(import, "btnTemplate")
+            Dim offered = import.tjfgColumns(0).c1FlexGrid
+            Assert.True(offered.Rows.Count > offered.Rows.Fixed)
+            ' The first item goes to the worksheet (double-click) and Create writes the empty template workbook.
+            Dim excelDir As String = Path.Combine(Path.GetTempPath(), "famasts-" & Guid.NewGuid.ToString("N"))
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", excelDir)
+            Dim item As String = CStr(offered(offered.Rows.Fixed, 0))
+            offered.Row = offered.Rows.Fixed
+            GetType(ucFAColumns).GetMethod("c1FlexGrid_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(import.tjfgColumns(0), {offered, EventArgs.Empty})
+            Assert.Equal(1, import.tjfgColumns(1).ColsSelected)
+            Click(import, "btnCreate")
+            Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(Directory.GetFiles(excelDir, "*.xlsx").Single())
+                Assert.Equal(item, wb.GetSheetAt(0).GetRow(0).GetCell(0).StringCellValue)
+            End Using
         Finally
             CloseHost(host)
         End Try

@@ -60,6 +60,29 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub ANewDebtorIsSavedWithItsEmailInTheMasasRecords()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200'")
+        Dim screen As New ucFMAAccountMaster With {.Tag = New MasterDataCompany}
+        Dim account As New clsFMAAccountMaster
+        Join(screen, account)
+        account.Initialise(screen, Company, 2, "000")
+        account.AccountType = "D"
+
+        account.NewAccount = True
+        account.LedgerNo = "1"
+        account.AccountNo = "1.999902"
+        screen.tjtxtAccountName_2.Text = "Test Debtor Ltd"
+        screen.tjtxtEmail_2.Text = "accounts@debtor.example"
+        Assert.Null(account.SaveData())
+
+        Assert.Equal("Test Debtor Ltd", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'"))
+        Assert.Equal("accounts@debtor.example", modDatabase.GetField("SELECT MASAS_DATA FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200' AND MASAS_REC_NUMBER = '88'").Trim())
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200'")
+    End Sub
+
+    <Fact>
     Public Sub ANewCostCentreIsSavedUnderItsKeyAndFoundAgain()
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       99901'")
         Dim screen As New ucFMAAnalysisCodeMaster With {.Tag = New MasterDataCompany}

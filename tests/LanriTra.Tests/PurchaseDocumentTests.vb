@@ -46,6 +46,31 @@ Public Class PurchaseDocumentTests
         Directory.Delete(root, True)
     End Sub
 
+    <Fact>
+    Public Sub CancelledSelectionGoesBackToTheScanFolder()
+        Dim inbox As String = Path.Combine(Path.GetTempPath(), "PINVA_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(inbox)
+        File.WriteAllBytes(Path.Combine(inbox, "INV2.pdf"), OnePagePdf())
+        Application.UserAppDataRegistry.SetValue("PDFInvoiceSelectionFolder", inbox)
+        Dim host As New PurchaseDocumentTestApp
+        modAppPublic.gApp = host
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+
+        apps.Communicate(False, "PINVA   0001")
+        Dim selection As Control = host.Embedded.OfType(Of ucInvPDFInvoiceSelection)().Single()
+        CType(selection.Controls.Find("lstFiles", True).Single(), ListBox).SelectedIndex = 0
+        CType(selection.Controls.Find("btnSelect", True).Single(), Button).PerformClick()
+        Assert.True(File.Exists(Path.Combine(inbox, "Processing", "INV2.pdf")))
+
+        ' The host cancels the voucher: the viewer closes and the scan is back where it was found.
+        apps.Communicate(False, "PINVA   0000")
+        Assert.Empty(Application.OpenForms.OfType(Of frmInvPDFInvoiceSelection)())
+        Assert.True(File.Exists(Path.Combine(inbox, "INV2.pdf")))
+        Assert.False(File.Exists(Path.Combine(inbox, "Processing", "INV2.pdf")))
+        Directory.Delete(inbox, True)
+    End Sub
+
     ''' <summary>A valid one-page PDF, with its cross-reference offsets worked out.</summary>
     Friend Shared Function OnePagePdf() As Byte()
         Dim objects() As String = {

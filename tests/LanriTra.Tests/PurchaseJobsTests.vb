@@ -36,8 +36,39 @@ Public Class PurchaseJobsTests
             Assert.Equal("M PR 024147", line(0)(0) & " " & line(0)(1) & " " & line(0)(2))
             Assert.Equal("0", modDatabase.GetField("SELECT OUTSTANDING_AMT FROM EGRN.PRODSH WHERE GRN_KEY = '0010000101'").ToString.Split("."c)(0))
         Finally
-            modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET MATCH_FLAG = ' ', MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ', INVOICED_AMT = 0, QUANTITY = 20000, LINE_COST = 10000, GENERATION_COUNT = '0' WHERE GRN_KEY = '0010000101'")
-            modDatabase.ExecuteSQL("UPDATE EGRN.PRODSH SET OUTSTANDING_AMT = 10000, INVOICED_AMT = 0, PROV_MATCH_AMT = 0, MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ' WHERE GRN_KEY = '0010000101'")
+            ResetGoodsReceivedNote()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Goods received note 0000101 as seeded: outstanding and unmatched.</summary>
+    Private Shared Sub ResetGoodsReceivedNote()
+        modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET MATCH_FLAG = ' ', MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ', INVOICED_AMT = 0, QUANTITY = 20000, LINE_COST = 10000, GENERATION_COUNT = '0' WHERE GRN_KEY = '0010000101'")
+        modDatabase.ExecuteSQL("UPDATE EGRN.PRODSH SET OUTSTANDING_AMT = 10000, INVOICED_AMT = 0, PROV_MATCH_AMT = 0, MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ' WHERE GRN_KEY = '0010000101'")
+    End Sub
+
+    <Fact>
+    Public Sub RegisteredMatchingStaysProvisionalUntilTheInvoiceIsDeleted()
+        Dim host = StartHost()
+        Try
+            host.SendCode("GRNMATCH0011" & Invoice)
+            Dim matching = WaitFor(Of ucGRNMatching)()
+            Dim grns = CType(matching.Controls.Find("fgGRNs", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            grns.Select(grns.Rows.Fixed, grns.Cols("PROV_MATCH").Index)
+            PressKey(grns, Keys.Space)
+            CType(matching.Controls.Find("btnRegisterOnly", True).Single(), Button).PerformClick()
+            Assert.Contains("SendDataToFMA: 2" & vbCrLf, HostLog(host))
+            Assert.True(matching.IsDisposed)
+            Assert.Equal("P PR 024147", String.Join(" ", modDatabase.GetView("SELECT MATCH_FLAG, MATCH_V_GROUP, MATCH_V_NUMBER FROM EGRN.PRODSD WHERE GRN_KEY = '0010000101'")(0).Row.ItemArray))
+            Assert.Equal("10000", modDatabase.GetField("SELECT PROV_MATCH_AMT FROM EGRN.PRODSH WHERE GRN_KEY = '0010000101'").ToString.Split("."c)(0))
+
+            ' Mode 3: the invoice is deleted in FMA, and its provisional matches are released.
+            host.SendCode("GRNMATCH0013" & Invoice)
+            Assert.EndsWith("SendDataToFMA: 9" & vbCrLf, HostLog(host))
+            Assert.Equal("000000", modDatabase.GetField("SELECT MATCH_V_NUMBER FROM EGRN.PRODSD WHERE GRN_KEY = '0010000101'"))
+            Assert.Equal("0", modDatabase.GetField("SELECT PROV_MATCH_AMT FROM EGRN.PRODSH WHERE GRN_KEY = '0010000101'").ToString.Split("."c)(0))
+        Finally
+            ResetGoodsReceivedNote()
             CloseHost(host)
         End Try
     End Sub

@@ -194,7 +194,7 @@ Public Class SalesInvoicingTests
     ''' deferred-revenue voucher in the RV register.</summary>
     Private Shared Function InsertFMAInvoice(withVoucher As Boolean) As String
         DeleteStagedInvoice()
-        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', SYSDATE, SYSDATE, '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 'TST', SYSDATE)")
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 'TST', SYSDATE)")
         Dim id As String = modDatabase.GetField("SELECT MAX(INVOICE_ID) FROM FMA_INV.INVOICES WHERE ACCOUNT = '1234567'")
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
         If withVoucher Then
@@ -208,8 +208,8 @@ Public Class SalesInvoicingTests
     Public Sub BsinvhTwoFindsTheInvoice()
         Dim host = StartHost()
         Try
-            InsertFMAInvoice(False)
             host.SendCode("2BSINVH")
+            InsertFMAInvoice(False)
             Dim frm = WaitFor(Of frmSalesInvEnquiry)()
             Assert.NotNull(frm)
             frm.btnSearch.PerformClick()
@@ -251,6 +251,7 @@ Public Class SalesInvoicingTests
             Dim frm = WaitFor(Of frmSalesInvControls)()
             Assert.NotNull(frm)
             frm.tjtxtEmailSubjectNew.Text = "Your invoice"
+            frm.ValidateChildren()
             frm.btnSave.PerformClick()
             Application.DoEvents()
             Assert.Equal("Your invoice", modDatabase.GetField("SELECT EMAIL_SUBJECT_NEW FROM FMA_INV.CONTROL WHERE COMPANY = '001'"))
@@ -265,8 +266,8 @@ Public Class SalesInvoicingTests
     Public Sub BsinvhFiveListsTheRunningRevenueVoucher()
         Dim host = StartHost()
         Try
-            InsertFMAInvoice(True)
             host.SendCode("5BSINVH")
+            InsertFMAInvoice(True)
             Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
             Assert.NotNull(frm)
             frm.btnSearch.PerformClick()

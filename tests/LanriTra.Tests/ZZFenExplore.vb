@@ -2,10 +2,18 @@ Imports LanriTra
 ' TEMPORARY exploration harness (helper jobs 22/48) - to be deleted.
 <Collection("gApp")>
 Public Class ZZFenExplore
-    Private Shared Log As New List(Of String)
+    Private Class LogList
+        Public Sub Add(t As String)
+            SyncLock Me
+                File.AppendAllText("/tmp/fenx/log.txt", t & vbLf)
+            End SyncLock
+        End Sub
+    End Class
+    Private Shared Log As New LogList
     Private Shared WithEvents Tmr As Timer
     Public Shared Handler As Func(Of Form, Boolean) = Nothing
     Private Shared Known As New HashSet(Of Form)
+    Private Shared Ages As New Dictionary(Of Form, Integer)
 
     Private Shared Sub Describe(f As Form, Depth As Integer, c As Control)
         For Each x As Control In c.Controls
@@ -16,7 +24,26 @@ Public Class ZZFenExplore
 
     Private Shared Sub Tick(s As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Known.Contains(f) OrElse Not f.Visible Then Continue For
+            If Not f.Visible Then Continue For
+            If Known.Contains(f) Then
+                If f Is Application.OpenForms.OfType(Of frmFMAFennofen)().FirstOrDefault() Then Continue For
+                Dim n As Integer = 0
+                Ages.TryGetValue(f, n)
+                Ages(f) = n + 1
+                If n + 1 = 12 Then
+                    Log.Add("STILL OPEN " & f.GetType.Name & " -> close")
+                    Dim ff = f
+                    f.BeginInvoke(New Action(Sub() ff.Close()))
+                ElseIf n + 1 = 24 Then
+                    Log.Add("STILL OPEN " & f.GetType.Name & " -> dispose")
+                    Dim ff = f
+                    f.BeginInvoke(New Action(Sub()
+                                                 ff.DialogResult = DialogResult.Cancel
+                                                 ff.Hide()
+                                             End Sub))
+                End If
+                Continue For
+            End If
             Log.Add("DIALOG " & f.GetType.FullName & " '" & f.Text & "'")
             Known.Add(f)
             Describe(f, 2, f)
@@ -33,6 +60,11 @@ Public Class ZZFenExplore
                                 Dim g = CObj(ff.Controls.Find("fgData", True).First())
                                 Log.Add("   grid rows=" & g.Rows.Count)
                                 g.Row = g.Rows.Fixed
+                            ElseIf a.StartsWith("first=") Then
+                                Dim cb = DirectCast(ff.Controls.Find(a.Substring(6), True).First(), LanriTra.ucTJCombo)
+                                Log.Add("   combo " & a & " rows=" & cb.GetRowCount)
+                                cb.SelectedIndex = 0
+                                Log.Add("   -> " & CStr(cb.Text) & " valid=" & CStr(cb.FMAValidated))
                             ElseIf a.StartsWith("txt=") Then
                                 Dim kv = a.Substring(4).Split("="c)
                                 ff.Controls.Find(kv(0), True).First().Text = kv(1)
@@ -49,6 +81,12 @@ Public Class ZZFenExplore
                 Continue For
             End If
             Log.Add("  -> closing")
+            Dim mb = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "No" OrElse b.Text = "OK" OrElse b.Text = "Cancel")
+            If mb IsNot Nothing Then
+                Dim mbb = mb
+                f.BeginInvoke(New Action(Sub() mbb.PerformClick()))
+                Continue For
+            End If
             f.DialogResult = DialogResult.Cancel
             Try : f.Close() : Catch ex As Exception : Log.Add("close fail " & ex.Message) : End Try
         Next
@@ -114,6 +152,5 @@ Public Class ZZFenExplore
         Next
         stopIt = True
         window.Close()
-        File.WriteAllLines("/tmp/fenx/log.txt", Log)
     End Sub
 End Class
