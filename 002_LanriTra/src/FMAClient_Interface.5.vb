@@ -171,8 +171,8 @@ Partial Public Class FMAClient_Interface
 
         hlpADVEXPT.DisplayHelp(hlpADVEXPT.TJHelpArguments("CloseHelp"))
 
-        ' The End event is logged under the function "FAMASTS" with menu number "000".
-        AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "FAMASTS", EventsStartEnd.eseEnd, "000")
+        ' The End event is logged under the function "ADVEXPT" with menu number "000".
+        AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "ADVEXPT", EventsStartEnd.eseEnd, "000")
 
     End Sub
 

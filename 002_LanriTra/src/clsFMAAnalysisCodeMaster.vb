@@ -42,6 +42,18 @@ Public Class clsFMAAnalysisCodeMaster
     Set(ByVal value As String)
       mstrAnalysisType = CNullStr(value).Trim.ToUpper
       mdvHeader = mHeader.GetDataView("", mstrAnalysisType)
+      ' The screen shows the lookup box of this type (its designer MaxLength limits the code)
+      ' with the title and status, read-only until New Code or Amend, and a new code may be added.
+      With mParent
+        .tjtxtCostCentre.Visible = IsCostCentre
+        .tjtxtProject.Visible = IsProject
+        .tjtxtACode.Visible = IsACode
+        .tjtxtAnalysisName.Visible = True
+        .tjcboStatus.Visible = True
+        EnableControl(.tjtxtAnalysisName, False)
+        EnableControl(.tjcboStatus, False)
+        .btnAdd.Enabled = True
+      End With
     End Set
   End Property
 

@@ -433,6 +433,8 @@ Namespace C1.Win.C1FlexGrid
                 Return If(mTextAlign, Fallback().TextAlign)
             End Get
             Set(value As TextAlignEnum)
+                ' Setting the alignment it already has (as an owner-drawn cell does on every paint) repaints nothing.
+                If mTextAlign.HasValue AndAlso mTextAlign.Value = value Then Return
                 mTextAlign = value : Changed()
             End Set
         End Property

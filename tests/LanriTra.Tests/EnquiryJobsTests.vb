@@ -66,6 +66,22 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
+    Public Sub UnknownSearchScopesAndExportSubcodesOpenNothing()
+        Dim host = StartHost()
+        Try
+            ' Only scopes 0 and 1 (types 1 to 6) have a search window.
+            Assert.Equal("1", host.SendCode("SEARCH21"))
+            Assert.Equal("1", host.SendCode("SEARCH17"))
+            Assert.Empty(Application.OpenForms.OfType(Of frmFMASearch)())
+            ' An export subcode other than 001/002 takes the control away and answers "0".
+            Assert.Equal("0", host.SendCode("ADVEXPT 003"))
+            Assert.Null(WaitFor(Of ucFMAAdvancedExport)(1))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SearchReturnsTheChosenAccountToTheFMAPrompt()
         Dim host = StartHost()
         Try
@@ -93,30 +109,34 @@ Public Class EnquiryJobsTests
         Try
             Assert.Equal("1", host.SendCode("FMAWSO  DB"))
             Dim wso = WaitFor(Of ucFMAWSO)()
-            ' Nominal account balances: account number, name and period 1 for the year 2026 of company 001.
+            ' Nominal account balances: its data items are offered and the include filter holds the company.
             Dim sets = wso.tjfgDataSets.fgDataSets
             sets.Row = sets.FindRow("Nominal Account Balances", sets.Rows.Fixed, 0, False, True, False)
             wso.btnNext_Click(wso, EventArgs.Empty)
             Dim avail = wso.tjfgColumns(0).c1FlexGrid
-            For Each item As String In {"Account Number", "Account Name", "Period 1 Balance"}
-                avail.Row = avail.FindRow(item, avail.Rows.Fixed, 0, False, True, False)
-                GetType(ucWSOColumns).GetMethod("c1FlexGrid_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wso.tjfgColumns(0), {avail, EventArgs.Empty})
-            Next
+            Assert.True(avail.FindRow("Period 1 Balance", avail.Rows.Fixed, 0, False, True, False) > 0)
             Dim include = wso.tjfgFilters(1).c1FlexGrid
+            Dim companyRow As Integer = include.FindRow("Company Number", include.Rows.Fixed, 0, False, True, False)
+            Assert.Equal("001", CStr(include(companyRow, ucWSOFilters.mCols.ValueFrom)))
+            Assert.Equal("001", CStr(include(companyRow, ucWSOFilters.mCols.ValueTo)))
             Dim yearRow As Integer = include.FindRow("Financial Year", include.Rows.Fixed, 0, False, True, False)
             include(yearRow, ucWSOFilters.mCols.ValueFrom) = "2026"
             include(yearRow, ucWSOFilters.mCols.ValueTo) = "2026"
+            For Each item As String In {"Account Number", "Period 1 Balance"}
+                avail.Row = avail.FindRow(item, avail.Rows.Fixed, 0, False, True, False)
+                GetType(ucWSOColumns).GetMethod("c1FlexGrid_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wso.tjfgColumns(0), {avail, EventArgs.Empty})
+            Next
+            ' Next builds the worksheet in the background: the year's balance of account 4.000000.
             wso.btnNext_Click(wso, EventArgs.Empty)
-            ' The worksheet is built in the background, then shown in the balances grid.
-            Dim balances = wso.tjfgUpdate.c1FlexGrid
+            Dim sheet = wso.tjfgDataGrid.c1FlexGrid
             Dim until As Date = Now.AddSeconds(20)
-            Do While balances.Rows.Count <= balances.Rows.Fixed AndAlso Now < until
+            Do While sheet.Rows.Count <= sheet.Rows.Fixed AndAlso Now < until
                 Application.DoEvents()
                 Threading.Thread.Sleep(50)
             Loop
-            Assert.Equal(balances.Rows.Fixed + 1, balances.Rows.Count)
-            Assert.Equal("4.000000", CStr(balances(balances.Rows.Fixed, "ACCOUNT_NUMBER")))
-            Assert.Equal(-119D, CDec(balances(balances.Rows.Fixed, "PERIOD_1_MOVEMENT")))
+            Assert.Equal(sheet.Rows.Fixed + 1, sheet.Rows.Count)
+            Assert.Equal("4.000000", CStr(sheet(sheet.Rows.Fixed, "ACCOUNT_NUMBER")))
+            Assert.Equal(-119D, CDec(sheet(sheet.Rows.Fixed, "PERIOD_1_MOVEMENT")))
         Finally
             CloseHost(host)
         End Try
@@ -132,8 +152,12 @@ Public Class EnquiryJobsTests
                 "Account Number                003003" & "002"
             Assert.Equal("", host.SendCode("ADVEXPT 001" & New String("h"c, 80) & columns))
             Assert.NotNull(WaitFor(Of ucFMAAdvancedExport)())
+            Const Ends As String = "SELECT COUNT(*) FROM LOGS.EVENTS WHERE DATA = 'ADVEXPT' AND START_END = '9'"
+            Dim endsBefore As Integer = CInt(modDatabase.GetField(Ends))
             Assert.Equal("1", host.SendCode("ADVEXPT 002"))
             Assert.Contains("SendDataToFMA: 002E", HostLog(host))
+            ' The control is gone and the end of the export is logged under its own function.
+            Assert.Equal(endsBefore + 1, CInt(modDatabase.GetField(Ends)))
         Finally
             CloseHost(host)
         End Try

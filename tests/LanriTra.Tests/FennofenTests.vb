@@ -37,4 +37,66 @@ Public Class FennofenTests
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
     End Sub
 
+
+    <Fact>
+    Public Sub RightsGrantedInSecurityLetTheUserRegisterASupplier()
+        Dim host As New PurchaseDocumentTestApp
+        modAppPublic.gApp = host
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.SUPPLIERS WHERE COMPANY = '001' AND ACCOUNT = '7001001'")
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+        apps.Communicate(False, "FENNOFEN    C   ")
+
+        ' A new user has no rights (his flags read 0); the control user ticks Suppliers Edit, which
+        ' offers Register, ticks that too and saves.
+        Dim security As ucFennofenUserSecurity = OpenTab(Of ucFennofenUserSecurity)("SECURITY")
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = security.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
+        CType(security.Controls.Find("btnEdit", True).Single(), Button).PerformClick()
+        grid.Row = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) CStr(grid(r, "ZENVIVIA_USER_ID")) = "TST")
+        For Each right As String In {"SUPPLIERS_EDIT", "SUPPLIERS_REG"}
+            grid.Col = grid.Cols(right).Index
+            grid.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Space)})
+        Next
+        CType(security.Controls.Find("btnSave", True).Single(), Button).PerformClick()
+        Assert.Equal("1 1 0", modDatabase.GetField("SELECT MAINTAIN_SUPPLIERS_EDIT || ' ' || MAINTAIN_SUPPLIERS_REG || ' ' || MAINTAIN_ITEMS_EDIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
+
+        ' The rights count from the next start: Register lists creditor 7001001, its details are
+        ' saved and the supplier is listed under its account name.
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        apps.Communicate(False, "FENNOFEN    C   ")
+        Dim suppliers As ucFennofenSuppliers = OpenTab(Of ucFennofenSuppliers)("SUPPLIERS")
+        WhenShown(Of frmFennofenPopupLists)(Sub(f)
+                                                  Dim list = f.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
+                                                  list.Row = Enumerable.Range(list.Rows.Fixed, list.Rows.Count - list.Rows.Fixed).Single(Function(r) CStr(list(r, "ReturnKey")) = "7001001")
+                                                  WhenShown(Of frmFennofenSupplierDetails)(Sub(d) CType(d.Controls.Find("btnSave", True).Single(), Button).PerformClick())
+                                                  CType(f.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+                                              End Sub)
+        CType(suppliers.Controls.Find("btnAdd", True).Single(), Button).PerformClick()
+        Dim listed As C1.Win.C1FlexGrid.C1FlexGrid = suppliers.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
+        Assert.Equal("Office Supplies Ltd", listed(listed.Rows.Fixed, "Account_Name"))
+        Assert.Equal("7.001001", listed(listed.Rows.Fixed, "Account"))
+
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.SUPPLIERS WHERE COMPANY = '001' AND ACCOUNT = '7001001'")
+    End Sub
+
+    ''' <summary>Chooses a screen from the purchasing window's menus and returns it.</summary>
+    Private Shared Function OpenTab(Of T As Control)(Key As String) As T
+        Dim window As Form = Application.OpenForms.OfType(Of frmFMAFennofen)().Single()
+        window.MainMenuStrip.Items.Cast(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).Single(Function(i) i.Name = Key).PerformClick()
+        Return window.Controls.OfType(Of TabControl)().Single().SelectedTab.Controls.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>Acts on a modal form of type T once it shows (from the message loop it runs).</summary>
+    Private Shared Sub WhenShown(Of T As Form)(Act As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                 If f Is Nothing Then Return
+                                 tmr.Dispose()
+                                 f.BeginInvoke(New Action(Sub() Act(f)))
+                             End Sub
+        tmr.Start()
+    End Sub
 End Class

@@ -151,11 +151,17 @@ Public Class MasterDataTests
         Try
             host.SendCode("ANMAST  AC")
             Dim screen = WaitFor(Of ucFMAAnalysisCodeMaster)()
-            Assert.NotNull(screen)
+            Assert.True(screen.tjtxtCostCentre.Visible AndAlso screen.btnAdd.Enabled)
             Enter(screen.tjtxtCostCentre, "10000")
             Assert.Equal("Head office", screen.tjtxtAnalysisName.Text)
-            Assert.True(screen.btnEdit.Enabled)
+
+            ' An amendment is written to the row found again by its ORDAT_SEQUENCE.
+            screen.btnEdit.PerformClick()
+            screen.tjtxtAnalysisName.Text = "Head office (amended)"
+            screen.btnSave.PerformClick()
+            Assert.Equal("Head office (amended)", modDatabase.GetField("SELECT ANALYSIS_CD_NAME FROM EUROBS.ESPG03D WHERE G03_DBKEY = '0001       10000'").Trim())
         Finally
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG03D SET ANALYSIS_CD_NAME = 'Head office' WHERE G03_DBKEY = '0001       10000'")
             CloseHost(host)
         End Try
     End Sub

@@ -49,7 +49,7 @@ Public Class PurchaseDocumentTests
     <Fact>
     Public Sub CancelledSelectionGoesBackToTheScanFolder()
         Dim inbox As String = Path.Combine(Path.GetTempPath(), "PINVA_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(inbox)
+        Directory.CreateDirectory(Path.Combine(inbox, "Processing"))
         File.WriteAllBytes(Path.Combine(inbox, "INV2.pdf"), OnePagePdf())
         Application.UserAppDataRegistry.SetValue("PDFInvoiceSelectionFolder", inbox)
         Dim host As New PurchaseDocumentTestApp

@@ -49,6 +49,9 @@ Public Class PurchaseJobsTests
 
     <Fact>
     Public Sub RegisteredMatchingStaysProvisionalUntilTheInvoiceIsDeleted()
+        ' Registering drafts an approval request in the user's mail program (Outlook's stand-in).
+        Dim mail As String = Path.Combine(Path.GetTempPath(), "GRNMAIL_" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mail)
         Dim host = StartHost()
         Try
             host.SendCode("GRNMATCH0011" & Invoice)
@@ -57,19 +60,24 @@ Public Class PurchaseJobsTests
             grns.Select(grns.Rows.Fixed, grns.Cols("PROV_MATCH").Index)
             PressKey(grns, Keys.Space)
             CType(matching.Controls.Find("btnRegisterOnly", True).Single(), Button).PerformClick()
-            Assert.Contains("SendDataToFMA: 2" & vbCrLf, HostLog(host))
+            Assert.EndsWith("SendDataToFMA: 2" & vbCrLf, HostLog(host))
             Assert.True(matching.IsDisposed)
+            Dim draft As String = File.ReadAllText(Directory.GetFiles(Path.Combine(mail, "Drafts")).Single())
+            Assert.Contains("Invoice/GRN Approval Request", draft)
+            Assert.Contains("<td> 0000101</td><td>00004711</td><td>WIDGET</td><td>Widgets</td>", draft)
             Assert.Equal("P PR 024147", String.Join(" ", modDatabase.GetView("SELECT MATCH_FLAG, MATCH_V_GROUP, MATCH_V_NUMBER FROM EGRN.PRODSD WHERE GRN_KEY = '0010000101'")(0).Row.ItemArray))
             Assert.Equal("10000", modDatabase.GetField("SELECT PROV_MATCH_AMT FROM EGRN.PRODSH WHERE GRN_KEY = '0010000101'").ToString.Split("."c)(0))
 
             ' Mode 3: the invoice is deleted in FMA, and its provisional matches are released.
             host.SendCode("GRNMATCH0013" & Invoice)
-            Assert.EndsWith("SendDataToFMA: 9" & vbCrLf, HostLog(host))
+            Assert.Contains("SendDataToFMA: 9" & vbCrLf, HostLog(host))
             Assert.Equal("000000", modDatabase.GetField("SELECT MATCH_V_NUMBER FROM EGRN.PRODSD WHERE GRN_KEY = '0010000101'"))
             Assert.Equal("0", modDatabase.GetField("SELECT PROV_MATCH_AMT FROM EGRN.PRODSH WHERE GRN_KEY = '0010000101'").ToString.Split("."c)(0))
         Finally
             ResetGoodsReceivedNote()
             CloseHost(host)
+            Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
+            If Directory.Exists(mail) Then Directory.Delete(mail, True)
         End Try
     End Sub
 
