@@ -98,8 +98,9 @@ Public Class frmFMAClient
     ''' own windows still open.</summary>
     Private Sub frmFMAClient_HandleDestroyed(sender As Object, e As EventArgs) Handles Me.HandleDestroyed
         If RecreatingHandle Then Return
-        tmrAutoClose.Stop()
         If mFMAApps IsNot Nothing Then mFMAApps.Quit()
+        mFMAApps = Nothing
+        tmrAutoClose.Stop()
     End Sub
 
 End Class

@@ -183,6 +183,7 @@ Public Class EnquiryJobsTests
                 Assert.Null(sheet.GetRow(3))
             End Using
         Finally
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
             CloseHost(host)
         End Try
     End Sub
@@ -267,6 +268,7 @@ Public Class EnquiryJobsTests
                 Assert.Equal(item, wb.GetSheetAt(0).GetRow(0).GetCell(0).StringCellValue)
             End Using
         Finally
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
             CloseHost(host)
         End Try
     End Sub

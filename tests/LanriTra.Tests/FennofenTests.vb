@@ -53,7 +53,7 @@ Public Class FennofenTests
         Dim security As ucFennofenUserSecurity = OpenTab(Of ucFennofenUserSecurity)("SECURITY")
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = security.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
         CType(security.Controls.Find("btnEdit", True).Single(), Button).PerformClick()
-        grid.Row = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) CStr(grid(r, "ZENVIVIA_USER_ID")) = "TST")
+        grid.Row = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) "TST".Equals(grid(r, "ZENVIVIA_USER_ID")))
         For Each right As String In {"SUPPLIERS_EDIT", "SUPPLIERS_REG"}
             grid.Col = grid.Cols(right).Index
             grid.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Space)})
@@ -68,7 +68,7 @@ Public Class FennofenTests
         Dim suppliers As ucFennofenSuppliers = OpenTab(Of ucFennofenSuppliers)("SUPPLIERS")
         WhenShown(Of frmFennofenPopupLists)(Sub(f)
                                                   Dim list = f.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
-                                                  list.Row = Enumerable.Range(list.Rows.Fixed, list.Rows.Count - list.Rows.Fixed).Single(Function(r) CStr(list(r, "ReturnKey")) = "7001001")
+                                                  list.Row = Enumerable.Range(list.Rows.Fixed, list.Rows.Count - list.Rows.Fixed).Single(Function(r) "7001001".Equals(list(r, "ReturnKey")))
                                                   WhenShown(Of frmFennofenSupplierDetails)(Sub(d) CType(d.Controls.Find("btnSave", True).Single(), Button).PerformClick())
                                                   CType(f.Controls.Find("btnOK", True).Single(), Button).PerformClick()
                                               End Sub)
