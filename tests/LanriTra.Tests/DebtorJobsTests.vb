@@ -139,7 +139,7 @@ Public Class DebtorJobsTests
     End Sub
 
     <Fact>
-    Public Sub NewReminderTemplateIsSavedAndListed()
+    Public Sub NewReminderTemplateIsSaved()
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")

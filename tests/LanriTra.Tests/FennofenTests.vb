@@ -54,10 +54,13 @@ Public Class FennofenTests
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = security.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
         CType(security.Controls.Find("btnEdit", True).Single(), Button).PerformClick()
         grid.Row = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) "TST".Equals(grid(r, "ZENVIVIA_USER_ID")))
+        File.WriteAllText("/tmp/fenx/dbg0.txt", "afterEdit row=" & grid.Row & " chk=" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_EDIT").Index).ToString & " ud=" & CStr(grid.Rows(grid.Row).UserData) & " editvis=" & security.Controls.Find("btnEdit", True).Single().Visible)
         For Each right As String In {"SUPPLIERS_EDIT", "SUPPLIERS_REG"}
             grid.Col = grid.Cols(right).Index
+            File.AppendAllText("/tmp/fenx/dbg0.txt", vbLf & right & " row=" & grid.Row & " col=" & grid.Col & " chk=" & grid.GetCellCheck(grid.Row, grid.Col).ToString & " ud=" & CStr(grid.Rows(grid.Row).UserData))
             grid.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Space)})
         Next
+        File.WriteAllText("/tmp/fenx/dbg.txt", "row=" & grid.Row & " col=" & grid.Col & " chk=" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_EDIT").Index).ToString & "/" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_REG").Index).ToString & " save=" & security.Controls.Find("btnSave", True).Single().Enabled & " ud=" & CStr(grid.Rows(grid.Row).UserData) & " fixed=" & grid.Rows.Fixed & " count=" & grid.Rows.Count)
         CType(security.Controls.Find("btnSave", True).Single(), Button).PerformClick()
         Assert.Equal("1 1 0", modDatabase.GetField("SELECT MAINTAIN_SUPPLIERS_EDIT || ' ' || MAINTAIN_SUPPLIERS_REG || ' ' || MAINTAIN_ITEMS_EDIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
 

@@ -194,7 +194,7 @@ Public Class SalesInvoicingTests
     ''' deferred-revenue voucher in the RV register.</summary>
     Private Shared Function InsertFMAInvoice(withVoucher As Boolean) As String
         DeleteStagedInvoice()
-        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 'TST', SYSDATE)")
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, USE_GROSS_AMOUNTS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 0, 'TST', SYSDATE)")
         Dim id As String = modDatabase.GetField("SELECT MAX(INVOICE_ID) FROM FMA_INV.INVOICES WHERE ACCOUNT = '1234567'")
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
         If withVoucher Then
