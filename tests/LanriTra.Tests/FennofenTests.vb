@@ -47,20 +47,19 @@ Public Class FennofenTests
         Dim apps As New FMAClient_Interface
         apps.Initialise(host)
         apps.Communicate(False, "FENNOFEN    C   ")
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        apps.Communicate(False, "FENNOFEN    C   ")
 
-        ' A new user has no rights (his flags read 0); the control user ticks Suppliers Edit, which
-        ' offers Register, ticks that too and saves.
+        ' From his next start the new user has no rights (his flags read 0); as a control user he
+        ' ticks Suppliers Edit, which offers Register, ticks that too and saves.
         Dim security As ucFennofenUserSecurity = OpenTab(Of ucFennofenUserSecurity)("SECURITY")
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = security.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
         CType(security.Controls.Find("btnEdit", True).Single(), Button).PerformClick()
         grid.Row = Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Single(Function(r) "TST".Equals(grid(r, "ZENVIVIA_USER_ID")))
-        File.WriteAllText("/tmp/fenx/dbg0.txt", "afterEdit row=" & grid.Row & " chk=" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_EDIT").Index).ToString & " ud=" & CStr(grid.Rows(grid.Row).UserData) & " editvis=" & security.Controls.Find("btnEdit", True).Single().Visible)
         For Each right As String In {"SUPPLIERS_EDIT", "SUPPLIERS_REG"}
             grid.Col = grid.Cols(right).Index
-            File.AppendAllText("/tmp/fenx/dbg0.txt", vbLf & right & " row=" & grid.Row & " col=" & grid.Col & " chk=" & grid.GetCellCheck(grid.Row, grid.Col).ToString & " ud=" & CStr(grid.Rows(grid.Row).UserData))
             grid.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Space)})
         Next
-        File.WriteAllText("/tmp/fenx/dbg.txt", "row=" & grid.Row & " col=" & grid.Col & " chk=" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_EDIT").Index).ToString & "/" & grid.GetCellCheck(grid.Row, grid.Cols("SUPPLIERS_REG").Index).ToString & " save=" & security.Controls.Find("btnSave", True).Single().Enabled & " ud=" & CStr(grid.Rows(grid.Row).UserData) & " fixed=" & grid.Rows.Fixed & " count=" & grid.Rows.Count)
         CType(security.Controls.Find("btnSave", True).Single(), Button).PerformClick()
         Assert.Equal("1 1 0", modDatabase.GetField("SELECT MAINTAIN_SUPPLIERS_EDIT || ' ' || MAINTAIN_SUPPLIERS_REG || ' ' || MAINTAIN_ITEMS_EDIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
 
@@ -82,6 +81,38 @@ Public Class FennofenTests
 
         Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.SUPPLIERS WHERE COMPANY = '001' AND ACCOUNT = '7001001'")
+    End Sub
+
+    <Fact>
+    Public Sub RegisteredBuyerGetsACostCentreAndAPOLimit()
+        Dim host As New PurchaseDocumentTestApp
+        modAppPublic.gApp = host
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+        apps.Communicate(False, "FENNOFEN    C   ")
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        modDatabase.ExecuteSQL("UPDATE FENNOFEN.USERS SET MAINTAIN_BUYERS_EDIT = 1, MAINTAIN_BUYERS_REG = 1 WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+        apps.Communicate(False, "FENNOFEN    C   ")
+
+        ' Register offers the users who are no buyers yet (no PO limit); the details need a cost centre.
+        Dim buyers As ucFennofenBuyers = OpenTab(Of ucFennofenBuyers)("BUYERS")
+        WhenShown(Of frmFennofenPopupLists)(Sub(f)
+                                                  Dim list = f.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
+                                                  list.Row = Enumerable.Range(list.Rows.Fixed, list.Rows.Count - list.Rows.Fixed).Single(Function(r) "Test User".Equals(list(r, "SortName")))
+                                                  WhenShown(Of frmFennofenBuyerDetails)(Sub(d)
+                                                                                            DirectCast(d.Controls.Find("tjcboCostCentre", True).Single(), ucTJCombo).SelectedIndex = 0
+                                                                                            d.Controls.Find("tjtxtEmail", True).Single().Text = "buyer@company.example"
+                                                                                            CType(d.Controls.Find("btnSave", True).Single(), Button).PerformClick()
+                                                                                        End Sub)
+                                                  CType(f.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+                                              End Sub)
+        CType(buyers.Controls.Find("btnAdd", True).Single(), Button).PerformClick()
+
+        Assert.Equal("10000 0.00", modDatabase.GetField("SELECT COST_CENTRE || ' ' || PO_LIMIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
+        Dim listed As C1.Win.C1FlexGrid.C1FlexGrid = buyers.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
+        Assert.Contains("Test User", Enumerable.Range(listed.Rows.Fixed, listed.Rows.Count - listed.Rows.Fixed).Select(Function(r) CStr(listed(r, "Full_Name"))))
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
     End Sub
 
     ''' <summary>Chooses a screen from the purchasing window's menus and returns it.</summary>
