@@ -110,4 +110,13 @@ Public Class ucTJLabel
         End If
     End Sub
 
+    ''' <summary>
+    ''' The size the layout gives an AutoSize label: the same as Me_Resize sets, so the two agree
+    ''' instead of sizing it in turn to txtLabel and to its text.
+    ''' </summary>
+    Public Overrides Function GetPreferredSize(ByVal proposedSize As System.Drawing.Size) As System.Drawing.Size
+        If AutoSize Then Return New System.Drawing.Size(lblAutoSize.Width + 3, txtLabel.Height)
+        Return MyBase.GetPreferredSize(proposedSize)
+    End Function
+
 End Class
