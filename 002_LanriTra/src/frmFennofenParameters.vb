@@ -156,6 +156,7 @@ Public Class frmFennofenParameters
                     mMode = ContactFormOpenMode.cfomAdd
                 End If
             End If
+            Return True
         Catch excep As Exception
             If lStep > 0 Then excep.Data.Add("TJ_Step", lStep)
             If mDB IsNot Nothing Then mDB.SetExData(excep)

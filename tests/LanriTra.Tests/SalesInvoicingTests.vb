@@ -98,7 +98,7 @@ Public Class SalesInvoicingTests
         DeleteStagedInvoice()
         modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE, TAX_TYPE) VALUES ('001123456700', 'Customer Ltd', 'Customer Ltd:1 Main Street:London', 'EC1 1AA', 'GB', '1', '00', 'V1')")
         modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01N (G01_DBKEY, ACCOUNT_NAME, STATUS, CURRENCY_CODE) VALUES ('001040000000', 'Sales', '1', '00')")
-        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '2026-12-01', DATE '2026-12-01', '1234567', 'V1', 2, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', '1234567', 'V1', 2, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
         modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, AMOUNT_GROSS_ACTUAL, VAT_CODE, VAT_RATE, STATUS) VALUES (9001, 1, 'Consulting services December', 100, 2, 102, 'V1', 2, 0)")
         modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_POSTINGS (INVOICE_ID, INVOICE_LINE_ID, INVOICE_POSTING_ID, ACCOUNT, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, BOOK_TEXT, STATUS) VALUES (9001, 1, 1, '0400000', 100, 2, 'Consulting', 0)")
     End Sub
@@ -190,32 +190,36 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>An invoice in FMA of customer 1234567 (voucher RL 900001) and, when asked, its
-    ''' deferred-revenue voucher in the RV register.</summary>
-    Private Shared Function InsertFMAInvoice(withVoucher As Boolean) As String
+    ''' <summary>An invoice in FMA of customer 1234567 (voucher RL 900001) and its deferred-revenue
+    ''' voucher in the RV register.</summary>
+    Private Shared Function InsertFMAInvoice() As String
         DeleteStagedInvoice()
         modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, USE_GROSS_AMOUNTS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 0, 'TST', SYSDATE)")
         Dim id As String = modDatabase.GetField("SELECT MAX(INVOICE_ID) FROM FMA_INV.INVOICES WHERE ACCOUNT = '1234567'")
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
-        If withVoucher Then
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSE (REUSE_DBKEY, VOUCHER_GROUP, POSTED_VOU_NO, CURRENCY, START_BOOK_DATE, OCCURRENCES, OCCURRENCES_USED, DAY_OF_PERIOD, FREQUENCY_DAYS, TOTAL_DEBITS, CUMUL_DEBITS, CREATED_BY_S) VALUES ('0001FMAINV" & id.PadLeft(10, "0"c) & "', 'RL', '900001', 'EUR', '20261201', '12', '01', '99', '00', 120000, 10000, 'TST')")
-        End If
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSE (REUSE_DBKEY, VOUCHER_GROUP, POSTED_VOU_NO, CURRENCY, START_BOOK_DATE, OCCURRENCES, OCCURRENCES_USED, DAY_OF_PERIOD, FREQUENCY_DAYS, TOTAL_DEBITS, CUMUL_DEBITS, CREATED_BY_S) VALUES ('0001FMAINV" & id.PadLeft(10, "0"c) & "', 'RL', '900001', 'EUR', '20261201', '12', '01', '99', '00', 120000, 10000, 'TST')")
         Return id
     End Function
 
-    ''' <summary>Job 34: 2BSINVH finds the customer's invoice of the last months.</summary>
+    ''' <summary>Job 34: 2BSINVH finds the invoice just imported and previews it.</summary>
     <Fact>
     Public Sub BsinvhTwoFindsTheInvoice()
         Dim host = StartHost()
         Try
             host.SendCode("2BSINVH")
-            InsertFMAInvoice(False)
+            StageInvoice(100)
+            host.SendCode("SINVIF   N")
             Dim frm = WaitFor(Of frmSalesInvEnquiry)()
             Assert.NotNull(frm)
             frm.btnSearch.PerformClick()
             Application.DoEvents()
             Assert.Equal(frm.fgData.Rows.Fixed + 1, frm.fgData.Rows.Count)
-            Assert.Contains("900001", CStr(frm.fgData(frm.fgData.Rows.Fixed, "VOUCHER_NUMBER")))
+            Assert.Equal("Customer Ltd", CStr(frm.fgData(frm.fgData.Rows.Fixed, "ACCOUNT_NAME")).Trim)
+            ' The selected invoice's preview loads on the screen's timer.
+            Dim until As Date = Now.AddSeconds(2)
+            Do While Now < until
+                Application.DoEvents()
+            Loop
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
@@ -267,7 +271,7 @@ Public Class SalesInvoicingTests
         Dim host = StartHost()
         Try
             host.SendCode("5BSINVH")
-            InsertFMAInvoice(True)
+            InsertFMAInvoice()
             Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
             Assert.NotNull(frm)
             frm.btnSearch.PerformClick()
