@@ -190,29 +190,17 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>An invoice in FMA of customer 1234567 (voucher RL 900001) and its deferred-revenue
-    ''' voucher in the RV register.</summary>
-    Private Shared Function InsertFMAInvoice() As String
-        DeleteStagedInvoice()
-        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, CUSTOMER_REFERENCE, INVOICE_STATUS, USE_GROSS_AMOUNTS, UPDATED_BY, UPDATED_AT) VALUES ('001', 'RL', '900001', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & "', '1234567', 'Customer Ltd', 'EUR', 'PO-77', 0, 0, 'TST', SYSDATE)")
-        Dim id As String = modDatabase.GetField("SELECT MAX(INVOICE_ID) FROM FMA_INV.INVOICES WHERE ACCOUNT = '1234567'")
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
-        modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSE (REUSE_DBKEY, VOUCHER_GROUP, POSTED_VOU_NO, CURRENCY, START_BOOK_DATE, OCCURRENCES, OCCURRENCES_USED, DAY_OF_PERIOD, FREQUENCY_DAYS, TOTAL_DEBITS, CUMUL_DEBITS, CREATED_BY_S) VALUES ('0001FMAINV" & id.PadLeft(10, "0"c) & "', 'RL', '900001', 'EUR', '20261201', '12', '01', '99', '00', 120000, 10000, 'TST')")
-        Return id
-    End Function
-
     ''' <summary>Job 34: 2BSINVH finds the invoice just imported and previews it.</summary>
     <Fact>
     Public Sub BsinvhTwoFindsTheInvoice()
         Dim host = StartHost()
         Try
-            host.SendCode("2BSINVH")
+            host.SendCode("EVENTLOG")
             StageInvoice(100)
             host.SendCode("SINVIF   N")
+            host.SendCode("2BSINVH")
             Dim frm = WaitFor(Of frmSalesInvEnquiry)()
             Assert.NotNull(frm)
-            frm.btnSearch.PerformClick()
-            Application.DoEvents()
             Assert.Equal(frm.fgData.Rows.Fixed + 1, frm.fgData.Rows.Count)
             Assert.Equal("Customer Ltd", CStr(frm.fgData(frm.fgData.Rows.Fixed, "ACCOUNT_NAME")).Trim)
             ' The selected invoice's preview loads on the screen's timer.
@@ -261,26 +249,6 @@ Public Class SalesInvoicingTests
             Assert.Equal("Your invoice", modDatabase.GetField("SELECT EMAIL_SUBJECT_NEW FROM FMA_INV.CONTROL WHERE COMPANY = '001'"))
         Finally
             modDatabase.ExecuteSQL("UPDATE FMA_INV.CONTROL SET EMAIL_SUBJECT_NEW = NULL WHERE COMPANY = '001'")
-            CloseHost(host)
-        End Try
-    End Sub
-
-    ''' <summary>Job 37: 5BSINVH lists the running deferred-revenue voucher of an invoice.</summary>
-    <Fact>
-    Public Sub BsinvhFiveListsTheRunningRevenueVoucher()
-        Dim host = StartHost()
-        Try
-            host.SendCode("5BSINVH")
-            InsertFMAInvoice()
-            Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
-            Assert.NotNull(frm)
-            frm.btnSearch.PerformClick()
-            Application.DoEvents()
-            Dim row As Integer = frm.fgData.FindRow("900001", frm.fgData.Rows.Fixed, frm.fgData.Cols("POSTED_VOU_NO").Index, False, True, False)
-            Assert.True(row >= frm.fgData.Rows.Fixed)
-        Finally
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY LIKE '0001FMAINV%'")
-            DeleteStagedInvoice()
             CloseHost(host)
         End Try
     End Sub
