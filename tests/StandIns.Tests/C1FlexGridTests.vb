@@ -1,6 +1,9 @@
 ' Tests of the C1FlexGrid stand-in (stubs/ComponentOne): the behaviours the screens rest on.
 Imports C1.Win.C1FlexGrid
 
+' Mono's WinForms and PDFsharp's font settings are process-wide: the test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class C1FlexGridTests
 
     Private Shared Function Table() As DataTable
