@@ -309,7 +309,7 @@ Partial Class frmFennofenUserDetails
         '
         'tjcboFMAUsers
         '
-        Me.tjcboFMAUsers.AccessibleName = "FMA_USER_ID"
+        Me.tjcboFMAUsers.AccessibleName = "ZENVIVIA_USER_ID"
         Me.tjcboFMAUsers.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.tjcboFMAUsers.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
         Me.tjcboFMAUsers.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal

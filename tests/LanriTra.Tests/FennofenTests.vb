@@ -133,4 +133,53 @@ Public Class FennofenTests
                              End Sub
         tmr.Start()
     End Sub
+    <Fact>
+    Public Sub OrderSearchFindsTheOrderAndOpeningItShowsItsLine()
+        Dim host As New PurchaseDocumentTestApp
+        modAppPublic.gApp = host
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+        apps.Communicate(False, "FENNOFEN    C   ")
+
+        ' Order 000001 is found by its number; choosing it fills the detail tabs, the lines tab
+        ' lists its one line.
+        Dim orders As ucFennofenOrders = OpenTab(Of ucFennofenOrders)("ORDERS")
+        orders.tjtxtPO.Text = "1"
+        orders.btnSearchNow.PerformClick()
+        Dim list As C1.Win.C1FlexGrid.C1FlexGrid = orders.fgData
+        Assert.Equal(list.Rows.Fixed + 1, list.Rows.Count)
+        Assert.Equal("Stationery Direct Ltd", list(list.Rows.Fixed, "SUPPLIER_NAME"))
+        list.Row = list.Rows.Fixed
+        orders.c1tabData.SelectedIndex = 3
+        Dim lines As C1.Win.C1FlexGrid.C1FlexGrid = orders.ucFennofenOrderLines.fgData_0
+        Assert.Equal(1, orders.ucFennofenOrderLines.RowCount)
+        Assert.Contains("A4 copier paper, box of 5 reams", Enumerable.Range(lines.Rows.Fixed, lines.Rows.Count - lines.Rows.Fixed).Select(Function(r) CStr(lines(r, "NARRATIVE"))))
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+    End Sub
+
+    <Fact>
+    Public Sub HousekeepingMovesAFulfilledOrderToItsNextInvoiceStatusWithANote()
+        Const Reset As String = "UPDATE FENNOFEN.PURCH_ORDERS SET PO_MATCHING_STATUS = 300 WHERE PURCH_ORDER_ID = 1"
+        Const DropNotes As String = "DELETE FROM FENNOFEN.PURCH_ORDER_NOTES WHERE PURCH_ORDER_ID = 1"
+        Dim host As New PurchaseDocumentTestApp
+        modAppPublic.gApp = host
+        modDatabase.ExecuteSQL(Reset)
+        modDatabase.ExecuteSQL(DropNotes)
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+        apps.Communicate(False, "FENNOFEN    C   ")
+
+        ' The fulfilled order, not invoiced yet, is offered Part Invoiced; setting it notes why.
+        Dim housekeeping As ucFennofenOrders = OpenTab(Of ucFennofenOrders)("HOUSEKEEPING")
+        housekeeping.btnSearchNow.PerformClick()
+        Dim list As C1.Win.C1FlexGrid.C1FlexGrid = housekeeping.fgData
+        list.Row = Enumerable.Range(list.Rows.Fixed, list.Rows.Count - list.Rows.Fixed).Single(Function(r) CInt(list(r, "PURCH_ORDER_ID")) = 1)
+        Assert.Equal(310, CInt(housekeeping.tjcboSetMatchingStatus.SelectedValue))
+        housekeeping.btnSetStatus.PerformClick()
+        Assert.Equal("310 Part Invoiced", modDatabase.GetField("SELECT PO.PO_MATCHING_STATUS || ' ' || N.NOTE FROM FENNOFEN.PURCH_ORDERS PO JOIN FENNOFEN.PURCH_ORDER_NOTES PN ON PN.PURCH_ORDER_ID = PO.PURCH_ORDER_ID JOIN FENNOFEN.NOTES N ON N.NOTE_ID = PN.NOTE_ID WHERE PO.PURCH_ORDER_ID = 1"))
+
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        modDatabase.ExecuteSQL(Reset)
+        modDatabase.ExecuteSQL(DropNotes)
+    End Sub
 End Class
