@@ -25,6 +25,8 @@ GRANT ALL PRIVILEGES ON *.* TO '<DB_USER_HPUX>'@'%';
 GRANT ALL PRIVILEGES ON *.* TO '<DB_USER>'@'%';
 
 USE FMA;
+-- The text below is UTF-8 (FMA_APPS_READ_TRANSLATE), whatever the client's locale.
+SET NAMES utf8mb4;
 DELIMITER //
 CREATE OR REPLACE FUNCTION ORA_FMT(f VARCHAR2) RETURN VARCHAR2 AS
   r VARCHAR2(100);
@@ -54,7 +56,7 @@ BEGIN
   IF s IS NULL THEN RETURN NULL; END IF;
   WHILE i <= LENGTH(s) LOOP
     c := SUBSTR(s, i, 1);
-    p := INSTR(f, c);
+    p := INSTR(f, c COLLATE utf8mb4_bin);
     IF p = 0 THEN r := r || c;
     ELSIF p <= LENGTH(t) THEN r := r || SUBSTR(t, p, 1);
     END IF;
@@ -67,8 +69,14 @@ CREATE OR REPLACE FUNCTION BITAND(a BIGINT, b BIGINT) RETURN BIGINT AS BEGIN RET
 //
 CREATE OR REPLACE FUNCTION NLS_UPPER(s VARCHAR2) RETURN VARCHAR2 AS BEGIN RETURN UPPER(s); END;
 //
--- Character translation of the host's stored text: the data here is Unicode, so none is needed.
-CREATE OR REPLACE FUNCTION FMA_APPS_READ_TRANSLATE(s VARCHAR2) RETURN VARCHAR2 AS BEGIN RETURN s; END;
+-- Character translation of the host's stored text: an HP-UX host keeps text in HP Roman-8 form,
+-- each byte A1-FE stored as the character of that code (GetCharTrans(..., True) saves it so);
+-- this reads it back as Windows text, as clsCharTranslation.CharTranslate(..., False) does.
+CREATE OR REPLACE FUNCTION FMA_APPS_READ_TRANSLATE(s VARCHAR2) RETURN VARCHAR2 AS
+BEGIN
+  RETURN TRANSLATE(s, '¡¢£¤¥¦§¨©ª«¬­®¯°±²³´µ¶·¸¹º»¼½¾¿ÀÁÂÃÄÅÆÇÈÉÊËÌÍÎÏÐÑÒÓÔÕÖ×ØÙÚÛÜÝÞßàáâãäåæçèéêëìíîïðñòóôõö÷øùúûüýþ',
+                      'ÀÂÈÊËÎÏ´ˋˆ¨˜ÙÛ₤¯Ýý°ÇçÑñ¡¿¤£¥§ƒ¢âêôûáéóúàèòùäëöüÅîØÆåíøæÄìÖÜÉïßÔÁÃãÐðÍÌÓÒÕõŠšÚŸÿÞþ·µ¶¾—¼½ªº«■»±');
+END;
 //
 -- SQL Server functions called by the SQL-Server-only paths (and TSQL_DATETIME, which the
 -- stand-in's rewrite of CONVERT(datetime, s) calls).
