@@ -8,6 +8,7 @@ Imports System.Globalization
 
 Namespace C1.Win.C1Input
 
+    ''' <summary>Numbered as the forms' Designer files store them: 4 on amount boxes, 18 on date-only boxes.</summary>
     Public Enum FormatTypeEnum
         DefaultFormat = 0
         UseEvent = 1
@@ -23,13 +24,13 @@ Namespace C1.Win.C1Input
         OnOff = 11
         [Integer] = 12
         Hexadecimal = 13
-        GeneralDate = 14
-        LongDate = 15
-        MediumDate = 16
-        ShortDate = 17
-        LongTime = 18
-        MediumTime = 19
-        ShortTime = 20
+        GeneralDate = 15
+        LongDate = 16
+        MediumDate = 17
+        ShortDate = 18
+        LongTime = 19
+        MediumTime = 20
+        ShortTime = 21
     End Enum
 
     <Flags>
