@@ -70,31 +70,13 @@ Namespace C1.C1Excel
     End Class
 
     Public Class XLSheetCollection
-        Implements IEnumerable
+        Inherits StandInCollection(Of XLSheet)
 
-        Friend ReadOnly List As New List(Of XLSheet)
-
-        Default Public ReadOnly Property Item(index As Integer) As XLSheet
-            Get
-                Return List(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(name As String) As XLSheet
+        Default Public Overloads ReadOnly Property Item(name As String) As XLSheet
             Get
                 Return List.FirstOrDefault(Function(s) String.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class C1XLBook

@@ -786,9 +786,35 @@ Namespace C1.Win.C1FlexGrid
     End Class
 
     ''' <summary>One grid row. Unbound values are kept per column; a bound row reads and writes its DataRowView.</summary>
-    Public Class Row
+    ''' <summary>What a row and a column share: the grid, the place in it, visibility and user settings.</summary>
+    Public MustInherit Class RowCol
         Friend Grid As C1FlexGrid
         Friend mIndex As Integer
+        Private mVisible As Boolean = True
+
+        Friend Sub New(grid As C1FlexGrid)
+            Me.Grid = grid
+        End Sub
+        Public ReadOnly Property Index As Integer
+            Get
+                Return mIndex
+            End Get
+        End Property
+        Public Property UserData As Object
+        Public Property AllowMerging As Boolean
+        Public Property Visible As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(value As Boolean)
+                mVisible = value
+                Grid.LayoutChanged()
+            End Set
+        End Property
+    End Class
+
+    Public Class Row
+        Inherits RowCol
         Friend ReadOnly Values As New Dictionary(Of Column, Object)
         Friend ReadOnly CellStyles As New Dictionary(Of Column, CellStyle)
         Friend ReadOnly CellChecks As New Dictionary(Of Column, CheckEnum)
@@ -800,19 +826,13 @@ Namespace C1.Win.C1FlexGrid
         Friend mHiddenByNode As Boolean
         Friend mIsNew As Boolean
         Friend mIsSubtotal As Boolean
-        Private mVisible As Boolean = True
         Private mHeight As Integer = -1
         Private mStyle As CellStyle
         Private mNode As Node
 
         Friend Sub New(grid As C1FlexGrid)
-            Me.Grid = grid
+            MyBase.New(grid)
         End Sub
-        Public ReadOnly Property Index As Integer
-            Get
-                Return mIndex
-            End Get
-        End Property
         Default Public Property Item(col As Integer) As Object
             Get
                 Return Grid(mIndex, col)
@@ -834,8 +854,6 @@ Namespace C1.Win.C1FlexGrid
                 Return mDataSource
             End Get
         End Property
-        Public Property UserData As Object
-        Public Property AllowMerging As Boolean
         Public Property Selected As Boolean
             Get
                 Return Grid.IsRowSelected(Me)
@@ -867,18 +885,9 @@ Namespace C1.Win.C1FlexGrid
                 Return mNode
             End Get
         End Property
-        Public Property Visible As Boolean
-            Get
-                Return mVisible
-            End Get
-            Set(value As Boolean)
-                mVisible = value
-                Grid.LayoutChanged()
-            End Set
-        End Property
         Friend ReadOnly Property IsShown As Boolean
             Get
-                Return mVisible AndAlso Not mHiddenByNode
+                Return Visible AndAlso Not mHiddenByNode
             End Get
         End Property
         ''' <summary>The row's own height, or -1 for the grid's default.</summary>
@@ -927,25 +936,18 @@ Namespace C1.Win.C1FlexGrid
 
     ''' <summary>One grid column. A bound column carries the name of its DataColumn.</summary>
     Public Class Column
-        Friend Grid As C1FlexGrid
-        Friend mIndex As Integer
+        Inherits RowCol
         Friend Field As String
         Private mName As String = ""
         Private mCaption As String = ""
         Private mWidth As Integer = -1
-        Private mVisible As Boolean = True
         Private mStyle As CellStyle
         Private mStyleFixed As CellStyle
         Private mComboList As String = ""
 
         Friend Sub New(grid As C1FlexGrid)
-            Me.Grid = grid
+            MyBase.New(grid)
         End Sub
-        Public ReadOnly Property Index As Integer
-            Get
-                Return mIndex
-            End Get
-        End Property
         Public Property Name As String
             Get
                 Return mName
@@ -980,20 +982,9 @@ Namespace C1.Win.C1FlexGrid
         End Property
         ''' <summary>The editor control used for this column's cells (any control).</summary>
         Public Property Editor As Control
-        Public Property AllowMerging As Boolean
         Public Property AllowSorting As Boolean = True
         Public Property AllowEditing As Boolean = True
         Public Property Sort As SortFlags
-        Public Property UserData As Object
-        Public Property Visible As Boolean
-            Get
-                Return mVisible
-            End Get
-            Set(value As Boolean)
-                mVisible = value
-                Grid.LayoutChanged()
-            End Set
-        End Property
         ''' <summary>The column's width in pixels (the grid's default width when none was set).</summary>
         Public Property Width As Integer
             Get
@@ -1006,7 +997,7 @@ Namespace C1.Win.C1FlexGrid
         End Property
         Public ReadOnly Property WidthDisplay As Integer
             Get
-                Return If(mVisible, Width, 0)
+                Return If(Visible, Width, 0)
             End Get
         End Property
         Public ReadOnly Property Left As Integer
@@ -1088,18 +1079,20 @@ Namespace C1.Win.C1FlexGrid
         End Sub
     End Class
 
-    Public Class RowCollection
+    ''' <summary>What rows and columns share: the list, its count, the fixed and frozen ones at its start.</summary>
+    Public MustInherit Class RowColCollection(Of T)
         Implements IEnumerable
-        Private ReadOnly mGrid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Row)
+        Protected ReadOnly mGrid As C1FlexGrid
+        Friend ReadOnly List As New List(Of T)
         Private mFixed As Integer = 1
         Private mFrozen As Integer
-        Private mDefaultSize As Integer = -1
 
         Friend Sub New(grid As C1FlexGrid)
             mGrid = grid
         End Sub
-        Default Public ReadOnly Property Item(index As Integer) As Row
+        Protected MustOverride Sub SetCount(n As Integer)
+        Public MustOverride Function Insert(index As Integer) As T
+        Default Public ReadOnly Property Item(index As Integer) As T
             Get
                 Return List(index)
             End Get
@@ -1109,7 +1102,7 @@ Namespace C1.Win.C1FlexGrid
                 Return List.Count
             End Get
             Set(value As Integer)
-                mGrid.SetRowCount(value)
+                SetCount(value)
             End Set
         End Property
         Public Property Fixed As Integer
@@ -1118,7 +1111,7 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(value As Integer)
                 mFixed = Math.Max(0, value)
-                If List.Count < mFixed Then mGrid.SetRowCount(mFixed)
+                If List.Count < mFixed Then SetCount(mFixed)
                 mGrid.LayoutChanged()
             End Set
         End Property
@@ -1131,6 +1124,24 @@ Namespace C1.Win.C1FlexGrid
                 mGrid.LayoutChanged()
             End Set
         End Property
+        Public Function Add() As T
+            Return Insert(List.Count)
+        End Function
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return List.ToArray.GetEnumerator
+        End Function
+    End Class
+
+    Public Class RowCollection
+        Inherits RowColCollection(Of Row)
+        Private mDefaultSize As Integer = -1
+
+        Friend Sub New(grid As C1FlexGrid)
+            MyBase.New(grid)
+        End Sub
+        Protected Overrides Sub SetCount(n As Integer)
+            mGrid.SetRowCount(n)
+        End Sub
         Public Property DefaultSize As Integer
             Get
                 If mDefaultSize > 0 Then Return mDefaultSize
@@ -1141,10 +1152,7 @@ Namespace C1.Win.C1FlexGrid
                 mGrid.LayoutChanged()
             End Set
         End Property
-        Public Function Add() As Row
-            Return Insert(List.Count)
-        End Function
-        Public Function Insert(index As Integer) As Row
+        Public Overrides Function Insert(index As Integer) As Row
             Dim r As New Row(mGrid)
             List.Insert(index, r)
             mGrid.RowsChanged()
@@ -1164,29 +1172,20 @@ Namespace C1.Win.C1FlexGrid
             List.Insert(newIndex, r)
             mGrid.RowsChanged()
         End Sub
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.ToArray.GetEnumerator
-        End Function
     End Class
 
     Public Class ColumnCollection
-        Implements IEnumerable
-        Private ReadOnly mGrid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Column)
-        Private mFixed As Integer = 1
-        Private mFrozen As Integer
+        Inherits RowColCollection(Of Column)
         Private mDefaultSize As Integer = 75
 
         Friend Sub New(grid As C1FlexGrid)
-            mGrid = grid
+            MyBase.New(grid)
         End Sub
-        Default Public ReadOnly Property Item(index As Integer) As Column
-            Get
-                Return List(index)
-            End Get
-        End Property
+        Protected Overrides Sub SetCount(n As Integer)
+            mGrid.SetColCount(n)
+        End Sub
         ''' <summary>The column of that name (case ignored), or Nothing.</summary>
-        Default Public ReadOnly Property Item(name As String) As Column
+        Default Public Overloads ReadOnly Property Item(name As String) As Column
             Get
                 For Each c As Column In List
                     If String.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase) Then Return c
@@ -1201,33 +1200,6 @@ Namespace C1.Win.C1FlexGrid
             Dim c As Column = Item(name)
             Return If(c Is Nothing, -1, c.Index)
         End Function
-        Public Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-            Set(value As Integer)
-                mGrid.SetColCount(value)
-            End Set
-        End Property
-        Public Property Fixed As Integer
-            Get
-                Return mFixed
-            End Get
-            Set(value As Integer)
-                mFixed = Math.Max(0, value)
-                If List.Count < mFixed Then mGrid.SetColCount(mFixed)
-                mGrid.LayoutChanged()
-            End Set
-        End Property
-        Public Property Frozen As Integer
-            Get
-                Return mFrozen
-            End Get
-            Set(value As Integer)
-                mFrozen = Math.Max(0, value)
-                mGrid.LayoutChanged()
-            End Set
-        End Property
         Public Property DefaultSize As Integer
             Get
                 Return mDefaultSize
@@ -1237,10 +1209,7 @@ Namespace C1.Win.C1FlexGrid
                 mGrid.LayoutChanged()
             End Set
         End Property
-        Public Function Add() As Column
-            Return Insert(List.Count)
-        End Function
-        Public Function Insert(index As Integer) As Column
+        Public Overrides Function Insert(index As Integer) As Column
             Dim c As New Column(mGrid)
             List.Insert(index, c)
             mGrid.ColsChanged()
@@ -1256,9 +1225,6 @@ Namespace C1.Win.C1FlexGrid
             List.Insert(Math.Min(newIndex, List.Count), c)
             mGrid.ColsChanged()
         End Sub
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.ToArray.GetEnumerator
-        End Function
     End Class
 
     ''' <summary>Where the outline tree is drawn (Column -1: no tree column) and how.</summary>

@@ -96,11 +96,9 @@ Namespace C1.Win.C1List
     End Class
 
     Public Class C1DataColumnCollection
-        Implements IEnumerable
+        Inherits StandInCollection(Of C1DataColumn)
 
-        Friend ReadOnly List As New List(Of C1DataColumn)
-
-        Default Public ReadOnly Property Item(name As String) As C1DataColumn
+        Default Public Overloads ReadOnly Property Item(name As String) As C1DataColumn
             Get
                 For Each c As C1DataColumn In List
                     If String.Equals(c.DataField, name, StringComparison.OrdinalIgnoreCase) Then Return c
@@ -108,10 +106,6 @@ Namespace C1.Win.C1List
                 Throw New ArgumentException("No column named " & name)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>How a column shows in the drop-down list.</summary>
@@ -169,17 +163,9 @@ Namespace C1.Win.C1List
     End Class
 
     Public Class C1DisplayColumnCollection
-        Implements IEnumerable
+        Inherits StandInCollection(Of C1DisplayColumn)
 
-        Friend ReadOnly List As New List(Of C1DisplayColumn)
-
-        Default Public ReadOnly Property Item(index As Integer) As C1DisplayColumn
-            Get
-                Return List(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(name As String) As C1DisplayColumn
+        Default Public Overloads ReadOnly Property Item(name As String) As C1DisplayColumn
             Get
                 For Each c As C1DisplayColumn In List
                     If String.Equals(c.DataColumn.DataField, name, StringComparison.OrdinalIgnoreCase) Then Return c
@@ -187,16 +173,6 @@ Namespace C1.Win.C1List
                 Throw New ArgumentException("No column named " & name)
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class Split
@@ -204,13 +180,11 @@ Namespace C1.Win.C1List
     End Class
 
     Public Class SplitCollection
-        Friend ReadOnly List As New List(Of Split) From {New Split}
+        Inherits StandInCollection(Of Split)
 
-        Default Public ReadOnly Property Item(index As Integer) As Split
-            Get
-                Return List(index)
-            End Get
-        End Property
+        Public Sub New()
+            List.Add(New Split)
+        End Sub
     End Class
 
     Public Class C1Combo
@@ -338,20 +312,16 @@ Namespace C1.Win.C1List
         End Sub
         ''' <summary>Nor does it choose a row when the display or value column is set.</summary>
         Protected Overrides Sub OnDisplayMemberChanged(e As EventArgs)
-            Dim keep As Integer = SelectedIndex
-            mBinding = True
-            Try
-                MyBase.OnDisplayMemberChanged(e)
-            Finally
-                mBinding = False
-            End Try
-            If SelectedIndex <> keep Then SelectedIndex = keep
+            KeepSelection(Sub() MyBase.OnDisplayMemberChanged(e))
         End Sub
         Protected Overrides Sub OnValueMemberChanged(e As EventArgs)
+            KeepSelection(Sub() MyBase.OnValueMemberChanged(e))
+        End Sub
+        Private Sub KeepSelection(raise As Action)
             Dim keep As Integer = SelectedIndex
             mBinding = True
             Try
-                MyBase.OnValueMemberChanged(e)
+                raise()
             Finally
                 mBinding = False
             End Try

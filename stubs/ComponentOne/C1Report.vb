@@ -80,17 +80,9 @@ Namespace C1.C1Report
     End Class
 
     Public Class FieldCollection
-        Implements IEnumerable
+        Inherits StandInCollection(Of Field)
 
-        Friend ReadOnly List As New List(Of Field)
-
-        Default Public ReadOnly Property Item(index As Integer) As Field
-            Get
-                Return List(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(name As String) As Field
+        Default Public Overloads ReadOnly Property Item(name As String) As Field
             Get
                 Dim f As Field = Find(name)
                 If f Is Nothing Then Throw New ArgumentException("No field named " & name)
@@ -100,16 +92,6 @@ Namespace C1.C1Report
 
         Friend Function Find(name As String) As Field
             Return List.FirstOrDefault(Function(x) String.Equals(x.Name, name, StringComparison.OrdinalIgnoreCase))
-        End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
         End Function
     End Class
 
@@ -127,31 +109,13 @@ Namespace C1.C1Report
 
     ''' <summary>The sections, indexed by their Type (0 Detail, 1 Header, 2 Footer, 3 PageHeader, ...).</summary>
     Public Class SectionCollection
-        Implements IEnumerable
+        Inherits StandInCollection(Of Section)
 
-        Friend ReadOnly List As New List(Of Section)
-
-        Default Public ReadOnly Property Item(index As Integer) As Section
-            Get
-                Return List(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(name As String) As Section
+        Default Public Overloads ReadOnly Property Item(name As String) As Section
             Get
                 Return List.FirstOrDefault(Function(s) String.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Friend Class ReportGroup

@@ -1,7 +1,8 @@
 ' Stand-in helper (not a replaced API): finds TrueType files for PDFsharp, which has no font lookup of
-' its own off Windows. Used by the Syncfusion and the ActiveReports stand-ins (linked into both).
-' A family that is not installed (Verdana, Arial, Helvetica on Linux) falls back to a sans-serif
-' face that is (DejaVu Sans, Liberation Sans).
+' its own off Windows. Used by the Syncfusion, ActiveReports and ComponentOne stand-ins (linked into
+' each). A family that is not installed (Verdana, Arial, Helvetica on Linux) falls back to a face of
+' its kind that is: serif (Times...) to Liberation/DejaVu Serif, Courier to a monospaced one, the
+' rest to a sans-serif one (Liberation Sans, DejaVu Sans).
 Imports PdfSharp.Fonts
 
 Friend NotInheritable Class StandInFontResolver
@@ -9,15 +10,32 @@ Friend NotInheritable Class StandInFontResolver
 
     Private Shared ReadOnly mFiles As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Private Shared ReadOnly mFallbacks As String() = {"DejaVuSans", "LiberationSans", "Arial", "Verdana", "FreeSans"}
+    Private Shared mInstalled As Boolean
 
-    ''' <summary>Makes PDFsharp ask this resolver for every face the platform does not supply.</summary>
+    ''' <summary>Sets this resolver for PDFsharp once, or as the fallback where the application set one already.</summary>
     Friend Shared Sub Install()
         SyncLock mFiles
-            If GlobalFontSettings.FontResolver Is Nothing Then
-                GlobalFontSettings.FontResolver = New StandInFontResolver
-            End If
+            If mInstalled Then Exit Sub
+            mInstalled = True
+            Try
+                If GlobalFontSettings.FontResolver Is Nothing Then
+                    GlobalFontSettings.FontResolver = New StandInFontResolver
+                ElseIf GlobalFontSettings.FallbackFontResolver Is Nothing Then
+                    GlobalFontSettings.FallbackFontResolver = New StandInFontResolver
+                End If
+            Catch ex As InvalidOperationException
+                ' fonts were used already with another resolver: keep it
+            End Try
         End SyncLock
     End Sub
+
+    ''' <summary>The faces to try first for a family that is not installed: serif, monospaced or sans-serif ones.</summary>
+    Private Shared Function Kin(family As String) As String()
+        Dim f As String = family.ToLowerInvariant
+        If f.Contains("times") OrElse (f.Contains("serif") AndAlso Not f.Contains("sans")) Then Return {"LiberationSerif", "DejaVuSerif"}
+        If f.Contains("cour") Then Return {"LiberationMono", "DejaVuSansMono"}
+        Return {"LiberationSans"}
+    End Function
 
     Private Shared Sub IndexFonts()
         If mFiles.Count > 0 Then Exit Sub
@@ -47,7 +65,7 @@ Friend NotInheritable Class StandInFontResolver
         ElseIf italic Then
             names = {k & "-Italic", k & "-Oblique", k & "i"}
         Else
-            names = {k, k & "-Regular", k & "Regular"}
+            names = {k, k & "-Regular", k & "Regular", k & "-Roman"}
         End If
         For Each n As String In names
             If mFiles.ContainsKey(n) Then Return mFiles(n)
@@ -58,7 +76,7 @@ Friend NotInheritable Class StandInFontResolver
     Public Function ResolveTypeface(familyName As String, bold As Boolean, italic As Boolean) As FontResolverInfo Implements IFontResolver.ResolveTypeface
         SyncLock mFiles
             IndexFonts()
-            For Each fam As String In New String() {familyName}.Concat(mFallbacks)
+            For Each fam As String In New String() {familyName}.Concat(Kin(familyName)).Concat(mFallbacks)
                 Dim f As String = FindFile(fam, bold, italic)
                 If f IsNot Nothing Then Return New FontResolverInfo(f)
                 f = FindFile(fam, False, False)
