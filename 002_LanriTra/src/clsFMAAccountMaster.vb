@@ -9,6 +9,7 @@
 ''' the screen values on from the parent.
 ''' </summary>
 Public Class clsFMAAccountMaster
+  Inherits clsFMADataLayer
 
   Dim mstrCompany As String = ""
   Dim mintDecPlaces As Integer = 0
@@ -39,19 +40,10 @@ Public Class clsFMAAccountMaster
   ''' </summary>
   Dim mdvAccount As DataView = Nothing
   Dim mdvCompany As DataView = Nothing
-  Dim mdatUpdated As Date = Date.MinValue
 
-  Dim mConnection As OleDb.OleDbConnection = Nothing
-  Dim mTransaction As OleDb.OleDbTransaction = Nothing
   Dim WithEvents mMasterDataAdapter As New OleDb.OleDbDataAdapter
   Dim WithEvents mMasasDataAdapter As New OleDb.OleDbDataAdapter
   Dim WithEvents mParamsDataAdapter As New OleDb.OleDbDataAdapter
-  Dim WithEvents mLogDataAdapter As New OleDb.OleDbDataAdapter
-  ''' <summary>
-  ''' A new DataSet per save, copy or delete, holding the Params, Master, Masas and Log tables.
-  ''' UpdateMasas and AddToLog write into it.
-  ''' </summary>
-  Dim mdsData As DataSet = Nothing
   Dim mParent As ucFMAAccountMaster
   Dim mMaster As clsESPG01
   Dim mNominal As clsESPG01N
@@ -597,41 +589,14 @@ Public Class clsFMAAccountMaster
   End Sub
 
   ''' <summary>
-  ''' Opens the connection, transaction and DataSet with the log table that every write uses.
-  ''' </summary>
-  Private Sub OpenData(ByRef blnOpen As Boolean, ByRef blnBegin As Boolean, ByRef blnDataSet As Boolean)
-    mConnection = New OleDb.OleDbConnection(ConnectionString)
-    mConnection.Open() : blnOpen = True
-    mTransaction = mConnection.BeginTransaction : blnBegin = True
-    mdsData = New DataSet : blnDataSet = True
-    mdatUpdated = ServerDateTime
-    mLogDataAdapter.SelectCommand = mLog.SelectCmd(mConnection, mTransaction)
-    mLogDataAdapter.InsertCommand = mLog.InsertCmd(mConnection, mTransaction)
-    mLogDataAdapter.Fill(mdsData, "Log")
-  End Sub
-
-  Private Sub CloseData(ByVal blnOpen As Boolean, ByVal blnDataSet As Boolean)
-    If blnDataSet Then mdsData.Dispose()
-    If blnOpen Then mConnection.Close()
-    If blnOpen Then mConnection.Dispose()
-    System.Windows.Forms.Application.DoEvents()
-  End Sub
-
-  ''' <summary>
   ''' Saves the screen's changes (or the new account) in one transaction and returns Nothing, or
   ''' the exception when nothing was saved. A new account on an automatically numbered ledger gets
   ''' the next T.95 number here.
   ''' </summary>
   Friend Function SaveData() As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim strNumber As String
     Dim strMessage As String = ""
-    Try
-      SaveData = Nothing
-      OpenData(blnOpen, blnBegin, blnDataSet)
-
+    Return WriteData(mLog, Sub()
       If mblnNewAccount AndAlso mblnAutoNumbering Then
         mParamsDataAdapter.SelectCommand = mParams.SelectCmd(mConnection, mTransaction, mstrLedgerNo)
         mParamsDataAdapter.UpdateCommand = mParams.UpdateCmd(mConnection, mTransaction, mstrLedgerNo)
@@ -673,21 +638,13 @@ Public Class clsFMAAccountMaster
       If mblnNewAccount And mblnAutoNumbering Then mParamsDataAdapter.Update(mdsData.Tables("Params"))
       mMasterDataAdapter.Update(mdsData.Tables("Master"))
       If Not IsNominal Then mMasasDataAdapter.Update(mdsData.Tables("Masas"))
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
 
       ' A nominal account in a foreign currency keeps its twin currency record (key suffix 98).
       If IsNominal AndAlso mParent.IsCurrency Then
         mNominal.UpdateCurrencyAccount(strMessage, mConnection, mTransaction, DBKey)
         If strMessage.Length > 0 Then Throw New Exception(strMessage)
       End If
-
-      mTransaction.Commit()
-    Catch ex As Exception
-      SaveData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    CloseData(blnOpen, blnDataSet)
-    Return SaveData
+    End Sub)
   End Function
 
   ''' <summary>
@@ -695,25 +652,13 @@ Public Class clsFMAAccountMaster
   ''' account) and logs the addition.
   ''' </summary>
   Friend Function CopyData(ByVal Account As String) As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim strMessage As String = ""
-    Try
-      CopyData = Nothing
-      OpenData(blnOpen, blnBegin, blnDataSet)
+    Return WriteData(mLog, Sub()
       Account = Account.Replace(".", "").Trim
       mMaster.CopyData(strMessage, mConnection, mTransaction, DBKey, mstrCompany & Account)
       If strMessage.Length > 0 Then Throw New Exception(strMessage)
       mLog.AddToLog(mdsData.Tables("Log"), clsLogACCOUNTS.LogTypes.AddNew, LogFile, Account, mdatUpdated)
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
-      mTransaction.Commit()
-    Catch ex As Exception
-      CopyData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    CloseData(blnOpen, blnDataSet)
-    Return CopyData
+    End Sub)
   End Function
 
   ''' <summary>
@@ -721,13 +666,8 @@ Public Class clsFMAAccountMaster
   ''' account) in one transaction and logs it; returns Nothing or the exception.
   ''' </summary>
   Friend Function DeleteData() As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim strMessage As String = ""
-    Try
-      DeleteData = Nothing
-      OpenData(blnOpen, blnBegin, blnDataSet)
+    DeleteData = WriteData(mLog, Sub()
       If IsNominal Then
         mNominal.ResetCols(Nothing)
         mMasterDataAdapter.SelectCommand = mNominal.SelectCmd(mConnection, mTransaction, mstrAccountNo)
@@ -751,15 +691,11 @@ Public Class clsFMAAccountMaster
         mMasterDataAdapter.Update(mdsData.Tables("Master"))
         mMasasDataAdapter.Update(mdsData.Tables("Masas"))
       End If
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
-      mTransaction.Commit()
+    End Sub)
+    If DeleteData Is Nothing Then
       mstrAccountNo = ""
       mdvAccount = Nothing
-    Catch ex As Exception
-      DeleteData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    CloseData(blnOpen, blnDataSet)
+    End If
     Return DeleteData
   End Function
 

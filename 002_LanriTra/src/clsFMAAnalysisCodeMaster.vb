@@ -6,6 +6,7 @@
 ''' and an A-code 5-16. Setting AnalysisCode loads the code into the parent's fields and tabs.
 ''' </summary>
 Public Class clsFMAAnalysisCodeMaster
+  Inherits clsFMADataLayer
 
   Dim mstrCompany As String = ""
   Dim mstrAnalysisType As String = ""
@@ -15,12 +16,7 @@ Public Class clsFMAAnalysisCodeMaster
   ''' The stored header row of the loaded code, empty when none is loaded.
   ''' </summary>
   Dim mdvHeader As DataView = Nothing
-  Dim mdatUpdated As Date = Date.MinValue
-  Dim mConnection As OleDb.OleDbConnection = Nothing
-  Dim mTransaction As OleDb.OleDbTransaction = Nothing
   Dim WithEvents mMasterDataAdapter As New OleDb.OleDbDataAdapter
-  Dim WithEvents mLogDataAdapter As New OleDb.OleDbDataAdapter
-  Dim mdsData As DataSet = Nothing
   Dim mParent As ucFMAAnalysisCodeMaster
   Dim WithEvents mHeader As clsESPG03D
   Dim mLog As clsLogANALYSIS
@@ -174,24 +170,6 @@ Public Class clsFMAAnalysisCodeMaster
     Return True
   End Function
 
-  Private Sub OpenData(ByRef blnOpen As Boolean, ByRef blnBegin As Boolean, ByRef blnDataSet As Boolean)
-    mConnection = New OleDb.OleDbConnection(ConnectionString)
-    mConnection.Open() : blnOpen = True
-    mTransaction = mConnection.BeginTransaction : blnBegin = True
-    mdsData = New DataSet : blnDataSet = True
-    mdatUpdated = ServerDateTime
-    mLogDataAdapter.SelectCommand = mLog.SelectCmd(mConnection, mTransaction)
-    mLogDataAdapter.InsertCommand = mLog.InsertCmd(mConnection, mTransaction)
-    mLogDataAdapter.Fill(mdsData, "Log")
-  End Sub
-
-  Private Sub CloseData(ByVal blnOpen As Boolean, ByVal blnDataSet As Boolean)
-    If blnDataSet Then mdsData.Dispose()
-    If blnOpen Then mConnection.Close()
-    If blnOpen Then mConnection.Dispose()
-    System.Windows.Forms.Application.DoEvents()
-  End Sub
-
   ''' <summary>
   ''' Row sequence of the loaded header, which the update and delete commands match on.
   ''' </summary>
@@ -207,16 +185,11 @@ Public Class clsFMAAnalysisCodeMaster
   ''' Nothing or the exception.
   ''' </summary>
   Friend Function SaveData() As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim strFrom As String = ""
     Dim strName As String = ""
     Dim strStatus As String = ""
     Dim strCode As String = ""
-    Try
-      SaveData = Nothing
-      OpenData(blnOpen, blnBegin, blnDataSet)
+    Return WriteData(mLog, Sub()
       mParent.GetValue("ANALYSIS_CD_NAME", strFrom, strName)
       mParent.GetValue("STATUS", strFrom, strStatus)
       If mblnNewCode Then
@@ -233,14 +206,7 @@ Public Class clsFMAAnalysisCodeMaster
         mHeader.UpdateData(mdsData.Tables("Master"), strName, strStatus)
       End If
       mMasterDataAdapter.Update(mdsData.Tables("Master"))
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
-      mTransaction.Commit()
-    Catch ex As Exception
-      SaveData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    CloseData(blnOpen, blnDataSet)
-    Return SaveData
+    End Sub)
   End Function
 
   ''' <summary>
@@ -248,13 +214,8 @@ Public Class clsFMAAnalysisCodeMaster
   ''' returns Nothing or the exception.
   ''' </summary>
   Friend Function DeleteData() As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim strMessage As String = ""
-    Try
-      DeleteData = Nothing
-      OpenData(blnOpen, blnBegin, blnDataSet)
+    Return WriteData(mLog, Sub()
       mMasterDataAdapter.SelectCommand = mHeader.SelectCmd(mConnection, mTransaction, OrdatSequence)
       mMasterDataAdapter.DeleteCommand = mHeader.DeleteCmd(mConnection, mTransaction)
       mMasterDataAdapter.Fill(mdsData, "Master")
@@ -262,14 +223,7 @@ Public Class clsFMAAnalysisCodeMaster
       mMasterDataAdapter.Update(mdsData.Tables("Master"))
       mHeader.DeleteRelatedData(strMessage, mConnection, mTransaction, AnalysisKey)
       If strMessage.Length > 0 Then Throw New Exception(strMessage)
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
-      mTransaction.Commit()
-    Catch ex As Exception
-      DeleteData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    CloseData(blnOpen, blnDataSet)
-    Return DeleteData
+    End Sub)
   End Function
 
   Private Sub mHeader_AddToLog(ByVal LogType As clsLogANALYSIS.LogTypes, ByVal ColName As String, ByVal ValueFrom As Object, ByVal ValueTo As Object) Handles mHeader.AddToLog

@@ -7,6 +7,7 @@
 ''' (clsLogANALYSIS). Percentages are stored as six digits scaled by 1000.
 ''' </summary>
 Public Class clsFMAAnalysisCodeTabs
+  Inherits clsFMADataLayer
 
   Dim mstrCompany As String = ""
   Dim mstrDBKey As String = ""
@@ -21,12 +22,7 @@ Public Class clsFMAAnalysisCodeTabs
   ''' The views last handed to the grids, by grid index; the grids edit their rows.
   ''' </summary>
   Dim mdvData(2) As DataView
-  Dim mdatUpdated As Date = Date.MinValue
-  Dim mConnection As OleDb.OleDbConnection = Nothing
-  Dim mTransaction As OleDb.OleDbTransaction = Nothing
   Dim WithEvents mDataAdapter As New OleDb.OleDbDataAdapter
-  Dim WithEvents mLogDataAdapter As New OleDb.OleDbDataAdapter
-  Dim mdsData As DataSet = Nothing
   Dim mParent As ucFMAAnalysisCodeTabs
   Dim WithEvents mAlloc As clsESPG03A
   Dim WithEvents mRealloc As clsREALLOCF
@@ -162,23 +158,10 @@ Public Class clsFMAAnalysisCodeTabs
   ''' exception.
   ''' </summary>
   Friend Function SaveData() As Exception
-    Dim blnOpen As Boolean = False
-    Dim blnDataSet As Boolean = False
-    Dim blnBegin As Boolean = False
     Dim dt As DataTable
     Dim intSeq As Integer
     Dim strKey2 As String
-    Try
-      SaveData = Nothing
-      mConnection = New OleDb.OleDbConnection(ConnectionString)
-      mConnection.Open() : blnOpen = True
-      mTransaction = mConnection.BeginTransaction : blnBegin = True
-      mdsData = New DataSet : blnDataSet = True
-      mdatUpdated = ServerDateTime
-      mLogDataAdapter.SelectCommand = mLog.SelectCmd(mConnection, mTransaction)
-      mLogDataAdapter.InsertCommand = mLog.InsertCmd(mConnection, mTransaction)
-      mLogDataAdapter.Fill(mdsData, "Log")
-
+    Return WriteData(mLog, Sub()
       Select Case mParent.RecordType
         Case ucFMAAnalysisCodeTabs.mRecordTypes.Alloc
           mDataAdapter.SelectCommand = mAlloc.SelectCmd(mConnection, mTransaction, mstrDBKey)
@@ -251,17 +234,7 @@ Public Class clsFMAAnalysisCodeTabs
       Next
 
       mDataAdapter.Update(dt)
-      mLogDataAdapter.Update(mdsData.Tables("Log"))
-      mTransaction.Commit()
-    Catch ex As Exception
-      SaveData = ex
-      If blnBegin Then mTransaction.Rollback()
-    End Try
-    If blnDataSet Then mdsData.Dispose()
-    If blnOpen Then mConnection.Close()
-    If blnOpen Then mConnection.Dispose()
-    System.Windows.Forms.Application.DoEvents()
-    Return SaveData
+    End Sub)
   End Function
 
   Private Sub Table_AddToLog(ByVal LogType As clsLogANALYSIS.LogTypes, ByVal DBKey2 As String, ByVal ValueFrom As Object, ByVal ValueTo As Object) Handles mAlloc.AddToLog, mRealloc.AddToLog, mRules.AddToLog, mUnits.AddToLog
