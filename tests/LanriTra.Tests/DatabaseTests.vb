@@ -3,7 +3,7 @@ Imports LanriTra
 
 ''' <summary>
 ''' The database stand-in (stubs/Database) through modDatabase, as the jobs use it, against the
-''' MariaDB that stubs/Database/start-db.sh starts (port FMA_DB_PORT, default 3306). The OleDb and
+''' MariaDB that stubs/Database/start-db.sh starts, with the host stand-in's application object. The OleDb and
 ''' SqlClient classes are LanriTra's own, so they are made by name here: in this assembly the
 ''' System.Data.dll classes of the same name would make them ambiguous.
 ''' </summary>
@@ -13,7 +13,7 @@ Public Class DatabaseTests
     Private Shared ReadOnly LanriTraTypes As Reflection.Assembly = GetType(modDatabase).Assembly
 
     Public Sub New()
-        modAppPublic.gApp = New DatabaseTestApp()
+        modAppPublic.gApp = New FMAClient.clsFMACApp(New FMAClient.frmFMAClient(""))
     End Sub
 
     Private Shared Function NewDb(typeName As String, ParamArray args() As Object) As Object
@@ -177,14 +177,4 @@ Public Class DatabaseTests
         Assert.Equal(expected, modDatabase.GetField(sql))
     End Sub
 
-End Class
-
-''' <summary>The host application object (gApp) as modDatabase and clsTrace call it.</summary>
-Public Class DatabaseTestApp
-    Public Property HostType As Integer = 1    ' HOST_HPUX: the Oracle paths
-    Public Property DBConnectString As String = "Provider=MSDAORA;Data Source=127.0.0.1:" & If(Environment.GetEnvironmentVariable("FMA_DB_PORT"), "3306") & ";Persist Security Info=False;"
-    Public Property LostConnection As Integer = 0
-    Public Property FMATraceFileName As String = Path.Combine(Path.GetTempPath(), "LanriTra.Tests.fmaclient.log")
-    Public Sub SetFMAClientTimerToAutoClose()
-    End Sub
 End Class

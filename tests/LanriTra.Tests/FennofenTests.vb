@@ -10,7 +10,7 @@ Public Class FennofenTests
 
     <Fact>
     Public Sub FennofenRegistersTheUserAndOpensTheOrderEnquiry()
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
 
@@ -40,7 +40,7 @@ Public Class FennofenTests
 
     <Fact>
     Public Sub RightsGrantedInSecurityLetTheUserRegisterASupplier()
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.SUPPLIERS WHERE COMPANY = '001' AND ACCOUNT = '7001001'")
@@ -85,7 +85,7 @@ Public Class FennofenTests
 
     <Fact>
     Public Sub RegisteredBuyerGetsACostCentreAndAPOLimit()
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
         Dim apps As New FMAClient_Interface

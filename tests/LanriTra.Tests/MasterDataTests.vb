@@ -14,7 +14,7 @@ Public Class MasterDataTests
     Private Const Company As String = "001"
 
     Public Sub New()
-        modAppPublic.gApp = New StatementControlTestApp
+        modAppPublic.gApp = New TestHostApp
         ' An error is then traced and answered, not shown in a message box that waits.
         FMAClient_Interface.IsFMAAutoClose = True
     End Sub

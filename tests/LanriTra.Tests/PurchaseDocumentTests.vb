@@ -19,7 +19,7 @@ Public Class PurchaseDocumentTests
         File.WriteAllText(Path.Combine(inbox, "notes.txt"), "not a document")
         Application.UserAppDataRegistry.SetValue("PDFInvoiceSelectionFolder", inbox)
 
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         Dim apps As New FMAClient_Interface
         apps.Initialise(host)
@@ -52,7 +52,7 @@ Public Class PurchaseDocumentTests
         Directory.CreateDirectory(Path.Combine(inbox, "Processing"))
         File.WriteAllBytes(Path.Combine(inbox, "INV2.pdf"), OnePagePdf())
         Application.UserAppDataRegistry.SetValue("PDFInvoiceSelectionFolder", inbox)
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         Dim apps As New FMAClient_Interface
         apps.Initialise(host)
@@ -92,43 +92,4 @@ Public Class PurchaseDocumentTests
         Return Text.Encoding.ASCII.GetBytes(pdf.ToString())
     End Function
 
-End Class
-
-''' <summary>The host application object as the PINVA path calls it; it records what it is sent.</summary>
-Public Class PurchaseDocumentTestApp
-    Inherits DatabaseTestApp
-
-    Public Class TestCompany
-        Public Number As String = "001"
-        Public Name As String = "Stand-in Company Ltd"
-        Public Language As Integer = 0
-    End Class
-
-    Public Class TestUser
-        Public UserID As String = "TST"
-        Public RealName As String = "Test User"
-        Public Company As New TestCompany
-    End Class
-
-    Public CurrentFMAUser As New TestUser
-    Public SessionNumber As String = "1"
-    Public FMAThemeName As String = ""
-    Public FMADevMode As Boolean = False
-    Public ReadOnly Sent As New List(Of String)
-    Public ReadOnly Embedded As New List(Of Control)
-
-    Public Sub TraceToFMAC(TraceText As String, Detail As String)
-    End Sub
-
-    Public Sub SendDataToFMA(Data As String)
-        Sent.Add(Data)
-    End Sub
-
-    Public Sub EmbeddedForms_Add(EmbeddedControl As Control)
-        Embedded.Add(EmbeddedControl)
-    End Sub
-
-    Public Sub EmbeddedForms_Remove(EmbeddedControl As Control)
-        Embedded.Remove(EmbeddedControl)
-    End Sub
 End Class

@@ -41,37 +41,3 @@ Public Class StatementControlTests
     End Sub
 
 End Class
-
-''' <summary>A host application object for tests that call the screens' classes directly.</summary>
-Public Class StatementControlTestApp
-    Inherits DatabaseTestApp
-
-    Public Class TestCompany
-        Public Number As String = "001"
-        Public Name As String = "Stand-in Company Ltd"
-        Public Language As Integer = 0
-    End Class
-
-    Public Class TestUser
-        Public UserID As String = "TST"
-        Public RealName As String = "Test User"
-        Public Company As New TestCompany
-    End Class
-
-    Public CurrentFMAUser As New TestUser
-    Public SessionNumber As String = "1"
-    Public FMAThemeName As String = ""
-    Public FMADevMode As Boolean = False
-
-    Public Sub TraceToFMAC(TraceText As String, Detail As String)
-    End Sub
-
-    Public Sub SendDataToFMA(Data As String)
-    End Sub
-
-    Public Sub EmbeddedForms_Add(EmbeddedControl As Control)
-    End Sub
-
-    Public Sub EmbeddedForms_Remove(EmbeddedControl As Control)
-    End Sub
-End Class

@@ -42,3 +42,51 @@ Public Module modHost
     End Sub
 
 End Module
+
+''' <summary>
+''' A host application object for tests that call FMAClient_Interface or the screens' classes
+''' directly: the user and company of the seed, and what the applications send to the host.
+''' </summary>
+Public Class TestHostApp
+
+    Public Class TestCompany
+        Public Number As String = "001"
+        Public Name As String = "Stand-in Company Ltd"
+        Public Language As Integer = 0
+    End Class
+
+    Public Class TestUser
+        Public UserID As String = "TST"
+        Public RealName As String = "Test User"
+        Public Company As New TestCompany
+    End Class
+
+    Public CurrentFMAUser As New TestUser
+    Public SessionNumber As String = "1"
+    Public FMAThemeName As String = ""
+    Public FMADevMode As Boolean = False
+    Public HostType As Integer = 1    ' HOST_HPUX: the Oracle paths
+    Public DBConnectString As String = "Provider=MSDAORA;Data Source=127.0.0.1:" & If(Environment.GetEnvironmentVariable("FMA_DB_PORT"), "3306") & ";Persist Security Info=False;"
+    Public LostConnection As Integer = 0
+    Public FMATraceFileName As String = Path.Combine(Path.GetTempPath(), "LanriTra.Tests.fmaclient.log")
+    Public ReadOnly Sent As New List(Of String)
+    Public ReadOnly Embedded As New List(Of Control)
+
+    Public Sub SetFMAClientTimerToAutoClose()
+    End Sub
+
+    Public Sub TraceToFMAC(TraceText As String, Detail As String)
+    End Sub
+
+    Public Sub SendDataToFMA(Data As String)
+        Sent.Add(Data)
+    End Sub
+
+    Public Sub EmbeddedForms_Add(EmbeddedControl As Control)
+        Embedded.Add(EmbeddedControl)
+    End Sub
+
+    Public Sub EmbeddedForms_Remove(EmbeddedControl As Control)
+        Embedded.Remove(EmbeddedControl)
+    End Sub
+End Class
