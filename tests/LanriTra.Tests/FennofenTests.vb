@@ -135,7 +135,7 @@ Public Class FennofenTests
     End Sub
     <Fact>
     Public Sub OrderSearchFindsTheOrderAndOpeningItShowsItsLine()
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         Dim apps As New FMAClient_Interface
         apps.Initialise(host)
@@ -161,7 +161,7 @@ Public Class FennofenTests
     Public Sub HousekeepingMovesAFulfilledOrderToItsNextInvoiceStatusWithANote()
         Const Reset As String = "UPDATE FENNOFEN.PURCH_ORDERS SET PO_MATCHING_STATUS = 300 WHERE PURCH_ORDER_ID = 1"
         Const DropNotes As String = "DELETE FROM FENNOFEN.PURCH_ORDER_NOTES WHERE PURCH_ORDER_ID = 1"
-        Dim host As New PurchaseDocumentTestApp
+        Dim host As New TestHostApp
         modAppPublic.gApp = host
         modDatabase.ExecuteSQL(Reset)
         modDatabase.ExecuteSQL(DropNotes)
