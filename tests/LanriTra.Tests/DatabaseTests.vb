@@ -41,6 +41,21 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub TextSavedInRoman8ReadsBackThroughFmaAppsReadTranslate()
+        ' The host is HP-UX: GetCharTrans saves in Roman-8, and the reminder screens read through the SQL function.
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990003000'")
+        Dim cnn As Object = NewDb("System.Data.OleDb.OleDbConnection", modDatabase.ConnectionString)
+        cnn.Open()
+        Dim insert As Object = NewDb("System.Data.OleDb.OleDbCommand", "INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, CURRENCY_CODE) VALUES ('T990003000', ?, '00')", cnn)
+        insert.Parameters.AddWithValue("NAME", GetCharTrans("Müller Café", True))
+        Assert.Equal(1, insert.ExecuteNonQuery())
+        cnn.Close()
+        Assert.NotEqual("Müller Café", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990003000'"))
+        Assert.Equal("Müller Café", modDatabase.GetField("SELECT FMA_APPS_READ_TRANSLATE(ACCOUNT_NAME) FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990003000'"))
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = 'T990003000'")
+    End Sub
+
+    <Fact>
     Public Sub ExecuteSQLReturnsMinusOneAndTheMessageWhenTheStatementFails()
         Dim message As String = ""
         Assert.Equal(-1, modDatabase.ExecuteSQL("UPDATE EUROBS.NO_SUCH_TABLE SET X = 1", message))
