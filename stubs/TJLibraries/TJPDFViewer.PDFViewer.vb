@@ -1,7 +1,8 @@
 ' Stand-in for the maker's library TJPDFViewer (PDFViewer), written from its callers (ucFMAPDFViewer),
-' not the maker's code. A PDF renderer is not rebuilt: this plain viewer opens the document with
-' PDFsharp and shows each of its pages as a sheet of the page's size, headed with the file name and
-' the page number, at the chosen zoom or fitted to the window. Its tool bar sets the view and offers
+' not the maker's code. A PDF renderer is not rebuilt: this viewer opens the document with PDFsharp
+' and shows each of its pages as a sheet of the page's size, drawn by poppler's pdftoppm (Debian's
+' poppler-utils) where it is installed, else headed with the file name and the page number, at the
+' chosen zoom or fitted to the window. Its tool bar sets the view and offers
 ' the e-mail button. A file that is missing, not a PDF or password protected raises
 ' DocumentDidNotLoad; OpenFile("") empties the view.
 
@@ -28,6 +29,7 @@ Namespace TJPDFViewer
 
         Private mFilePath As String = ""
         Private mPageSizes As New List(Of SizeF)   ' in points
+        Private ReadOnly mPageImages As New List(Of Image)
         Private mViewMode As ViewMode = ViewMode.FitToPage
         Private mZoom As Integer = 100
         Private mSettingView As Boolean = False
@@ -97,13 +99,19 @@ Namespace TJPDFViewer
         Public Sub OpenFile(ByVal FilePath As String)
             mFilePath = ""
             mPageSizes.Clear()
+            For Each img As Image In mPageImages
+                img.Dispose()
+            Next
+            mPageImages.Clear()
             If String.IsNullOrEmpty(FilePath) Then
                 ShowView()
                 Exit Sub
             End If
 
+            Dim bytPdf As Byte() = Nothing
             Try
-                Using ms As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(FilePath))
+                bytPdf = System.IO.File.ReadAllBytes(FilePath)
+                Using ms As New System.IO.MemoryStream(bytPdf)
                     Using doc As PdfDocument = PdfReader.Open(ms, PdfDocumentOpenMode.Import)
                         For Each page As PdfPage In doc.Pages
                             mPageSizes.Add(New SizeF(CSng(page.Width.Point), CSng(page.Height.Point)))
@@ -119,10 +127,35 @@ Namespace TJPDFViewer
                 RaiseEvent DocumentDidNotLoad()
             Else
                 mFilePath = FilePath
+                mPageImages.AddRange(RenderPages(bytPdf))
                 ShowView()
                 RaiseEvent DocumentLoaded(FilePath)
             End If
         End Sub
+
+        ' The pages as pictures from pdftoppm, in page order; none where it is not installed.
+        Private Shared Function RenderPages(ByVal bytPdf As Byte()) As List(Of Image)
+            Dim pages As New List(Of Image)
+            Dim strDir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "pdfviewer_" & Guid.NewGuid.ToString("N"))
+            System.IO.Directory.CreateDirectory(strDir)
+            Try
+                System.IO.File.WriteAllBytes(System.IO.Path.Combine(strDir, "doc.pdf"), bytPdf)
+                Dim psi As New ProcessStartInfo("pdftoppm", "-r 100 -png doc.pdf page") With {.WorkingDirectory = strDir, .UseShellExecute = False, .CreateNoWindow = True}
+                Using p As Process = Process.Start(psi)
+                    p.WaitForExit()
+                End Using
+                For Each f As String In System.IO.Directory.GetFiles(strDir, "page*.png").OrderBy(Function(n) n.Length).ThenBy(Function(n) n, StringComparer.Ordinal)
+                    Using ms As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(f)), img As Image = Image.FromStream(ms)
+                        pages.Add(New Bitmap(img))
+                    End Using
+                Next
+            Catch ex As System.ComponentModel.Win32Exception
+                ' pdftoppm is not installed: the sheets stay plain
+            Finally
+                System.IO.Directory.Delete(strDir, True)
+            End Try
+            Return pages
+        End Function
 
         ' Scale from points to pixels for the current view.
         Private Function PageScale() As Single
@@ -164,9 +197,13 @@ Namespace TJPDFViewer
                 Dim intLeft As Integer = Math.Max(PageGap, (pnlPages.ClientSize.Width - w) \ 2) + pnlPages.AutoScrollPosition.X
                 Dim sheet As New Rectangle(intLeft, intTop, w, h)
                 e.Graphics.FillRectangle(Brushes.White, sheet)
+                If i < mPageImages.Count Then
+                    e.Graphics.DrawImage(mPageImages(i), sheet)
+                Else
+                    TextRenderer.DrawText(e.Graphics, strName & Environment.NewLine & String.Format("{0} / {1}", i + 1, mPageSizes.Count), Font, sheet, Color.DimGray,
+                                          TextFormatFlags.HorizontalCenter Or TextFormatFlags.Top Or TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
+                End If
                 e.Graphics.DrawRectangle(Pens.Black, sheet)
-                TextRenderer.DrawText(e.Graphics, strName & Environment.NewLine & String.Format("{0} / {1}", i + 1, mPageSizes.Count), Font, sheet, Color.DimGray,
-                                      TextFormatFlags.HorizontalCenter Or TextFormatFlags.Top Or TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
                 intTop += h + PageGap
             Next
         End Sub
