@@ -190,6 +190,14 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Runs the message loop a while: the enquiry loads the selected invoice's preview on its timer.</summary>
+    Private Shared Sub LetThePreviewLoad()
+        Dim until As Date = Now.AddSeconds(2)
+        Do While Now < until
+            Application.DoEvents()
+        Loop
+    End Sub
+
     ''' <summary>Job 34: 2BSINVH finds the invoice just imported and previews it.</summary>
     <Fact>
     Public Sub BsinvhTwoFindsTheInvoice()
@@ -203,11 +211,7 @@ Public Class SalesInvoicingTests
             Assert.NotNull(frm)
             Assert.Equal(frm.fgData.Rows.Fixed + 1, frm.fgData.Rows.Count)
             Assert.Equal("Customer Ltd", CStr(frm.fgData(frm.fgData.Rows.Fixed, "ACCOUNT_NAME")).Trim)
-            ' The selected invoice's preview loads on the screen's timer.
-            Dim until As Date = Now.AddSeconds(2)
-            Do While Now < until
-                Application.DoEvents()
-            Loop
+            LetThePreviewLoad()
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
@@ -249,6 +253,99 @@ Public Class SalesInvoicingTests
             Assert.Equal("Your invoice", modDatabase.GetField("SELECT EMAIL_SUBJECT_NEW FROM FMA_INV.CONTROL WHERE COMPANY = '001'"))
         Finally
             modDatabase.ExecuteSQL("UPDATE FMA_INV.CONTROL SET EMAIL_SUBJECT_NEW = NULL WHERE COMPANY = '001'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 34: 7BSINVH amends the selected invoice's header and saves the changed column.</summary>
+    <Fact>
+    Public Sub BsinvhSevenAmendsTheInvoiceHeader()
+        Dim host = StartHost()
+        Try
+            host.SendCode("7BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvEnquiry)()
+            Assert.NotNull(frm)
+            StageInvoice(100)
+            host.SendCode("SINVIF   N")
+            Dim id As String = modDatabase.GetField("SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
+            frm.btnSearch.PerformClick()
+            frm.fgData.Row = frm.fgData.FindRow(id, frm.fgData.Rows.Fixed, frm.fgData.Cols("INVOICE_ID").Index, False, True, False)
+            frm.btnAmend.PerformClick()
+            Dim hdr = WaitFor(Of frmSalesInvHeader)()
+            Assert.NotNull(hdr)
+            hdr.tjtxtCustomerRef.Text = "PO-88"
+            hdr.btnSave.PerformClick()
+            LetThePreviewLoad()
+
+            Assert.Equal("PO-88", modDatabase.GetField("SELECT CUSTOMER_REFERENCE FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id))
+        Finally
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>An invoice in FMA of customer 1234567 and its open deferred-revenue voucher RL 900001
+    ''' (one line) in the RV register.</summary>
+    Private Shared Sub InsertRevenueVoucher()
+        DeleteRevenueVoucher()
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, ACCOUNT, ACCOUNT_NAME, CURRENCY_CODE, INVOICE_STATUS, UPDATED_BY) VALUES (9001, '001', 'RL', '000123', DATE '2026-12-01', DATE '2026-12-01', '1234567', 'Customer Ltd', 'EUR', 0, 'TST')")
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSE (REUSE_DBKEY, VOUCHER_GROUP, POSTED_VOU_NO, CURRENCY, START_BOOK_DATE, OCCURRENCES, OCCURRENCES_USED, DAY_OF_PERIOD, FREQUENCY_DAYS, TOTAL_DEBITS, CUMUL_DEBITS, CREATED_BY_S) VALUES ('0001FMAINV0000009001', 'RL', '900001', 'EUR', '20261201', '12', '01', '99', '00', 120000, 10000, 'TST')")
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.REUSEL (REUSE_DBKEY, REUSE_SEQUENCE, SET_NO, SET_LINE_NO, ACCOUNT_8, DEBIT_CREDIT_S, CURR_AMT, CURR_AMT_FINAL) VALUES ('0001FMAINV0000009001', '0001', '01', '01', '04000000', 'C', 10000, 10000)")
+    End Sub
+
+    Private Shared Sub DeleteRevenueVoucher()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSEL WHERE REUSE_DBKEY = '0001FMAINV0000009001'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REUSE WHERE REUSE_DBKEY = '0001FMAINV0000009001'")
+        DeleteStagedInvoice()
+    End Sub
+
+    Private Shared Function RevenueVoucherRow(frm As frmSalesInvRVMaintenance) As Integer
+        Return frm.fgData.FindRow("900001", frm.fgData.Rows.Fixed, frm.fgData.Cols("POSTED_VOU_NO").Index, False, True, False)
+    End Function
+
+    ''' <summary>Job 37: 5BSINVH lists the company's open deferred-revenue vouchers.</summary>
+    <Fact>
+    Public Sub BsinvhFiveListsTheOpenRevenueVoucher()
+        Dim host = StartHost()
+        Try
+            host.SendCode("5BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
+            Assert.NotNull(frm)
+            InsertRevenueVoucher()
+            frm.btnSearch.PerformClick()
+            Dim row As Integer = RevenueVoucherRow(frm)
+            Assert.True(row >= frm.fgData.Rows.Fixed)
+            Assert.Equal("1.234567", CStr(frm.fgData(row, "INV_ACCOUNT")))
+        Finally
+            DeleteRevenueVoucher()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 37: 6BSINVH terminates the selected voucher once the user confirms, and it leaves the list.</summary>
+    <Fact>
+    Public Sub BsinvhSixTerminatesTheSelectedRevenueVoucher()
+        Dim host = StartHost()
+        Try
+            host.SendCode("6BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvRVMaintenance)()
+            Assert.NotNull(frm)
+            InsertRevenueVoucher()
+            frm.btnSearch.PerformClick()
+            frm.fgData.Row = RevenueVoucherRow(frm)
+            ' The confirmation box is answered Yes from the message loop it runs.
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                        If box IsNot Nothing Then answer.Dispose() : box.DialogResult = DialogResult.Yes
+                                    End Sub
+            answer.Start()
+            frm.btnTerminate.PerformClick()
+
+            Assert.Equal(Today.ToString("yyyyMMdd") & " TST", modDatabase.GetField("SELECT DATE_ABORTED || ' ' || ABORTED_BY_S FROM EUROBS.REUSE WHERE REUSE_DBKEY = '0001FMAINV0000009001'"))
+            Assert.Equal(-1, RevenueVoucherRow(frm))
+        Finally
+            DeleteRevenueVoucher()
             CloseHost(host)
         End Try
     End Sub
