@@ -93,13 +93,10 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>A staged invoice for customer 1234567 of one line (net 100, VAT 2) posted to nominal 0400000.</summary>
+    ''' <summary>A staged invoice for customer 1234567 of one line (net 100, VAT 2) posted to nominal 0400000 (seeded).</summary>
     Private Shared Sub StageInvoice(invoiceAmount As Decimal)
         DeleteStagedInvoice()
         modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE, TAX_TYPE) VALUES ('001123456700', 'Customer Ltd', 'Customer Ltd:1 Main Street:London', 'EC1 1AA', 'GB', '1', '00', 'V1')")
-        modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01N (G01_DBKEY, ACCOUNT_NAME, STATUS, CURRENCY_CODE) VALUES ('001040000000', 'Sales', '1', '00')")
-        ' The nominal names are cached for the session; an earlier screen may have read them before this account was made.
-        FMANominalNames(True)
         modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', '1234567', 'V1', 2, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
         modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, AMOUNT_GROSS_ACTUAL, VAT_CODE, VAT_RATE, STATUS) VALUES (9001, 1, 'Consulting services December', 100, 2, 102, 'V1', 2, 0)")
         modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_POSTINGS (INVOICE_ID, INVOICE_LINE_ID, INVOICE_POSTING_ID, ACCOUNT, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, BOOK_TEXT, STATUS) VALUES (9001, 1, 1, '0400000', 100, 2, 'Consulting', 0)")
@@ -110,7 +107,6 @@ Public Class SalesInvoicingTests
             modDatabase.ExecuteSQL("DELETE FROM FMAIF." & table & " WHERE INVOICE_ID = 9001")
         Next
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001123456700'")
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001040000000'")
         modDatabase.ExecuteSQL("DELETE FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID IN (SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567')")
         modDatabase.ExecuteSQL("DELETE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
     End Sub
