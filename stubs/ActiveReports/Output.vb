@@ -4,8 +4,6 @@
 Imports GrapeCity.ActiveReports.Document
 Imports PdfSharp.Drawing
 
-<Assembly: Runtime.CompilerServices.InternalsVisibleTo("StandIns.Tests")>
-
 Namespace Global.GrapeCity.ActiveReports.Document
 
     ''' <summary>Something drawn on a page; positions in inches from the page's top left.</summary>
