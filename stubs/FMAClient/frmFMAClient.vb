@@ -107,9 +107,21 @@ End Class
 
 Module modFMAClient
     ''' <summary>FMAClient.exe [function code], e.g. FMAClient.exe EVENTLOG</summary>
+    ''' <remarks>The FMA Client is no .NET program: the applications run where there is no entry
+    ''' assembly, so that My.Application.Info describes them (LanriTra), not this program. Hence the
+    ''' window runs in a second application domain with this program's settings.</remarks>
     <STAThread>
     Public Sub Main(Args As String())
+        Dim Setup As New AppDomainSetup With {
+            .ApplicationBase = AppDomain.CurrentDomain.BaseDirectory,
+            .ConfigurationFile = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile}
+        Dim Host As AppDomain = AppDomain.CreateDomain("FMA Client", Nothing, Setup)
+        Host.SetData("FirstCode", String.Join(" ", Args))
+        Host.DoCallBack(AddressOf Run)
+    End Sub
+
+    Private Sub Run()
         Application.EnableVisualStyles()
-        Application.Run(New frmFMAClient(String.Join(" ", Args)))
+        Application.Run(New frmFMAClient(CStr(AppDomain.CurrentDomain.GetData("FirstCode"))))
     End Sub
 End Module

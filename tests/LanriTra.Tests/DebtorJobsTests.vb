@@ -34,17 +34,21 @@ Public Class DebtorJobsTests
         Dim host = StartHost()
         Try
             host.SendCode("EVENTLOG")
+            host.SendCode("USERSFMA")
             Dim apps As FMAClient_Interface = host.FMAApps
             Assert.True(apps.IsRunning)
+            ' Its screens are open, so the host's idle timer leaves the applications running.
             Assert.True(apps.IsActive)
             Dim screen As Form = WaitFor(Of ucEventLogEnq)().ParentForm
             Assert.Contains(screen.Text, apps.ActiveFormsList)
-            ' Initialise logged the applications' version row for the session.
-            Assert.NotEqual("0", modDatabase.GetField("SELECT COUNT(*) FROM LOGS.EVENTS WHERE SESSION_NO = '1' AND PROGNAME = 'APPS' AND DATA LIKE 'LanriTra-%'"))
+            ' Initialise logged the applications' version row for the session: LanriTra's name and version.
+            Dim appsVersion As Version = GetType(FMAClient_Interface).Assembly.GetName().Version
+            Assert.NotEqual("0", modDatabase.GetField("SELECT COUNT(*) FROM LOGS.EVENTS WHERE SESSION_NO = '1' AND PROGNAME = 'APPS' AND DATA LIKE 'LanriTra-% " & appsVersion.Major & "." & appsVersion.Minor & "." & appsVersion.Revision & "'"))
         Finally
             CloseHost(host)
         End Try
         Assert.Empty(Application.OpenForms.OfType(Of frmFMAEventsLogEnquiry)())
+        Assert.Empty(Application.OpenForms.OfType(Of frmFMAUsers)())
         Assert.Null(modAppPublic.gApp)
     End Sub
 
