@@ -8,11 +8,13 @@ Public Class frmFMAClient
 
     Private WithEvents txtCode As New TextBox With {.Dock = DockStyle.Fill}
     Private WithEvents btnSend As New Button With {.Text = "Communicate", .Dock = DockStyle.Right, .Width = 110}
+    Private ReadOnly txtCompany As New TextBox With {.Name = "txtCompany", .Dock = DockStyle.Left, .Width = 40, .Text = ConfigurationManager.AppSettings("CompanyNumber")}
     Private ReadOnly txtLog As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Bottom, .Height = 140}
     Private ReadOnly pnlEmbedded As New Panel With {.Dock = DockStyle.Fill}
     Private WithEvents tmrAutoClose As New Timer
     Private ReadOnly mFirstCode As String
     Private mFMAApps As Object
+    Private mApp As clsFMACApp
 
     Public Sub New(FirstCode As String)
         mFirstCode = FirstCode
@@ -21,6 +23,8 @@ Public Class frmFMAClient
         Dim pnlCode As New Panel With {.Dock = DockStyle.Top, .Height = 26}
         pnlCode.Controls.Add(txtCode)
         pnlCode.Controls.Add(btnSend)
+        pnlCode.Controls.Add(txtCompany)
+        pnlCode.Controls.Add(New Label With {.Text = "Company", .Dock = DockStyle.Left, .AutoSize = True, .TextAlign = ContentAlignment.MiddleLeft})
         Controls.Add(pnlEmbedded)
         Controls.Add(txtLog)
         Controls.Add(pnlCode)
@@ -35,12 +39,13 @@ Public Class frmFMAClient
         End If
     End Sub
 
-    ''' <summary>Starts the applications on first use, as the host does, sends one code and
-    ''' returns their reply.</summary>
+    ''' <summary>Starts the applications on first use, as the host does, sends one code in the
+    ''' company of the company box (where the user switches company) and returns their reply.</summary>
     Public Function SendCode(Parameters As String) As String
         If mFMAApps Is Nothing Then
             mFMAApps = New LanriTra.FMAClient_Interface
-            mFMAApps.Initialise(New clsFMACApp(Me))
+            mApp = New clsFMACApp(Me)
+            mFMAApps.Initialise(mApp)
             Log("Initialise", If(mFMAApps.IsRunning, "running", "failed"))
             ' The signed-on users (this session only) for the user list (USERSFMA).
             With ConfigurationManager.AppSettings
@@ -48,6 +53,7 @@ Public Class frmFMAClient
                 mFMAApps.AddUserToList(.Item("UserID"), .Item("RealName"), "", .Item("SessionNumber"), Now.ToString("ddMMyy"), Now.ToString("HHmmss"), "FMACLIENT", Environment.UserName, "FMA", "1")
             End With
         End If
+        mApp.CurrentFMAUser.Company.Number = txtCompany.Text
         Dim Reply As String = mFMAApps.Communicate(True, Parameters)
         Log("Communicate " & Parameters, Reply)
         Return Reply

@@ -53,6 +53,34 @@ Public Class DebtorJobsTests
     End Sub
 
     <Fact>
+    Public Sub ReminderLettersOpenInOneCompanyAreRefusedInAnother()
+        Dim host = StartHost()
+        Dim refusal As String = Nothing
+        Try
+            host.SendCode("REMINDER")
+            Assert.NotNull(WaitFor(Of frmDebtorRemindersSelection)())
+            Assert.True(CBool(FMAClient_Interface.FMAFunctionHasOpenForms("REMINDER")))
+
+            ' The user switches the host to company 002; the box that refuses is answered from
+            ' the message loop it runs (Mono's box keeps its text in msgbox_text).
+            host.Controls.Find("txtCompany", True).Single().Text = "002"
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                        If box Is Nothing Then Return
+                                        answer.Dispose()
+                                        refusal = CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))
+                                        box.DialogResult = DialogResult.OK
+                                    End Sub
+            answer.Start()
+            host.SendCode("REMINDER")
+        Finally
+            CloseHost(host)
+        End Try
+        Assert.StartsWith("Reminder Letters is not available in another Company whilst it remains open in 001", refusal)
+    End Sub
+
+    <Fact>
     Public Sub EventLogSearchListsTheEventsOfTheChosenFunction()
         Dim host = StartHost()
         Try
