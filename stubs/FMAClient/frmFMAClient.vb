@@ -75,7 +75,9 @@ Public Class frmFMAClient
         Console.WriteLine(What & ": " & Data)
     End Sub
 
+    ''' <summary>The host window takes the size the embedded control was designed for.</summary>
     Public Sub Embed(EmbeddedControl As Control)
+        ClientSize += EmbeddedControl.Size - pnlEmbedded.ClientSize
         EmbeddedControl.Dock = DockStyle.Fill
         pnlEmbedded.Controls.Add(EmbeddedControl)
         EmbeddedControl.BringToFront()

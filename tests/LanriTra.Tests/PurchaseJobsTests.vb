@@ -21,6 +21,11 @@ Public Class PurchaseJobsTests
             Dim matching = WaitFor(Of ucGRNMatching)()
             Dim grns = CType(matching.Controls.Find("fgGRNs", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
             Assert.Equal("0000101", grns(grns.Rows.Fixed, "GRN_NUMBER"))
+            ' The host window takes the control's designed size: its grids and totals are whole.
+            For Each part As String In {"fgGRNs", "fgGRNDetail", "lblOutstanding", "pnlInvoiceBreakdown", "btnCancel"}
+                Dim c As Control = matching.Controls.Find(part, True).Single()
+                Assert.True(matching.ClientRectangle.Contains(matching.RectangleToClient(c.RectangleToScreen(c.ClientRectangle))), part)
+            Next
 
             ' The user ticks the GRN (space on its Match cell) and approves the invoice.
             grns.Select(grns.Rows.Fixed, grns.Cols("PROV_MATCH").Index)
