@@ -34,18 +34,50 @@ Public Class DebtorJobsTests
         Dim host = StartHost()
         Try
             host.SendCode("EVENTLOG")
+            host.SendCode("USERSFMA")
             Dim apps As FMAClient_Interface = host.FMAApps
             Assert.True(apps.IsRunning)
+            ' Its screens are open, so the host's idle timer leaves the applications running.
             Assert.True(apps.IsActive)
             Dim screen As Form = WaitFor(Of ucEventLogEnq)().ParentForm
             Assert.Contains(screen.Text, apps.ActiveFormsList)
-            ' Initialise logged the applications' version row for the session.
-            Assert.NotEqual("0", modDatabase.GetField("SELECT COUNT(*) FROM LOGS.EVENTS WHERE SESSION_NO = '1' AND PROGNAME = 'APPS' AND DATA LIKE 'LanriTra-%'"))
+            ' Initialise logged the applications' version row for the session: LanriTra's name and version.
+            Dim appsVersion As Version = GetType(FMAClient_Interface).Assembly.GetName().Version
+            Assert.NotEqual("0", modDatabase.GetField("SELECT COUNT(*) FROM LOGS.EVENTS WHERE SESSION_NO = '1' AND PROGNAME = 'APPS' AND DATA LIKE 'LanriTra-% " & appsVersion.Major & "." & appsVersion.Minor & "." & appsVersion.Revision & "'"))
         Finally
             CloseHost(host)
         End Try
         Assert.Empty(Application.OpenForms.OfType(Of frmFMAEventsLogEnquiry)())
+        Assert.Empty(Application.OpenForms.OfType(Of frmFMAUsers)())
         Assert.Null(modAppPublic.gApp)
+    End Sub
+
+    <Fact>
+    Public Sub ReminderLettersOpenInOneCompanyAreRefusedInAnother()
+        Dim host = StartHost()
+        Dim refusal As String = Nothing
+        Try
+            host.SendCode("REMINDER")
+            Assert.NotNull(WaitFor(Of frmDebtorRemindersSelection)())
+            Assert.True(CBool(FMAClient_Interface.FMAFunctionHasOpenForms("REMINDER")))
+
+            ' The user switches the host to company 002; the box that refuses is answered from
+            ' the message loop it runs (Mono's box keeps its text in msgbox_text).
+            host.Controls.Find("txtCompany", True).Single().Text = "002"
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                        If box Is Nothing Then Return
+                                        answer.Dispose()
+                                        refusal = CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))
+                                        box.DialogResult = DialogResult.OK
+                                    End Sub
+            answer.Start()
+            host.SendCode("REMINDER")
+        Finally
+            CloseHost(host)
+        End Try
+        Assert.StartsWith("Reminder Letters is not available in another Company whilst it remains open in 001", refusal)
     End Sub
 
     <Fact>
