@@ -229,6 +229,12 @@ Partial Public Class ucFMAAccountMaster
 
             Else
 
+                ' An account shown with notes shows its latest note and the link to them; any other
+                ' hides the notes panel.
+                Dim NoteDate As Date, NoteAuthor As String = "", NoteText As String = ""
+                DoesAccountHaveNotes(FMACompany, mClass.AccountNo, NoteDate, NoteAuthor, NoteText)
+                CheckForAccountNotes(FMACompany, mClass.AccountNo, NoteDate, NoteAuthor, NoteText)
+
                 ' An empty account number means no account is loaded: the class labels are
                 ' cleared, both buttons are off and all three main data panels are hidden.
                 If mClass.AccountNo.Length > 0 Then
