@@ -250,9 +250,10 @@ Namespace C1.Win.C1Input
             MyBase.OnValidating(e)
         End Sub
 
+        ''' <summary>Takes the typed text (Leave comes before Validating) and shows the value again.</summary>
         Protected Overrides Sub OnLeave(e As EventArgs)
             MyBase.OnLeave(e)
-            ShowValue()
+            UpdateValueWithCurrentText()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
