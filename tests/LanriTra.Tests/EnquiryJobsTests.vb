@@ -205,17 +205,31 @@ Public Class EnquiryJobsTests
         Try
             Assert.Equal("1", host.SendCode("FAMAST  A"))
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPAI2 WHERE ASS_KEY LIKE '001FA1%'")
             Dim master = WaitFor(Of ucFMAFAMaster)()
             master.tjcboLedger.SelectedValue = "FA1"
             Application.DoEvents()
             Assert.True(master.btnAdd.Enabled)
             Click(master, "btnAdd")
             master.tjtxtDescription.Text = "Office desk"
-            master.tjdatAcquisition.Value = New Date(2026, 1, 15)
+            ' The acquisition date is typed in the box's format, then the box is left.
+            master.tjdatAcquisition.c1Date.Text = New Date(2026, 1, 15).ToString(master.tjdatAcquisition.c1Date.CustomFormat)
+            GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(master.tjdatAcquisition.c1Date, {EventArgs.Empty})
+            Assert.Equal(New Date(2026, 1, 15), master.tjdatAcquisition.Value)
             master.tjtxtCostCentre.Text = "10000"
             master.tjdatDepStart_1.Value = New Date(2026, 2, 1)
+            master.ucFANotes.tjtxtNotes(1).Text = "Bought from Widget Supplies"
+            master.ucFANotes.tjtxtNotes(2).Text = "Room 12"
             Click(master, "btnSave")
             Assert.Equal("Office desk", modDatabase.GetField("SELECT DESCRIPTION FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'"))
+            Assert.Equal("20260115", modDatabase.GetField("SELECT ACQUISITION_DATE FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'"))
+            ' An amendment keeps the notes, which show again.
+            Click(master, "btnEdit")
+            master.tjtxtDescription.Text = "Office desk, oak"
+            Click(master, "btnSave")
+            Assert.Equal("Office desk, oak", modDatabase.GetField("SELECT DESCRIPTION FROM EUROBS.ESPANS WHERE ASS_KEY LIKE '001FA1%'"))
+            Assert.Equal("Room 12", master.ucFANotes.tjtxtNotes(2).Text)
+            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPAI2 WHERE ASS_KEY LIKE '001FA1%'"))
         Finally
             CloseHost(host)
         End Try
@@ -267,6 +281,19 @@ Public Class EnquiryJobsTests
             Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(Directory.GetFiles(excelDir, "*.xlsx").Single())
                 Assert.Equal(item, wb.GetSheetAt(0).GetRow(0).GetCell(0).StringCellValue)
             End Using
+            ' A worksheet of additions to ledger 1 is taken: the import reads numeric ledgers only.
+            Dim additions As String = Path.Combine(excelDir, "additions.xlsx")
+            Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+                Dim sheet = wb.CreateSheet("Assets")
+                sheet.CreateRow(0).CreateCell(0).SetCellValue(import.mItems.First(Function(i) i.Field = "FIXED_ASSETS_LEDGER").Text)
+                sheet.CreateRow(1).CreateCell(0).SetCellValue("1")
+                Using fs As FileStream = File.Create(additions)
+                    wb.Write(fs)
+                End Using
+            End Using
+            import.NewAsset = True
+            Assert.True(import.tjfgDataGrid.ImportFromExcel(additions))
+            Assert.Equal("001", import.tjfgDataGrid.LedgerNo)
         Finally
             Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
             CloseHost(host)
@@ -274,23 +301,32 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
-    Public Sub MasterDataLogEnquiryFindsAnAssetAmendment()
+    Public Sub MasterDataLogEnquiryFindsTheLoggedAmendments()
         Dim host = StartHost()
         Try
             Assert.Equal("1", host.SendCode("LGMAST"))
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.LOG_ASSETS (COMPANY, ASSET_LEDGER, ASSET_NUMBER, DATA_FIELD, DATA_OR_FLEX, DATA_TYPE, TO_DATA, UPDATED_AT, UPDATED_BY_ID, UPDATED_BY_NAME, UPDATE_TYPE, UPDATED_TJ) " &
                                    "VALUES ('001', 'FA1', '000099', 'DESCRIPTION', 0, 'C', 'Log enquiry desk', SYSDATE, 'TST', 'FMA Test User', 1, 0)")
+            ' An account's and a cost centre's amendment, where their masters log them.
+            modDatabase.ExecuteSQL("INSERT INTO QUAVAREX.LOG_ACCOUNTS (COMPANY, DATA_FILE, DATA_KEY, DATA_FIELD, TO_DATA, UPDATED_AT, UPDATED_BY_ID, UPDATED_BY_NAME, UPDATE_TYPE, UPDATED_TJ) " &
+                                   "VALUES ('001', 1, '0999903', 'ACCOUNT_NAME', 'Log enquiry account', SYSDATE, 'TST', 'FMA Test User', 1, 0)")
+            modDatabase.ExecuteSQL("INSERT INTO QUAVAREX.LOG_ANALYSIS (COMPANY, DATA_FILE, DATA_KEY, DATA_FIELD_KEY, TO_DATA, UPDATED_AT, UPDATED_BY_ID, UPDATED_BY_NAME, UPDATE_TYPE, UPDATED_TJ) " &
+                                   "VALUES ('001', 10, '99903', 'NAME', 'Log enquiry workshop', SYSDATE, 'TST', 'FMA Test User', 1, 0)")
             Dim enquiry = WaitFor(Of ucLogEnquiry)()
-            ' Fixed assets, over the default last six months; the vendor's own amendments (UPDATED_TJ) stay hidden.
-            enquiry.tjcboMasterData.SelectedValue = "3"
-            Click(enquiry, "btnFindNow")
-            Dim found As Boolean = False
-            For r As Integer = enquiry.fgData.Rows.Fixed To enquiry.fgData.Rows.Count - 1
-                If CStr(enquiry.fgData(r, "TO_DATA")) = "Log enquiry desk" Then found = True
+            ' Fixed assets, nominal accounts and cost centres, over the default last six months; the vendor's own amendments (UPDATED_TJ) stay hidden.
+            For Each search In {("3", "Log enquiry desk"), ("1", "Log enquiry account"), ("4", "Log enquiry workshop")}
+                enquiry.tjcboMasterData.SelectedValue = search.Item1
+                Click(enquiry, "btnFindNow")
+                Dim found As Boolean = False
+                For r As Integer = enquiry.fgData.Rows.Fixed To enquiry.fgData.Rows.Count - 1
+                    If CStr(enquiry.fgData(r, "TO_DATA")) = search.Item2 Then found = True
+                Next
+                Assert.True(found, search.Item2)
             Next
-            Assert.True(found)
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.LOG_ASSETS WHERE ASSET_NUMBER = '000099'")
         Finally
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.LOG_ASSETS WHERE ASSET_NUMBER = '000099'")
+            modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE DATA_KEY = '0999903'")
+            modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ANALYSIS WHERE DATA_KEY = '99903'")
             CloseHost(host)
         End Try
     End Sub

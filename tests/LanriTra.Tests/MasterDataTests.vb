@@ -39,30 +39,31 @@ Public Class MasterDataTests
     Public Sub ANewNominalAccountIsSavedAndReadBack()
         modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
         modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901'")
-        Dim screen As New ucFMAAccountMaster With {.Tag = New MasterDataCompany}
-        Dim account As New clsFMAAccountMaster
-        Join(screen, account)
-        account.Initialise(screen, Company, 2, "000")
-        account.AccountType = "N"
-
-        account.NewAccount = True
-        account.LedgerNo = "0"
-        account.AccountNo = "0.999901"
-        screen.tjtxtAccountName_1.Text = "Travel expenses"
-        Assert.Null(account.SaveData())
-
-        account.NewAccount = False
-        account.AccountNo = "0999901"
-        Assert.Equal("Travel expenses", account.GetOrigValue("ACCOUNT_NAME"))
-        Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901' AND DATA_FIELD = 'ACCOUNT_NAME'"))
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
-        modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901'")
+        Dim host = StartHost()
+        Try
+            host.SendCode("ACMAST  AN")
+            Dim screen = WaitFor(Of ucFMAAccountMaster)()
+            ' New Account starts on the nominal ledger 0 of T.95; the number is typed, then the name.
+            screen.btnAdd.PerformClick()
+            Application.DoEvents()
+            Assert.True(screen.tjtxtAccountNo.Visible)
+            screen.tjtxtAccountNo.Text = "999901"
+            screen.tjtxtAccountName_1.Text = "Travel expenses"
+            screen.btnSave.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Travel expenses", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'").Trim())
+            Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901' AND DATA_FIELD = 'ACCOUNT_NAME'"))
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01N WHERE G01_DBKEY = '001099990100'")
+            modDatabase.ExecuteSQL("DELETE FROM QUAVAREX.LOG_ACCOUNTS WHERE COMPANY = '001' AND DATA_KEY = '0999901'")
+            CloseHost(host)
+        End Try
     End Sub
 
     <Fact>
     Public Sub ANewDebtorIsSavedWithItsEmailInTheMasasRecords()
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'")
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001299990200'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001299990200'")
         Dim screen As New ucFMAAccountMaster With {.Tag = New MasterDataCompany}
         Dim account As New clsFMAAccountMaster
         Join(screen, account)
@@ -70,16 +71,16 @@ Public Class MasterDataTests
         account.AccountType = "D"
 
         account.NewAccount = True
-        account.LedgerNo = "1"
-        account.AccountNo = "1.999902"
+        account.LedgerNo = "2"
+        account.AccountNo = "2.999902"
         screen.tjtxtAccountName_2.Text = "Test Debtor Ltd"
         screen.tjtxtEmail_2.Text = "accounts@debtor.example"
         Assert.Null(account.SaveData())
 
-        Assert.Equal("Test Debtor Ltd", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'"))
-        Assert.Equal("accounts@debtor.example", modDatabase.GetField("SELECT MASAS_DATA FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200' AND MASAS_REC_NUMBER = '88'").Trim())
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001199990200'")
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001199990200'")
+        Assert.Equal("Test Debtor Ltd", modDatabase.GetField("SELECT ACCOUNT_NAME FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001299990200'"))
+        Assert.Equal("accounts@debtor.example", modDatabase.GetField("SELECT MASAS_DATA FROM EUROBS.MASAS WHERE G01_DBKEY = '001299990200' AND MASAS_REC_NUMBER = '88'").Trim())
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001299990200'")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.MASAS WHERE G01_DBKEY = '001299990200'")
     End Sub
 
     <Fact>
@@ -132,15 +133,26 @@ Public Class MasterDataTests
 
     <Fact>
     Public Sub AccountMasterOpensFromTheHostAndShowsTheChosenNominalAccount()
+        modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '4000000'")
         Dim host = StartHost()
         Try
+            Dim notes As New clsFMAAccountNotes
+            notes.Initialise(New ucFMAAccountNotes With {.Tag = New MasterDataCompany}, Company)
+            Assert.Null(notes.SaveData("4.000000", "Check the tax code"))
             host.SendCode("ACMAST  AN")
             Dim screen = WaitFor(Of ucFMAAccountMaster)()
             Assert.NotNull(screen)
             Enter(screen.tjtxtAccount, "4000000")
             Assert.Equal("Sales", screen.tjtxtAccountName_1.Text.Trim())
             Assert.True(screen.btnEdit.Enabled)
+            ' The account's latest note shows, and its link opens the account's notes.
+            Assert.True(screen.pnlAccNotes.Visible)
+            Assert.Equal("Check the tax code", screen.txtAccNotes.Text)
+            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen.lblVewAccountNotes, {New LinkLabelLinkClickedEventArgs(screen.lblVewAccountNotes.Links(0))})
+            Dim notesScreen = WaitFor(Of ucFMAAccountNotes)()
+            Assert.Equal("Check the tax code", CStr(notesScreen.fgData(notesScreen.fgData.Rows.Fixed, "Note")))
         Finally
+            modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '4000000'")
             CloseHost(host)
         End Try
     End Sub

@@ -228,6 +228,13 @@ Public Class PurchaseJobsTests
             Assert.Equal(grid.Rows.Fixed + 1, grid.Rows.Count)
             Assert.Equal("0000101", grid(grid.Rows.Fixed, "GRN_NUMBER"))
             Assert.Equal(100D, CDec(grid(grid.Rows.Fixed, "OUTSTANDING_AMT")))
+            ' Filtered by its supplier (a creditor of ledger 1) it is found again.
+            Dim supplier = CType(enquiry.Controls.Find("tjtxtAccount", True).Single(), ucTJTextBox)
+            supplier.Text = "1000205"
+            Assert.True(supplier.FMAValidated)
+            CType(enquiry.Controls.Find("btnSearchNow", True).Single(), Button).PerformClick()
+            Assert.Equal(grid.Rows.Fixed + 1, grid.Rows.Count)
+            Assert.Equal("0000101", grid(grid.Rows.Fixed, "GRN_NUMBER"))
         Finally
             CloseHost(host)
         End Try
