@@ -110,7 +110,7 @@ Partial Public Class frmFMATest
 	Private Sub FMASearch_ReturnField(ByVal value As String) Handles FMASearch.ReturnField
 	End Sub
 
-	Private Sub frmFMATest_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub frmFMATest_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         With mFMAInterface
             If .IsRunning Then
                 If .IsModal Then
@@ -123,7 +123,7 @@ Partial Public Class frmFMATest
 	''' Closes any search form still held in FMASearch and clears the reference so it is not closed
 	''' twice.
 	''' </summary>
-	Private Sub frmFMATest_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+	Private Sub frmFMATest_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 		If FMASearch IsNot Nothing Then
 			FMASearch.Close()
 			FMASearch = Nothing
@@ -169,7 +169,7 @@ Partial Public Class frmFMATest
 	''' The order matters here. Setting SelectedIndex to 0 raises ComboBox1_SelectedIndexChanged,
 	''' which applies the first theme's colours. ResetButtons then runs after that.
 	''' </summary>
-	Private Sub frmFMATest_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub frmFMATest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If gApp.HostType = modAppPublic.HostTypes.HOST_HPUX Then
             Text = Text & " (Oracle)"
         Else

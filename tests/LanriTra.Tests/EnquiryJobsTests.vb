@@ -39,14 +39,24 @@ Public Class EnquiryJobsTests
         Try
             host.SendCode("CHISTC")
             Dim shown As Form = Nothing
+            Dim title As String = "", theme As String = "", seen As Boolean = False
             Dim closer As New Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
                                         shown = Application.OpenForms.OfType(Of frmFMATest)().FirstOrDefault()
-                                        If shown IsNot Nothing Then closer.Stop() : shown.Close()
+                                        If shown Is Nothing Then Return
+                                        ' A first tick can come while Load still runs (the theme combo pumps messages).
+                                        If Not seen Then seen = True : Return
+                                        closer.Stop()
+                                        title = shown.Text
+                                        theme = shown.Controls.Find("ComboBox1", True).Single().Text
+                                        shown.Close()
                                     End Sub
             closer.Start()
             host.FMAApps.Test_Communicate()
             Assert.NotNull(shown)
+            ' Its Load names the host's database and picks the first theme.
+            Assert.EndsWith(" (Oracle)", title)
+            Assert.Equal("FMA STANDARD", theme)
         Finally
             CloseHost(host)
         End Try
