@@ -53,6 +53,18 @@ Public Class HelpViewerTests
     End Sub
 
     ''' <summary>
+    ''' The applications start the viewer as "...\Help Files\TJHelp.exe"; Mono then seeks its
+    ''' assemblies before the path's last "/", not in Help Files, so the resources its window loads
+    ''' must be read by mscorlib's own reader (a preserialized icon names one of another assembly).
+    ''' </summary>
+    <Fact>
+    Public Sub Resources_AreReadWithoutAnAssemblyBesideTheViewer()
+        Using Reader As New Resources.ResourceReader(GetType(frmHelp).Assembly.GetManifestResourceStream("TJHelp.Resources.resources"))
+            Assert.Equal({"Icon"}, Reader.Cast(Of DictionaryEntry).Select(Function(e) CStr(e.Key)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Keys match without regard to case, the second key is tried when the first finds nothing, a
     ''' folder is found by its name, and a blank key selects the first entry.
     ''' </summary>
