@@ -51,7 +51,7 @@ Public Class SalesInvoicingTests
         For Each table As String In {"ORDERS", "ORDER_SUB", "ORDER_SUB_LINES", "ORDER_SUB_VAT", "PRODUCTS"}
             modDatabase.ExecuteSQL("DELETE FROM IOP." & table & " WHERE COMPANY = '001'")
         Next
-        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY IN ('001000000000', '001123456700')")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG01 WHERE G01_DBKEY = '001123456700'")
     End Sub
 
     ''' <summary>Job 9: an IOP order invoice PDF becomes PDF/A-3B with its Factur-X XML attached.</summary>
@@ -66,7 +66,6 @@ Public Class SalesInvoicingTests
         Try
             Dim apps = StartApps(host)
             DeleteIOPOrder()
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE) VALUES ('001000000000', 'Stand-in Company Ltd', 'Stand-in Company Ltd', 'AB1 2CD', 'GB', ' ', '00')")
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE) VALUES ('001123456700', 'Kunde GmbH', 'Kunde GmbH', '10115', 'DE', ' ', '00')")
             modDatabase.ExecuteSQL("INSERT INTO IOP.ORDERS (COMPANY, ORDER_NUMBER, ACCOUNT, COUNTRY_CODE, INVOICE_ADDRESS, LANGUAGE_ID, ORDERED_BY, PO_REF, VAT_REG_NO) VALUES ('001', '00004711', '1234567', 'DE', 'Kunde GmbH' || CHR(13) || CHR(10) || 'Hauptstr. 1' || CHR(13) || CHR(10) || '10115 Berlin', 0, 'U1', 'PO-1', 'DE123456789')")
             modDatabase.ExecuteSQL("INSERT INTO IOP.ORDER_SUB (COMPANY, ORDER_NUMBER, ORDER_SUB_ID, INVOICE_NUMBER, INVOICE_DATE, DUE_DATE, INVOICE_TYPE, CURRENCY, INVOICE_NET, INVOICE_TOTAL, VAT, FREIGHT_COST, ORDER_SUB_STATUS, DELIVERY_ADDRESS) SELECT '001', '00004711', 2, 'IOP-4711', DATE '2020-08-17', DATE '2020-09-16', '1', 'EUR', 100, 120, 20, 0, 1, INVOICE_ADDRESS FROM IOP.ORDERS WHERE ORDER_NUMBER = '00004711'")
@@ -83,6 +82,7 @@ Public Class SalesInvoicingTests
                 Dim xml As String = Text.Encoding.UTF8.GetString(spec.Elements.GetDictionary("/EF").Elements.GetDictionary("/F").Stream.UnfilteredValue)
                 Assert.Contains(">IOP-4711<", xml)
                 Assert.Contains("Widget", xml)
+                Assert.Contains("<ram:Name>Stand-in Company Ltd</ram:Name>", xml)
                 Dim xmp As String = Text.Encoding.UTF8.GetString(catalog.Elements.GetDictionary("/Metadata").Stream.UnfilteredValue)
                 Assert.Contains("<pdfaid:part>3</pdfaid:part><pdfaid:conformance>B</pdfaid:conformance>", xmp)
             End Using
