@@ -577,7 +577,7 @@ Namespace Global.System.Data.OleDb
                     For k As Integer = 0 To s.Count - 2
                         If g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("NUMBER", "NUMERIC") Then
                             Dim hasSize As Boolean = (k + 2 < s.Count AndAlso g.Items(s(k + 2)).Kind = "G"c)
-                            g.Items(s(k + 1)).Text = If(hasSize, "DECIMAL", If(g.Items(s(k + 1)).IsWord("NUMBER"), "DECIMAL(38,10)", "DECIMAL(38)"))
+                            g.Items(s(k + 1)).Text = If(hasSize, "DECIMAL", If(g.Items(s(k + 1)).IsWord("NUMBER"), "DOUBLE", "DECIMAL(38)"))
                         ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("VARCHAR", "NVARCHAR") AndAlso Not (k + 2 < s.Count AndAlso g.Items(s(k + 2)).Kind = "G"c) Then
                             g.Items(s(k + 1)).Text = "CHAR"
                         ElseIf g.Items(s(k)).IsWord("AS") AndAlso g.Items(s(k + 1)).IsWord("BIT") Then
