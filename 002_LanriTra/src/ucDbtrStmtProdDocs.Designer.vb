@@ -173,7 +173,7 @@ Partial Class ucDbtrStmtProdDocs
         'numAccountBalance
         '
         Me.numAccountBalance.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.dsDebtorStatementsControl, "STMT_CONTROL.ACCOUNT_BALANCE", True))
-        Me.numAccountBalance.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", Me.STMTCONTROLBindingSource, "ALLOW_ACCOUNT_BALANCE", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.numAccountBalance.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", Me.STMTCONTROLBindingSource, "ALLOW_ACCOUNT_BALANCE", True, System.Windows.Forms.DataSourceUpdateMode.Never))
         Me.numAccountBalance.DecimalPlaces = 2
         Me.numAccountBalance.Increment = New Decimal(New Integer() {10, 0, 0, 0})
         Me.numAccountBalance.Location = New System.Drawing.Point(374, 101)

@@ -2,8 +2,8 @@ Imports LanriTra
 
 ''' <summary>
 ''' Job 12, statement controls (DEBSTATEC): the host starts the screen through Communicate; the
-''' screen inserts the company's default STMT_CONTROL row, the user edits it and Save writes it
-''' back through the typed DataSet's table adapter. Needs the database stand-in
+''' screen inserts the company's default STMT_CONTROL row, the user edits it and, asked on closing,
+''' saves it back through the typed DataSet's table adapter. Needs the database stand-in
 ''' (stubs/Database/start-db.sh) and its seeded company 001.
 ''' </summary>
 <Collection("gApp")>
@@ -25,14 +25,23 @@ Public Class StatementControlTests
 
             screen.Controls.Find("txtHeaderText", True).Single().Text = "Payment is due within 30 days."
             CType(screen.Controls.Find("chkIncludeOverdueSummary", True).Single(), CheckBox).Checked = False
+            CType(screen.Controls.Find("chkAllowAccountBalance", True).Single(), CheckBox).Checked = True
             screen.ValidateChildren()
-            CType(screen.Controls.Find("btnSaveParameters", True).Single(), Button).PerformClick()
+            ' Closing the window asks whether to save; the box is answered Yes from the loop it runs.
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                        If box IsNot Nothing Then answer.Dispose() : box.DialogResult = DialogResult.Yes
+                                    End Sub
+            answer.Start()
+            screen.Close()
             Application.DoEvents()
 
-            Dim saved As DataView = modDatabase.GetView("SELECT HEADER_TEXT, PRINT_ODUE_SMRY, UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
+            Dim saved As DataView = modDatabase.GetView("SELECT HEADER_TEXT, PRINT_ODUE_SMRY, ALLOW_ACCOUNT_BALANCE, UPDATED_BY FROM EUROBS.STMT_CONTROL WHERE COMPANY = '" & Company & "'")
             Assert.Equal(1, saved.Count)
             Assert.Equal("Payment is due within 30 days.", saved(0)("HEADER_TEXT"))
             Assert.Equal(0, CInt(saved(0)("PRINT_ODUE_SMRY")))
+            Assert.Equal(1, CInt(saved(0)("ALLOW_ACCOUNT_BALANCE")))
             Assert.Equal("TST", CStr(saved(0)("UPDATED_BY")).Trim())
             Assert.True(screen.IsDisposed)
         Finally
