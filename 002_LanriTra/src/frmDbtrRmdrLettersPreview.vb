@@ -84,7 +84,7 @@ Public Class frmDbtrRmdrLettersPreview
         End With
         ' The caption is set late-bound through Sender, which this file allows because it does not
         ' turn Option Strict on.
-        Sender.text = dspPreview.Text("")
+        Sender.text = dspPreview.FormCaption("")
         Cursor = Cursors.Default
     End Sub
     ''' <summary>

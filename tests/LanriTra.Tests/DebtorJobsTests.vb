@@ -104,9 +104,23 @@ Public Class DebtorJobsTests
                                "VALUES ('001', 1, '!', 0, 1, 1, 1, 'Payment is due within 30 days.', 0, 0, 0, 1, 'Statement Account #', 'Your statement is attached.', 'TST')")
     End Sub
 
+    ''' <summary>The text of the PDF an e-mail carries (poppler's pdftotext).</summary>
+    Private Shared Function AttachedPdfText(message As String) As String
+        Dim body As String = message.Substring(message.IndexOf(vbCrLf & vbCrLf, message.IndexOf("Content-Disposition: attachment")) + 4)
+        Dim pdf As String = Path.GetTempFileName
+        File.WriteAllBytes(pdf, Convert.FromBase64String(body.Substring(0, body.IndexOf("--")).Trim))
+        Dim info As New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info)
+            AttachedPdfText = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+        End Using
+        File.Delete(pdf)
+    End Function
+
     <Fact>
     Public Sub StatementRunEmailsTheDebtorsStatementAsPdf()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
+        Dim savedPdf As String = Path.Combine(mailFolder, "Statement 2000060.pdf")
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
         Dim host = StartHost()
         Try
@@ -117,21 +131,48 @@ Public Class DebtorJobsTests
             Dim docs = WaitFor(Of ucDbtrStmtProdDocs)()
             Assert.True(WaitUntil(Function() Not CStr(docs.Invoke(Function() docs.Version.Text)).Contains("{")))
             docs.Invoke(Sub()
-                            docs.rbtAccountSingle.Checked = True
-                            docs.tjtxtAccountSingle.Text = "2000060"
+                            docs.rbtAccountRange.Checked = True
+                            docs.tjtxtAccountFrom1.Text = "2000060"
+                            docs.tjtxtAccountTo1.Text = "2000080"
                             docs.btnProduceDocuments.PerformClick()
                         End Sub)
             Assert.True(CBool(docs.Invoke(Function() docs.dsPreview.Visible)))
             Assert.Equal("Send", CStr(docs.Invoke(Function() docs.dsPreview.btnOK.Text)))
             docs.Invoke(Sub() docs.dsPreview.btnOK.PerformClick())
 
-            ' The run ends back at the selection, its documents produced.
+            ' The run ends back at the selection, a statement e-mailed to each of the three debtors.
             Assert.False(CBool(docs.Invoke(Function() docs.dsPreview.Visible)))
-            Dim drafts As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml")
-            Dim message As String = File.ReadAllText(Assert.Single(drafts))
-            Assert.Contains("accounts@debtor.example", message)
+            Dim messages As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Select(Function(f) File.ReadAllText(f)).ToArray
+            Assert.Equal(3, messages.Length)
+            Assert.Single(messages, Function(m) m.Contains("To: accounts@second.example"))
+            Assert.Single(messages, Function(m) m.Contains("To: accounts@third.example"))
+            Dim message As String = Assert.Single(messages, Function(m) m.Contains("To: accounts@debtor.example"))
             Assert.Contains("Statement Account 2.000060", message)
-            Assert.Contains(".pdf", message)
+            ' Each item once.
+            Dim statement As String = AttachedPdfText(message)
+            Assert.Equal(1, Text.RegularExpressions.Regex.Matches(statement, "Invoice 101").Count)
+            Assert.Equal(1, Text.RegularExpressions.Regex.Matches(statement, "Invoice 102").Count)
+
+            ' A single account's statement is saved as PDF where the user names it.
+            docs.Invoke(Sub()
+                            docs.rbtAccountSingle.Checked = True
+                            docs.tjtxtAccountSingle.Text = "2000060"
+                            docs.btnProduceDocuments.PerformClick()
+                        End Sub)
+            docs.BeginInvoke(Sub() docs.dsPreview.btnPDF.PerformClick())
+            Dim dialog As Form = Nothing
+            Assert.True(WaitUntil(Function()
+                                      dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm" AndAlso f.Visible)
+                                      Return dialog IsNot Nothing
+                                  End Function))
+            dialog.Invoke(Sub()
+                              dialog.Controls.OfType(Of ComboBox).Single(Function(c) c.Text.StartsWith("Statement-Account 2.000060")).Text = savedPdf
+                              dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "Save").PerformClick()
+                          End Sub)
+            Assert.True(WaitUntil(Function() Not CBool(docs.Invoke(Function() docs.dsPreview.Visible))))
+            Assert.StartsWith("%PDF", File.ReadAllText(savedPdf))
+            ' The window, back at the selection, holds its controls whole: the fourth range and Cancel lie inside it.
+            Assert.True(CBool(docs.Invoke(Function() docs.tjtxtAccountTo4.Right <= docs.ClientSize.Width AndAlso docs.btnCancel.Right <= docs.ClientSize.Width)))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
@@ -169,13 +210,14 @@ Public Class DebtorJobsTests
     Public Sub ReminderRunEmailsTheLetterForTheSelectedOverdueItems()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
+        Dim debtors As String = "('0012000060', '0012000070', '0012000080')"
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY = '0012000060'")
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY = '0012000060'")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & debtors)
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
                                    "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
             host.SendCode("REMINDER 6")
@@ -187,19 +229,36 @@ Public Class DebtorJobsTests
             Application.DoEvents()
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '0012000060' AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
+            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
+            ' The buttons under the accounts lie inside the window.
+            Dim window As Rectangle = selection.ParentForm.RectangleToScreen(selection.ParentForm.ClientRectangle)
+            Assert.True(window.Contains(selection.btnProduce.Parent.RectangleToScreen(selection.btnProduce.Bounds)))
+            ' The letter of the account in the grid's current row, the first, is previewed.
+            Assert.True(selection.btnPreviewLetters.Enabled)
+            selection.btnPreviewLetters.PerformClick()
+            Dim preview = WaitFor(Of ucDbtrRmdrLettersPreview)()
+            Assert.True(preview.c1rReminderLetters.C1Document.Pages.Count > 0)
+            preview.ParentForm.Close()
+            ' The third debtor is left out.
+            With selection.fgData
+                .Rows(Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CStr(.Rows(r)("ACCOUNT_NUMBER")) = "2000080")).Selected = True
+            End With
+            selection.btnExclude.PerformClick()
+            Application.DoEvents()
 
             selection.btnProduce.PerformClick()
             Dim progress = WaitFor(Of ucDbtrRmdrLettersProdDocs)()
             Assert.True(WaitUntil(Function() progress.btnClose.Enabled))
-            Assert.Equal("1", progress.lblEmailedNo.Text)
-            Dim message As String = File.ReadAllText(Assert.Single(Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml")))
-            Assert.Contains("To: accounts@debtor.example", message)
+            Assert.Equal("2", progress.lblEmailedNo.Text)
+            Dim messages As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Select(Function(f) File.ReadAllText(f)).ToArray
+            Assert.Equal(2, messages.Length)
+            Dim message As String = Assert.Single(messages, Function(m) m.Contains("To: accounts@debtor.example"))
             Assert.Contains("Subject: Reminder 2.000060", message)
             Assert.Contains("Reminder Letter", message)
-            ' Both items now carry reminder number 1, and the letter is in their history.
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '0012000060' AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY = '0012000060' AND REM_LETTER = 9"))
+            Assert.Single(messages, Function(m) m.Contains("To: accounts@second.example"))
+            ' The letters' items now carry reminder number 1, and the letters are in their history.
+            Assert.Equal("3", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
+            Assert.Equal("3", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
