@@ -513,8 +513,8 @@ Namespace C1.Win.C1FlexGrid
                 TextRenderer.DrawText(g, NewRowWatermark, style.Font, inner, SystemColors.GrayText, TextFormatFlags.SingleLine Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
             End If
             If text.Length > 0 AndAlso style.Display <> DisplayEnum.ImageOnly Then
-                ' NoClipping: a right-aligned text's last glyph may reach past its measured width (Roboto under
-                ' libgdiplus); the cell's margin holds it.
+                ' NoClipping: a right-aligned text's last glyph may reach past its measured width (libgdiplus
+                ' drawing Roboto into the grid's buffer); the cell's margin holds it.
                 Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoClipping
                 If style.WordWrap Then flags = flags Or TextFormatFlags.WordBreak Else flags = flags Or TextFormatFlags.SingleLine
                 flags = flags Or AlignFlags(style.TextAlign, GetData(row, col), isFixed)
