@@ -302,6 +302,23 @@ Namespace C1.Win.C1List
             End Set
         End Property
 
+        ''' <summary>A value is found whatever number type the list holds it as (a code 0 read as
+        ''' decimal matches the list's 0), as the framework's DataView search does on Windows; the
+        ''' framework's own comparison under Mono is by type.</summary>
+        Public Shadows Property SelectedValue As Object
+            Get
+                Return MyBase.SelectedValue
+            End Get
+            Set(value As Object)
+                MyBase.SelectedValue = value
+                If SelectedIndex >= 0 OrElse ValueMember.Length = 0 OrElse TypeOf value Is String OrElse Not IsNumeric(value) Then Return
+                For i As Integer = 0 To Items.Count - 1
+                    Dim v As Object = FilterItemOnProperty(Items(i), ValueMember)
+                    If Not TypeOf v Is String AndAlso IsNumeric(v) AndAlso CDec(v) = CDec(value) Then SelectedIndex = i : Return
+                Next
+            End Set
+        End Property
+
         ''' <summary>The framework's combo box selects the first row while it binds: that is no
         ''' selection of the user's, so it raises no events.</summary>
         Protected Overrides Sub OnSelectedValueChanged(e As EventArgs)

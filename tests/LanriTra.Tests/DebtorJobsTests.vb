@@ -196,9 +196,11 @@ Public Class DebtorJobsTests
             template.btnSaveParameters.PerformClick()
             Application.DoEvents()
 
-            Dim saved As DataView = modDatabase.GetView("SELECT LETTER_ID, HEADER_TEXT, UPDATED_BY FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_NAME = 'First reminder'")
+            Dim saved As DataView = modDatabase.GetView("SELECT LETTER_ID, HEADER_TEXT, LETTER_LANG, UPDATED_BY FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_NAME = 'First reminder'")
             Assert.Equal(1, saved.Count)
             Assert.Equal("Our records show these items as overdue.", CStr(saved(0)("HEADER_TEXT")))
+            ' The company's default language, English (0), that the new template shows.
+            Assert.Equal(0, CInt(saved(0)("LETTER_LANG")))
             Assert.Equal("TST", CStr(saved(0)("UPDATED_BY")).Trim())
             Assert.True(template.IsDisposed)
         Finally
