@@ -132,9 +132,12 @@ Namespace Global.GrapeCity.ActiveReports.Document
 
         Friend Sub PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs)
             If mNextPage < Pages.Count Then
-                ' The page's coordinates are from the paper's edge, not from the printer's margins.
-                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY)
-                Pages(mNextPage).Draw(e.Graphics, 100)
+                ' In points: Mono's printer graphics place and size text in 1/100 inch 100/72 too large
+                ' and drop what then overflows its box. The page's coordinates are from the paper's
+                ' edge, not from the printer's margins (1/100 inch).
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * 0.72F, -e.PageSettings.HardMarginY * 0.72F)
+                Pages(mNextPage).Draw(e.Graphics, 72)
             End If
             mNextPage += 1
             e.HasMorePages = mNextPage < Pages.Count

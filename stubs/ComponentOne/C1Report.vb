@@ -435,8 +435,11 @@ Namespace C1.C1Report
                 Return
             End If
             Dim g As Graphics = e.Graphics
-            If OriginAtMargins = False Then g.TranslateTransform(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY)
-            GdiPainter.Paint(g, mReport.Pages(mNext))
+            ' In points: Mono's printer graphics place and size text in 1/100 inch 100/72 too large
+            ' and drop what then overflows its box. The hard margins are in 1/100 inch.
+            g.PageUnit = GraphicsUnit.Point
+            If OriginAtMargins = False Then g.TranslateTransform(-e.PageSettings.HardMarginX * 0.72F, -e.PageSettings.HardMarginY * 0.72F)
+            GdiPainter.Paint(g, mReport.Pages(mNext), GraphicsUnit.Point)
             mNext += 1
             Dim last As Integer = mReport.Pages.Count
             If PrinterSettings.PrintRange = PrintRange.SomePages Then last = Math.Min(last, PrinterSettings.ToPage)
@@ -444,11 +447,11 @@ Namespace C1.C1Report
         End Sub
     End Class
 
-    ''' <summary>Draws a rendered page on a System.Drawing surface (printer, preview), in 1/100 inch.</summary>
+    ''' <summary>Draws a rendered page on a System.Drawing surface (printer, preview), in 1/100 inch or in points.</summary>
     Friend Module GdiPainter
-        Public Sub Paint(g As Graphics, page As RenderedPage)
-            Const k As Single = 100.0F / 1440.0F
-            g.PageUnit = GraphicsUnit.Display
+        Public Sub Paint(g As Graphics, page As RenderedPage, Optional unit As GraphicsUnit = GraphicsUnit.Display)
+            Dim k As Single = If(unit = GraphicsUnit.Point, 72.0F, 100.0F) / 1440.0F
+            g.PageUnit = unit
             For Each it As PageItem In page.Items
                 Dim r As New RectangleF(it.Bounds.X * k, it.Bounds.Y * k, it.Bounds.Width * k, it.Bounds.Height * k)
                 If it.BackColor.A > 0 Then
