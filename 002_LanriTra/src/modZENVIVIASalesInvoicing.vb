@@ -234,10 +234,16 @@ Module modFMASalesInvoicing
             IO.Directory.CreateDirectory(strFolder)
         End If
         Dim strFile As String = IO.Path.Combine(strFolder, FileName & ".txt")
-        Dim ws As New IO.FileStream(strFile, IO.FileMode.OpenOrCreate)
+        Dim ws As New IO.MemoryStream
         Dim Seri As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
-        Seri.Serialize(ws, obj)
-        ws.Close()
+        Try
+            Seri.Serialize(ws, obj)
+        Catch ex As Runtime.Serialization.SerializationException
+            ' Mono's PrinterSettings hold their printer's paper and resolution lists, which cannot
+            ' be serialized: there the printer chosen is not remembered.
+            Return
+        End Try
+        IO.File.WriteAllBytes(strFile, ws.ToArray)
     End Sub
 
     ''' <summary>
