@@ -423,8 +423,9 @@ Public Class ucDbtrStmtPreview
         tsslblProgress.Text = "0/" & tspbDocumentProgress.Maximum
         tsslblProgress.Visible = True
         If mblnAllowDocumentsToBeEmailed Then
-            ' With email allowed, only accounts without an '@' go to the printer.
-            mdvAccounts.RowFilter = "EMAIL NOT LIKE '%@%'"
+            ' With email allowed, only accounts without an '@' go to the printer, those with no
+            ' address at all (NULL on the Oracle path) too, as the preview counts them.
+            mdvAccounts.RowFilter = "ISNULL(EMAIL, '') NOT LIKE '%@%'"
         End If
         datEnd = Now
 
