@@ -120,16 +120,37 @@ Public Class SalesInvoicingTests
         End Using
     End Function
 
+    ''' <summary>Whether the file is a whole PDF of one page (the queue takes a while to write it).</summary>
+    Private Shared Function IsOnePagePdf(file As String) As Boolean
+        Try
+            Using doc As SP.PdfDocument = SP.IO.PdfReader.Open(file, SP.IO.PdfDocumentOpenMode.Import)
+                Return doc.PageCount = 1
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     ''' <summary>Job 15: SINVIF imports the staged invoice into FMA (invoice, posting transfer, voucher
-    ''' number) and empties the staging tables; the invoice's document carries its narrative.</summary>
+    ''' number), empties the staging tables and, with "1", prints the invoice on the printer the print
+    ''' dialog offers (the PDF queue of stubs/Printer, whose PDF lands in ~/PDF); the document carries its narrative.</summary>
     <Fact>
     Public Sub SinvifImportsTheStagedInvoiceAndItsDocumentShowsTheNarrative()
+        Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
             host.SendCode("EVENTLOG")
             StageInvoice(100)
 
-            Assert.Equal("1", host.SendCode("SINVIF   N"))
+            ' The print dialog is answered OK from the message loop it runs.
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Print" AndAlso x.AcceptButton IsNot Nothing)
+                                        If dialog IsNot Nothing Then answer.Dispose() : dialog.AcceptButton.PerformClick()
+                                    End Sub
+            answer.Start()
+            Assert.Equal("1", host.SendCode("SINVIF   1   756"))
 
             Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.SALES_INVOICES WHERE INVOICE_ID = 9001"))
             Dim inv As DataView = modDatabase.GetView("SELECT INVOICE_ID, VOUCHER_GROUP, VOUCHER_NUMBER, ACCOUNT_NAME, CUSTOMER_REFERENCE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
@@ -144,6 +165,16 @@ Public Class SalesInvoicingTests
             Dim pdf As New MemoryStream
             Call New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport().Export(rpt.Document, pdf)
             Assert.Contains("Consulting services December", PdfText(pdf.ToArray))
+
+            ' The queue writes the printed invoice as a one-page PDF.
+            Dim printed As String = Nothing
+            Dim until As Date = Now.AddSeconds(60)
+            Do While printed Is Nothing AndAlso Now < until
+                Threading.Thread.Sleep(500)
+                If Directory.Exists(queue) Then printed = Directory.GetFiles(queue, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= printedSince AndAlso IsOnePagePdf(f))
+            Loop
+            Assert.NotNull(printed)
+            File.Delete(printed)
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
