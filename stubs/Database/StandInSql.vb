@@ -3,7 +3,7 @@
 ' MariaDB ODBC driver (odbc-mariadb) through System.Data.Odbc, runs the commands there, and
 ' rewrites only those constructs of the code's SQL that MariaDB (sql_mode ORACLE) cannot parse
 ' or would read otherwise: Oracle (+) outer joins, CAST AS NUMBER/NUMERIC, TO_CHAR of a number,
-' one-argument TO_DATE, date minus date in days, an alias MariaDB reserves (AS USAGE), BEGIN INSERT ... RETURNING c INTO ?; END; and,
+' one-argument TO_DATE, four-argument INSTR, date minus date in days, an alias MariaDB reserves (AS USAGE), BEGIN INSERT ... RETURNING c INTO ?; END; and,
 ' for the SQL Server paths, @name parameters, TOP n, [names], ISNULL(a, b), CONVERT(type, x),
 ' SET ? = SCOPE_IDENTITY(), + joining strings and BEGIN/COMMIT TRANSACTION. What MariaDB lacks
 ' as functions (TO_DATE, TRANSLATE, GETDATE, LEN, ...) start-db.sh creates instead.
@@ -562,7 +562,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         ''' <summary>Function-call forms: CAST AS NUMBER/NUMERIC/BIT/BIGINT, TO_CHAR of a number, TO_DATE with
-        ''' one argument, ISNULL with two, NCHAR(code), CONVERT(type, x).</summary>
+        ''' one argument, INSTR with four, ISNULL with two, NCHAR(code), CONVERT(type, x).</summary>
         Private Shared Sub Functions(tokens As List(Of SqlToken))
             For i As Integer = 0 To tokens.Count - 1
                 Dim t As SqlToken = tokens(i)
@@ -600,6 +600,8 @@ Namespace Global.System.Data.OleDb
                     t.Text = "CONCAT"
                 ElseIf t.IsWord("TO_DATE") AndAlso args.Count = 1 Then
                     g.Items.AddRange(Words(", NULL"))
+                ElseIf t.IsWord("INSTR") AndAlso args.Count = 4 Then
+                    t.Text = "ORA_INSTR"
                 ElseIf t.IsWord("ISNULL") AndAlso args.Count = 2 Then
                     t.Text = "NVL"
                 ElseIf t.IsWord("NCHAR") AndAlso args.Count = 1 Then

@@ -65,6 +65,18 @@ BEGIN
   RETURN r;
 END;
 //
+-- Oracle's INSTR(s, t, position, occurrence): where the occurrence-th t starts, from position on.
+CREATE OR REPLACE FUNCTION ORA_INSTR(s VARCHAR2, t VARCHAR2, p INT, n INT) RETURN INT AS
+  i INT := p - 1; k INT := 0;
+BEGIN
+  WHILE k < n LOOP
+    i := LOCATE(t, s, i + 1);
+    IF i = 0 THEN RETURN 0; END IF;
+    k := k + 1;
+  END LOOP;
+  RETURN i;
+END;
+//
 CREATE OR REPLACE FUNCTION BITAND(a BIGINT, b BIGINT) RETURN BIGINT AS BEGIN RETURN a & b; END;
 //
 CREATE OR REPLACE FUNCTION NLS_UPPER(s VARCHAR2) RETURN VARCHAR2 AS BEGIN RETURN UPPER(s); END;
