@@ -97,9 +97,11 @@ Module modLanguage
         If IsNumericTJ(Key) Then
             Key = "Id" & Key
         End If
-        ' Len of a missing resource is 0, so both an absent key and an empty entry give
-        ' "*MISSING*" and a trace line.
-        If Len(My.Resources.MasterLanguage.ResourceManager.GetObject(Key, oUseCulture)) = 0 Then
+        ' With no key the caller's text is shown; a key with no text (absent or an empty entry)
+        ' gives "*MISSING*" and a trace line.
+        If Key.Length = 0 Then
+            sString = DefaultString
+        ElseIf Len(My.Resources.MasterLanguage.ResourceManager.GetObject(Key, oUseCulture)) = 0 Then
             sString = "*MISSING*"
             gTrace.Trace("Translation Missing - " & Key)
         Else
