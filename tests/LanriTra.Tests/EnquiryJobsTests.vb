@@ -85,18 +85,21 @@ Public Class EnquiryJobsTests
     Public Sub SearchReturnsTheChosenAccountToTheFMAPrompt()
         Dim host = StartHost()
         Try
-            Assert.Equal("1", host.SendCode("SEARCH00001            Sales"))
+            ' A debtor search by Name (the Oracle four-argument INSTR of the name's part before a colon).
+            Assert.Equal("1", host.SendCode("SEARCH08001            debtor"))
             Dim search = WaitFor(Of ucFMASearch)()
             Assert.NotNull(search)
-            Assert.Equal("Sales", search.SearchString)
+            Assert.Equal("debtor", search.SearchString)
+            search.optAccountSearchWithin_0.Checked = True
             search.btnFindNow_Click(search, EventArgs.Empty)
             Application.DoEvents()
-            Assert.True(search.fgData.Rows.Count > search.fgData.Rows.Fixed)
-            ' The user double-clicks the first account found: its number goes to the prompt without the dot.
+            Assert.Equal(search.fgData.Rows.Fixed + 1, search.fgData.Rows.Count)
+            Assert.Equal("Account Name", search.fgData.Cols("ACCOUNT_NAME").Caption)
+            ' The user double-clicks the account found: its number goes to the prompt without the dot.
             search.fgData.Select(search.fgData.Rows.Fixed, 1)
-            Dim account As String = CStr(search.fgData(search.fgData.Row, "ACCOUNT_NUMBER")).Replace(".", "")
+            Assert.Equal("2.000060", CStr(search.fgData(search.fgData.Row, "ACCOUNT_NUMBER")))
             GetType(ucFMASearch).GetMethod("SendField", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(search, Nothing)
-            Assert.Contains("SendDataToFMAPrompt: " & account & " (mode 0, type 0)", HostLog(host))
+            Assert.Contains("SendDataToFMAPrompt: 2000060 (mode 0, type 8)", HostLog(host))
             Assert.False(search.FindForm().Visible)
         Finally
             CloseHost(host)
