@@ -554,7 +554,7 @@ Public Class frmFMAWSOFilter
                 mParent.mItems(intIndex).DropDown <> 20 AndAlso mParent.mItems(intIndex).DropDown <> 21 AndAlso mParent.mItems(intIndex).DropDown <> 22 AndAlso _
                 mParent.mItems(intIndex).DropDown <> 23 AndAlso mParent.mItems(intIndex).DropDown <> 24 AndAlso mParent.mItems(intIndex).DropDown <> 26 AndAlso _
                 mParent.mItems(intIndex).DropDown <> 27 Then
-                If sender.tag.Length > 0 Then sender.text = FormatText(sender.Text.Trim, sender.tag) Else sender.text = sender.Text.Trim
+                If Len(sender.tag) > 0 Then sender.text = FormatText(sender.Text.Trim, sender.tag) Else sender.text = sender.Text.Trim
             End If
             If sender.Equals(c1cboValueFrom) Then
                 If Len(c1cboValueTo.Text) = 0 Then
@@ -592,7 +592,7 @@ Public Class frmFMAWSOFilter
         If Not sender.Text Is Nothing Then
             ' Formatting and trimming run on every validation, so the stored text is always in its
             ' final form before OK reads it.
-            If sender.tag.Length > 0 Then sender.text = FormatText(sender.Text.Trim, sender.tag) Else sender.text = sender.Text.Trim
+            If Len(sender.tag) > 0 Then sender.text = FormatText(sender.Text.Trim, sender.tag) Else sender.text = sender.Text.Trim
             ' The copy is skipped when an open end is checked, because To then holds "~" or is
             ' meant to stay open.
             If sender.Equals(txtValueFrom) And Not chkFrom.Checked And Not chkTo.Checked Then

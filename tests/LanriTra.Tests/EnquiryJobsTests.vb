@@ -122,10 +122,14 @@ Public Class EnquiryJobsTests
             Dim companyRow As Integer = include.FindRow("Company Number", include.Rows.Fixed, 0, False, True, False)
             Assert.Equal("001", CStr(include(companyRow, ucWSOFilters.mCols.ValueFrom)))
             Assert.Equal("001", CStr(include(companyRow, ucWSOFilters.mCols.ValueTo)))
+            ' The year is chosen from the years the company's balance headers (BALNHD) list.
+            Dim years As New C1.Win.C1List.C1Combo() With {.BindingContext = New BindingContext()}
+            Call New clsWSOCombos("001").GetCombo(years, clsWSOCombos.DropDownTypes.ddtFYNomAccPerMvmt)
+            Assert.Equal(1, years.ListCount)
             Dim yearRow As Integer = include.FindRow("Financial Year", include.Rows.Fixed, 0, False, True, False)
-            include(yearRow, ucWSOFilters.mCols.ValueFrom) = "2026"
-            include(yearRow, ucWSOFilters.mCols.ValueTo) = "2026"
-            For Each item As String In {"Account Number", "Period 1 Balance"}
+            include(yearRow, ucWSOFilters.mCols.ValueFrom) = years.GetItemText(0, 0)
+            include(yearRow, ucWSOFilters.mCols.ValueTo) = years.GetItemText(0, 0)
+            For Each item As String In {"Account Number", "Period 1 Balance", "Period 1 Budget A"}
                 avail.Row = avail.FindRow(item, avail.Rows.Fixed, 0, False, True, False)
                 GetType(ucWSOColumns).GetMethod("c1FlexGrid_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wso.tjfgColumns(0), {avail, EventArgs.Empty})
             Next
@@ -138,9 +142,19 @@ Public Class EnquiryJobsTests
                 Threading.Thread.Sleep(50)
             Loop
             Assert.Equal(sheet.Rows.Fixed + 1, sheet.Rows.Count)
-            Assert.Equal("4.000000", CStr(sheet(sheet.Rows.Fixed, "ACCOUNT_NUMBER")))
+            Assert.Equal("4000000", CStr(sheet(sheet.Rows.Fixed, "ACCOUNT_NUMBER")))
             Assert.Equal(-119D, CDec(sheet(sheet.Rows.Fixed, "PERIOD_1_MOVEMENT")))
+            ' Save Data writes the worksheet, budget included, to a workbook.
+            Dim excelDir As String = Path.Combine(Path.GetTempPath(), "wso-" & Guid.NewGuid.ToString("N"))
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", excelDir)
+            Dim book As String = Path.Combine(Directory.CreateDirectory(excelDir).FullName, "balances.xlsx")
+            wso.tjfgDataGrid.ExportToExcel("Nominal Account Balances", book)
+            Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(book)
+                Assert.Equal(-100, wb.GetSheetAt(0).GetRow(1).GetCell(3).NumericCellValue)
+            End Using
+            Directory.Delete(excelDir, True)
         Finally
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
             CloseHost(host)
         End Try
     End Sub
