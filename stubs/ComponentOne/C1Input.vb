@@ -386,6 +386,13 @@ Namespace C1.Win.C1Input
             End If
             MyBase.OnKeyDown(e)
         End Sub
+
+        ''' <summary>Takes the typed text into Value when the box is left: inside a user control
+        ''' (ucTJNumeric) Mono raises Validating for that control, not for this box.</summary>
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            UpdateValueWithCurrentText()
+            MyBase.OnLeave(e)
+        End Sub
     End Class
 
 End Namespace

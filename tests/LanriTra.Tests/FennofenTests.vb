@@ -103,13 +103,19 @@ Public Class FennofenTests
                                                   WhenShown(Of frmFennofenBuyerDetails)(Sub(d)
                                                                                             DirectCast(d.Controls.Find("tjcboCostCentre", True).Single(), ucTJCombo).SelectedIndex = 0
                                                                                             d.Controls.Find("tjtxtEmail", True).Single().Text = "buyer@company.example"
-                                                                                            CType(d.Controls.Find("btnSave", True).Single(), Button).PerformClick()
+                                                                                            ' The limit is typed into its box, which is left for Save.
+                                                                                            Dim limit = DirectCast(d.Controls.Find("tjnoPOLimit", True).Single(), ucTJNumeric)
+                                                                                            limit.c1Numeric.Focus()
+                                                                                            limit.c1Numeric.Text = "750"
+                                                                                            Dim save = CType(d.Controls.Find("btnSave", True).Single(), Button)
+                                                                                            save.Focus()
+                                                                                            save.PerformClick()
                                                                                         End Sub)
                                                   CType(f.Controls.Find("btnOK", True).Single(), Button).PerformClick()
                                               End Sub)
         CType(buyers.Controls.Find("btnAdd", True).Single(), Button).PerformClick()
 
-        Assert.Equal("10000 0.00", modDatabase.GetField("SELECT COST_CENTRE || ' ' || PO_LIMIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
+        Assert.Equal("10000 750.00", modDatabase.GetField("SELECT COST_CENTRE || ' ' || PO_LIMIT FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
         Dim listed As C1.Win.C1FlexGrid.C1FlexGrid = buyers.Controls.Find("fgData", True).OfType(Of C1.Win.C1FlexGrid.C1FlexGrid)().Single()
         Assert.Contains("Test User", Enumerable.Range(listed.Rows.Fixed, listed.Rows.Count - listed.Rows.Fixed).Select(Function(r) CStr(listed(r, "Full_Name"))))
         Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
@@ -149,6 +155,8 @@ Public Class FennofenTests
         Dim list As C1.Win.C1FlexGrid.C1FlexGrid = orders.fgData
         Assert.Equal(list.Rows.Fixed + 1, list.Rows.Count)
         Assert.Equal("Stationery Direct Ltd", list(list.Rows.Fixed, "SUPPLIER_NAME"))
+        ' The supplier's currency (code 00) shows as the company's home currency.
+        Assert.Equal("EUR", list(list.Rows.Fixed, "CURRENCY_CODE"))
         list.Row = list.Rows.Fixed
         orders.c1tabData.SelectedIndex = 3
         Dim lines As C1.Win.C1FlexGrid.C1FlexGrid = orders.ucFennofenOrderLines.fgData_0
