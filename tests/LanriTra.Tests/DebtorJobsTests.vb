@@ -174,8 +174,8 @@ Public Class DebtorJobsTests
             host.SendCode("CHISTC")
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY = '0012000060'")
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY = '0012000060'")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY = '001200006000'")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY = '001200006000'")
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
                                    "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
             host.SendCode("REMINDER 6")
@@ -187,7 +187,7 @@ Public Class DebtorJobsTests
             Application.DoEvents()
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '0012000060' AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
+            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '001200006000' AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
 
             selection.btnProduce.PerformClick()
             Dim progress = WaitFor(Of ucDbtrRmdrLettersProdDocs)()
@@ -198,8 +198,8 @@ Public Class DebtorJobsTests
             Assert.Contains("Subject: Reminder 2.000060", message)
             Assert.Contains("Reminder Letter", message)
             ' Both items now carry reminder number 1, and the letter is in their history.
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '0012000060' AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
-            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY = '0012000060' AND REM_LETTER = 9"))
+            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '001200006000' AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
+            Assert.Equal("2", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY = '001200006000' AND REM_LETTER = 9"))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
