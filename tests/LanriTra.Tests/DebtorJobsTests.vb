@@ -244,7 +244,7 @@ Public Class DebtorJobsTests
     Public Sub ReminderRunEmailsTheLetterForTheSelectedOverdueItems()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
-        Dim debtors As String = "('0012000060', '0012000070', '0012000080')"
+        Dim debtors As String = "('001200006000', '001200007000', '001200008000')"
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
