@@ -236,6 +236,18 @@ Namespace C1.Win.C1Command
             End Set
         End Property
 
+        ''' <summary>
+        ''' The pages not shown make their controls with the tab too, so that the controls' data
+        ''' bindings start now and not when a page is first shown, by which time the form's Load
+        ''' has set values that the bindings would overwrite with their rows' ones.
+        ''' </summary>
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            For Each page As C1DockingTabPage In PageList
+                If Not page.Created Then page.Visible = True : page.Visible = False
+            Next
+        End Sub
+
         Private Sub SetSelected(index As Integer)
             mSelectedIndex = index
             ShowSelectedPage()

@@ -1,5 +1,6 @@
-' Stand-in for ComponentOne C1FlexGrid: in-cell editing (see C1FlexGrid.vb). The editor is a TextBox,
-' a ComboBox for a column with a ComboList, or any control the code hands in through Editor (in
+' Stand-in for ComponentOne C1FlexGrid: in-cell editing (see C1FlexGrid.vb). The editor is a TextBox
+' (for a numeric column one that keeps a number with two decimals, typed into before the point or
+' over the decimals, and holds the limits MaxValue and MinValue that the code sets and checks), a ComboBox for a column with a ComboList, or any control the code hands in through Editor (in
 ' BeforeEdit/StartEdit, or as a column's Editor); a control with C1EditorInitialize/C1EditorGetValue
 ' methods is given the cell value and asked for the new one through them. Written from the callers.
 Imports System.Reflection
@@ -23,6 +24,48 @@ Namespace C1.Win.C1FlexGrid
         Private mFinishing As Boolean
         Private mTextEditor As TextBox
         Private mComboEditor As ComboBox
+        Private mNumericEditor As NumericTextBox
+
+        ''' <summary>
+        ''' The built-in editor of a numeric column: its text is kept a number with two decimals ("0.00"
+        ''' when empty); a digit typed before the point is inserted, one typed after it replaces the
+        ''' decimal there, and the decimal separator moves the caret past the point.
+        ''' </summary>
+        Public Class NumericTextBox
+            Inherits TextBox
+            Public Property MaxValue As Decimal = Decimal.MaxValue
+            Public Property MinValue As Decimal = Decimal.MinValue
+
+            Private ReadOnly Property Separator As String
+                Get
+                    Return Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                End Get
+            End Property
+
+            Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+                MyBase.OnKeyPress(e)
+                If Not e.Handled AndAlso CStr(e.KeyChar) = Separator Then
+                    SelectionStart = Text.IndexOf(Separator) + 1
+                    e.Handled = True
+                End If
+            End Sub
+
+            Protected Overrides Sub OnTextChanged(e As EventArgs)
+                Dim n As Decimal
+                If Decimal.TryParse(If(Text.Trim.Length = 0, "0", Text), Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, n) Then
+                    Dim fixedText As String = n.ToString("0.00", Globalization.CultureInfo.CurrentCulture)
+                    If fixedText <> Text Then
+                        Dim caret As Integer = SelectionStart
+                        Dim oldPoint As Integer = If(Text.Contains(Separator), Text.IndexOf(Separator), Text.Length)
+                        Dim newPoint As Integer = fixedText.IndexOf(Separator)
+                        Text = fixedText
+                        SelectionStart = If(caret <= oldPoint, Math.Max(0, caret + newPoint - oldPoint), Math.Min(newPoint + caret - oldPoint, fixedText.Length))
+                        Return
+                    End If
+                End If
+                MyBase.OnTextChanged(e)
+            End Sub
+        End Class
 
         ''' <summary>
         ''' The editor of the cell being edited. Set while an edit starts (BeforeEdit/StartEdit), the control
@@ -109,7 +152,11 @@ Namespace C1.Win.C1FlexGrid
             If mEditor Is ed Then
                 ed.Visible = True
                 ed.BringToFront()
+                ' A text box given the focus selects its whole text; the caret set above is kept.
+                Dim tb As TextBoxBase = TryCast(ed, TextBoxBase)
+                Dim selStart As Integer = If(tb Is Nothing, 0, tb.SelectionStart), selLength As Integer = If(tb Is Nothing, 0, tb.SelectionLength)
                 ed.Focus()
+                tb?.Select(selStart, selLength)
             End If
             Return mEditor IsNot Nothing
         End Function
@@ -132,6 +179,11 @@ Namespace C1.Win.C1FlexGrid
                     If item.Length > 0 Then mComboEditor.Items.Add(item)
                 Next
                 Return mComboEditor
+            End If
+            Dim dt As Type = mCols(col).DataType
+            If dt IsNot Nothing AndAlso Type.GetTypeCode(dt) >= TypeCode.SByte AndAlso Type.GetTypeCode(dt) <= TypeCode.Decimal Then
+                If mNumericEditor Is Nothing Then mNumericEditor = New NumericTextBox With {.Visible = False, .BorderStyle = Windows.Forms.BorderStyle.None}
+                Return mNumericEditor
             End If
             If mTextEditor Is Nothing Then mTextEditor = New TextBox With {.Visible = False, .BorderStyle = Windows.Forms.BorderStyle.None}
             mTextEditor.MaxLength = 32767
@@ -238,7 +290,7 @@ Namespace C1.Win.C1FlexGrid
                 mAssignedEditor = Nothing
                 mEditRow = -1 : mEditCol = -1
                 ed.Visible = False
-                If ed IsNot mTextEditor AndAlso ed IsNot mComboEditor Then Controls.Remove(ed)
+                If ed IsNot mTextEditor AndAlso ed IsNot mComboEditor AndAlso ed IsNot mNumericEditor Then Controls.Remove(ed)
                 If hadFocus Then Focus()
                 RaiseEvent LeaveEdit(Me, New RowColEventArgs(r, c))
                 If Not cancel Then RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))

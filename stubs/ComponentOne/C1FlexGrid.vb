@@ -191,6 +191,7 @@ Namespace C1.Win.C1FlexGrid
         ''' <summary>
         ''' Sets a cell. The value is converted to the column's DataType; a value that cannot be converted
         ''' is refused (False). A bound cell writes its DataRow (an empty value becoming DBNull).
+        ''' CellChanged follows when the value differs from the cell's.
         ''' </summary>
         Public Function SetData(row As Integer, col As Integer, value As Object) As Boolean
             Return SetData(row, col, value, True)
@@ -203,6 +204,7 @@ Namespace C1.Win.C1FlexGrid
                 If Not TryConvert(value, c.DataType, converted) Then Return False
                 value = converted
             End If
+            Dim changed As Boolean = Not Object.Equals(GetData(row, col), value)
             If r.mDataSource IsNot Nothing AndAlso c.Field IsNot Nothing Then
                 Dim field As DataColumn = r.mDataSource.Row.Table.Columns(c.Field)
                 Dim dbValue As Object = If(value Is Nothing, DBNull.Value, value)
@@ -216,7 +218,7 @@ Namespace C1.Win.C1FlexGrid
             Else
                 r.Values(c) = value
             End If
-            RaiseEvent CellChanged(Me, New RowColEventArgs(row, col))
+            If changed Then RaiseEvent CellChanged(Me, New RowColEventArgs(row, col))
             If mRedraw Then Invalidate()
             Return True
         End Function
