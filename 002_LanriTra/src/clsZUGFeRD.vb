@@ -217,8 +217,8 @@ Public Class clsZUGFeRD
                             CASE IH.INVOICE_VAT_STYLE WHEN @Inland THEN @BasicInland WHEN @InlandMulti THEN @BasicInland
                                             WHEN @IntraEC THEN @BasicIntraEC WHEN @IntraECGoods THEN @BasicIntraEC WHEN @IntraECServices THEN @BasicIntraEC
                                              WHEN @NonEC THEN @BasicExport END AS BASIC_TAX_TYPE
-                                                        FROM ZENVIVIA_INV.INVOICES IH
-                                                            LEFT JOIN ZENVIVIA_INV.INVOICE_LINES IL ON IH.INVOICE_ID = IL.INVOICE_ID
+                                                        FROM FMA_INV.INVOICES IH
+                                                            LEFT JOIN FMA_INV.INVOICE_LINES IL ON IH.INVOICE_ID = IL.INVOICE_ID
                                                         WHERE IH.INVOICE_ID = @InvoiceId")
         Dim cmdInv As SqlClient.SqlCommand = New SqlClient.SqlCommand(InvXmlDoc)
         cmdInv.Parameters.AddWithValue("@InvoiceId", InvoiceId)
@@ -246,7 +246,7 @@ Public Class clsZUGFeRD
         ' NULL amounts of narrative lines. An invoice with no lines returns no row here, and the
         ' writer's later read of row 0 then fails.
         InvTotalsXmlDoc.Add("SELECT SUM(AMOUNT_NET) AS AMOUNT_NET,	SUM(AMOUNT_GROSS) AS AMOUNT_GROSS,	SUM(AMOUNT_VAT) AS AMOUNT_VAT
-                                                        FROM ZENVIVIA_INV.INVOICE_LINES
+                                                        FROM FMA_INV.INVOICE_LINES
                                                         WHERE INVOICE_ID = @InvoiceId
                                                         GROUP BY INVOICE_ID")
         Dim cmdInvTotals As SqlClient.SqlCommand = New SqlClient.SqlCommand(InvTotalsXmlDoc)
@@ -259,7 +259,7 @@ Public Class clsZUGFeRD
         ' One row per VAT rate, and each row becomes one ApplicableTradeTax breakdown entry. The
         ' IS NOT NULL filter keeps narrative lines from adding a rate group of their own.
         VatTotalsXmlDoc.Add("SELECT  VAT_RATE, SUM(AMOUNT_NET) AS AMOUNT_NET, SUM(AMOUNT_VAT) AS AMOUNT_VAT, SUM(AMOUNT_GROSS) AS AMOUNT_GROSS
-                                                        FROM ZENVIVIA_INV.INVOICE_LINES
+                                                        FROM FMA_INV.INVOICE_LINES
                                                         WHERE INVOICE_ID = @InvoiceId AND AMOUNT_NET IS NOT NULL GROUP BY VAT_RATE")
         Dim cmdVatTotals As SqlClient.SqlCommand = New SqlClient.SqlCommand(VatTotalsXmlDoc)
         cmdVatTotals.Parameters.AddWithValue("@InvoiceId", InvoiceId)

@@ -165,8 +165,8 @@ Partial Public Class frmSalesInvNewInvoice
 
 		' The customer's email is offered as the default only when it is neither null nor blank;
 		' this reads the first row of mdvCustomerDetails, so at least one row must exist.
-		If Not IsDBNull(mdvCustomerDetails(0)("Email_FMA")) Then
-			If mdvCustomerDetails(0)("Email_FMA").ToString.Trim.Length > 0 Then ActiveReports.DefaultEmailAdress = mdvCustomerDetails(0)("Email_FMA").ToString
+		If Not IsDBNull(mdvCustomerDetails(0)("Email_ZENVIVIA")) Then
+			If mdvCustomerDetails(0)("Email_ZENVIVIA").ToString.Trim.Length > 0 Then ActiveReports.DefaultEmailAdress = mdvCustomerDetails(0)("Email_ZENVIVIA").ToString
 		End If
 		' Calls the print button handler directly, with no event arguments, so the print dialog
 		' opens straight after a successful save.

@@ -400,7 +400,7 @@ Partial Public Class frmSalesInvNewInvoice
                      "INVOICE_VAT_STYLE, CURRENCY_CODE, CURRENCY_CONV_RATE, OUR_REFERENCE, " & _
                      "OUR_CONTACT, OUR_CONTACT_TEL, DESPATCH_DATE, PAYMENT_TERMS, PAYMENT_DUE_DATE, " & _
                      "INVOICE_LANGUAGE, INVOICE_STATUS, USE_GROSS_AMOUNTS, UPDATED_BY, UPDATED_AT " & _
-                     "FROM ZENVIVIA_INV.INVOICES WHERE 1=2"
+                     "FROM FMA_INV.INVOICES WHERE 1=2"
 
             mCnn = New OleDbConnection(modDatabase.ConnectionString)
             mSQLSelectCmdHeader = New OleDbCommand(strSQL, mCnn)
@@ -417,7 +417,7 @@ Partial Public Class frmSalesInvNewInvoice
 
 
             ' INSERT statement.
-            strSQL = "INSERT INTO ZENVIVIA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, " & _
+            strSQL = "INSERT INTO FMA_INV.INVOICES (COMPANY, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, " & _
                      "BOOK_DATE, ACCOUNT, ACCOUNT_NAME, ACCOUNT_ADDRESS, FAO, ADDITIONAL_HEADING, CUSTOMER_REFERENCE, " & _
                      "VAT_REG_NO, VAT_CODE, VAT_RATE, INVOICE_VAT_STYLE, " & _
                      "CURRENCY_CODE, CURRENCY_CONV_RATE, OUR_REFERENCE, " & _

@@ -17,7 +17,11 @@ Partial Public Class frmSalesInvNewInvoice
 
 		Dim strVATUsage As String
 
-		' Pushes any pending control edit into mdtHeader before the checks read or write its row.
+		' Pushes every control's value into mdtHeader before the checks read or write its row. Each
+		' binding writes its value first, since Mono's EndCurrentEdit writes none.
+		For Each b As Binding In Me.BindingContext(mdtHeader).Bindings
+			b.WriteValue()
+		Next
 		Me.BindingContext(mdtHeader).EndCurrentEdit()
 
 		' Each failed check shows its message, focuses the offending control and returns False, so
