@@ -204,9 +204,9 @@ Partial Public Class ucSalesInvoiceIFCorrections
                 End If
             End If
             Select Case e.Col
-                ' Status, booking text and the deferred-revenue column are display-only on
-                ' postings.
-                Case .Cols("STATUS").Index, .Cols("BOOK_TEXT").Index, .Cols("DEFERRED_RV").Index
+                ' Status, booking text and the deferred-revenue column (where the postings table
+                ' has one) are display-only on postings.
+                Case .Cols("STATUS").Index, .Cols("BOOK_TEXT").Index, If(PostingsTableHasDeferredRVCol(), .Cols("DEFERRED_RV").Index, -1)
                     e.Cancel = True
             End Select
         End With
