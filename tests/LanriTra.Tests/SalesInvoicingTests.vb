@@ -151,7 +151,7 @@ Public Class SalesInvoicingTests
     End Sub
 
     ''' <summary>Job 16: an invoice whose lines do not add up to its amount is rejected (210) and the
-    ''' corrections screen opens with it.</summary>
+    ''' corrections screen opens with it, its postings open for correction.</summary>
     <Fact>
     Public Sub SinvifRejectsAnInvoiceWhoseLinesDoNotMatchItsAmountAndOpensTheCorrections()
         Dim host = StartHost()
@@ -167,13 +167,32 @@ Public Class SalesInvoicingTests
             Assert.NotNull(corrections)
             Assert.Equal(2, corrections.c1fgInvoices.Rows.Count)
             Assert.Equal("1234567", CStr(corrections.c1fgInvoices(1, "ACCOUNT")).Trim)
+            ' A posting's account opens for correction (the postings table has no deferred-revenue column here).
+            Dim postings = corrections.c1fgPostings
+            Assert.True(postings.StartEditing(postings.Rows.Fixed, postings.Cols("ACCOUNT").Index))
+            postings.FinishEditing(True)
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
         End Try
     End Sub
 
-    ''' <summary>Job 33: BSINVH with "1" opens a new invoice for the voucher group and dates given.</summary>
+    ''' <summary>Types a value into a grid cell through the cell's editor, as the user does.</summary>
+    Private Shared Sub EnterCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As String, text As String)
+        Assert.True(grid.StartEditing(row, grid.Cols(col).Index))
+        grid.Editor.Text = text
+        Assert.True(grid.FinishEditing())
+    End Sub
+
+    Private Shared Sub DeleteNewInvoices()
+        For Each table As String In {"TRANS_INV_TOTALS", "TRANS_INV_DETAIL", "TRANS_INV_HEADER", "INVOICE_LINES"}
+            modDatabase.ExecuteSQL("DELETE FROM " & If(table = "INVOICE_LINES", "FMA_INV.", "FMAIF.") & table & " WHERE INVOICE_ID IN (SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070')")
+        Next
+        modDatabase.ExecuteSQL("DELETE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070'")
+    End Sub
+
+    ''' <summary>Job 33: BSINVH with "1" opens a new invoice for the voucher group and dates given, in
+    ''' the group's currency; an invoice of two lines entered on it is posted in that currency.</summary>
     <Fact>
     Public Sub BsinvhOneOpensANewInvoiceForTheVoucherGroupAndDates()
         Dim host = StartHost()
@@ -183,7 +202,29 @@ Public Class SalesInvoicingTests
             Assert.NotNull(frm)
             Assert.Equal("RL", frm.lblHdrVoucherGroup.Text)
             Assert.Equal(Format(New Date(2020, 8, 17), GetUIDateFormatstr), frm.lblHdrVoucherDate.Text)
+            Assert.Equal("EUR", frm.tjcboCurrency.SelectedValue)
+
+            frm.tjtxtCustomer.Text = "2000070"
+            frm.btnNext.PerformClick()
+            EnterCell(frm.fgData, 1, "NARRATIVE", "Consulting services")
+            EnterCell(frm.fgData, 1, "AMOUNT_NET", "100")
+            EnterCell(frm.fgData, 2, "NARRATIVE", "Travel expenses")
+            EnterCell(frm.fgData, 2, "AMOUNT_NET", "50.5")
+            frm.btnNext.PerformClick()
+            For row As Integer = frm.fgPosting.Rows.Fixed To frm.fgPosting.Rows.Count - 1
+                EnterCell(frm.fgPosting, row, "CONTRA_ACCOUNT", "0400000")
+            Next
+            frm.tjtxtPosBookText.Text = "Consulting"
+            frm.btnNext.PerformClick()
+
+            Dim inv As DataView = modDatabase.GetView("SELECT INVOICE_ID, CURRENCY_CODE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070'")
+            Assert.Equal(1, inv.Count)
+            Assert.Equal("EUR", CStr(inv(0)("CURRENCY_CODE")))
+            Assert.Equal("150.50", modDatabase.GetField("SELECT SUM(AMOUNT_NET) FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
+            Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.TRANS_INV_HEADER WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
         Finally
+            Application.OpenForms.OfType(Of frmPrintEmailSave).ToList.ForEach(Sub(f) f.Close())
+            DeleteNewInvoices()
             CloseHost(host)
         End Try
     End Sub
@@ -216,22 +257,36 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>Job 35: 3BSINVH lists the company's standard narratives.</summary>
+    ''' <summary>Job 35: 3BSINVH lists the company's standard narratives; a narrative added there with
+    ''' one of the company's book texts is saved with its id, and can be changed afterwards.</summary>
     <Fact>
     Public Sub BsinvhThreeListsTheStandardNarratives()
         Dim host = StartHost()
         Try
             host.SendCode("EVENTLOG")
-            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTCONS'")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTCONS', 'TSTNEW')")
             modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, NARRATIVE_ID, SHORT_CODE, NARRATIVE, ACCOUNT, BOOK_TEXT, UPDATED_BY) VALUES ('001', 99001, 'TSTCONS', 'Consulting services', '0400000', 'Consulting', 'TST')")
             host.SendCode("3BSINVH")
             Dim frm = WaitFor(Of frmSalesInvNarratives)()
             Assert.NotNull(frm)
-            Dim row As Integer = frm.fgData.FindRow("TSTCONS", frm.fgData.Rows.Fixed, frm.fgData.Cols("SHORT_CODE").Index, False, True, False)
-            Assert.True(row >= frm.fgData.Rows.Fixed)
-            Assert.Equal("Consulting services", CStr(frm.fgData(row, "NARRATIVE")))
+            Dim grid = frm.fgData
+            Dim row As Integer = grid.FindRow("TSTCONS", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Assert.True(row >= grid.Rows.Fixed)
+            Assert.Equal("Consulting services", CStr(grid(row, "NARRATIVE")))
+
+            Dim newRow As Integer = grid.Rows.Count - 1
+            EnterCell(grid, newRow, "SHORT_CODE", "TSTNEW")
+            EnterCell(grid, newRow, "NARRATIVE", "Travel costs")
+            EnterCell(grid, newRow, "BOOK_TEXT", "Travel")
+            grid.Select(row, grid.Cols("NARRATIVE").Index)
+            Assert.NotEqual("", modDatabase.GetField("SELECT NARRATIVE_ID FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTNEW' AND BOOK_TEXT = 'Travel'"))
+
+            newRow = grid.FindRow("TSTNEW", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            EnterCell(grid, newRow, "NARRATIVE", "Travel expenses")
+            grid.Select(row, grid.Cols("NARRATIVE").Index)
+            Assert.Equal("Travel expenses", modDatabase.GetField("SELECT NARRATIVE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTNEW'"))
         Finally
-            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTCONS'")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTCONS', 'TSTNEW')")
             CloseHost(host)
         End Try
     End Sub
