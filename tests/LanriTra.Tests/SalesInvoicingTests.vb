@@ -121,7 +121,8 @@ Public Class SalesInvoicingTests
     End Function
 
     ''' <summary>Job 15: SINVIF imports the staged invoice into FMA (invoice, posting transfer, voucher
-    ''' number) and empties the staging tables; the invoice's document carries its narrative.</summary>
+    ''' number) and empties the staging tables; the invoice's document carries its narrative under
+    ''' worded labels.</summary>
     <Fact>
     Public Sub SinvifImportsTheStagedInvoiceAndItsDocumentShowsTheNarrative()
         Dim host = StartHost()
@@ -143,7 +144,10 @@ Public Class SalesInvoicingTests
             rpt.Run()
             Dim pdf As New MemoryStream
             Call New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport().Export(rpt.Document, pdf)
-            Assert.Contains("Consulting services December", PdfText(pdf.ToArray))
+            Dim text As String = PdfText(pdf.ToArray)
+            Assert.Contains("Consulting services December", text)
+            Assert.Contains("Subtotal Net", text)
+            Assert.DoesNotContain("Inv Doc", text)
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
@@ -173,6 +177,26 @@ Public Class SalesInvoicingTests
             postings.FinishEditing(True)
         Finally
             DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 17: SINVIF S's checks below its file dialog (the dialog and the import are tried by
+    ''' hand): the seeded debtor and income account are found and active, an unknown account is
+    ''' refused, and the numeric tax type has its usage.</summary>
+    <Fact>
+    Public Sub SinvifSpreadsheetTakesTheSeededDebtorIncomeAccountAndTaxType()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            Dim account As New clsColumnInfo("001", "ACCOUNT", clsColumnInfo.FieldTypes.ftZENVIVIAAccount, "SALES_INVOICE_POSTINGS", True, 8, True)
+            Dim ex As clsColumnInfo.ValidationExceptions
+            Assert.True(account.ValueIsValid("2000070", ex))
+            Assert.True(account.ValueIsValid("0400000", ex))
+            Assert.False(account.ValueIsValid("2999999", ex))
+            Assert.Equal(clsColumnInfo.ValidationExceptions.veZENVIVIAAccountNotFound, ex)
+            Assert.Equal(TaxUsage.tuInland, GetVATUsage("001", "01"))
+        Finally
             CloseHost(host)
         End Try
     End Sub
