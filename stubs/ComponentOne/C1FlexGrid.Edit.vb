@@ -1,6 +1,7 @@
 ' Stand-in for ComponentOne C1FlexGrid: in-cell editing (see C1FlexGrid.vb). The editor is a TextBox
-' (for a numeric column one that keeps a number with two decimals, typed into before the point or
-' over the decimals, and holds the limits MaxValue and MinValue that the code sets and checks), a ComboBox for a column with a ComboList, or any control the code hands in through Editor (in
+' (for a column of decimal numbers one that keeps two decimals, typed into before the point or over
+' the decimals, and holds the limits MaxValue and MinValue that the code sets and checks), a ComboBox
+' for a column with a ComboList, or any control the code hands in through Editor (in
 ' BeforeEdit/StartEdit, or as a column's Editor); a control with C1EditorInitialize/C1EditorGetValue
 ' methods is given the cell value and asked for the new one through them. Written from the callers.
 Imports System.Reflection
@@ -27,9 +28,10 @@ Namespace C1.Win.C1FlexGrid
         Private mNumericEditor As NumericTextBox
 
         ''' <summary>
-        ''' The built-in editor of a numeric column: its text is kept a number with two decimals ("0.00"
-        ''' when empty); a digit typed before the point is inserted, one typed after it replaces the
-        ''' decimal there, and the decimal separator moves the caret past the point.
+        ''' The built-in editor of a column of decimal numbers (Single, Double, Decimal): its text is
+        ''' kept a number with two decimals ("0.00" when empty); a digit typed before the point is
+        ''' inserted, one typed after it replaces the decimal there, and the decimal separator moves
+        ''' the caret past the point.
         ''' </summary>
         Public Class NumericTextBox
             Inherits TextBox
@@ -181,7 +183,7 @@ Namespace C1.Win.C1FlexGrid
                 Return mComboEditor
             End If
             Dim dt As Type = mCols(col).DataType
-            If dt IsNot Nothing AndAlso Type.GetTypeCode(dt) >= TypeCode.SByte AndAlso Type.GetTypeCode(dt) <= TypeCode.Decimal Then
+            If dt IsNot Nothing AndAlso Type.GetTypeCode(dt) >= TypeCode.Single AndAlso Type.GetTypeCode(dt) <= TypeCode.Decimal Then
                 If mNumericEditor Is Nothing Then mNumericEditor = New NumericTextBox With {.Visible = False, .BorderStyle = Windows.Forms.BorderStyle.None}
                 Return mNumericEditor
             End If

@@ -95,11 +95,11 @@ Public Class C1FlexGridTests
         AddHandler fg.AfterEdit, Sub(s, e) seen.Add("AfterEdit:" & CStr(fg(e.Row, e.Col)))
 
         Assert.True(fg.StartEditing(1, 2))
-        Assert.IsType(Of TextBox)(fg.Editor)
+        Assert.IsAssignableFrom(Of TextBox)(fg.Editor)
         fg.Editor.Text = "7"
         Assert.True(fg.FinishEditing())
-        Assert.Equal({"BeforeEdit", "StartEdit", "SetupEditor:4", "ValidateEdit", "AfterEdit:7"}, seen.ToArray)
-        Assert.Equal(7D, fg(1, 2))
+        Assert.Equal({"BeforeEdit", "StartEdit", "SetupEditor:4.00", "ValidateEdit", "AfterEdit:7.00"}, seen.ToArray)
+        Assert.Equal(7D, CDec(fg(1, 2)))
         Assert.Null(fg.Editor)
 
         ' ValidateEdit can keep the editor open; a cancelled edit stores nothing.
@@ -109,7 +109,7 @@ Public Class C1FlexGridTests
         Assert.False(fg.FinishEditing())
         Assert.NotNull(fg.Editor)
         Assert.True(fg.FinishEditing(True))
-        Assert.Equal(7D, fg(1, 2))
+        Assert.Equal(7D, CDec(fg(1, 2)))
         refuse = False
 
         ' An editor handed in from StartEdit is used for that edit only.
@@ -119,12 +119,12 @@ Public Class C1FlexGridTests
         fg.StartEditing(1, 2)
         Assert.Same(custom, fg.Editor)
         Assert.Same(fg, custom.Parent)
-        Assert.Equal(7D, custom.Initial)
+        Assert.Equal(7D, CDec(custom.Initial))
         fg.FinishEditing()
-        Assert.Equal(14D, fg(1, 2))
+        Assert.Equal(14D, CDec(fg(1, 2)))
         RemoveHandler fg.StartEdit, hand
         fg.StartEditing(1, 2)
-        Assert.IsType(Of TextBox)(fg.Editor)
+        Assert.IsAssignableFrom(Of TextBox)(fg.Editor)
         fg.FinishEditing(True)
 
         ' BeforeEdit can refuse the edit; a grid that does not allow editing never starts one.
