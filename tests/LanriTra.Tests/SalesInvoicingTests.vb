@@ -223,6 +223,7 @@ Public Class SalesInvoicingTests
         Try
             host.SendCode("BSINVH  1RL2020081720200817")
             Dim frm = WaitFor(Of frmSalesInvNewInvoice)()
+            DeleteNewInvoices()
             Assert.NotNull(frm)
             Assert.Equal("RL", frm.lblHdrVoucherGroup.Text)
             Assert.Equal(Format(New Date(2020, 8, 17), GetUIDateFormatstr), frm.lblHdrVoucherDate.Text)
@@ -234,6 +235,7 @@ Public Class SalesInvoicingTests
             EnterCell(frm.fgData, 1, "AMOUNT_NET", "100")
             EnterCell(frm.fgData, 2, "NARRATIVE", "Travel expenses")
             EnterCell(frm.fgData, 2, "AMOUNT_NET", "50.5")
+            frm.c1tabInvoice.SelectedIndex = 3    ' the draft document, then on to the postings
             frm.btnNext.PerformClick()
             For row As Integer = frm.fgPosting.Rows.Fixed To frm.fgPosting.Rows.Count - 1
                 EnterCell(frm.fgPosting, row, "CONTRA_ACCOUNT", "0400000")
