@@ -96,10 +96,10 @@ Public Class EnquiryJobsTests
         Dim host = StartHost()
         Try
             ' A debtor search by Name (the Oracle four-argument INSTR of the name's part before a colon).
-            Assert.Equal("1", host.SendCode("SEARCH08001            debtor"))
+            Assert.Equal("1", host.SendCode("SEARCH08001            example"))
             Dim search = WaitFor(Of ucFMASearch)()
             Assert.NotNull(search)
-            Assert.Equal("debtor", search.SearchString)
+            Assert.Equal("example", search.SearchString)
             search.optAccountSearchWithin_0.Checked = True
             search.btnFindNow_Click(search, EventArgs.Empty)
             Application.DoEvents()
