@@ -61,18 +61,9 @@ Public Class DebtorJobsTests
             Assert.NotNull(WaitFor(Of frmDebtorRemindersSelection)())
             Assert.True(CBool(FMAClient_Interface.FMAFunctionHasOpenForms("REMINDER")))
 
-            ' The user switches the host to company 002; the box that refuses is answered from
-            ' the message loop it runs (Mono's box keeps its text in msgbox_text).
+            ' The user switches the host to company 002; the box that refuses is answered.
             host.Controls.Find("txtCompany", True).Single().Text = "002"
-            Dim answer As New Timer With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
-                                        If box Is Nothing Then Return
-                                        answer.Dispose()
-                                        refusal = CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))
-                                        box.DialogResult = DialogResult.OK
-                                    End Sub
-            answer.Start()
+            AnswerNextMessageBox(DialogResult.OK, Sub(text) refusal = text)
             host.SendCode("REMINDER")
         Finally
             CloseHost(host)

@@ -444,12 +444,7 @@ Public Class SalesInvoicingTests
             frm.btnSearch.PerformClick()
             frm.fgData.Row = RevenueVoucherRow(frm)
             ' The confirmation box is answered Yes from the message loop it runs.
-            Dim answer As New Timer With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
-                                        If box IsNot Nothing Then answer.Dispose() : box.DialogResult = DialogResult.Yes
-                                    End Sub
-            answer.Start()
+            AnswerNextMessageBox(DialogResult.Yes)
             frm.btnTerminate.PerformClick()
 
             Assert.Equal(Today.ToString("yyyyMMdd") & " TST", modDatabase.GetField("SELECT DATE_ABORTED || ' ' || ABORTED_BY_S FROM EUROBS.REUSE WHERE REUSE_DBKEY = '0001FMAINV0000009001'"))

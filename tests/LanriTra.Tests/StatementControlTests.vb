@@ -28,12 +28,7 @@ Public Class StatementControlTests
             CType(screen.Controls.Find("chkAllowAccountBalance", True).Single(), CheckBox).Checked = True
             screen.ValidateChildren()
             ' Closing the window asks whether to save; the box is answered Yes from the loop it runs.
-            Dim answer As New Timer With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
-                                        If box IsNot Nothing Then answer.Dispose() : box.DialogResult = DialogResult.Yes
-                                    End Sub
-            answer.Start()
+            AnswerNextMessageBox(DialogResult.Yes)
             screen.Close()
             Application.DoEvents()
 

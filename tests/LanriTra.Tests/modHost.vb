@@ -35,6 +35,20 @@ Public Module modHost
         Return Nothing
     End Function
 
+    ''' <summary>Answers the next message box with Result from the message loop the box runs, and
+    ''' hands its text (Mono's box keeps it in msgbox_text) to Answered.</summary>
+    Public Sub AnswerNextMessageBox(Result As DialogResult, Optional Answered As Action(Of String) = Nothing)
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                    If box Is Nothing Then Return
+                                    answer.Dispose()
+                                    If Answered IsNot Nothing Then Answered(CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)))
+                                    box.DialogResult = Result
+                                End Sub
+        answer.Start()
+    End Sub
+
     ''' <summary>Closes the host window, which ends the applications through Quit.</summary>
     Public Sub CloseHost(Host As FMAClient.frmFMAClient)
         Host.Close()
