@@ -131,13 +131,27 @@ Public Class SalesInvoicingTests
         End Try
     End Function
 
+    ''' <summary>The one-page PDF the printer stand-in's PDF queue writes (to ~/PDF) for a job printed
+    ''' since the time given; Nothing if none comes within a minute.</summary>
+    Private Shared Function QueuedPdf(since As Date) As String
+        Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim until As Date = Now.AddSeconds(60)
+        Do While Now < until
+            Threading.Thread.Sleep(500)
+            If Directory.Exists(queue) Then
+                Dim printed As String = Directory.GetFiles(queue, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= since AndAlso IsOnePagePdf(f))
+                If printed IsNot Nothing Then Return printed
+            End If
+        Loop
+        Return Nothing
+    End Function
+
     ''' <summary>Job 15: SINVIF imports the staged invoice into FMA (invoice, posting transfer, voucher
     ''' number), empties the staging tables and, with "1", prints the invoice on the printer the print
     ''' dialog offers (the PDF queue of stubs/Printer, whose PDF lands in ~/PDF); the document carries its
     ''' narrative under worded labels.</summary>
     <Fact>
     Public Sub SinvifImportsTheStagedInvoiceAndItsDocumentShowsTheNarrative()
-        Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
@@ -171,12 +185,7 @@ Public Class SalesInvoicingTests
             Assert.DoesNotContain("Inv Doc", text)
 
             ' The queue writes the printed invoice as a one-page PDF.
-            Dim printed As String = Nothing
-            Dim until As Date = Now.AddSeconds(60)
-            Do While printed Is Nothing AndAlso Now < until
-                Threading.Thread.Sleep(500)
-                If Directory.Exists(queue) Then printed = Directory.GetFiles(queue, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= printedSince AndAlso IsOnePagePdf(f))
-            Loop
+            Dim printed As String = QueuedPdf(printedSince)
             Assert.NotNull(printed)
             File.Delete(printed)
         Finally
@@ -247,9 +256,11 @@ Public Class SalesInvoicingTests
     End Sub
 
     ''' <summary>Job 33: BSINVH with "1" opens a new invoice for the voucher group and dates given, in
-    ''' the group's currency; an invoice of two lines entered on it is posted in that currency.</summary>
+    ''' the group's currency; an invoice of two lines entered on it is posted in that currency, and its
+    ''' document is printed (on the PDF queue of stubs/Printer) and saved as PDF in Create Documents.</summary>
     <Fact>
     Public Sub BsinvhOneOpensANewInvoiceForTheVoucherGroupAndDates()
+        Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
             host.SendCode("BSINVH  1RL2020081720200817")
@@ -274,11 +285,30 @@ Public Class SalesInvoicingTests
             frm.tjtxtPosBookText.Text = "Consulting"
             frm.btnNext.PerformClick()
 
-            Dim inv As DataView = modDatabase.GetView("SELECT INVOICE_ID, CURRENCY_CODE FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070'")
+            Dim inv As DataView = modDatabase.GetView("SELECT INVOICE_ID, CURRENCY_CODE, VOUCHER_NUMBER FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070'")
             Assert.Equal(1, inv.Count)
             Assert.Equal("EUR", CStr(inv(0)("CURRENCY_CODE")))
             Assert.Equal("150.50", modDatabase.GetField("SELECT SUM(AMOUNT_NET) FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
             Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.TRANS_INV_HEADER WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
+
+            ' Create Documents (shown modeless): the main document printed on the default printer, the
+            ' first internal copy saved as PDF in the temp folder, no second copy.
+            Dim docs = WaitFor(Of frmPrintEmailSave)()
+            Assert.NotNull(docs)
+            docs.UctjpdMainOutput.rbtPrint.Checked = True
+            docs.UctjProduceDocument1.chkPrint.Checked = True
+            docs.UctjProduceDocument1.rbtSaveAsPDF.Checked = True
+            docs.UctjProduceDocument1.txtFolder.Text = Path.GetTempPath
+            docs.UctjProduceDocument2.chkPrint.Checked = False
+            docs.btnOK.PerformClick()
+            Dim saved As String = Directory.GetFiles(Path.GetTempPath, "* RL-" & CStr(inv(0)("VOUCHER_NUMBER")).Trim & ".pdf").Single
+            Dim text As String = PdfText(File.ReadAllBytes(saved))
+            File.Delete(saved)
+            Assert.Contains("Consulting services", text)
+            Assert.Contains("Travel expenses", text)
+            Dim printed As String = QueuedPdf(printedSince)
+            Assert.NotNull(printed)
+            File.Delete(printed)
         Finally
             Application.OpenForms.OfType(Of frmPrintEmailSave).ToList.ForEach(Sub(f) f.Close())
             DeleteNewInvoices()
