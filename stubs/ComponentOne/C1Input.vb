@@ -250,7 +250,8 @@ Namespace C1.Win.C1Input
             MyBase.OnValidating(e)
         End Sub
 
-        ''' <summary>Takes the typed text (Leave comes before Validating) and shows the value again.</summary>
+        ''' <summary>Takes the typed text and shows the value again: Leave comes before Validating, and inside
+        ''' a user control (ucTJNumeric) Mono raises Validating for that control, not for this box.</summary>
         Protected Overrides Sub OnLeave(e As EventArgs)
             MyBase.OnLeave(e)
             UpdateValueWithCurrentText()
@@ -386,13 +387,6 @@ Namespace C1.Win.C1Input
                 e.Handled = True
             End If
             MyBase.OnKeyDown(e)
-        End Sub
-
-        ''' <summary>Takes the typed text into Value when the box is left: inside a user control
-        ''' (ucTJNumeric) Mono raises Validating for that control, not for this box.</summary>
-        Protected Overrides Sub OnLeave(e As EventArgs)
-            UpdateValueWithCurrentText()
-            MyBase.OnLeave(e)
         End Sub
     End Class
 
