@@ -93,13 +93,13 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>A staged invoice for customer 1234567 of one line (net 100, VAT 2) posted to nominal 0400000 (seeded).</summary>
+    ''' <summary>A staged invoice for customer 1234567 of one line (net 100, VAT 20) posted to nominal 0400000 (seeded).</summary>
     Private Shared Sub StageInvoice(invoiceAmount As Decimal)
         DeleteStagedInvoice()
         modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPG01 (G01_DBKEY, ACCOUNT_NAME, NAME_ADDRESS, POSTCODE, COUNTRY, STATUS, CURRENCY_CODE, TAX_TYPE) VALUES ('001123456700', 'Customer Ltd', 'Customer Ltd:1 Main Street:London', 'EC1 1AA', 'GB', '1', '00', 'V1')")
-        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', '1234567', 'V1', 2, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
-        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, AMOUNT_GROSS_ACTUAL, VAT_CODE, VAT_RATE, STATUS) VALUES (9001, 1, 'Consulting services December', 100, 2, 102, 'V1', 2, 0)")
-        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_POSTINGS (INVOICE_ID, INVOICE_LINE_ID, INVOICE_POSTING_ID, ACCOUNT, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, BOOK_TEXT, STATUS) VALUES (9001, 1, 1, '0400000', 100, 2, 'Consulting', 0)")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICES (INVOICE_ID, COMPANY, VOUCHER_GROUP, VOUCHER_DATE, BOOK_DATE, ACCOUNT, VAT_CODE, VAT_RATE, CURRENCY_CODE, CURRENCY_CONV_RATE, INVOICE_AMOUNT, BOOK_TEXT, IMPORTED_BY, STATUS, CUSTOMER_REFERENCE) VALUES (9001, '001', 'RL', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', DATE '" & Date.Today.ToString("yyyy-MM-dd") & "', '1234567', 'V1', 20, 'EUR', 1, " & invoiceAmount.ToString(Globalization.CultureInfo.InvariantCulture) & ", 'Consulting', 'TST', 0, 'PO-77')")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, AMOUNT_GROSS_ACTUAL, VAT_CODE, VAT_RATE, STATUS) VALUES (9001, 1, 'Consulting services December', 100, 20, 120, 'V1', 20, 0)")
+        modDatabase.ExecuteSQL("INSERT INTO FMAIF.SALES_INVOICE_POSTINGS (INVOICE_ID, INVOICE_LINE_ID, INVOICE_POSTING_ID, ACCOUNT, AMOUNT_NET_ACTUAL, AMOUNT_VAT_ACTUAL, BOOK_TEXT, STATUS) VALUES (9001, 1, 1, '0400000', 100, 20, 'Consulting', 0)")
     End Sub
 
     Private Shared Sub DeleteStagedInvoice()
@@ -201,7 +201,7 @@ Public Class SalesInvoicingTests
         Dim host = StartHost()
         Try
             host.SendCode("EVENTLOG")
-            StageInvoice(102)
+            StageInvoice(120)
 
             host.SendCode("SINVIF   N")
 
@@ -256,8 +256,9 @@ Public Class SalesInvoicingTests
     End Sub
 
     ''' <summary>Job 33: BSINVH with "1" opens a new invoice for the voucher group and dates given, in
-    ''' the group's currency; an invoice of two lines entered on it is posted in that currency, and its
-    ''' document is printed (on the PDF queue of stubs/Printer) and saved as PDF in Create Documents.</summary>
+    ''' the group's currency; an invoice of two lines entered on it is posted in that currency with the
+    ''' standard rate's VAT (20 %), and its document is printed (on the PDF queue of stubs/Printer) and
+    ''' saved as PDF in Create Documents.</summary>
     <Fact>
     Public Sub BsinvhOneOpensANewInvoiceForTheVoucherGroupAndDates()
         Dim printedSince As Date = Now.AddSeconds(-1)
@@ -289,6 +290,7 @@ Public Class SalesInvoicingTests
             Assert.Equal(1, inv.Count)
             Assert.Equal("EUR", CStr(inv(0)("CURRENCY_CODE")))
             Assert.Equal("150.50", modDatabase.GetField("SELECT SUM(AMOUNT_NET) FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
+            Assert.Equal("30.10", modDatabase.GetField("SELECT SUM(AMOUNT_VAT) FROM FMA_INV.INVOICE_LINES WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
             Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.TRANS_INV_HEADER WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
 
             ' Create Documents (shown modeless): the main document printed on the default printer, the
