@@ -514,11 +514,15 @@ Namespace C1.Win.C1FlexGrid
             End If
             If text.Length > 0 AndAlso style.Display <> DisplayEnum.ImageOnly Then
                 ' NoClipping: a right-aligned text's last glyph may reach past its measured width (libgdiplus
-                ' drawing Roboto into the grid's buffer); the cell's margin holds it.
+                ' drawing Roboto into the grid's buffer); the cell's margin holds it, the cell clips the rest
+                ' (a text of two lines stays in its row).
                 Dim flags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoClipping
                 If style.WordWrap Then flags = flags Or TextFormatFlags.WordBreak Else flags = flags Or TextFormatFlags.SingleLine
                 flags = flags Or AlignFlags(style.TextAlign, GetData(row, col), isFixed)
+                Dim state As Drawing2D.GraphicsState = g.Save()
+                g.IntersectClip(rc)
                 TextRenderer.DrawText(g, text, style.Font, inner, style.ForeColor, flags)
+                g.Restore(state)
             End If
             If row = mRow AndAlso col = mCol AndAlso mCols(col).ComboList = "..." AndAlso AllowEditing Then
                 ' The cell button that raises CellButtonClick.
