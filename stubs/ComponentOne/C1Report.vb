@@ -475,11 +475,13 @@ Namespace C1.C1Report
                     If it.Border Then g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
                 End Using
                 If Not String.IsNullOrEmpty(it.Text) Then
-                    Using b As New SolidBrush(it.ForeColor), sf As New StringFormat
+                    ' Printing, in world units: libgdiplus sizes a font in points by the screen's 96 dpi and
+                    ' draws as many page units (9 points came out 12 points high, cut to their box).
+                    Using b As New SolidBrush(it.ForeColor), sf As New StringFormat, f As New Font(it.Font.FontFamily, it.Font.SizeInPoints, it.Font.Style, If(unit = GraphicsUnit.Point, GraphicsUnit.World, GraphicsUnit.Point))
                         sf.Alignment = CType(it.Align Mod 3, StringAlignment)
                         sf.LineAlignment = CType(it.Align \ 3, StringAlignment)
                         If Not it.WordWrap Then sf.FormatFlags = StringFormatFlags.NoWrap
-                        g.DrawString(it.Text, it.Font, b, r, sf)
+                        g.DrawString(it.Text, f, b, r, sf)
                     End Using
                 End If
             Next
