@@ -285,6 +285,10 @@ Public Class frmFMAFennofen
         If tp Is Nothing Then
             Close()
         Else
+            ' Mono's TabControl reads the removed page's index when the focus leaves it, and shows
+            ' no other page: the focus goes to the tabs and a neighbouring tab is selected first.
+            tabModules.Focus()
+            tabModules.SelectedIndex = If(tabModules.SelectedIndex > 0, tabModules.SelectedIndex - 1, Math.Min(1, tabModules.TabCount - 1))
             tabModules.TabPages.Remove(tp)
             tp.Dispose()
             lblStatus.Text = ""

@@ -32,8 +32,20 @@ Public Class FennofenTests
         Assert.Single(tabs.SelectedTab.Controls.OfType(Of ucFennofenItems)())
         Assert.Same(window, Application.OpenForms.OfType(Of frmFMAFennofen)().Single())
 
-        window.Close()
+        ' Close closes the selected tab and shows the one left, then that one with the focus in its
+        ' screen; with no tab left it closes the window, and the next command opens it anew.
+        Dim close As ToolStripItem = window.MainMenuStrip.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Close")
+        tabs.SelectedIndex = 0
+        close.PerformClick()
+        Assert.True(tabs.TabPages.Cast(Of TabPage)().Single().Visible)
+        Assert.Single(tabs.SelectedTab.Controls.OfType(Of ucFennofenItems)())
+        tabs.SelectedTab.SelectNextControl(Nothing, True, True, True, False)
+        close.PerformClick()
+        Assert.Equal(0, tabs.TabPages.Count)
+        close.PerformClick()
         Assert.True(window.IsDisposed)
+        apps.Communicate(False, "FENNOFEN    C   ")
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
     End Sub
 
