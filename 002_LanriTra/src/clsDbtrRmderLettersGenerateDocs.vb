@@ -62,10 +62,10 @@ Public Class clsDbtrRmderLettersGenerateDocs
                 .Maximum = dvReportLinesDigitalSignature.Count
             End With
         End If
-        'Exclude records what has Email Address 
+        'Exclude records what has Email Address; those with none (NULL on the Oracle path) are printed
 
         If dvLetterTemplate(0)("ALLOW_AUTO_EMAIL") Then
-            dvReportLinesDigitalSignature.RowFilter = "EMAIL NOT LIKE '%@%'"
+            dvReportLinesDigitalSignature.RowFilter = "ISNULL(EMAIL, '') NOT LIKE '%@%'"
         End If
         '**********************************************************************************************
         '* Now looping through each record to generate letters for Digital Signature

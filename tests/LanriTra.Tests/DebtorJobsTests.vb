@@ -235,7 +235,8 @@ Public Class DebtorJobsTests
     Public Sub ReminderRunEmailsTheLetterForTheSelectedOverdueItems()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
-        Dim debtors As String = "('001200006000', '001200007000', '001200008000')"
+        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
+        Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
@@ -254,7 +255,7 @@ Public Class DebtorJobsTests
             Application.DoEvents()
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
-            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
+            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
             ' The buttons under the accounts lie inside the window.
             Dim window As Rectangle = selection.ParentForm.RectangleToScreen(selection.ParentForm.ClientRectangle)
             Assert.True(window.Contains(selection.btnProduce.Parent.RectangleToScreen(selection.btnProduce.Bounds)))
@@ -271,10 +272,21 @@ Public Class DebtorJobsTests
             selection.btnExclude.PerformClick()
             Application.DoEvents()
 
+            ' The letter of 2000090, which has no e-mail address, is printed: the print dialog is answered OK.
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Print" AndAlso x.AcceptButton IsNot Nothing)
+                                        If dialog IsNot Nothing Then answer.Dispose() : dialog.AcceptButton.PerformClick()
+                                    End Sub
+            answer.Start()
             selection.btnProduce.PerformClick()
             Dim progress = WaitFor(Of ucDbtrRmdrLettersProdDocs)()
             Assert.True(WaitUntil(Function() progress.btnClose.Enabled))
             Assert.Equal("2", progress.lblEmailedNo.Text)
+            Assert.Equal("1", progress.lblPrintedNo.Text)
+            Dim printed As String = SalesInvoicingTests.QueuedPdf(printedSince)
+            Assert.NotNull(printed)
+            File.Delete(printed)
             Dim messages As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Select(Function(f) File.ReadAllText(f)).ToArray
             Assert.Equal(2, messages.Length)
             Dim message As String = Assert.Single(messages, Function(m) m.Contains("To: accounts@debtor.example"))
@@ -282,8 +294,8 @@ Public Class DebtorJobsTests
             Assert.Contains("Reminder Letter", message)
             Assert.Single(messages, Function(m) m.Contains("To: accounts@second.example"))
             ' The letters' items now carry reminder number 1, and the letters are in their history.
-            Assert.Equal("3", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
-            Assert.Equal("3", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
+            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
+            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)

@@ -133,7 +133,7 @@ Public Class SalesInvoicingTests
 
     ''' <summary>The one-page PDF the printer stand-in's PDF queue writes (to ~/PDF) for a job printed
     ''' since the time given; Nothing if none comes within a minute.</summary>
-    Private Shared Function QueuedPdf(since As Date) As String
+    Friend Shared Function QueuedPdf(since As Date) As String
         Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim until As Date = Now.AddSeconds(60)
         Do While Now < until
