@@ -273,18 +273,13 @@ Public Class DebtorJobsTests
             Application.DoEvents()
 
             ' The letter of 2000090, which has no e-mail address, is printed: the print dialog is answered OK.
-            Dim answer As New Timer With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Print" AndAlso x.AcceptButton IsNot Nothing)
-                                        If dialog IsNot Nothing Then answer.Dispose() : dialog.AcceptButton.PerformClick()
-                                    End Sub
-            answer.Start()
+            AnswerNextPrintDialog()
             selection.btnProduce.PerformClick()
             Dim progress = WaitFor(Of ucDbtrRmdrLettersProdDocs)()
             Assert.True(WaitUntil(Function() progress.btnClose.Enabled))
             Assert.Equal("2", progress.lblEmailedNo.Text)
             Assert.Equal("1", progress.lblPrintedNo.Text)
-            Dim printed As String = SalesInvoicingTests.QueuedPdf(printedSince)
+            Dim printed As String = QueuedPdf(printedSince)
             Assert.NotNull(printed)
             File.Delete(printed)
             Dim messages As String() = Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Select(Function(f) File.ReadAllText(f)).ToArray

@@ -120,32 +120,6 @@ Public Class SalesInvoicingTests
         End Using
     End Function
 
-    ''' <summary>Whether the file is a whole PDF of one page (the queue takes a while to write it).</summary>
-    Private Shared Function IsOnePagePdf(file As String) As Boolean
-        Try
-            Using doc As SP.PdfDocument = SP.IO.PdfReader.Open(file, SP.IO.PdfDocumentOpenMode.Import)
-                Return doc.PageCount = 1
-            End Using
-        Catch ex As Exception
-            Return False
-        End Try
-    End Function
-
-    ''' <summary>The one-page PDF the printer stand-in's PDF queue writes (to ~/PDF) for a job printed
-    ''' since the time given; Nothing if none comes within a minute.</summary>
-    Friend Shared Function QueuedPdf(since As Date) As String
-        Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim until As Date = Now.AddSeconds(60)
-        Do While Now < until
-            Threading.Thread.Sleep(500)
-            If Directory.Exists(queue) Then
-                Dim printed As String = Directory.GetFiles(queue, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= since AndAlso IsOnePagePdf(f))
-                If printed IsNot Nothing Then Return printed
-            End If
-        Loop
-        Return Nothing
-    End Function
-
     ''' <summary>Job 15: SINVIF imports the staged invoice into FMA (invoice, posting transfer, voucher
     ''' number), empties the staging tables and, with "1", prints the invoice on the printer the print
     ''' dialog offers (the PDF queue of stubs/Printer, whose PDF lands in ~/PDF); the document carries its
@@ -158,13 +132,7 @@ Public Class SalesInvoicingTests
             host.SendCode("EVENTLOG")
             StageInvoice(100)
 
-            ' The print dialog is answered OK from the message loop it runs.
-            Dim answer As New Timer With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Print" AndAlso x.AcceptButton IsNot Nothing)
-                                        If dialog IsNot Nothing Then answer.Dispose() : dialog.AcceptButton.PerformClick()
-                                    End Sub
-            answer.Start()
+            AnswerNextPrintDialog()
             Assert.Equal("1", host.SendCode("SINVIF   1   756"))
 
             Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.SALES_INVOICES WHERE INVOICE_ID = 9001"))

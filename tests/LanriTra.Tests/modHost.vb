@@ -1,3 +1,5 @@
+Imports SP = PdfSharp.Pdf
+
 ''' <summary>
 ''' Starts the FMA applications as the host program does (stubs/FMAClient: its window, its
 ''' application object and App.config) and sends them function codes; waits for the screens they
@@ -48,6 +50,42 @@ Public Module modHost
                                 End Sub
         answer.Start()
     End Sub
+
+    ''' <summary>Answers the next print dialog with OK from the message loop it runs.</summary>
+    Public Sub AnswerNextPrintDialog()
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Print" AndAlso x.AcceptButton IsNot Nothing)
+                                    If dialog IsNot Nothing Then answer.Dispose() : dialog.AcceptButton.PerformClick()
+                                End Sub
+        answer.Start()
+    End Sub
+
+    ''' <summary>Whether the file is a whole PDF of one page (the queue takes a while to write it).</summary>
+    Private Function IsOnePagePdf(file As String) As Boolean
+        Try
+            Using doc As SP.PdfDocument = SP.IO.PdfReader.Open(file, SP.IO.PdfDocumentOpenMode.Import)
+                Return doc.PageCount = 1
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>The one-page PDF the printer stand-in's PDF queue writes (to ~/PDF) for a job printed
+    ''' since the time given; Nothing if none comes within a minute.</summary>
+    Public Function QueuedPdf(since As Date) As String
+        Dim queue As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim until As Date = Now.AddSeconds(60)
+        Do While Now < until
+            Threading.Thread.Sleep(500)
+            If Directory.Exists(queue) Then
+                Dim printed As String = Directory.GetFiles(queue, "*.pdf").FirstOrDefault(Function(f) File.GetLastWriteTime(f) >= since AndAlso IsOnePagePdf(f))
+                If printed IsNot Nothing Then Return printed
+            End If
+        Loop
+        Return Nothing
+    End Function
 
     ''' <summary>Closes the host window, which ends the applications through Quit.</summary>
     Public Sub CloseHost(Host As FMAClient.frmFMAClient)
