@@ -133,7 +133,7 @@ Partial Public Class FMAClient_Interface
         If SearchMode = 0 Then
             AssetLedger = Mid(Parameters, 4, 3).Trim()
             SubLedgersAllowed = Mid(Parameters, 7, 9).Trim()
-            Parameters = Trim(Parameters)
+            Parameters = RTrim(Parameters)
             If Len(Parameters) > 15 Then
                 SearchDefault = Right(Parameters, Len(Parameters) - 15)
             End If
