@@ -24,6 +24,8 @@ Friend Class FMASalesInvoice
     ''' and both footer events reuse it, so they rely on DataInitialize having run first.
     ''' </summary>
     Private mculDocumentCulture As System.Globalization.CultureInfo
+    Private mblnUseGrossAmounts As Boolean = False
+    Private msngVATBreakdownLeft As Single
     Public Sub New()
         MyBase.New()
         InitializeComponent()
@@ -60,6 +62,7 @@ Friend Class FMASalesInvoice
         End If
 
         'FMA-19 - If USE_GROSS_AMOUNTS = YES, there will be only one column with the gross price per unit.
+        mblnUseGrossAmounts = viewIDs(0)("USE_GROSS_AMOUNTS") <> 0
         If viewIDs(0)("USE_GROSS_AMOUNTS") = 0 Then
             ' Net mode: the lines show net amounts, and the net, VAT and gross totals are all
             ' kept.
@@ -254,6 +257,7 @@ Friend Class FMASalesInvoice
     Private rptVAT As FMASalesInvoiceVAT
     Private Sub FMASalesInvoice_ReportStart(sender As Object, e As EventArgs) Handles Me.ReportStart
         rptVAT = New FMASalesInvoiceVAT
+        msngVATBreakdownLeft = srVATBreakdown.Left
         ' The subreport formats with the same culture as this report.
         rptVAT.Culture = MyBase.Culture
         ' The footer's vertical grid lines start at a negative Top so the columns run up into the
@@ -276,7 +280,7 @@ Friend Class FMASalesInvoice
         ' Totals and VAT details appear only on the last page. This runs after Format has turned
         ' them on.
         ShowHideTotalSummary(riPage.Text.Equals(riPageCount.Text))
-        If srVATBreakdown.Visible = False Then srVATBreakdown.Left = -5
+        If srVATBreakdown.Visible = False Then srVATBreakdown.Left = -5 Else srVATBreakdown.Left = msngVATBreakdownLeft
     End Sub
     ''' <summary>
     ''' INVOICE_VAT_STYLE controls the VAT footer: 2 shows the export label; 1, 4 or 5 show the VAT
@@ -285,6 +289,7 @@ Friend Class FMASalesInvoice
     ''' </summary>
     Private Sub PageFooter_Format(sender As Object, e As EventArgs) Handles PageFooter.Format
         Dim data As DataView = DataSource
+        If data.Count = 0 Then Exit Sub
         lblExport.Visible = CNullInt(data(0)("INVOICE_VAT_STYLE")) = 2
         lblVATCode.Visible = CNullInt(data(0)("INVOICE_VAT_STYLE")) = 1 Or CNullInt(data(0)("INVOICE_VAT_STYLE")) = 4 Or CNullInt(data(0)("INVOICE_VAT_STYLE")) = 5
         If lblVATCode.Visible = True AndAlso CNullInt(data(0)("INVOICE_VAT_STYLE")) = 5 Then
@@ -324,7 +329,7 @@ Friend Class FMASalesInvoice
     End Sub
     ''' <summary>
     ''' The VAT-style controls are combined with And, so anything Format already hid stays hidden.
-    ''' The totals block is set directly from Show.
+    ''' The totals block is set from Show, with the net and VAT subtotals kept hidden in gross mode.
     ''' </summary>
     Private Sub ShowHideTotalSummary(ByVal Show As Boolean)
         lblExport.Visible = lblExport.Visible And Show
@@ -333,10 +338,10 @@ Friend Class FMASalesInvoice
         srVATBreakdown.Visible = srVATBreakdown.Visible And Show
 
         lblInvoiceTotal.Visible = Show
-        lblSubtotalNet.Visible = Show
-        lblSubtotalVAT.Visible = Show
-        txtTotalNet.Visible = Show
-        txtTotalVAT.Visible = Show
+        lblSubtotalNet.Visible = Show And Not mblnUseGrossAmounts
+        lblSubtotalVAT.Visible = Show And Not mblnUseGrossAmounts
+        txtTotalNet.Visible = Show And Not mblnUseGrossAmounts
+        txtTotalVAT.Visible = Show And Not mblnUseGrossAmounts
         txtTotalGross.Visible = Show
         lnGradTotalBottom.Visible = Show
         lnGradTotalTop.Visible = Show
