@@ -215,8 +215,8 @@ Public Class clsFennofenAddresses
 
     Private mstrColList As String = ""
     ''' <summary>
-    ''' Holds "COL=marker" pairs joined by ", ". UpdateData only appends to it and UpdateCmd reads
-    ''' it.
+    ''' Holds "COL=marker" pairs joined by ", ". UpdateData rebuilds it on each call that has entries
+    ''' and UpdateCmd reads it.
     ''' </summary>
     Private mstrUpdate As String = ""
     Private mstrValues As String = ""
@@ -429,6 +429,7 @@ Public Class clsFennofenAddresses
             End If
 
             ' Save update data
+            If intCount = 0 Then mstrUpdate = ""
             If mstrUpdate.Length > 0 Then mstrUpdate &= ", "
             mstrUpdate &= strColName & "="
             mstrUpdate &= GetValue(strColName)
