@@ -120,6 +120,8 @@ Public Class clsAccountNotes
         ' text from the caller is copied in directly.
         If Long.TryParse(mstrAccNoteId, lngAccNoteId) Then
             strSQL &= CStr(lngAccNoteId)
+        Else
+            strSQL &= "NULL"
         End If
 
         objCommand = New OleDbCommand(modDatabase.SQLSpecificDB(strSQL), connection, transaction)
