@@ -286,15 +286,18 @@ Class clsActiveReports
     ''' </summary>
     Private Sub CreatePDF(ByRef rpt As GrapeCity.ActiveReports.SectionReport, ByRef FilePath As String, ByRef FMACompany As String)
         'AMEND FILE NAME IF FILE EXISTS
-        While System.IO.File.Exists(FilePath & ".pdf")
-            ' Counts up through a trailing "(n)". For "Inv(1)", InStrRev finds "(" at position 4,
-            ' so "Inv(" is kept, "1" is read, and the result is "Inv(2)". A path with no brackets
-            ' gets "(1)" added.
-            If FilePath.EndsWith(")") Then
-                FilePath = FilePath.Substring(0, InStrRev(FilePath, "(")) & CInt(FilePath.Substring(InStrRev(FilePath, "("), FilePath.Length - 1 - InStrRev(FilePath, "("))) + 1 & ")"
+        While FilePath.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) AndAlso System.IO.File.Exists(FilePath)
+            Dim strExtension As String = FilePath.Substring(FilePath.Length - 4)
+            Dim strBasePath As String = FilePath.Substring(0, FilePath.Length - 4)
+            ' Counts up through a trailing "(n)" before the extension. For "Inv(1)", InStrRev finds
+            ' "(" at position 4, so "Inv(" is kept, "1" is read, and the result is "Inv(2)". A name
+            ' with no brackets gets "(1)" added.
+            If strBasePath.EndsWith(")") Then
+                strBasePath = strBasePath.Substring(0, InStrRev(strBasePath, "(")) & CInt(strBasePath.Substring(InStrRev(strBasePath, "("), strBasePath.Length - 1 - InStrRev(strBasePath, "("))) + 1 & ")"
             Else
-                FilePath = FilePath & "(1)"
+                strBasePath = strBasePath & "(1)"
             End If
+            FilePath = strBasePath & strExtension
         End While
         'PDF export
         Dim pdf As New PdfExport With {
