@@ -262,7 +262,7 @@ Public Class clsAssetData2
 
 		With dt
 			For iRow As Integer = .Rows.Count - 1 To 0 Step -1
-				If .Rows(iRow)("ASS_KEY") = AssKey Then
+				If .Rows(iRow).RowState <> DataRowState.Deleted AndAlso .Rows(iRow)("ASS_KEY") = AssKey Then
 					.Rows(iRow).Delete()
 					blnUpdated = True
 				End If
