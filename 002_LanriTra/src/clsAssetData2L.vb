@@ -145,7 +145,7 @@ Public Class clsAssetData2L
 
         With dt
             For i = 0 To .Rows.Count - 1
-                If .Rows(i).Item("ORDAT_SEQUENCE") = OrdatSequence Then
+                If .Rows(i).RowState <> DataRowState.Deleted AndAlso .Rows(i).Item("ORDAT_SEQUENCE") = OrdatSequence Then
                     .Rows(i).Item("ASSET_FLEX_DATA") = mParent.GetValue("ASSET_FLEX_DATA")
 
                     bFound = True
