@@ -28,7 +28,7 @@ Class clsControls
     Friend Function FindControl(ByVal Index As Integer) As Control
         Dim ctlFind As Control = Nothing
         For Each ctlControl As Control In mContainer.Controls
-            If ctlControl.GetType.Name = mControl.GetType.Name And ctlControl.Name.StartsWith(mstrName) And ctlControl.Name.EndsWith("_" & Index) Then
+            If ctlControl.GetType.Name = mControl.GetType.Name And ctlControl.Name.StartsWith(mstrName & "_") And ctlControl.Name.EndsWith("_" & Index) Then
                 ctlFind = ctlControl
             End If
         Next ctlControl
