@@ -349,9 +349,12 @@ Friend Class clsCreditorInvoiceDocuments
             If DirectClassesRoot.Length = 0 Then
                 ' read the default browser path from the registry
                 key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\Shell\Associations\UrlAssociations\http\UserChoice", False)
-                strclassesRoot = key.GetValue("ProgId")
                 If key IsNot Nothing Then
+                    strclassesRoot = key.GetValue("ProgId")
                     key.Close()
+                    key = Nothing
+                Else
+                    strclassesRoot = "http"
                 End If
             End If
 
