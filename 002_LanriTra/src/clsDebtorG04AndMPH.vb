@@ -168,12 +168,12 @@ Friend Class clsDebtorG04AndMPH
             & vbTab & vbTab & "  WHERE SUBSTR(G01_DBKEY, 1, 3) = '" & Replace(ZENVIVIACompany, "'", "''") & "' AND SUBSTR(G01_DBKEY, 4, 1) IN (" & GetLedgers(ZENVIVIACompany) & ") AND "
         lsSQL = lsSQL & "         BOOK_DATE_L <= '" & DateToOracleText(AsAt) & "'       AND BOOK_DATE_R > '" & DateToOracleText(AsAt) & "'"
 
-        ' The third part mirrors the second for the right side with the _R columns, but builds its
-        ' keys from the left voucher fields.
+        ' The third part mirrors the second for the right side with the _R columns, and builds its
+        ' keys from the right voucher fields.
         lsSQL = lsSQL & " UNION ALL SELECT " & _
                     vbTab & vbTab & vbTab & "G01_DBKEY, "
-        lsSQL = lsSQL & vbTab & vbTab & vbTab & "VOUCHER_DATE_L || VOUCHER_GROUP_L || VOUCHER_NUMBER_L AS G04_SUB_KEY," & _
-                    vbTab & vbTab & vbTab & "SUBSTR(G01_DBKEY, 1, 10) || VOUCHER_GROUP_L || VOUCHER_NUMBER_L AS G04_DBKEY, "
+        lsSQL = lsSQL & vbTab & vbTab & vbTab & "VOUCHER_DATE_R || VOUCHER_GROUP_R || VOUCHER_NUMBER_R AS G04_SUB_KEY," & _
+                    vbTab & vbTab & vbTab & "SUBSTR(G01_DBKEY, 1, 10) || VOUCHER_GROUP_R || VOUCHER_NUMBER_R AS G04_DBKEY, "
         ' OPEN_AMOUNT is lsRemSelect unsigned. A pair can reach only one of the two MPH parts for
         ' a given AsAt, because one requires BOOK_DATE_R after AsAt and the other requires it on
         ' or before.
