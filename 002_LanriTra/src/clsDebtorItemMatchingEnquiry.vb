@@ -384,7 +384,7 @@ Class clsDebtorItemMatchingEnquiry
                     Dim lngDaysLate As Integer = 0
                     ' Parts - TODA Y.
                     ' ===============
-                    If CNullLng(pdtrGridRow("STILL_OPEN")) > 0 And CNullLng(pdtrGridRow("MATCHES")) = 0 Then
+                    If CNullLng(pdtrGridRow("STILL_OPEN")) > 0 And CNullLng(pdtrGridRow("MATCHES")) = 0 And Not IsDBNull(pdtrGridRow("DUE_DATE")) Then
                         lngDaysLate = -(Date.Parse(pdtrGridRow("DUE_DATE")).Subtract(Today()).Days)
                     ElseIf CNullLng(pdtrGridRow("STILL_OPEN")) = 0 And CNullLng(pdtrGridRow("MATCHES")) > 0 Then
                         lngDaysLate = -(Date.Parse(pdtrGridRow("DUE_DATE")).Subtract(Date.Parse(pdtrGridRow("MATCH_VOUCHER_DATE"))).Days)
@@ -405,6 +405,7 @@ Class clsDebtorItemMatchingEnquiry
             Catch ex As Exception
                 gTrace.TraceException(ex)
                 gTrace.Trace(strReportDataString, 0)
+                strReportDataString = strReportDataString & ColStart & DataLineEnd
 
             End Try
 
