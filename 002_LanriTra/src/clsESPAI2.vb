@@ -230,9 +230,11 @@ Public Class clsESPAI2
 		
 		With dt
 			For i = (.Rows.Count - 1) To 0 Step -1
-				If .Rows(i).Item("ASS_KEY") = AssKey Then
-					.Rows(i).Delete()
-					blnFound = True
+				If Not .Rows(i).RowState = DataRowState.Deleted Then
+					If .Rows(i).Item("ASS_KEY") = AssKey Then
+						.Rows(i).Delete()
+						blnFound = True
+					End If
 				End If
 			Next 
 		End With
