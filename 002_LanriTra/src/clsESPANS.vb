@@ -811,6 +811,7 @@ Public Class clsESPANS
 						' The new value is converted to stored form first, so it is compared in
 						' the same format as the row.
 						If blnRecordExists Then
+							objNewValue = objOldValue
 							DataSaveToSource(strColName, strColText, objNewValue)
 
 							' Only real differences are logged and written, and blnUpdate is
