@@ -954,6 +954,7 @@ Public Class clsESPG01
         ' Both INSERTs are sent to ExecuteSQL as one BEGIN ... END batch.
         strSQL = "BEGIN " & strSQL & " END;"
         ExecuteSQL(SQLSpecificDB(strSQL), ErrorMessage, connection, transaction)
+        Return String.IsNullOrEmpty(ErrorMessage)
     End Function
 
     ''' <summary>
