@@ -508,6 +508,7 @@ Public Class clsESPG01N
 
 						If GetValue(strColName, ColValue, blnUpdated, clsLogACCOUNTS.LogTypes.Amendment) Then
 
+							value = ColValue
 							DataSaveToSource(strColName, ColValue, value)
 
 							.Rows(X).Item(strColName) = value
