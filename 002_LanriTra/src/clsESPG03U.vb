@@ -207,6 +207,7 @@ Public Class clsESPG03U
 
         ' Add to the log
         RaiseEvent AddToLog(clsLogANALYSIS.LogTypes.AddNew, Unit, "", fieldFullName)
+        InsertData = True
 
     End Function
 
