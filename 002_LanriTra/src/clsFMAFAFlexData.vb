@@ -315,7 +315,7 @@ Public Class clsFMAFAFlexData
 
         CompanyNo = GetOrigValue("COMPANY")
         AssetLedger = GetOrigValue("ASSET_LEDGER")
-        AssetFlexId = CInt(GetOrigValue("ASSET_FLEX_ID"))
+        AssetFlexId = CInt(Val(GetOrigValue("ASSET_FLEX_ID")))
 
     End Sub
 
