@@ -299,7 +299,7 @@ Public Class clsFMAFAImport
                         PopulateDataviews(mIndexes.mAssetTypes, mdvAssetTypes)
                     End If
                     With mdvAssetTypes
-                        .RowFilter = "ASSET_TYPE='" & Code & "'"
+                        .RowFilter = "ASSET_TYPE='" & Replace(Code, "'", "''") & "'"
                         If .Count = 0 Then
                             Return False
                         End If
@@ -314,7 +314,7 @@ Public Class clsFMAFAImport
                         PopulateDataviews(mIndexes.mCostCentres, mdvCostCentres)
                     End If
                     With mdvCostCentres
-                        .RowFilter = "COST_CENTRE='" & Code & "'"
+                        .RowFilter = "COST_CENTRE='" & Replace(Code, "'", "''") & "'"
                         If .Count = 0 Then
                             Return False
                         End If
@@ -327,7 +327,7 @@ Public Class clsFMAFAImport
                         PopulateDataviews(mIndexes.mLocations, mdvLocations)
                     End If
                     With mdvLocations
-                        .RowFilter = "LOCATION='" & Code & "'"
+                        .RowFilter = "LOCATION='" & Replace(Code, "'", "''") & "'"
                         If .Count = 0 Then
                             Return False
                         End If
@@ -341,7 +341,7 @@ Public Class clsFMAFAImport
                     End If
                     With mdvSuppliers
                         ' Dots are removed before matching, so "12.34567" is checked as "1234567".
-                        .RowFilter = "ACCOUNT='" & Replace(Code, ".", "") & "'"
+                        .RowFilter = "ACCOUNT='" & Replace(Replace(Code, ".", ""), "'", "''") & "'"
                         If .Count = 0 Then
                             Return False
                         End If
