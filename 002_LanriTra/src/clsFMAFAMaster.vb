@@ -499,14 +499,15 @@ Public Class clsFMAFAMaster
   ''' <summary>
   ''' Works like SaveData but only deletes, returning Nothing or the caught exception. The master
   ''' helper decides whether the record may go; notes and flexible rows are marked only when it
-  ''' returns True. The adapter updates and DeleteHistory run regardless of that result, all in one
-  ''' transaction.
+  ''' returns True. The adapter updates run regardless of that result and DeleteHistory only when it
+  ''' returns True, all in one transaction.
   ''' </summary>
   Friend Function DeleteData() As Exception
     Dim blnOpen As Boolean = False
     Dim blnDataSet As Boolean = False
     Dim blnBegin As Boolean = False
     Dim strKey As String = ""
+    Dim blnDeleted As Boolean = False
     Try
       DeleteData = Nothing
       mConnection = New OleDb.OleDbConnection(ConnectionString)
@@ -534,7 +535,8 @@ Public Class clsFMAFAMaster
 
       strKey = Left(mstrAssetNo & Space(8), 9)
       strKey = mstrCompany & UCase(mstrLedgerNo) & strKey & "0"
-      If mMaster.DeleteData(Me, mdsData.Tables("Master"), strKey) Then
+      blnDeleted = mMaster.DeleteData(Me, mdsData.Tables("Master"), strKey)
+      If blnDeleted Then
         'Delete the Notes and Flex Data
         mNotes.DeleteData(mdsData.Tables("Notes"), strKey)
         mFlex.DeleteData(mdsData.Tables("Flex"), strKey)
@@ -548,7 +550,7 @@ Public Class clsFMAFAMaster
       mLogDataAdapter.Update(mdsData.Tables("Log"))
       ' Runs after the adapter updates but before the commit, so history removal rolls back
       ' together with the rest.
-      mMaster.DeleteHistory(Nothing, mConnection, mTransaction, strKey)
+      If blnDeleted Then mMaster.DeleteHistory(Nothing, mConnection, mTransaction, strKey)
 
       mTransaction.Commit()
     Catch ex As Exception
@@ -599,7 +601,7 @@ Public Class clsFMAFAMaster
       If CDbl(GetValue("STATUS")) <> 2 Then
         strMSG = LGS("W53-NO-DEL-NOT-CLOSED", "Asset cannot be deleted until it has been ""closed""")
       ElseIf CNullDec(.Item("TOTAL_COST")) <> 0 _
-      Or (Len(mstrAccCumu) > 0 And CNullInt64(.Item("NET_BOOK_VALUE_A")) <> 0) Then
+      Or (Len(mstrAccCumu) > 0 And CNullDec(.Item("NET_BOOK_VALUE_A")) <> 0) Then
         strMSG = LGS("W53-NO-DEL-REASONS-2", "Asset not deleted due to existing balances")
       ElseIf mstrEndLY.Length > 0 Then
         'Check Balances and Postings
@@ -627,7 +629,7 @@ Public Class clsFMAFAMaster
   ''' False when no master view was ever loaded.
   ''' </summary>
   Friend Function DepreciationStarted() As Boolean
-    If mdvAssetMaster IsNot Nothing Then
+    If mdvAssetMaster IsNot Nothing AndAlso mdvAssetMaster.Count > 0 Then
       With mdvAssetMaster.Item(0)
         If CNullInt64(.Item("TOTAL_COST")) <> CNullInt64(.Item("NET_BOOK_VALUE_A")) Then
           Return True
@@ -689,11 +691,11 @@ Public Class clsFMAFAMaster
         dv.RowFilter = ""
       End If
       dt = mdvT87.Table
-      If dt.Rows.Count > 0 Then
-        For I = 0 To dt.Rows.Count - 1
+      If dv.Count > 0 Then
+        For I = 0 To dv.Count - 1
           ' Period ends are DDMMYY text; years below 50 become 20xx, others 19xx. For example,
           ' "300624" gives 30 June 2024 and "310199" gives 31 January 1999.
-          strPeriod = Trim(CNullStr(dt.Rows(I).Item("T87_PERIOD_END_DMY")))
+          strPeriod = Trim(CNullStr(dv(I).Item("T87_PERIOD_END_DMY")))
           If CInt(Right(strPeriod, 2)) < 50 Then strYear = "20" Else strYear = "19"
           strYear = strYear & Right(strPeriod, 2)
           dtPeriod = DateSerial(CInt(strYear),
