@@ -341,7 +341,7 @@ Public Class clsFennofenDBHandler
         Application.DoEvents()
 
         mElapsed = mStopwatch.ElapsedMilliseconds
-        mStopwatch.Stop()
+        mStopwatch.Reset()
 
         If mintUpdateId > 0 Then
             Return mintUpdateId
