@@ -15,10 +15,10 @@ Public Class clsFennofenControl
     ''' </summary>
     Private mstrColList, mstrUpdate, mstrValues As String
     ''' <summary>
-    ''' This is the inclusive upper index for GetField, so the loops visit 20 columns (0 to 19) and
-    ''' the values array holds 20 slots.
+    ''' This is the inclusive upper index for GetField, so the loops visit 21 columns (0 to 20) and
+    ''' the values array holds 21 slots.
     ''' </summary>
-    Private mintFields As Integer = 19
+    Private mintFields As Integer = 20
 
     Public Sub New()
 
@@ -113,15 +113,15 @@ Public Class clsFennofenControl
                 Return "PRINT_HEADERS_AND_FOOTERS"
             Case 10
                 Return "AUTO_FULFIL"
-            ' Index 19 is checked before Case Else so that it does not fall into the ledger
+            ' Index 20 is checked before Case Else so that it does not fall into the ledger
             ' formula.
-            Case 19
+            Case 20
                 Return "UPDATE_ID"
             Case Else
-                ' Indices 11 to 18 reach this branch and are named by subtracting 9, for example
-                ' 12 - 9 gives LEDGER3_SUPP. Any index outside 0 to 19 would also produce a LEDGER
+                ' Indices 11 to 19 reach this branch and are named by subtracting 10, for example
+                ' 12 - 10 gives LEDGER2_SUPP. Any index outside 0 to 20 would also produce a LEDGER
                 ' name here.
-                Return "LEDGER" & Index - 9 & "_SUPP"
+                Return "LEDGER" & Index - 10 & "_SUPP"
         End Select
 
     End Function
