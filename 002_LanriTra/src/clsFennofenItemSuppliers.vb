@@ -172,6 +172,7 @@ Public Class clsFennofenItemSuppliers
         Dim strFieldname As String = ""
         Dim objValue As Object
 
+        mstrUpdate = ""
         For i As Integer = 0 To dict.Count - 1
             strFieldname = dict.Keys(i)
             objValue = dict.Values(i)
