@@ -66,7 +66,7 @@ Public Class clsFennofenUser
                 If .Count > 0 Then
                     UserCostCentre = CNullStr(.Item(0).Item("Cost_Centre"))
                 Else
-                    Return 0
+                    Return ""
                 End If
             End With
         End Get
@@ -154,8 +154,8 @@ Public Class clsFennofenUser
             mDB.SetData("@Status", FennofenStatuses.stFENNOFENActive)
             mdvUser = mDB.GetView(strSQL, False)
 
-            ' A newly added user is written to the database, but mdvUser still holds the empty
-            ' view from the query above.
+            ' A newly added user is written to the database and then read back into mdvUser
+            ' with the query above.
             If mdvUser.ToTable.Rows.Count = 0 Then
                 ' The real name is used if one was supplied; otherwise the login id becomes the
                 ' full name.
@@ -168,6 +168,11 @@ Public Class clsFennofenUser
                 If Not AddFennofenUser(strFennofenUser, strFullName) Then
                     Return False
                 End If
+                mDB.ResetData()
+                mDB.SetData("@Company", mstrCompany)
+                mDB.SetData("@ZENVIVIAUserId", Trim(ZENVIVIAUserId))
+                mDB.SetData("@Status", FennofenStatuses.stFENNOFENActive)
+                mdvUser = mDB.GetView(strSQL, False)
             End If
 
             Return True
@@ -328,7 +333,7 @@ Public Class clsFennofenUser
                 Case UserMaintenance.umPlaceOrders
                     ' Placing orders is allowed when the user has any purchase-order limit,
                     ' including zero. It is denied only when PO_Limit is null.
-                    If IsDBNull(.Item("PO_Limit").Value) Then Return False
+                    If IsDBNull(.Item("PO_Limit")) Then Return False
             End Select
 
         End With
