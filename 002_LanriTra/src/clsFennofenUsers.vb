@@ -9,8 +9,7 @@ Public Class clsFennofenUsers
     Private mstrColList As String = ""
 
     ''' <summary>
-    ''' SET list of "COLUMN=token" pairs. UpdateData appends to it and UpdateCmd reads it, and
-    ''' nothing in this class clears it, so each UpdateData call extends the list further.
+    ''' SET list of "COLUMN=token" pairs. UpdateData rebuilds it on each call and UpdateCmd reads it.
     ''' </summary>
     Private mstrUpdate As String = ""
     ''' <summary>
@@ -233,19 +232,19 @@ Public Class clsFennofenUsers
 #End Region
 
     ''' <summary>
-    ''' Builds one new row by position. The array bound mintFields gives 12 slots, so only COMPANY
-    ''' through UPDATE_ID are filled, and the table's leading columns must follow GetField order.
+    ''' Builds one new row by position. The array has one slot per table column, and each slot is
+    ''' filled from the dictionary entry named like that column.
     ''' Each slot starts as DBNull; a matching key with a Nothing value leaves it DBNull.
     ''' </summary>
     Friend Function InsertData(ByRef dt As DataTable, dict As Dictionary(Of String, Object)) As Boolean
 
         Dim strColumnName As String = ""
-        Dim arrNewRow(mintFields) As Object
+        Dim arrNewRow(dt.Columns.Count - 1) As Object
 
-        For intIndex As Integer = 0 To mintFields
-            strColumnName = GetField(intIndex)
+        For intIndex As Integer = 0 To dt.Columns.Count - 1
+            strColumnName = dt.Columns(intIndex).ColumnName
             arrNewRow(intIndex) = DBNull.Value
-            ' Linear search of the dictionary for each column. Keys outside the first 12 fields
+            ' Linear search of the dictionary for each column. Keys that match no table column
             ' are ignored.
             For intDictIndex As Integer = 0 To dict.Count - 1
                 If strColumnName = dict.Keys(intDictIndex) Then
@@ -275,6 +274,7 @@ Public Class clsFennofenUsers
         Dim strKey As String = ""
 
         Dim value As Object
+        mstrUpdate = ""
         For intIndex = 0 To dict.Count - 1
             strKey = dict.Keys(intIndex)
             value = dict.Values(intIndex)
