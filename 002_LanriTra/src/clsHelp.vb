@@ -145,7 +145,7 @@ Friend Class clsHelp
             Else
                 Dim ctlTemp As Control = Sender.ActiveControl
                 'Try to find the first parent in the control's chain that has a help key, return that one, otherwise return the parent form's key
-                Do Until ctlTemp.Parent Is Nothing
+                Do Until ctlTemp Is Nothing OrElse ctlTemp.Parent Is Nothing
                     If TypeOf ctlTemp.Parent.Tag Is String Then
                         strCMD = TJHelpArguments(CType(ctlTemp.Parent.Tag, String), Nothing, DevMode)
                         Exit Do
