@@ -144,7 +144,7 @@ Public Class clsLogACCOUNTS
                         ByVal UpdatedAt As Date, Optional ByVal DataField As String = "",
                         Optional ByVal ValueFrom As Object = Nothing, Optional ByVal ValueTo As Object = Nothing)
 
-        If Not IsDate(UpdatedAt) Then
+        If UpdatedAt = Date.MinValue Then
             UpdatedAt = ServerDateTime() 'ADDED JIRA-UTIL-29 25/07/2023
         End If
 
