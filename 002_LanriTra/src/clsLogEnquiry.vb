@@ -107,12 +107,12 @@ Public Class clsLogEnquiry
                             ' Dots are removed from the entered account before it is compared with
                             ' the first seven characters of the key, so "123.4567" matches a key
                             ' that starts with "1234567".
-                            strSQL = strSQL & " AND SUBSTR(LA.DATA_KEY, 1, 7)='" & .tjtxtNominal.Text.Replace(".", "").Replace("'", "''") & "'"
+                            strSQL = strSQL & " AND SUBSTR(LA.DATA_KEY, 1, 7)='" & .tjtxtNominal.Text.Trim.Replace(".", "").Replace("'", "''") & "'"
                         End If
                     Else
                         strSQL = strSQL & " AND LA.DATA_FILE IN (2,3)"
                         If .tjtxtSubledger.Text.Trim.Length > 0 Then
-                            strSQL = strSQL & " AND SUBSTR(LA.DATA_KEY, 1, 7)='" & .tjtxtSubledger.Text.Replace(".", "").Replace("'", "''") & "'"
+                            strSQL = strSQL & " AND SUBSTR(LA.DATA_KEY, 1, 7)='" & .tjtxtSubledger.Text.Trim.Replace(".", "").Replace("'", "''") & "'"
                         End If
                     End If
 
