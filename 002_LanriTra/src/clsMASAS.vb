@@ -138,7 +138,8 @@ Public Class clsMASAS
       ' Walks backwards because deleting a newly added row removes it from Rows, which shifts the
       ' indices of the rows after it.
       For iLoop = .Rows.Count - 1 To 0 Step -1
-        If .Rows(iLoop).Item("G01_DBKEY") = DBKey Then
+        If .Rows(iLoop).RowState <> DataRowState.Deleted _
+        AndAlso .Rows(iLoop).Item("G01_DBKEY") = DBKey Then
           .Rows(iLoop).Delete()
           bOK = True
         End If
