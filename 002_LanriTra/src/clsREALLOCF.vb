@@ -489,6 +489,7 @@ Public Class clsREALLOCF
         Dim strError As String = ""
 
         ExecuteSQL(strSQLTmp, strError, connection, transaction)
+        If Not String.IsNullOrEmpty(strError) Then Throw New Exception(strError)
 
     End Sub
 
@@ -506,6 +507,7 @@ Public Class clsREALLOCF
         Dim strError As String = ""
 
         ExecuteSQL(strSQLTmp, strError, connection, transaction)
+        If Not String.IsNullOrEmpty(strError) Then Throw New Exception(strError)
 
     End Sub
 
