@@ -785,17 +785,19 @@ Public Class clsReportEnhancer
             ' Reached only on first use or with blnRefreshAll. Totals and summary age against
             ' mdatDbtrStmtAsAtDate rather than datAsAtDate, so they follow the date
             ' DebtorStatementsWhere last stored. Each view is built in its own Try. On failure,
-            ' the SQL text is shown in a message box and the field keeps its previous value, which
-            ' is Nothing on a first load.
+            ' the SQL text is shown in a message box and the field keeps its previous value; on a
+            ' first load there is none, so the exception is passed on to the caller.
             Try
                 mdvReportDbtrStmtTotals = GetView(GetSQLDbtrStmtTotals(FMACompany))
             Catch ex As Exception
                 MsgBoxTJ(GetSQLDbtrStmtTotals(FMACompany), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                If mdvReportDbtrStmtTotals Is Nothing Then Throw
             End Try
             Try
                 mdvReportDbtrStmtSummary = GetView(GetSQLDbtrStmtSummary(FMACompany))
             Catch ex As Exception
                 MsgBoxTJ(GetSQLDbtrStmtSummary(FMACompany), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                If mdvReportDbtrStmtSummary Is Nothing Then Throw
             End Try
 
             ' Letterheads for DBTRSTMT are replaced only inside this block. When totals already
@@ -1113,7 +1115,7 @@ Public Class clsReportEnhancer
 
                                 ' Quotes in the translation are doubled so it remains a single
                                 ' string literal inside the generated statement.
-                                .OnPrint = .OnPrint + strFieldName + ".Text = Replace(" + strFieldName + ".Text,""" + strTagValue + """,""" + LGS(strField, , , , , , , TranslationCulture).Replace(Chr(34), Chr(34) & Chr(34)) + """)"
+                                .OnPrint = .OnPrint + vbCrLf + strFieldName + ".Text = Replace(" + strFieldName + ".Text,""" + strTagValue + """,""" + LGS(strField, , , , , , , TranslationCulture).Replace(Chr(34), Chr(34) & Chr(34)) + """)"
 
                                 intCount = InStr(intCount, strOnPrintFieldString, "%]") + 2                  'Count past the tag value and carry on
                             Else
