@@ -104,10 +104,10 @@ Public Class clsTJCombo
         End Get
         Set(ByVal Value As String)
             ' The check is case-insensitive through ToUpper. "x = 1" becomes " AND x = 1", while "
-            ' and x = 1" already contains " AND " and is kept as it is. Value must not be Nothing,
+            ' and x = 1" already begins with AND and is kept as it is. Value must not be Nothing,
             ' since its Length is read first.
             If Value.Length > 0 Then      'Add an AND if one is not at the beginning of the string (or add AND to string if does not exist at all since assume criteria)
-                If InStr(Value.ToUpper, " AND ") = 0 Then Value = " AND " & Value
+                If Not Value.TrimStart().ToUpper().StartsWith("AND ") Then Value = " AND " & Value
             End If
             ' The comparison uses the normalised value. Setting "x = 1" after " AND x = 1" keeps
             ' the cache. An empty value after a non-empty one clears it, and the next GetDataTable
@@ -243,7 +243,7 @@ Public Class clsTJCombo
                         ' included.
                         For g = 0 To .Rows.Count - 1
                             If (DBString(CNullStr(.Rows(g)(CodeColumn))).Equals(Code)) Then
-                                If (Code.Trim().LongCount() > 0 Or 116) Then
+                                If (Code.Trim().LongCount() > 0) Then
                                     mParentCtl.FMADescription = CNullStr(.Rows(g)(NameColumn)).TrimEnd()
                                 Else
                                     mParentCtl.FMADescription = ""
