@@ -61,7 +61,7 @@ Public Class clsTJTextBox
 		End Get
 		Set(ByVal Value As String)
 			If Value.Length > 0 Then
-				If InStr(Value.ToUpper, " AND ") = 0 Then Value = " AND " & Value
+				If Not Value.TrimStart.ToUpper.StartsWith("AND ") Then Value = " AND " & Value
 			End If
 			
 			mstrSQLWhere = Value
