@@ -89,6 +89,13 @@ Public Class clsWSOBuildSQL
 
         mstrCount = Count
 
+        ' The company and year bounds are cleared once per query, so every SQLFilter call can
+        ' widen them.
+        mstrCompany = ""
+        mstrCompany2 = ""
+        mstrYear = ""
+        mstrYear2 = ""
+
         strSelect = SQLSelect()
 
         strFrom = SQLFrom()
@@ -403,15 +410,12 @@ Public Class clsWSOBuildSQL
         Dim blnAND As Boolean = False
         Dim blnOR As Boolean = False
         Dim blnNEW As Boolean = False
+        Dim blnOPEN As Boolean = False
         Dim intItem As Integer = 0
 
         SQLFilter = ""
-        ' Company and year bounds are cleared at the start of every call; include rows for the
-        ' items with Index 1001 and 1089 then widen them.
-        mstrCompany = ""
-        mstrCompany2 = ""
-        mstrYear = ""
-        mstrYear2 = ""
+        ' Company and year bounds are cleared by GetSQL; include rows for the items with Index
+        ' 1001 and 1089 widen them.
         ' The include grid is read first so its result can start strSQL; the exclude result is
         ' then appended with AND.
         For intBtn As Integer = 1 To 0 Step -1
@@ -535,8 +539,10 @@ Public Class clsWSOBuildSQL
                                 Else
                                     If blnOR Then
                                         blnOR = False
-                                        strSQLItem = strSQLItem & "))"
+                                        strSQLItem = strSQLItem & ")"
                                     End If
+                                    If blnOPEN Then strSQLItem = strSQLItem & ")"
+                                    blnOPEN = False
                                     strSQLItem = strSQLItem & " AND " & vbNewLine
                                     strField = mParent.mItems(intItem).Field
                                     strTable = mParent.mItems(intItem).Table
@@ -551,6 +557,7 @@ Public Class clsWSOBuildSQL
                             If intRow < .RowsCount - 1 And blnNEW Then
                                 If strField = mParent.mItems(.UserData(intRow + 1)).Field And strTable = mParent.mItems(.UserData(intRow + 1)).Table And intBtn = 1 Then
                                     strSQLItem = strSQLItem & "("
+                                    blnOPEN = True
                                 End If
                             End If
                             ' The column side is the item's Expression when it has one, otherwise
@@ -569,7 +576,9 @@ Public Class clsWSOBuildSQL
             End With
             ' Any open OR group is closed, and a result built from more than one condition is
             ' wrapped so it joins the other tables' filters as one unit.
-            If blnOR Then strSQLItem = strSQLItem & "))"
+            If blnOR Then strSQLItem = strSQLItem & ")"
+            If blnOPEN Then strSQLItem = strSQLItem & ")"
+            blnOPEN = False
             If blnAND Then strSQLItem = "(" & strSQLItem & ")"
             ' After the include grid its text moves to strSQL and the joiner state is cleared so
             ' the exclude grid starts fresh; an empty exclude result adds nothing.
