@@ -437,7 +437,7 @@ Public Class clsWSOCombos
         End If
 
         ' The filter is set on the cached view on every call, so it is reset to "" for the full
-        ' list. It applies to every combo bound to this same view at that moment.
+        ' list. Each combo is bound to its own copy of the view, so the filter stays per combo.
         If EUCountriesOnly Then
             mdvCountries(Index).RowFilter = "TTA_EU = 'Y'"
         Else
@@ -445,7 +445,7 @@ Public Class clsWSOCombos
         End If
 
         With cbo
-            .DataSource = mdvCountries(Index)
+            .DataSource = New DataView(mdvCountries(Index).Table, mdvCountries(Index).RowFilter, mdvCountries(Index).Sort, DataViewRowState.CurrentRows)
             .Columns("TTA_CODE").Caption = ""
             .Columns("TTA_COUNTRY").Caption = ""
             .DisplayMember = "TTA_CODE"
@@ -1035,14 +1035,14 @@ Public Class clsWSOCombos
                 If gApp.HostType = HostTypes.HOST_HPUX Then
                     strSQL = strSQL & " FROM DUAL"
                 End If
-                ' The string is converted with CDbl, reduced by one and stored back as text, which
-                ' Option Strict Off allows. Example: "7" gives rows '7', '6' and '5'.
-                strThisYr = CDbl(strThisYr) - 1
+                ' The string is converted with CDbl, reduced by one and stored back as text padded
+                ' with zeros to the same width. Example: "7" gives rows '7', '6' and '5'.
+                strThisYr = Format(CDbl(strThisYr) - 1, New String("0"c, Len(Trim(strThisYr))))
                 strSQL = strSQL & " UNION SELECT '" & strThisYr & "' BCUYear"
                 If gApp.HostType = HostTypes.HOST_HPUX Then
                     strSQL = strSQL & " FROM DUAL"
                 End If
-                strThisYr = CDbl(strThisYr) - 1
+                strThisYr = Format(CDbl(strThisYr) - 1, New String("0"c, Len(Trim(strThisYr))))
                 strSQL = strSQL & " UNION SELECT '" & strThisYr & "' BCUYear"
                 If gApp.HostType = HostTypes.HOST_HPUX Then
                     strSQL = strSQL & " FROM DUAL"
