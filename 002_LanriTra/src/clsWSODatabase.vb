@@ -84,7 +84,7 @@ Public Class clsWSODatabase
 
     Public Sub CancelViewAsync()
         ' Acts on the command of the most recent GetViewAsync call.
-        If mAdapter.SelectCommand IsNot Nothing Then
+        If mAdapter IsNot Nothing AndAlso mAdapter.SelectCommand IsNot Nothing Then
             mAdapter.SelectCommand.Cancel()
         End If
     End Sub
