@@ -119,6 +119,7 @@ Public Class clsZUGFeRD
                 ' serves invoices and credit notes.
                 ZENVIVIACoNo = InvoiceID.Substring(0, 3)
             Else
+                doc.Close()
                 Return False
             End If
 
@@ -141,6 +142,7 @@ Public Class clsZUGFeRD
             Catch ex As Exception
                 gTrace.Trace("Error generating xml attachement", 0)
                 gTrace.TraceException(ex)
+                doc.Close()
                 Return False
             End Try
 
@@ -1235,11 +1237,11 @@ WHERE r.COMPANY = @Company
         writer.WriteElementString("ram", "DuePayableAmount", Nothing, FormatToDecimalPlaces(dvInvoiceTotals(0).Item("AMOUNT_GROSS"), 2))
         writer.WriteEndElement()
 
-        ' Only credit notes supply RelatedInvoices. All related invoices go into one
-        ' InvoiceReferencedDocument element as repeated ID and date pairs.
+        ' Only credit notes supply RelatedInvoices. Each related invoice gets its own
+        ' InvoiceReferencedDocument element with one ID and date.
         If Not dvRelatedInvoices Is Nothing AndAlso dvRelatedInvoices.Count > 0 Then
-            writer.WriteStartElement("ram", "InvoiceReferencedDocument", Nothing)
             For Each drInv As DataRowView In dvRelatedInvoices
+                writer.WriteStartElement("ram", "InvoiceReferencedDocument", Nothing)
                 writer.WriteElementString("ram", "IssuerAssignedID", Nothing, drInv.Item("INVOICE_NUMBER"))
                 writer.WriteStartElement("ram", "FormattedIssueDateTime", Nothing)
                 writer.WriteStartElement("qdt", "DateTimeString", Nothing)
@@ -1247,8 +1249,8 @@ WHERE r.COMPANY = @Company
                 writer.WriteString(Format(drInv.Item("INVOICE_DATE"), "yyyyMMdd"))
                 writer.WriteEndElement()
                 writer.WriteEndElement()
+                writer.WriteEndElement()
             Next
-            writer.WriteEndElement()
         End If
 
         ' These three End calls close, in order, ApplicableHeaderTradeSettlement,
