@@ -11,6 +11,7 @@ Public Class clstjcboFgEdNarratives
     Public Sub C1EditorInitialize(ByVal value As Object, ByVal attributes As IDictionary)
 
         ' Get the matching SHORT_CODE for the current NARRATIVE_ID.
+        Me.SelectedValue = Nothing
         If value IsNot Nothing AndAlso Not IsDBNull(value) Then
             Using dv As DataView = Narratives(False)
                 dv.RowFilter = "NARRATIVE_ID = " & value
@@ -22,6 +23,8 @@ Public Class clstjcboFgEdNarratives
 
         ' The handlers go on the inner text box, so Escape cancels the grid edit and Enter commits
         ' it.
+        RemoveHandler Me.txtText.KeyDown, AddressOf clstjcboFlexgridEditor_KeyDown
+        RemoveHandler Me.txtText.KeyPress, AddressOf clstjcboFgEdNarratives_KeyPress
         AddHandler Me.txtText.KeyDown, AddressOf clstjcboFlexgridEditor_KeyDown
         AddHandler Me.txtText.KeyPress, AddressOf clstjcboFgEdNarratives_KeyPress
     End Sub
