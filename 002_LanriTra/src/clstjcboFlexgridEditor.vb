@@ -15,6 +15,8 @@ Public Class clstjcboFlexgridEditor
 
         ' PreviewKeyDown marks Tab as an input key, so Tab reaches KeyDown instead of moving
         ' focus, and KeyDown then treats Tab like Enter.
+        RemoveHandler Me.txtText.PreviewKeyDown, AddressOf clstjcboFlexgridEditor_PreviewKeyDown
+        RemoveHandler Me.txtText.KeyDown, AddressOf clstjcboFlexgridEditor_KeyDown
         AddHandler Me.txtText.PreviewKeyDown, AddressOf clstjcboFlexgridEditor_PreviewKeyDown
         AddHandler Me.txtText.KeyDown, AddressOf clstjcboFlexgridEditor_KeyDown
     End Sub
