@@ -14,13 +14,17 @@ Public Class clstjnumFlexgridEditor
 
         ' Tab is marked as an input key so that it arrives at KeyDown, where it commits the edit
         ' the same way Enter does.
+        RemoveHandler Me.c1Numeric.PreviewKeyDown, AddressOf clstjnumFlexgridEditor_PreviewKeyDown
+        RemoveHandler Me.c1Numeric.KeyDown, AddressOf clstjnumFlexgridEditor_KeyDown
         AddHandler Me.c1Numeric.PreviewKeyDown, AddressOf clstjnumFlexgridEditor_PreviewKeyDown
         AddHandler Me.c1Numeric.KeyDown, AddressOf clstjnumFlexgridEditor_KeyDown
 
-        ' A null or DBNull value leaves the control's existing value in place.
+        ' A null or DBNull value clears the control's existing value.
         If val IsNot Nothing AndAlso Not IsDBNull(val) Then
             ' Update the control with the current value.
             Me.Value = val
+        Else
+            Me.c1Numeric.Value = DBNull.Value
         End If
 
     End Sub
