@@ -4,13 +4,17 @@ Public Class clstjtxtFlexgridEditor
     Inherits ucTJTextBox
 
     ''' <summary>
-    ''' Copies a non-null value into the inner text box. The handlers added here let Tab reach
+    ''' Copies a non-null value into the inner text box, or clears it. The handlers added here let Tab reach
     ''' KeyDown.
     ''' </summary>
     Public Sub C1EditorInitialize(ByVal value As Object, ByVal attributes As IDictionary)
         If value IsNot Nothing AndAlso Not IsDBNull(value) Then
             Me.txtText.Text = value
+        Else
+            Me.txtText.Text = ""
         End If
+        RemoveHandler Me.txtText.PreviewKeyDown, AddressOf clstjtxtFlexgridEditor_PreviewKeyDown
+        RemoveHandler Me.txtText.KeyDown, AddressOf clstjtxtFlexgridEditor_KeyDown
         AddHandler Me.txtText.PreviewKeyDown, AddressOf clstjtxtFlexgridEditor_PreviewKeyDown
         AddHandler Me.txtText.KeyDown, AddressOf clstjtxtFlexgridEditor_KeyDown
     End Sub
