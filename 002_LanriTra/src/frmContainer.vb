@@ -38,6 +38,10 @@ Public Class frmContainer
     ''' selects a page, and it makes c1Tab_SelectedIndexChanged return at once.
     ''' </summary>
     Private mdecErrorId As Decimal = 0D, mblnAddTab As Boolean = False
+    ''' <summary>
+    ''' Position of the page being closed, recorded by c1Tab_TabPageClosing for c1Tab_TabPageClosed.
+    ''' </summary>
+    Private mintClosedIndex As Integer = -1
 
     ''' <summary>
     ''' Message-box caption for this form's errors. It reads AccessibleName, which the designer
@@ -365,6 +369,15 @@ Public Class frmContainer
              MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title,,, ex)
             Cursor = System.Windows.Forms.Cursors.Default
             Return False
+
+        Finally
+
+            ' A page added by this call but left without a docked module is removed.
+            If Me.c1Tab.TabPages.Count > 0 AndAlso Me.c1Tab.TabPages(Me.c1Tab.TabPages.Count - 1).Controls.Count = 0 Then
+                Me.c1Tab.TabPages.Remove(Me.c1Tab.TabPages(Me.c1Tab.TabPages.Count - 1))
+            End If
+            pnlLoading.Visible = False
+            Cursor = System.Windows.Forms.Cursors.Default
 
         End Try
 
@@ -767,7 +780,7 @@ Public Class frmContainer
 
             If c1Tab.SelectedIndex >= 0 Then
                 decErrorId = 1D
-                If Not c1Tab.TabPages(c1Tab.SelectedIndex) Is Nothing Then
+                If Not TabControl(c1Tab.SelectedIndex) Is Nothing Then
                     decErrorId = 2D
                     ' The outgoing page's module is hidden and the incoming one shown before the
                     ' switch completes; e.NewIndex is the page about to be selected.
@@ -810,10 +823,11 @@ Public Class frmContainer
                 End With
             End If
             decErrorId = 3D
+            mintClosedIndex = c1Tab.TabPages.IndexOf(e.TabPage)
             With e.TabPage
                 ' A page whose module was never docked by AddControls has no controls and writes
-                ' no close entry.
-                If .Controls.Count > 0 Then
+                ' no close entry. The last page's entry is written by Me_FormClosing.
+                If .Controls.Count > 0 AndAlso Me.c1Tab.TabPages.Count > 1 Then
                     decErrorId = 4D
                     modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710,
                      .AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
@@ -841,17 +855,17 @@ Public Class frmContainer
 
         Try
             With e.TabPage
-                ' The next selection comes from the closed page's TabIndex: below the last index
-                ' it is selected as is, otherwise the index before it. Example: with two pages
-                ' left, TabIndex 2 selects 1, while TabIndex 0 leaves the selection alone.
-                If .TabIndex < c1Tab.TabPages.Count - 1 Then
+                ' The next selection comes from the closed page's former position: below the last
+                ' index it is selected as is, otherwise the index before it. Example: with two
+                ' pages left, position 2 selects 1, while position 0 leaves the selection alone.
+                If mintClosedIndex < c1Tab.TabPages.Count - 1 Then
                     decErrorId = 1D
-                    c1Tab.SelectedIndex = .TabIndex
+                    c1Tab.SelectedIndex = mintClosedIndex
                 Else
                     decErrorId = 2D
-                    If c1Tab.TabPages.Count > 0 And .TabIndex > 0 Then
+                    If c1Tab.TabPages.Count > 0 And mintClosedIndex > 0 Then
                         decErrorId = 3D
-                        c1Tab.SelectedIndex = .TabIndex - 1
+                        c1Tab.SelectedIndex = mintClosedIndex - 1
                     End If
                 End If
 
@@ -920,10 +934,9 @@ Public Class frmContainer
             ' A key the help object didn't handle goes to the base class only for a real message.
             ' The empty Message from Me_HelpClicked equals Nothing, so it stops here. Paths
             ' without an explicit Return yield False.
-            If Not objHelp.ProcessCmdKeyForHelp(keyData, Me, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) AndAlso Not msg = Nothing Then
-                Return MyBase.ProcessCmdKey(msg, keyData)
-            End If
+            If objHelp.ProcessCmdKeyForHelp(keyData, Me, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) Then Return True
         End If
+        If Not msg = Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
 
     End Function
 
