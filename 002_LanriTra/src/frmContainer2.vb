@@ -165,8 +165,8 @@ Public Class frmContainer2
                 ' selected tab has no controls.
                 Call AddTabPage(dtp, strCompanyTabName, strTabName, strMenuText, FMAMenuNumber_RetVal, strMenuParentText, Help)
 
-                ' Only GRENQ is built here. Any other name reaching this point has already had an
-                ' empty page added by AddTabPage before False is returned.
+                ' Only GRENQ is built here. Any other name reaching this point has the empty page
+                ' added by AddTabPage removed again before False is returned.
                 Select Case ProgramName.ToUpper.Trim
 
                     Case "GRENQ"
@@ -191,11 +191,17 @@ Public Class frmContainer2
                             mdecErrorId = 24
                             Call AddControls(cfh, ctl)
                         Else
+                            c1Tab.TabPages.Remove(dtp)
+                            pnlLoading.Visible = False
+                            Me.Cursor = Cursors.Default
                             Return False
                         End If
 
                     Case Else
                         ' This shouldn't happen, add() may have enabled a program that is not coded anywhere.
+                        c1Tab.TabPages.Remove(dtp)
+                        pnlLoading.Visible = False
+                        Me.Cursor = Cursors.Default
                         Return False
                 End Select
 
@@ -221,14 +227,17 @@ Public Class frmContainer2
 
             mdecErrorId = 999
             Application.DoEvents()
-            ' Only the success path hides the panel and restores the cursor; the Catch below
-            ' restores just the cursor.
+            ' The success path hides the panel and restores the cursor here; the failure paths
+            ' and the Catch below do the same.
             pnlLoading.Visible = False
             Me.Cursor = Cursors.Default
             Return True
 
         Catch ex As Exception
             MsgBoxTJ("An error occurred while opening tab """ & ProgramName & """ (" & mdecErrorId & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex, CType(-1, MessageBoxDefaultButton))
+            pnlLoading.Visible = False
+            ' A page added by this call but left without a screen is removed.
+            If c1Tab.TabPages.Count > 0 AndAlso c1Tab.TabPages(c1Tab.TabPages.Count - 1).Controls.Count = 0 Then c1Tab.TabPages.Remove(c1Tab.TabPages(c1Tab.TabPages.Count - 1))
             Me.Cursor = Cursors.Default
         End Try
 
@@ -634,7 +643,7 @@ Public Class frmContainer2
         Try
             If c1Tab.SelectedIndex >= 0 Then
                 dec = 1
-                If c1Tab.TabPages(c1Tab.SelectedIndex) IsNot Nothing Then
+                If c1Tab.TabPages(c1Tab.SelectedIndex) IsNot Nothing AndAlso Me.TabControl(c1Tab.SelectedIndex) IsNot Nothing Then
                     dec = 2
                     Me.TabControl(c1Tab.SelectedIndex).Hide()
                     Application.DoEvents()
@@ -678,8 +687,9 @@ Public Class frmContainer2
             dec = 3
             With e.TabPage
                 ' Pages without controls were never given a screen, so no Shutdown is logged for
-                ' them.
-                If .Controls.Count > 0 Then
+                ' them. The last page's Shutdown is logged by Me_FormClosing.
+                .TabIndex = c1Tab.TabPages.IndexOf(e.TabPage)
+                If .Controls.Count > 0 AndAlso c1Tab.TabPages.Count > 1 Then
                     dec = 4
                     modLogEvents.AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd, .AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                 End If
@@ -703,7 +713,8 @@ Public Class frmContainer2
         Dim dec As Decimal = 0
         Try
 
-            ' Chooses the next selection from the closed page's TabIndex. If it is below the last
+            ' Chooses the next selection from the closed page's TabIndex, which
+            ' c1Tab_TabPageClosing sets to the page's position. If it is below the last
             ' remaining index, that index is selected, otherwise the one before it. For example,
             ' with 3 pages left, TabIndex 1 selects 1 and TabIndex 3 selects 2.
             If e.TabPage.TabIndex < c1Tab.TabPages.Count - 1 Then
@@ -719,7 +730,7 @@ Public Class frmContainer2
             End If
 
             dec = 4
-            If c1Tab.SelectedIndex >= 0 Then
+            If c1Tab.SelectedIndex >= 0 AndAlso Me.TabControl(c1Tab.SelectedIndex) IsNot Nothing Then
                 dec = 5
                 ' Makes sure the now-selected tab's screen is visible, since
                 ' c1Tab_SelectedIndexChanging hid screens on earlier switches.
@@ -771,8 +782,7 @@ Public Class frmContainer2
     End Sub
     ''' <summary>
     ''' Routes keys through the selected tab's help object, which AddTabPage stored in the page Tag.
-    ''' When no tab or help object exists, the key is not passed on and the default False is
-    ''' returned.
+    ''' When no tab or help object exists, the key goes straight to the base key handling.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' Allow other controls to check for keys
@@ -788,6 +798,8 @@ Public Class frmContainer2
                     Return MyBase.ProcessCmdKey(msg, keyData)
                 End If
             End If
+        ElseIf msg <> Nothing Then
+            Return MyBase.ProcessCmdKey(msg, keyData)
         End If
     End Function
     ''' <summary>
