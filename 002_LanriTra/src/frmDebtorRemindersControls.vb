@@ -105,10 +105,10 @@ Public Class frmDebtorRemindersControls
 
         ' Each read falls back to the current value, so on a first run with no stored WinLeft the
         ' form keeps its designer position.
-        Me.Left = regMyRegistry.GetValue(wkeyRoot, "WinLeft", Left)
-        Me.Top = regMyRegistry.GetValue(wkeyRoot, "WinTop", Top)
-        Me.Width = regMyRegistry.GetValue(wkeyRoot, "WinWidth", Width)
-        Me.Height = regMyRegistry.GetValue(wkeyRoot, "WinHeight", Height)
+        Me.Left = If(regMyRegistry.GetValue(wkeyRoot, "WinLeft", Left), Left)
+        Me.Top = If(regMyRegistry.GetValue(wkeyRoot, "WinTop", Top), Top)
+        Me.Width = If(regMyRegistry.GetValue(wkeyRoot, "WinWidth", Width), Width)
+        Me.Height = If(regMyRegistry.GetValue(wkeyRoot, "WinHeight", Height), Height)
 
         Call PositionFormOnScreen(Me, maxsize)
 
