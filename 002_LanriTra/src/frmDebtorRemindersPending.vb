@@ -105,10 +105,10 @@ Public Class frmDebtorRemindersPending
             ' Holds the bounds from before the registry values are applied and passes them to
             ' PositionFormOnScreen.
             InitialBounds = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
-            Me.Left = CInt(.GetValue(RegistryKey, "WinLeft", Me.Left))
-            Me.Top = CInt(.GetValue(RegistryKey, "WinTop", Me.Top))
-            Me.Width = CInt(.GetValue(RegistryKey, "WinWidth", Me.MinimumSize.Width))
-            Me.Height = CInt(.GetValue(RegistryKey, "WinHeight", Me.MinimumSize.Height))
+            Me.Left = CInt(If(.GetValue(RegistryKey, "WinLeft", Me.Left), Me.Left))
+            Me.Top = CInt(If(.GetValue(RegistryKey, "WinTop", Me.Top), Me.Top))
+            Me.Width = CInt(If(.GetValue(RegistryKey, "WinWidth", Me.MinimumSize.Width), Me.MinimumSize.Width))
+            Me.Height = CInt(If(.GetValue(RegistryKey, "WinHeight", Me.MinimumSize.Height), Me.MinimumSize.Height))
             PositionFormOnScreen(Me, InitialBounds)
         End With
     End Sub
