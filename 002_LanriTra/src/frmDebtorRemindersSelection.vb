@@ -198,7 +198,7 @@ Public Class frmDebtorRemindersSelection
 
             ' override generic behaviour which sizes and positions all controls.
             With Me.UcDbtrRmdrAccounts
-                If Me.Height > (Me.MinimumSize.Height + .ExpandedHeight) Then
+                If Me.WindowState = FormWindowState.Normal AndAlso Me.Height > (Me.MinimumSize.Height + .ExpandedHeight) Then
                     mintExpandedHeight = Me.Height
                 End If
                 .SetBounds(.Left, .Top, Me.UcTJContlsFormHeader.Width, Me.stsInfo.Top - .Top)
@@ -207,13 +207,13 @@ Public Class frmDebtorRemindersSelection
             'prevent the form going off bottom of screen
             If Me.WindowState <> FormWindowState.Maximized Then
                 ' Example: with a working-area height of 1040, a form with Top 900 and Height 400
-                ' moves to Top 640. A form 1200 high is cut to 1040 and placed at Top 0.
-                If Me.Top + Me.Height > Screen.FromControl(Me).WorkingArea.Height Then
+                ' moves to Top 640. A form 1200 high is cut to 1040 and placed at the working-area top.
+                If Me.Top + Me.Height > Screen.FromControl(Me).WorkingArea.Bottom Then
                     If Me.Height > Screen.FromControl(Me).WorkingArea.Height Then
                         Me.Height = Screen.FromControl(Me).WorkingArea.Height
-                        Me.Top = 0
+                        Me.Top = Screen.FromControl(Me).WorkingArea.Top
                     Else
-                        Me.Top = Screen.FromControl(Me).WorkingArea.Height - Me.Height
+                        Me.Top = Screen.FromControl(Me).WorkingArea.Bottom - Me.Height
                     End If
                 End If
             End If
@@ -362,6 +362,8 @@ Public Class frmDebtorRemindersSelection
             If Not msg = Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
 
     End Function
