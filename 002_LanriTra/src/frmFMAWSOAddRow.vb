@@ -371,6 +371,10 @@ Public Class frmFMAWSOAddRow
                 ' Every value has its quotes doubled before it goes into the query. The account
                 ' lookup also strips periods. The company is looked up without a company filter,
                 ' and financial year has no lookup, so once present it passes.
+                If NewValue.Length = 0 Then
+                    If Field = "REPORTING_LINE" Then pnlRepLine.Tag = Nothing
+                    If Field = "BUDGET_NUMBER" Then pnlBudget.Tag = Nothing
+                End If
                 If NewValue.Length > 0 Then
                     'check value against the database
                     Dim SQLValue As String = Replace(NewValue, "'", "''")
