@@ -265,7 +265,7 @@ Public Class frmFennofenBuyerDetails
             ' to choose columns.
             If DataChanged() = True Or mMode = ContactFormOpenMode.cfomAdd Then
                 If ValidData(iStep) = True Then
-                    SaveData()
+                    If SaveData() = False Then Exit Sub
                 Else
                     Exit Sub
                 End If
