@@ -180,7 +180,7 @@ Public Class frmFennofenContactDetails
 
 
                 If Me.ValidData(iStep) Then
-                    SaveData()
+                    If Not SaveData() Then Exit Try
                 Else
                     Exit Try
                 End If
