@@ -44,6 +44,11 @@ Public Class frmFennofenExpenseType
     Private mblnUpdated As Boolean = False
 
     ''' <summary>
+    ''' True while SaveData is running, so a second call made from pumped messages returns at once.
+    ''' </summary>
+    Private mblnSaving As Boolean = False
+
+    ''' <summary>
     ''' Zero means a new record; SaveData replaces it with the new key after the first insert.
     ''' </summary>
     Private mintExpTypeId As Integer = 0
@@ -325,6 +330,11 @@ Public Class frmFennofenExpenseType
         Dim iUpdateId As Integer = 0
         Dim strSql As String = ""
 
+        If mblnSaving Then
+            Return False
+        End If
+        mblnSaving = True
+
         mDB = New clsFennofenDBHandler
 
         Try
@@ -448,6 +458,8 @@ Public Class frmFennofenExpenseType
                 mDB.SetExData(ex)
             End If
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)
+        Finally
+            mblnSaving = False
         End Try
 
         Application.DoEvents()
