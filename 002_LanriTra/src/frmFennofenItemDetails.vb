@@ -243,7 +243,7 @@ Public Class frmFennofenItemDetails
             ItemId = mintItemId
             SupplierId = mintSupplierId
 
-            Return mblnUpdated
+            Return True
 
         Catch ex As Exception
             ' The mode, ids and step go into the exception data, and the step also appears in the
@@ -278,7 +278,7 @@ Public Class frmFennofenItemDetails
             ' reads are fresh even in Add mode.
             If DataChanged() Or mMode = ContactFormOpenMode.cfomAdd Then
                 If ValidData(iStep) Then
-                    SaveData()
+                    If Not SaveData() Then Return
                 Else
                     Return
                 End If
