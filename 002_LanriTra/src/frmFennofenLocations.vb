@@ -161,7 +161,7 @@ Public Class frmFennofenLocations
             ' When nothing changed, no database work happens, but the event is still raised and
             ' the form still closes.
             If ucFennofenAddress.DataChanged = True Then
-                SaveData()
+                If SaveData() = False Then Exit Sub
             End If
 
             mblnUpdated = True
