@@ -23,6 +23,7 @@ Public Class frmFennofenNotes
   Private mblnChanged As Boolean = False
   Private mblnChanged2 As Boolean = False
   Private mblnUpdated As Boolean = False
+  Private mblnSaving As Boolean = False
 
   Private mintNoteId As Integer = 0
   ''' <summary>
@@ -230,12 +231,14 @@ Public Class frmFennofenNotes
   Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
 
     Dim iStep As Integer = 0
+    If mblnSaving Then Exit Sub
+    mblnSaving = True
     Try
       ' Or does not short-circuit, so DataChanged always runs here and refreshes the flags
       ' SaveData reads. In add mode the save goes ahead even when DataChanged reports nothing.
       If Me.DataChanged() Or mMode = ContactFormOpenMode.cfomAdd Then  'changed I know, but must force add mode 'cos data may be the same as some thing else!!
         If Not ValidData(iStep) Then Exit Sub
-        SaveData()
+        If Not SaveData() Then Exit Sub
       End If
 
       ' This is also reached when nothing changed in edit mode, so the event fires with the
@@ -247,6 +250,8 @@ Public Class frmFennofenNotes
     Catch ex As Exception
       If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
       MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)
+    Finally
+      mblnSaving = False
     End Try
 
   End Sub
@@ -361,6 +366,8 @@ Public Class frmFennofenNotes
     Dim iUpdateId As Integer = 0
     Dim strSQL As String = ""
     Dim ntNoteType As FennofenNoteTypes
+    Dim iPrevNoteId As Integer = mintNoteId
+    Dim iPrevOldNoteId As Integer = mOldNoteId
 
     mDB = New clsFennofenDBHandler
     Try
@@ -447,7 +454,7 @@ Public Class frmFennofenNotes
       End If
 
       If mblnChanged2 Then
-        iStep = 15 : If Not SaveGrid(2) Then Return False
+        iStep = 15 : If Not SaveGrid(2) Then mintNoteId = iPrevNoteId : mOldNoteId = iPrevOldNoteId : Return False
       End If
 
       ' Also reached when neither flag is set, which just commits an empty transaction.
@@ -459,6 +466,7 @@ Public Class frmFennofenNotes
       If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
       If mDB IsNot Nothing Then mDB.SetExData(ex)
       MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)
+      mintNoteId = iPrevNoteId : mOldNoteId = iPrevOldNoteId
     End Try
 
     Application.DoEvents()
