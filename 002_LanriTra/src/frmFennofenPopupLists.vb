@@ -29,6 +29,10 @@ Public Class frmFennofenPopupLists
     Private mstrReturnKey As String = "ReturnKey"
     Private mstrSortName As String = "SortName"
 
+    <System.Runtime.InteropServices.DllImport("user32.dll")>
+    Private Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+    End Function
+
     ''' <summary>
     ''' Company number of the logged-in user; every database list is limited to it, either as a
     ''' parameter value or as the prefix of a LIKE pattern.
@@ -111,7 +115,11 @@ Public Class frmFennofenPopupLists
         Try
 
             Me.Cursor = Cursors.WaitCursor
-            Icon = Drawing.Icon.FromHandle(My.Resources.Resources.Search.GetHicon)
+            Dim hSearchIcon As IntPtr = My.Resources.Resources.Search.GetHicon
+            Using icoTemp As Drawing.Icon = Drawing.Icon.FromHandle(hSearchIcon)
+                Icon = CType(icoTemp.Clone, Drawing.Icon)
+            End Using
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hSearchIcon)
             SetBackColour(Me)
             Fennofen_SetLabels(pnlBottom, TextSuffixes.tsColon)
             ToolTip.SetToolTip(tjtxtFilter.txtText, "Type to filter the list")
