@@ -166,7 +166,7 @@ Public Class frmFennofenSupplierDetails
                     iStep = 8
                     Fennofen_SetControls(Me.pnlData, dt)
                     iStep = 9
-                    mstrAccountNo = CNullInt(dt.Rows(0).Item("ACCOUNT"))
+                    mstrAccountNo = CNullStr(dt.Rows(0).Item("ACCOUNT"))
                     ' A non-zero address ID below marks the PO address as existing, which locks
                     ' the checkbox.
                     mintAddressId = CNullInt(dt.Rows(0).Item("ADDRESS_ID"))
@@ -631,6 +631,7 @@ Public Class frmFennofenSupplierDetails
 
             If mintSupplierId > 0 Then exCode.Data.Add("TJ_Id", mintSupplierId)
             If mintAddressId > 0 Then exCode.Data.Add("TJ_Id2", mintAddressId)
+            If nNewAddrId > 0 Then mintAddressId = 0
 
             If iStep > 0 Then exCode.Data.Add("TJ_Step", iStep)
 
