@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports LanriTra.modFennofen
 
 ''' <summary>
@@ -147,7 +148,7 @@ Public Class frmFennofenUserDetails
                     End If
 
                     'Whether or not this is a buyer
-                    mblnIsBuyer = IsDBNull(tblUser.Rows(0)("PO_LIMIT"))
+                    mblnIsBuyer = Not IsDBNull(tblUser.Rows(0)("PO_LIMIT"))
 
                 End If
             Else
@@ -212,7 +213,7 @@ Public Class frmFennofenUserDetails
                     ' When PromptNewPassword opens the popup, this call ends; the save resumes
                     ' from the popup's SaveSuccessful handler.
                     If PromptNewPassword() = False Then
-                        SaveData()
+                        If SaveData() = False Then Exit Sub
                     Else
                         Exit Sub
                     End If
@@ -357,8 +358,8 @@ Public Class frmFennofenUserDetails
     End Function
 
     ''' <summary>
-    ''' Examples: "abc" fails the length rule (3 &lt; 4). "1234" passes length but IsNumeric is
-    ''' True, so it fails the alphabetic rule. "ab12" reaches the uniqueness query. The length test
+    ''' Examples: "abc" fails the length rule (3 &lt; 4). "1234" passes length but has no
+    ''' letter, so it fails the alphabetic rule. "ab12" reaches the uniqueness query. The length test
     ''' uses the untrimmed text, so padding spaces count toward the four characters.
     ''' </summary>
     Private Function UserValid(ByRef iStep As Integer, ByVal UserName As String) As Boolean
@@ -379,7 +380,7 @@ Public Class frmFennofenUserDetails
 
         'Rule: Must have at least one Alphabetic character
         iStep = 30
-        If IsNumeric(UserName) Then
+        If Not UserName.Any(Function(c) Char.IsLetter(c)) Then
             MsgBoxTJ(LGS("MsgFieldOneCharacterMin", "%1 must contain at least one alphabetic character.", , lblFennofenUser.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
             Return False
         End If
