@@ -73,9 +73,9 @@ Public Class frmFennofenUserPassword
                 Exit Sub
             End If
 
-            ' CompareMethod.Text ignores case, so "Abcd" and "abcd" count as a match; the value
+            ' CompareMethod.Binary respects case, so "Abcd" and "abcd" do not match; the value
             ' sent on is always taken from the first box.
-            If StrComp(Trim(tjtxtPassword_1.Text), Trim(tjtxtPassword_2.Text), CompareMethod.Text) <> 0 Then
+            If StrComp(Trim(tjtxtPassword_1.Text), Trim(tjtxtPassword_2.Text), CompareMethod.Binary) <> 0 Then
                 MsgBoxTJ(LGS("MsgFieldToMatchField", "%1 must be the same as %2.", TextSuffixes.tsNone, lblPassword_1.Text.Replace(":", ""), lblPassword_2.Text.Replace(":", ""), False, False, Nothing), _
                MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Text, 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
                 tjtxtPassword_2.SetFocus()
