@@ -114,6 +114,8 @@ InitialiseRVDataVbErr:
         ' The message ends with Err.Description after a blank line. The False result tells the
         ' caller that initialisation did not finish.
         MsgBoxTJ(LGS("msgFailedToInitialise", "Failed To initialise") & " " & uctjFormHeader.CaptionLeft & "-" & uctjFormHeader.CaptionRight & vbNewLine & vbNewLine & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Text)
+        fgData.Redraw = True
+        mblnDataRefreshing = False
         Return False
 
     End Function
