@@ -559,6 +559,8 @@ ErrorHandler:
 
         MsgBoxTJ("List Failed" & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Text)
 
+        fgData.Redraw = True
+
         Me.Cursor = Cursors.Arrow
 
     End Function
@@ -835,6 +837,7 @@ ErrorHandler:
                 Call Report_ResetTimer()
             End If
             mblnDocumentOpening = True
+            Try
 
             miNextInvoice = fgData.GetData(fgData.Row, fgData.Cols("INVOICE_ID").Index)
             Dim Report As GrapeCity.ActiveReports.SectionReport
@@ -863,6 +866,11 @@ ErrorHandler:
                 mblnDocumentOpening = False
                 Call Report_Load()
             End If
+
+            Catch
+                mblnDocumentOpening = False
+                Throw
+            End Try
 
             gTrace.Trace("Show Report Finished (Enquiry)")
 
