@@ -106,9 +106,9 @@ Public Class frmSalesInvHeader
             tjtxtCustomerRef.Tag = tjtxtCustomerRef.Text
 
             tjcboContacts.LoadCombo(Me.FMACompany, "", Nothing)
-            ' Tag 0 is the baseline when the invoice has no contact, or when its contact is not in
-            ' the list.
-            tjcboContacts.Tag = 0
+            ' The empty selection is the baseline when the invoice has no contact, or when its
+            ' contact is not in the list.
+            tjcboContacts.Tag = tjcboContacts.SelectedValue
 
             ' The stored contact is selected only if its code exists in the contacts list;
             ' otherwise the combo stays unselected.
@@ -268,7 +268,7 @@ Public Class frmSalesInvHeader
             End If
 
             ' Compared by SelectedValue; no selection writes NULL.
-            If tjcboContacts.Tag.Equals(tjcboContacts.SelectedValue) = False Then
+            If Object.Equals(tjcboContacts.Tag, tjcboContacts.SelectedValue) = False Then
 
                 strUpdate += "OUR_CONTACT="
 
