@@ -13,7 +13,7 @@ Partial Public Class frmSalesInvNewInvoice
         Dim lCol2 As Integer
         Dim ShowAllRows As Boolean
         Dim dvInvRVRules As DataView
-        iRVLineCount = 0
+        iRVLineCount = fgPostingRV.Rows.Fixed - 1
         mblnAutoChangingRVGridCell = True
         With fgPostingRV
             ' Rows are rebuilt when the grid is empty, when the RV rows were modified, when a full
