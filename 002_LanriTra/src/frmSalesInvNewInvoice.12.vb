@@ -131,7 +131,7 @@ Partial Public Class frmSalesInvNewInvoice
                             End If
                         End If
                     Case "BookText"
-                        If objfgPostings.Rows(intRow).Item(intCol).ToString.Trim.Length = 0 Then
+                        If CNullStr(objfgPostings.Rows(intRow).Item(intCol)).Trim.Length = 0 Then
                             MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", , LGS("litBookText", "Book Text")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             GoTo InvalidPosting
                         End If
@@ -182,11 +182,13 @@ InvalidPosting:
             Else
                 ' Checks to correct the separator on the Rate (change from SQL use to User Preference)
                 If CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(".") And Not CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(",") Then
-                    ' Only a rate with a single kind of separator is converted; a rate that
-                    ' contains both kinds or neither kind leaves the field's value as it was.
+                    ' A rate with a single kind of separator is converted and a rate with neither
+                    ' kind is used as it is; a rate that contains both kinds leaves the field's value as it was.
                     tjnumCurrencyRate.Value = (CDec(dv.Item(0).Item("FMA_Exchange_Rate").ToString.Replace(".", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)))
                 ElseIf CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(",") And Not CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(".") Then
                     tjnumCurrencyRate.Value = (CDec(dv.Item(0).Item("FMA_Exchange_Rate").ToString.Replace(",", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)))
+                ElseIf Not CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(".") And Not CStr(dv.Item(0).Item("FMA_Exchange_Rate")).Contains(",") Then
+                    tjnumCurrencyRate.Value = (CDec(dv.Item(0).Item("FMA_Exchange_Rate").ToString))
                 End If
             End If
             ' Every non-home currency stays editable, whether or not a stored rate was found.
