@@ -75,7 +75,9 @@ Partial Public Class frmSalesInvNewInvoice
 								' The single row's VAT_CODE is replaced with the voucher group's
 								' own code, so the list carries that code and not the control
 								' table default.
-								.Rows(0)("VAT_CODE") = mstrVATFromT71
+								If .Rows.Count > 0 Then
+									.Rows(0)("VAT_CODE") = mstrVATFromT71
+								End If
 							End If
 						Else
 							' vgtrPromptForNonZero
