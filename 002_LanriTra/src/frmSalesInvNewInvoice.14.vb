@@ -488,8 +488,9 @@ Partial Public Class frmSalesInvNewInvoice
             End If
 
             ' Discount is gross times the percentage over 100, rounded to two places away from
-            ' zero. Example: 120.00 at 2.5 gives 3.00.
-            tjnumDiscount.Value = Decimal.Round((mdecInvoiceGross * CNullDec(tjnumDiscPerc.Value)) / 100, 2, MidpointRounding.AwayFromZero)
+            ' zero. Example: 120.00 at 2.5 gives 3.00. A locked empty percentage (terms without
+            ' discount) leaves the amount empty; an editable one gives 0.00, which the save reads.
+            If Not tjnumDiscPerc.ValueIsDbNull OrElse Not tjnumDiscPerc.ReadOnly Then tjnumDiscount.Value = Decimal.Round((mdecInvoiceGross * CNullDec(tjnumDiscPerc.Value)) / 100, 2, MidpointRounding.AwayFromZero)
             UpdateStatusBarTotals()
 
             ' The format is chosen after the loop, so a single high-precision line widens the
