@@ -48,7 +48,7 @@ Partial Public Class frmSalesInvNewInvoice
                     Do While intRowLoop <> .Rows.Count
                         ' A removed row shifts the next row into the same index, so the index is
                         ' not advanced here and consecutive zero rows are all removed.
-                        If .Rows(intRowLoop).Item("Amount") = 0 Then
+                        If .Rows(intRowLoop).IsNode = False AndAlso .Rows(intRowLoop).Item("Amount") = 0 Then
                             .Rows.Remove(intRowLoop)
                         Else
                             Exit Do
@@ -56,7 +56,7 @@ Partial Public Class frmSalesInvNewInvoice
                     Loop
 
                     ' If we have reached the last line in the table
-                    If intRowLoop < .Rows.Count Then
+                    If intRowLoop < .Rows.Count AndAlso .Rows(intRowLoop).IsNode = False Then
                         ' Calculate and set the VAT amount
                         cr = .GetCellRange(intRowLoop, .Cols("AMOUNT_VAT").Index)
                         ' The gross figure is rebuilt from the cell's current AMOUNT_VAT before
@@ -107,6 +107,8 @@ Partial Public Class frmSalesInvNewInvoice
                     e.Graphics.DrawRectangle(pn, New Rectangle(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width - 2, e.Bounds.Height - 2))
                     e.Graphics.DrawRectangle(pn, New Rectangle(e.Bounds.Left + 2, e.Bounds.Top + 2, e.Bounds.Width - 6, e.Bounds.Height - 6))
                     e.Graphics.DrawRectangle(pn2, New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, e.Bounds.Width - 4, e.Bounds.Height - 4))
+                    pn.Dispose()
+                    pn2.Dispose()
                 End If
 
                 ' Only draw the drop-down list symbol when the cell has no data...
@@ -174,6 +176,8 @@ Partial Public Class frmSalesInvNewInvoice
                         e.Graphics.DrawRectangle(pn, New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, e.Bounds.Width - 4, e.Bounds.Height - 4))
                         e.Graphics.DrawRectangle(pn, New Rectangle(e.Bounds.Left + 3, e.Bounds.Top + 3, e.Bounds.Width - 8, e.Bounds.Height - 8))
                         e.Graphics.DrawRectangle(pn2, New Rectangle(e.Bounds.Left + 2, e.Bounds.Top + 2, e.Bounds.Width - 6, e.Bounds.Height - 6))
+                        pn.Dispose()
+                        pn2.Dispose()
                     End If
                 End If
             Else
