@@ -39,9 +39,9 @@ Partial Public Class frmSalesInvNewInvoice
 			lCurrRow = fgSender.Row
 			
 			
-			' And does not short-circuit, so FindEditableCell is called on every row. When the
-			' cursor is on the last column, lCol equals Cols.Count and the search returns -1.
-			If bLastRow And FindEditableCell(lCol, lColMax, lCurrRow, fgSender) = -1 Then
+			' And does not short-circuit, so the column test is made on every row. When the
+			' cursor is on the last column, lCol equals Cols.Count and no search is made.
+			If bLastRow And (lCol > lColMax OrElse FindEditableCell(lCol, lColMax, lCurrRow, fgSender) = -1) Then
 				
 				' Leaves the grid only if the pending edit is committed. If FinishEditing fails,
 				' the focus stays on the cell.
@@ -183,6 +183,7 @@ Partial Public Class frmSalesInvNewInvoice
 				With edAmount
 					.MaxValue = 99999999.99
 					.MinValue = -99999999.99
+					.GetType().GetEvent("KeyPress").RemoveEventHandler(edAmount, New KeyPressEventHandler(AddressOf GridNumericEditor_KeyPress))
 					.GetType().GetEvent("KeyPress").AddEventHandler(edAmount, New KeyPressEventHandler(AddressOf GridNumericEditor_KeyPress))
 				End With
 			End If
