@@ -263,7 +263,7 @@ Partial Public Class frmSalesInvNewInvoice
                 v = v.Substring(0, lngpos) & v.Substring(lngpos + sender.SelectionLength)
             End If
 
-            vp = v.Substring(v.Length - 3, 1)
+            If v.Length >= 3 Then vp = v.Substring(v.Length - 3, 1)
 
             ' Remove any unaccepbale characters
             For i = v.Length - 4 To 0 Step -1
@@ -412,8 +412,8 @@ CleanUp:
     Private Sub GridCombo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tjcboDocLanguage.KeyPress
 
         ' Together with the KeyDown handler below, this clears tjcboDocLanguage. This test
-        ' compares the typed character with the Keys.Delete code converted to a Char.
-        If e.KeyChar = Convert.ToChar(System.Windows.Forms.Keys.Delete) Then
+        ' compares the typed character with the DEL control character.
+        If e.KeyChar = ChrW(127) Then
             DirectCast(sender, ucTJCombo).SelectedValue = Nothing
         End If
 
