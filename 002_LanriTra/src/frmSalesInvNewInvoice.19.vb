@@ -67,6 +67,7 @@ Partial Public Class frmSalesInvNewInvoice
             ' Places the panel so the right edge of tjnumSplitCurrent lines up with the right edge
             ' of the split column, which puts the entry box under the value it splits.
             Dim intLeft As Integer = .Left + .Cols(intSplitCol).Left + .Cols(intSplitCol).Width - tjnumSplitCurrent.Left - tjnumSplitCurrent.Width
+            intLeft += .ScrollPosition.X
             ' The panel starts just below the row's bottom edge, measured in the parent's
             ' coordinates.
             Dim intTop As Integer = .Top + .Rows(intNextRow).Top + .Rows(intNextRow).HeightDisplay
