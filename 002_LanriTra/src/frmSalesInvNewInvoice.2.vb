@@ -321,10 +321,10 @@ Partial Public Class frmSalesInvNewInvoice
             If dvVoucherGroupUsageCode.Count = 0 Then
                 'Not found, something wrong somewhere...
             Else
-                ' InStr gives the position of Voucher_Control inside "U,V": "U" gives 1 and "V"
-                ' gives 3, and both count as True. Any other control value gives 0, so the form is
+                ' Voucher_Control must be "U" or "V". Any other control value, including an empty
+                ' one, means the form is
                 ' not opened and ErrorHandler reports an invalid voucher group.
-                If InStr(1, "U,V", dvVoucherGroupUsageCode(0)("Voucher_Control").ToString) Then
+                If dvVoucherGroupUsageCode(0)("Voucher_Control").ToString = "U" OrElse dvVoucherGroupUsageCode(0)("Voucher_Control").ToString = "V" Then
                     uctjFormHeader.CaptionRight = dvVoucherGroupUsageCode(0)("T71_VOUCHER_DESC").ToString
 
                     mblnGrossValues = dvVoucherGroupUsageCode(0)("T71_USAGE_CODE").ToString.EndsWith("G")
