@@ -55,8 +55,11 @@ Partial Public Class frmSalesInvNewInvoice
             Return True
 
         ElseIf tjdatDespatchDate.ValueIsDbNull = False AndAlso mdatInitialDespDate <> tjdatDespatchDate.Value Then
-            ' Only reached when the despatch date control holds a value, so a cleared date on its
-            ' own never counts as a change.
+            ' Only reached when the despatch date control holds a value; a cleared date is
+            ' checked in the next branch.
+            Return True
+
+        ElseIf tjdatDespatchDate.ValueIsDbNull AndAlso mdatInitialDespDate <> Nothing Then
             Return True
 
         ElseIf mstrInitialInvLang <> CNullStr(tjcboDocLanguage.SelectedValue) Then
