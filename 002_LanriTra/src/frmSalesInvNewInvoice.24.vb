@@ -231,10 +231,11 @@ Partial Public Class frmSalesInvNewInvoice
             If eventArgs.Row >= .Rows.Fixed Then
                 If eventArgs.Graphics Is Nothing = False Then
                     If CType(eventSender, C1FlexGrid)(eventArgs.Row, "RV_GROUP_LINE_NO") = 1 Then
-                        Dim oPen As New System.Drawing.Pen(Color.LightGray, 1)
-                        ' The line runs one pixel above the cell, from one pixel left of it to its
-                        ' right edge, so it joins the neighbouring cells' lines without a gap.
-                        eventArgs.Graphics.DrawLine(oPen, New Point(eventArgs.Bounds.Left - 1, eventArgs.Bounds.Top - 1), New Point(eventArgs.Bounds.Left + eventArgs.Bounds.Width, eventArgs.Bounds.Top - 1))
+                        Using oPen As New System.Drawing.Pen(Color.LightGray, 1)
+                            ' The line runs one pixel above the cell, from one pixel left of it to its
+                            ' right edge, so it joins the neighbouring cells' lines without a gap.
+                            eventArgs.Graphics.DrawLine(oPen, New Point(eventArgs.Bounds.Left - 1, eventArgs.Bounds.Top - 1), New Point(eventArgs.Bounds.Left + eventArgs.Bounds.Width, eventArgs.Bounds.Top - 1))
+                        End Using
                     End If
                 End If
                 If eventArgs.Col = .Cols("SELECTED").Index Then
@@ -274,7 +275,7 @@ Partial Public Class frmSalesInvNewInvoice
                         Me.fgPostingRV.FinishEditing(True)
                     End If
 
-                    Me.ActiveControl = Me.c1tabInvoice.TabPages(Me.c1tabInvoice.TabIndex)
+                    Me.ActiveControl = Me.c1tabInvoice.SelectedTab
 
                     eventArgs.Cancel = modAppPublic.MsgBoxTJ(modLanguage.LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = System.Windows.Forms.DialogResult.No
                 End If
@@ -311,8 +312,8 @@ Partial Public Class frmSalesInvNewInvoice
                 Me.AcceptButton = Me.btnNext
             ElseIf Me.c1tabInvoice.SelectedTab.Equals(Me.c1tpPosting) Then
                 If Me.pnlSplitValues.Visible Then
-                    Me.CancelButton = Me.btnSplitOK
-                    Me.AcceptButton = Me.btnSplitCancel
+                    Me.CancelButton = Me.btnSplitCancel
+                    Me.AcceptButton = Me.btnSplitOK
                 Else
                     If Me.fgPosting.Editor Is Nothing Then Me.CancelButton = Me.btnBack Else Me.CancelButton = Nothing
 
@@ -335,8 +336,8 @@ Partial Public Class frmSalesInvNewInvoice
 
             ElseIf Me.c1tabInvoice.SelectedTab.Equals(Me.c1tpRecurringVouchers) Then
                 If Me.pnlSplitValues.Visible Then
-                    Me.CancelButton = Me.btnSplitOK
-                    Me.AcceptButton = Me.btnSplitCancel
+                    Me.CancelButton = Me.btnSplitCancel
+                    Me.AcceptButton = Me.btnSplitOK
                 Else
                     If Me.fgPostingRV.Editor Is Nothing Then Me.CancelButton = Me.btnBack Else Me.CancelButton = Nothing
 
@@ -407,8 +408,12 @@ Partial Public Class frmSalesInvNewInvoice
 
         ' fgPosting is updated before fgPostingRV, and each grid is updated only once its posting
         ' rows have been set up.
+        Dim strPreviousBookText As String = mstrPreviousBookText
         If Me.mblnPostingsInitialised Then ReplaceBookText(Me.tjtxtPosBookText.Text, Me.fgPosting)
-        If Me.mblnPostingsRVInitialised Then ReplaceBookText(Me.tjtxtPosBookText.Text, Me.fgPostingRV)
+        If Me.mblnPostingsRVInitialised Then
+            mstrPreviousBookText = strPreviousBookText
+            ReplaceBookText(Me.tjtxtPosBookText.Text, Me.fgPostingRV)
+        End If
     End Sub
 
     Private Sub tjcbo_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles tjcboVoucherGroup.Validated
