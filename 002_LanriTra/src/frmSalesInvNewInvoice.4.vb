@@ -151,6 +151,7 @@ Partial Public Class frmSalesInvNewInvoice
             ElseIf .SelectedIndex = InvoicePage.ipDeferredRevenue Or (.SelectedIndex = InvoicePage.ipPostings And Not RecurringVouchersHaveBeenRequested()) Then
                 'Save the data as the user has clicked on Next to complete the data 
 
+                Dim pntrActiveControl As Control = Me.ActiveControl
                 .Enabled = False
                 btnNext.Enabled = False
                 btnBack.Enabled = False
@@ -158,7 +159,6 @@ Partial Public Class frmSalesInvNewInvoice
                 If Not SaveData() Then
                     ' The control that had focus is captured and focus is put back on it, leaving
                     ' the user where they were before the failed save.
-                    Dim pntrActiveControl As Control = Me.ActiveControl
                     .Enabled = True
                     btnNext.Enabled = True
                     btnBack.Enabled = True
