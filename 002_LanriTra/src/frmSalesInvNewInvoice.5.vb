@@ -347,6 +347,8 @@ Partial Public Class frmSalesInvNewInvoice
 		' Subtotals are recalculated from the rebuilt lines.
 		RecalculateSubtotals()
 
+		InvalidFieldList = strInvalidFieldList
+
 	End Sub
 
 End Class
