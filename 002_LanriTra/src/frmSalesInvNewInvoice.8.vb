@@ -62,9 +62,9 @@ Partial Public Class frmSalesInvNewInvoice
                                     .Rows(.Rows.Count - 1)(.Cols("A_CODE").Index) = objValidFMACodes.ContraAccountDefaultACode(dv(0)("ACCOUNT"), "A_CODE")
 
                                     ' v4.6.6 22/03/2004 :
-                                    ' if there is an f_code on the line then take the default f_code of the account
+                                    ' if the account has a default f_code then take it onto the line
                                     ' f_code may be needed for asset module calculation (e.g. office >= 5000)
-                                    If modDatabase.CNullStr(.Rows(.Rows.Count - 1)(.Cols("F_CODE").Index)).Trim.Length > 0 Then
+                                    If modDatabase.CNullStr(objValidFMACodes.ContraAccountDefaultACode(dv(0)("ACCOUNT"), "F_CODE")).Length > 0 Then
                                         Dim strAssetledgerFcode As String = objValidFMACodes.ContraAccountDefaultACode(dv(0)("ACCOUNT"), "F_CODE")
                                         If strAssetledgerFcode.Length = 0 Then
                                             .Rows(.Rows.Count - 1)(.Cols("ASSET_LEDGER").Index) = ""
@@ -237,9 +237,9 @@ Partial Public Class frmSalesInvNewInvoice
     Private Sub AddBookText(ByVal BookText As String, ByVal fg As C1FlexGrid)
         With fg
             If BookText.Trim.Length Then
-                ' The check looks for "|" plus the text in the list, so a text already in it is
-                ' not added a second time.
-                If Not .Cols("BOOK_TEXT").ComboList.Contains("|" + BookText) Then
+                ' The check looks for the whole text between separators in the list, so a text
+                ' already in it is not added a second time.
+                If Not ("|" + .Cols("BOOK_TEXT").ComboList + "|").Contains("|" + BookText + "|") Then
                     .Cols("BOOK_TEXT").ComboList = "|" + BookText + .Cols("BOOK_TEXT").ComboList
                 End If
             End If
