@@ -144,7 +144,8 @@ Public Class frmSalesInvRVMaintenance
                 ' clause.
                 vstrSQL = "SELECT 'Open' AS CODE, '" & LGS("litOpen", "Open").Replace("'", "''") & "' AS NAME, 1 as SORT_SEQ" & _
                           " UNION" & _
-                          " SELECT 'All' AS CODE, '" & LGS("litAll", "All").Replace("'", "''") & "' AS NAME, 1 AS SORT_SEQ"
+                          " SELECT 'All' AS CODE, '" & LGS("litAll", "All").Replace("'", "''") & "' AS NAME, 2 AS SORT_SEQ" & _
+                          " ORDER BY SORT_SEQ ASC"
             Else
                 ' Oracle needs FROM DUAL to select constants, so each constant row is read from
                 ' DUAL and the pair is wrapped in a derived table so it can be ordered by
@@ -395,6 +396,7 @@ Public Class frmSalesInvRVMaintenance
 ' reached before the error.
 RefreshDataErr:
         MsgBoxTJ("List Failed" & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        fgData.Redraw = True
         Me.Cursor = Cursors.Arrow
         Return False
 
@@ -857,7 +859,9 @@ RefreshDataErr:
                     ' A 2-pixel light grey line along the top edge of each cell in a voucher's
                     ' first line separates one voucher from the next.
                     If .Item(e.Row, "SET_LINE_NO") = 1 Then
-                        e.Graphics.DrawLine(New Pen(Color.LightGray, 2), New Point(e.Bounds.Left - 1, e.Bounds.Top - 1), New Point(e.Bounds.Left + e.Bounds.Width, e.Bounds.Top - 1))
+                        Using vpenSeparator As New Pen(Color.LightGray, 2)
+                            e.Graphics.DrawLine(vpenSeparator, New Point(e.Bounds.Left - 1, e.Bounds.Top - 1), New Point(e.Bounds.Left + e.Bounds.Width, e.Bounds.Top - 1))
+                        End Using
                     End If
 
                 End If
