@@ -57,7 +57,7 @@ Public Class frmSalesInvoiceIFImport
     End Property
 
     ''' <summary>
-    ''' AutoSendEmails is not among the values copied to the corrections form.
+    ''' AutoSendEmails is among the values copied to the corrections form.
     ''' </summary>
     Public Property AutoSendEmails() As Boolean
         Get
@@ -84,6 +84,7 @@ Public Class frmSalesInvoiceIFImport
             frmCorrections.OnlyPrintInvoices = Me.OnlyPrintInvoices
             frmCorrections.PreventAmountEdit = Me.PreventAmountEdit
             frmCorrections.ImportAllInvoices = Me.ImportAllInvoices
+            frmCorrections.AutoSendEmails = Me.AutoSendEmails
             frmCorrections.FMAMenuNumber = Me.FMAMenuNumber
             frmCorrections.Text = Me.Text
             frmCorrections.Show()
