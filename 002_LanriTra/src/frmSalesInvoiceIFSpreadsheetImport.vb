@@ -673,15 +673,15 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
                             dicSQLCommands(Entity.EntityTable).FieldValue.Add("INVOICE_LINE_ID", intInvoiceLineID)
 
                             'Do they match to make any sense for Process Edits?
-                            If dicSQLCommands(Entity.EntityTable).FieldValue.ContainsKey("NARRATIVE") AndAlso CNothingStr(strQuantity).ToString.Length > 0 AndAlso CNothingStr(strPrice).ToString.Length > 0 AndAlso CInt(strQuantity) <> 0 AndAlso CDec(strPrice) <> 0 Then
-                                dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") = dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") & Chr(13) & Chr(10) & CInt(strQuantity).ToString("#,##0;(#,##0)") & " @ " & CDec(strPrice).ToString("#,##0.00########;(#,##0.00########)")
+                            If dicSQLCommands(Entity.EntityTable).FieldValue.ContainsKey("NARRATIVE") AndAlso CNothingStr(strQuantity).ToString.Length > 0 AndAlso CNothingStr(strPrice).ToString.Length > 0 AndAlso CDec(strQuantity) <> 0 AndAlso CDec(strPrice) <> 0 Then
+                                dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") = dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") & Chr(13) & Chr(10) & CDec(strQuantity).ToString("#,##0.########;(#,##0.########)") & " @ " & CDec(strPrice).ToString("#,##0.00########;(#,##0.00########)")
                             Else
-                                If CNothingStr(strQuantity).ToString.Length > 0 AndAlso CInt(strQuantity) > 0 Then
+                                If CNothingStr(strQuantity).ToString.Length > 0 AndAlso CDec(strQuantity) > 0 Then
                                     If CNothingStr(strPrice).ToString.Length = 0 OrElse CDec(strPrice) = 0 Then
                                         Throw New Exception("Line Quantity specified without Price. Excel row: " & (intExcelRowIndex + 1).ToString)
                                     End If
                                 End If
-                                If CNothingStr(strQuantity).ToString.Length = 0 OrElse CInt(strQuantity) = 0 Then
+                                If CNothingStr(strQuantity).ToString.Length = 0 OrElse CDec(strQuantity) = 0 Then
                                     If CNothingStr(strPrice).ToString.Length > 0 AndAlso CDec(strPrice) <> 0 Then
                                         Throw New Exception("Line Price specified without Quantity. Excel row: " & (intExcelRowIndex + 1).ToString)
                                     End If
@@ -985,6 +985,8 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
             End If
 
 
+        Finally
+            If Not msqlcon Is Nothing Then msqlcon.Dispose()
         End Try
 
     End Function
@@ -1097,7 +1099,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
             Using cmdgetrecords As SqlCommand = New SqlCommand("SELECT SI.INVOICE_ID, SI.ACCOUNT, SIL.INVOICE_LINE_ID, SIP.INVOICE_POSTING_ID, SI.INVOICE_AMOUNT, SIL.AMOUNT_NET_ACTUAL AS AMOUNT_LINE, SIP.AMOUNT_NET_ACTUAL AS AMOUNT_POSTING FROM FMAIF.SALES_INVOICES SI 
                                         LEFT JOIN FMAIF.SALES_INVOICE_LINES SIL ON SI.INVOICE_ID = SIL.INVOICE_ID 
                                         LEFT JOIN FMAIF.SALES_INVOICE_POSTINGS SIP ON SI.INVOICE_ID = SIP.INVOICE_ID AND SIL.INVOICE_LINE_ID = SIP.INVOICE_LINE_ID
-                                        WHERE SI.INVOICE_ID IN (" & String.Join(",", InvList.ToArray) & ")", msqlcon)
+                                        WHERE SI.INVOICE_ID IN (" & String.Join(",", InvList.ToArray) & ") ORDER BY SI.INVOICE_ID, SIL.INVOICE_LINE_ID, SIP.INVOICE_POSTING_ID", msqlcon)
 
                 dtResult = GetView(cmdgetrecords, trans, True)
 
