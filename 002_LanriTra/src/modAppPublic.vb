@@ -113,6 +113,7 @@ Module modAppPublic
 	Public Const gconstHelpFilesDevPath As String = "\\fileserver.example\Company\FMA Helps Dev\"
 	Private dvFMAEchangeRates As DataView = Nothing
 	Private mstrFMACompanyVATCountryCode As String
+	Private mstrFMACompanyVATCountryCodeCompany As String
 	Private mstrCreditorApprovalSchema As String = ""
 	Private mdvLedgerType As DataView = Nothing
 	Private mdvT90 As DataView = Nothing
@@ -205,7 +206,7 @@ Module modAppPublic
 						Dim strUserSMTPPop3 As String = CNullStr(GetField(SQLSpecificDB(strSQLStmt2), False))
 						
 						If InStr(strUserSMTPPop3, "@") > 0 Then
-							mstrDevelopmentEmailAddress = "fmatest@" & strUserSMTPPop3.Substring(InStr(strUserSMTPPop3, "@") + 1)
+							mstrDevelopmentEmailAddress = "fmatest@" & strUserSMTPPop3.Substring(InStr(strUserSMTPPop3, "@"))
 						Else
 							mstrDevelopmentEmailAddress = "devtest@vendor.example"
 						End If
@@ -675,7 +676,7 @@ Module modAppPublic
 		DirectoryExists = True
         Exit Function
 Error_Renamed: 
-		MsgBoxTJ("Unable to open the folder:" & vbCrLf & strPath & vbCrLf & vbCrLf & "Error '" & Err.Number & "': " & Err.Description, MessageBoxButtons.OK Or MessageBoxIcon.Exclamation)
+		MsgBoxTJ("Unable to open the folder:" & vbCrLf & strPath & vbCrLf & vbCrLf & "Error '" & Err.Number & "': " & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 	End Function
 	
 	Public Function GetFileExtension(ByVal File As String) As String
@@ -697,9 +698,9 @@ Error_Renamed:
 	
 	Public Function CalcVAT(ByVal Amount As Decimal, ByVal Rate As Single, Optional ByVal GrossAmount As Boolean = False) As Decimal
 		If Not GrossAmount Then
-			CalcVAT = Format(CSng(Amount) * (Rate / 100), "000000000.00")
+			CalcVAT = Format(Amount * (CDec(Rate) / 100), "000000000.00")
 		Else
-			CalcVAT = Format(CSng(Amount) - (CSng(Amount) / (Rate + 100) * 100), "000000000.00")
+			CalcVAT = Format(Amount - (Amount / (CDec(Rate) + 100) * 100), "000000000.00")
 		End If
 	End Function
 	
@@ -755,7 +756,7 @@ Error_Renamed:
 	Public Function GetFMACompanyVATCountryCode(ByRef FMACompany As String) As String
 		Dim dvT7 As DataView
         Dim strVATCountryCode As String = ""
-		If mstrFMACompanyVATCountryCode Is Nothing Then
+		If mstrFMACompanyVATCountryCode Is Nothing OrElse mstrFMACompanyVATCountryCodeCompany <> FMACompany Then
             dvT7 = GetView(SQLSpecificDB("SELECT E.Country, NVL((Select Substr(Masas_Data,1,20) From EUROBS.MASAS Where MASAS_REC_NUMBER = '50' and EUROBS.MASAS.G01_DBKEY = E.G01_DBKEY),'') AS VAT_Reg_No From EUROBS.ESPG01 E Where E.G01_DBKey = '" & FMACompany & "000000000'"), False)
             If dvT7.Count > 0 Then
                 strVATCountryCode = (dvT7.Item(0).Item("VAT_Reg_No").ToString & Space(17)).Substring(15, 2)
@@ -764,6 +765,7 @@ Error_Renamed:
                 End If
             End If
             mstrFMACompanyVATCountryCode = strVATCountryCode
+            mstrFMACompanyVATCountryCodeCompany = FMACompany
         Else
             strVATCountryCode = mstrFMACompanyVATCountryCode
         End If
@@ -1329,7 +1331,7 @@ Error_Renamed:
 	End Function
 	
 	Public Sub SetStatusStripFMA(ByRef stsInfo As System.Windows.Forms.StatusStrip, Optional ByVal FMAMenuNumber As String = "", Optional ByVal OffsetIndex As Integer = 0)
-		If stsInfo.Items.Count > (2 + OffsetIndex) Then
+		If stsInfo.Items.Count > (3 + OffsetIndex) Then
             stsInfo.Items(3 + OffsetIndex).Text = FMAMenuNumber
             stsInfo.Items(3 + OffsetIndex).ToolTipText = "FMA Function"
             stsInfo.Items(2 + OffsetIndex).Text = gApp.CurrentFMAUser.UserID & " " & gApp.CurrentFMAUser.RealName
@@ -2296,14 +2298,17 @@ Error_Renamed:
             If WebResponse.Headers.Item("Success").ToString = "1" Then
                 Stream = WebResponse.GetResponseStream()
                 Dim FileStream As New System.IO.FileStream(TempFile, System.IO.FileMode.Create)
-                Dim Buffer(10000000) As Byte
-                Dim Length = Stream.Read(Buffer, 0, Buffer.Length)
-                Do While Length > 0
-                    FileStream.Write(Buffer, 0, Length)
-                    Length = Stream.Read(Buffer, 0, Buffer.Length)
-                Loop
-                FileStream.Close()
-                Stream.Close()
+                Try
+                    Dim Buffer(10000000) As Byte
+                    Dim Length = Stream.Read(Buffer, 0, Buffer.Length)
+                    Do While Length > 0
+                        FileStream.Write(Buffer, 0, Length)
+                        Length = Stream.Read(Buffer, 0, Buffer.Length)
+                    Loop
+                Finally
+                    FileStream.Close()
+                    Stream.Close()
+                End Try
                 retCode = True
             ElseIf WebResponse.Headers.Item("Success").ToString = "5" Then
                 'File isn't available
@@ -2333,24 +2338,27 @@ Error_Renamed:
             Dim filesInfo As System.IO.FileInfo() = dir.GetFiles()
             'Create a list of streams
             Dim streamList As List(Of System.IO.Stream) = New List(Of System.IO.Stream)()
-            For Each fileInfo As System.IO.FileInfo In filesInfo
-                Dim stream As System.IO.Stream = System.IO.File.Open(fileInfo.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
-                streamList.Add(stream) 'Add file stream into list
-                Dim attribute As System.IO.FileAttributes = System.IO.File.GetAttributes(fileInfo.FullName)
-                arch.AddItem(fileInfo.Name, stream, True, attribute)
-            Next
+            Try
+                For Each fileInfo As System.IO.FileInfo In filesInfo
+                    Dim stream As System.IO.Stream = System.IO.File.Open(fileInfo.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
+                    streamList.Add(stream) 'Add file stream into list
+                    Dim attribute As System.IO.FileAttributes = System.IO.File.GetAttributes(fileInfo.FullName)
+                    arch.AddItem(fileInfo.Name, stream, True, attribute)
+                Next
 
-            If Password.Length > 0 Then
-                arch.Protect(Password, Syncfusion.Compression.Zip.EncryptionAlgorithm.AES256)
-            End If
+                If Password.Length > 0 Then
+                    arch.Protect(Password, Syncfusion.Compression.Zip.EncryptionAlgorithm.AES256)
+                End If
 
-            arch.Save(ZipDestinationZipFile)
-            arch.Close()
+                arch.Save(ZipDestinationZipFile)
+            Finally
+                arch.Close()
 
-            'close stream
-            For Each stream As System.IO.Stream In streamList
-                stream.Close()
-            Next
+                'close stream
+                For Each stream As System.IO.Stream In streamList
+                    stream.Close()
+                Next
+            End Try
         Catch ex As Exception
             MsgBoxTJ("An error occurred while creating zip file. " & ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
