@@ -129,7 +129,12 @@ Module modDatabase
         ' exception is traced, -1 is returned and the message is written back. With none passed,
         ' exceptions propagate to the caller.
         If ErrorMessage Is Nothing Then
-            ExecuteSQL = cmd.ExecuteNonQuery()
+            Try
+                ExecuteSQL = cmd.ExecuteNonQuery()
+            Catch
+                If NewConnection Then Cnn.Close()
+                Throw
+            End Try
         Else
             Try
                 ExecuteSQL = cmd.ExecuteNonQuery()
