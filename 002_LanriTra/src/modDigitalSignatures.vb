@@ -22,6 +22,7 @@ Module modDigitalSignatures
                                    ByRef SaveFilePath As String, ByVal ApplySecurity As Boolean)
         'First add a Digital Signature to this Doc 
         GetSignatureInfo(CompanyNo)
+        Try
         If Len(Trim(mstrSignatureFile)) Then
             Dim cert1 As PdfCertificate = New PdfCertificate(mstrSignatureFile, mstrSignaturePassword)
             Dim sig1 As PdfSignature = New PdfSignature(doc, doc.Pages(0), cert1, "FMA Signature")
@@ -47,7 +48,9 @@ Module modDigitalSignatures
             doc.Save(SaveFilePath)
             doc.Close()
         End If
+        Finally
         RemoveSignatureFile()
+        End Try
     End Sub
 
 
@@ -69,6 +72,7 @@ Module modDigitalSignatures
         End If
 
         'Create Objects 
+        Try
         objDocument = CreateObject("CutePDF.Document")
         Call objDocument.Initialize("CUTEPDF-LICENSE-KEY")
         objSignature = CreateObject("CutePDF.Signature")
@@ -103,9 +107,14 @@ Module modDigitalSignatures
             objDocument.saveFile(PDFFile)
             If blnDoSignature Then
                 'Clean up the file created 
-                Kill(mstrSignatureFile)
+                RemoveSignatureFile()
             End If
+        Else
+            Return False
         End If
+        Finally
+            RemoveSignatureFile()
+        End Try
         Return True
 
     End Function
@@ -131,7 +140,9 @@ Module modDigitalSignatures
         End Try
 
         If objData.Count Then
-            mstrSignatureFile = (GetFilenameWithoutExtension(IO.Path.GetTempFileName)) & ".pfx"
+            Dim strTempFile As String = IO.Path.GetTempFileName
+            mstrSignatureFile = (GetFilenameWithoutExtension(strTempFile)) & ".pfx"
+            File.Delete(strTempFile)
             bytContractInfo = objData.Table.Rows(0)(0)
             File.WriteAllBytes(mstrSignatureFile, bytContractInfo)
 
