@@ -250,6 +250,7 @@ Module modExcel
 			If MoreThanMaxRows Then
 				' Only these OpenXml saves have control characters stripped from string cells
 				' first; the stripping writes back into the grid itself.
+				System.IO.File.Delete(strDiskFiles(i))
 				strDiskFiles(i) &= ".xlsx"
 
 				With fg(i)
@@ -503,15 +504,25 @@ Module modExcel
 			If SubtotalsOnly = True Or IncSubtotals = False Then
 				' SubtotalsOnly keeps only node rows, and IncSubtotals False removes them;
 				' SubtotalsOnly takes precedence when both are set.
+				Dim RowsRemoved As Integer = 0
+				If IncShadedRows And Not IncIndents Then
+					For r = fg1.Rows.Fixed To fg1.Rows.Count - 1
+						If fg1.Rows(r).IsNode AndAlso fg1.Rows(r).Node.Collapsed Then RowsRemoved += 1
+					Next
+				End If
 				For r = fg1.Rows.Count - 1 To fg1.Rows.Fixed Step -1
+					If (IncShadedRows And Not IncIndents) AndAlso fg1.Rows(r).IsNode AndAlso fg1.Rows(r).Node.Collapsed Then
+						RowsRemoved -= 1
+						Continue For
+					End If
 					'Look for any node rows
 					If SubtotalsOnly = True Then
 						If Not fg1.Rows(r).IsNode Then
-							objSheet.Rows(r + 1).Delete()
+							objSheet.Rows(r + 1 - RowsRemoved).Delete()
 						End If
 					ElseIf IncSubtotals = False Then
 						If fg1.Rows(r).IsNode Then
-							objSheet.Rows(r + 1).Delete()
+							objSheet.Rows(r + 1 - RowsRemoved).Delete()
 						End If
 					End If
 				Next
@@ -607,12 +618,16 @@ Module modExcel
 			' Save the workbook with the specified filename.
 
 			If ProtectWorkbook Then
-				objSheet.Protect()
+				For i = 1 To objApp.ActiveWorkbook.Sheets.Count
+					objApp.ActiveWorkbook.Sheets(i).Protect()
+				Next i
+				objApp.ActiveWorkbook.Protect()
 			End If
 
 			' An existing target file is deleted first; if that fails, the error is shown and
 			' neither the save nor the display of Excel happens.
 			If Dir(Filename) <> "" Then
+				Err.Clear()
 				Kill(Filename)
 				If Err.Number <> 0 Then
 					MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, My.Application.Info.Title)
@@ -649,7 +664,9 @@ Module modExcel
 			releaseObject(objCell)
 			releaseObject(objSheet)
 			releaseObject(objBook)
-			releaseObject(objApp)
+			If Not ExcelObjectRequired Then
+				releaseObject(objApp)
+			End If
 			Application.DoEvents()
 		End If
 
