@@ -100,7 +100,7 @@ Module modFMA
 
         With GetView(strSelect, False)
             Dim dtbl As DataTable = .ToTable
-            If dtbl.Rows.Count = 1 Then
+            If dtbl IsNot Nothing AndAlso dtbl.Rows.Count = 1 Then
                 ' Ordinals 1 to 3 skip the constant Record_Exists column at ordinal 0.
                 LatestNoteDate = dtbl.Rows(0)(1)
                 LatestNoteAuth = dtbl.Rows(0)(2)
