@@ -183,17 +183,20 @@ Module modFMAPDF
 
 	''' <summary>
 	''' Makes the same exchange as the last step of OpenPDF, but any exception propagates to the
-	''' caller and Quit is then not reached. Returns whatever the component replies.
+	''' caller after Quit is called. Returns whatever the component replies.
 	''' </summary>
 	Public Function GetPDFFromFMA(ByVal Params As String) As String
 		'   Purpose : Returns a PDF from FMA as a File Path
 
 		Dim FMAInterface As Object
 		FMAInterface = CreateObject("FMAInvGen.FMAClient_Interface")
-		FMAInterface.Initialise(gApp)
-		Params = FMAInterface.Communicate(True, Params)
-		FMAInterface.Quit()
-		FMAInterface = Nothing
+		Try
+			FMAInterface.Initialise(gApp)
+			Params = FMAInterface.Communicate(True, Params)
+		Finally
+			FMAInterface.Quit()
+			FMAInterface = Nothing
+		End Try
 		Return Params
 
 	End Function
