@@ -67,6 +67,10 @@ Module modFMASalesInvCachedData
             FMAFixedAssetLedgers(True)
         End If
 
+        If Not mdvFMAHomeCompany Is Nothing Then
+            FMAHomeCompany(True)
+        End If
+
         If Not mdvFMACurrenciesDD Is Nothing Then
             FMACurrenciesDD(True)
         End If
@@ -77,10 +81,6 @@ Module modFMASalesInvCachedData
 
         If Not mdvFMAExchangeRates Is Nothing Then
             FMAExchangeRates(True)
-        End If
-
-        If Not mdvFMAHomeCompany Is Nothing Then
-            FMAHomeCompany(True)
         End If
 
         If Not mdvFMANominalNames Is Nothing Then
