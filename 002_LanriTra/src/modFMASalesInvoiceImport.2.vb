@@ -19,9 +19,9 @@ Partial Module modFMASalesInvoiceImport
                 VoucherTypeDescription = LGS("litInvoiceUpper", "INVOICE")
 
             Case "CD"
-                VoucherTypeDescription = LGS("litDebitNoteUpper", "CREDIT NOTE")
+                VoucherTypeDescription = LGS("litCreditNoteUpper", "CREDIT NOTE")
             Case "IC"
-                VoucherTypeDescription = LGS("litCreditNoteUpper", "DEBIT NOTE")
+                VoucherTypeDescription = LGS("litDebitNoteUpper", "DEBIT NOTE")
             Case "CC"
                 VoucherTypeDescription = LGS("litInvoiceUpper", "INVOICE")
         End Select
