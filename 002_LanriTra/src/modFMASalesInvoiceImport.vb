@@ -660,7 +660,7 @@ Partial Module modFMASalesInvoiceImport
 
                                                             If blnCurrencySpecified Then
                                                                 .Rows(.Rows.Count - 1).Item("NET_AMOUNT_ACT") = DBValueCorrection(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL"))
-                                                                If CNullDec(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_VAT_ACTUAL")) > 0 Then
+                                                                If CNullDec(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_VAT_ACTUAL")) <> 0 Then
                                                                     .Rows(.Rows.Count - 1).Item("VAT_ACTUAL") = DBValueCorrection(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_VAT_ACTUAL"))
                                                                 Else
                                                                     .Rows(.Rows.Count - 1).Item("VAT_ACTUAL") = DBValueCorrection(LineVat.LineVAT(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL"), dvPostingLines.Table.Rows(lngPostingLineCounter).Item("VAT_RATE"), False))
@@ -782,7 +782,7 @@ Partial Module modFMASalesInvoiceImport
                                                                         .Rows(0).Item("START_BOOK_DATE") = Format(dvRevenue.Table.Rows(0).Item("START_DATE"), "yyyyMMdd")
                                                                         .Rows(0).Item("NEXT_BOOK_DATE") = .Rows(0).Item("START_BOOK_DATE")
                                                                         'field width 2 right
-                                                                        .Rows(0).Item("DAY_OF_PERIOD") = Format(CInt(dvRevenue.Table.Rows(0).Item("DAY_OF_PERIOD")), "00")
+                                                                        .Rows(0).Item("DAY_OF_PERIOD") = If(IsNumericTJ(dvRevenue.Table.Rows(0).Item("DAY_OF_PERIOD")), Format(CInt(dvRevenue.Table.Rows(0).Item("DAY_OF_PERIOD")), "00"), "99")
                                                                         .Rows(0).Item("FREQUENCY_DAYS") = "00"
                                                                         'field width 2 right
                                                                         .Rows(0).Item("OCCURRENCES") = Format(CInt(dvRevenue.Table.Rows(0).Item("OCCURRENCES")), "00")
@@ -953,6 +953,9 @@ Partial Module modFMASalesInvoiceImport
                                                     If (strEmailAddress.Length = 0 Or OnlyPrintInvoices) And Not InvoicingDoNotGenerateDocs Then
                                                         blnIsPrintDelivery = True
                                                         If strActualPrinter.Length = 0 Then
+                                                            If PrintDialog Is Nothing Then
+                                                                PrintDialog = New System.Windows.Forms.PrintDialog()
+                                                            End If
                                                             If PrintDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                                                                 strActualPrinter = PrintDialog.PrinterSettings.PrinterName
                                                                 Dim intPaperSourceKind As Integer = PrintDialog.PrinterSettings.DefaultPageSettings.PaperSource.RawKind
