@@ -900,7 +900,7 @@ Module modFennofen
                                     If IsDate(dt.Rows(0)(sField)) Then
                                         .Value = CDate(dt.Rows(0)(sField))
                                     Else
-                                        If .Value Is Nothing Then .Value = DBNull.Value
+                                        .Value = DBNull.Value
                                     End If
                                 Else
                                     .Value = DBNull.Value
@@ -1014,7 +1014,7 @@ Module modFennofen
                     End If
                     iStep = 7
                     If ColName.Length > 0 And ColName = sField Then Return bChanged
-                    If bChanged Then Return True
+                    If bChanged AndAlso ColName.Length = 0 Then Return True
 
                 End If
 
