@@ -208,11 +208,13 @@ Module modFormatting
     End Function
 
     ''' <summary>
-    ''' This format is also built once from the first company passed. Its defaults are a "." decimal
+    ''' This format is built once and rebuilt when the company's decimal point type changes. Its defaults are a "." decimal
     ''' and a "," group, two currency digits, no symbol and a trailing minus for numbers.
     ''' </summary>
     Public Function GetFMADocsNumberFormat(ByVal FMACompany As String) As NumberFormatInfo
-        If mGetFMADocNumberFormat Is Nothing Then
+        Dim iDecimalPointType As Integer = GetFMADecimalPointType(FMACompany)
+        If mGetFMADocNumberFormat Is Nothing OrElse iDecimalPointType <> miT90_DecimalPointType Then
+            miT90_DecimalPointType = iDecimalPointType
 
             mGetFMADocNumberFormat = CType(System.Windows.Forms.Application.CurrentCulture.NumberFormat.Clone, NumberFormatInfo)
             With mGetFMADocNumberFormat
@@ -229,7 +231,7 @@ Module modFormatting
                 ' and type 3 uses "," with a space group. With type 1 and three-digit grouping,
                 ' -1234.5 as currency reads "-1.234,50". Any other type, including 0, keeps the
                 ' defaults.
-                Select Case GetFMADecimalPointType(FMACompany)
+                Select Case iDecimalPointType
                     Case 1
                         .CurrencyDecimalSeparator = ","
                         .CurrencyGroupSeparator = "."
