@@ -71,7 +71,9 @@ Module modStringManipulation
             ' separator: "Smith:High St" with box 12 gives "Smith:P.O. BOX 12:High St". With no
             ' separator at all, the box comes first: "P.O. BOX 12:Smith".
             If Len(Trim(CStr(POBox))) <> 0 And POBox <> "000000" Then
-                sInput = Left(sInput, InStr(1, sInput, Separator)) & "P.O. BOX " & Format$(POBox, "######") & Separator & Mid(sInput, InStr(1, sInput, Separator) + iSeplen)
+                Dim iSepPos As Integer = InStr(1, sInput, Separator)
+                If iSepPos = 0 Then iSepPos = 1 - iSeplen
+                sInput = Left(sInput, iSepPos + iSeplen - 1) & "P.O. BOX " & Format$(POBox, "######") & Separator & Mid(sInput, iSepPos + iSeplen)
             End If
         End If
 
@@ -151,8 +153,8 @@ Module modStringManipulation
     Function EncodedNameAddress(ByVal NameAddress As String) As String
         Dim lPos As Int64
         lPos = Len(NameAddress)
-        Do Until lPos <= 0
-            If Mid$(NameAddress, lPos, 2) <> vbCrLf Then
+        Do Until lPos <= 1
+            If Mid$(NameAddress, lPos - 1, 2) <> vbCrLf Then
                 Exit Do
             End If
             lPos = lPos - 2
