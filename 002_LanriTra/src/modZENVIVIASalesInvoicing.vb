@@ -426,14 +426,15 @@ Module modFMASalesInvoicing
         Dim strSQLStatement As String
         Dim dv As DataView
         If mstrHomeCountry Is Nothing Then
-            ' From here on, a runtime error skips to the next statement instead of raising.
-            On Error Resume Next
             strSQLStatement = "SELECT E.Country, " & _
                                 "NVL((Select Substr(Masas_Data,1,20) From EUROBS.MASAS Where MASAS_REC_NUMBER = '50' " & _
                                     "and EUROBS.MASAS.G01_DBKEY = E.G01_DBKEY),'') AS VAT_Reg_No " & _
                                 "From EUROBS.ESPG01 E Where E.G01_DBKey = '" & SQLQuote(ZENVIVIACompany) & "000000000'"
             dv = GetView(SQLSpecificDB(strSQLStatement), False)
-            mstrHomeCountry = dv.Item(0)("VAT_Reg_No").ToString.Substring(15, 2)
+            Dim strVAT As String = dv.Item(0)("VAT_Reg_No").ToString
+            If strVAT.Length >= 17 Then
+                mstrHomeCountry = strVAT.Substring(15, 2)
+            End If
             If VB.Len(VB.Trim(mstrHomeCountry)) = 0 Then
                 mstrHomeCountry = dv.Item(0)("Country").ToString
             End If
