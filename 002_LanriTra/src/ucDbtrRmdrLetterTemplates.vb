@@ -182,6 +182,9 @@ Public Class ucDbtrRmdrLetterTemplates
       If lngPreviewStatus > 0 Then
         Me.ParentForm.CancelButton = dspPreview.btnClose
         dspPreview.Visible = True
+      Else
+        btnPreview.Enabled = True
+        Me.ParentForm.AcceptButton = btnPreview
       End If
 
       Me.Cursor = Cursors.Default
@@ -520,16 +523,19 @@ ErrorHandler:
     ' transaction, so both commands that Update may use get it.
     mDataAdapter.UpdateCommand.Transaction = mdbTrans
     mDataAdapter.InsertCommand.Transaction = mdbTrans
+    Dim intLetterId As Integer = mLetterId
     Try
       ' Raises RowUpdating for each changed row, which sets the key and user parameters before the
       ' command runs.
       mDataAdapter.Update(dsReminderLetters.Tables(0))
     Catch ex As Exception
-      ' The failure is only traced and no message is shown here; the row keeps its pending changes
+      ' The failure is traced and shown to the user; the row keeps its pending changes
       ' so the user can try again.
       mdbTrans.Rollback()
       mCnn.Close()
+      mLetterId = intLetterId
       gTrace.TraceException(ex)
+      MsgBoxTJ(ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
       Return False
     End Try
 
@@ -952,6 +958,8 @@ ErrorHandler:
       If Not msg = Nothing Then
         Return MyBase.ProcessCmdKey(msg, keyData)
       End If
+    Else
+      Return True
     End If
   End Function
 
