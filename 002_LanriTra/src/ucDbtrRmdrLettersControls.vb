@@ -452,8 +452,8 @@ Button1_Exit:
                     Else
                         ' Both deletes run on their own connection inside one transaction:
                         ' selections first, then the letter, both filtered by FMACompany. Any
-                        ' exception rolls both back with no message, and the grid is refreshed
-                        ' either way.
+                        ' exception rolls both back and is shown to the user, and the grid is
+                        ' refreshed either way.
                         cnn = New OleDb.OleDbConnection(ConnectionString)
                         cnn.Open()
                         trans = cnn.BeginTransaction
@@ -463,6 +463,8 @@ Button1_Exit:
                             trans.Commit()
                         Catch ex As Exception
                             trans.Rollback()
+                            MsgBoxTJ("An Error Occurred whilst deleting the Template." & vbNewLine & vbNewLine & ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", Err.Number, Err.Description)
+                            gTrace.TraceException(ex)
                         End Try
                         cnn.Close()
                         RefreshLetters()
