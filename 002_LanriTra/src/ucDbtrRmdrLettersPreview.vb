@@ -197,7 +197,7 @@ Public Class ucDbtrRmdrLettersPreview
     ''' Renders whatever Preview last generated, so Preview must have returned 1 first.
     ''' </summary>
     Private Sub btnPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPDF.Click
-        Dim sf As New SaveFileDialog
+        Using sf As New SaveFileDialog
         Dim strPDFPath As String
         Dim strFilePath As String
 
@@ -214,7 +214,7 @@ Public Class ucDbtrRmdrLettersPreview
             ' The suggested name depends on whether an Account was set: the template name if not,
             ' the dotted account if so.
             If mstrAccount Is Nothing Then
-                .FileName = LGS("litReminderLetter", "Reminder Letter") & " " & LGS("litTemplate", "Template") & " - " & CNullStr(GetField("SELECT LETTER_NAME FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '" & SqlText(FMACompany) & "' AND LETTER_ID = " & LetterId, False)).Trim
+                .FileName = LGS("litReminderLetter", "Reminder Letter") & " " & LGS("litTemplate", "Template") & " - " & CNullStr(GetField("SELECT LETTER_NAME FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '" & SqlText(LetterCo) & "' AND LETTER_ID = " & LetterId, False)).Trim
             Else
                 .FileName = LGS("litReminderLetter", "Reminder Letter") & "-" & LGS("litAccount", "Account") & " " & mstrAccount.Substring(0, 1) & "." & mstrAccount.Substring(1)
             End If
@@ -243,6 +243,7 @@ Public Class ucDbtrRmdrLettersPreview
                 RaiseEvent UserClose(False)
             End If
         End With
+        End Using
 
     End Sub
 
