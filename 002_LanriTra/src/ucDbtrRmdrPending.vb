@@ -187,6 +187,7 @@ ErrorHandler:
     Dim lngError As Integer = Err.Number
     Dim strError As String = Err.Description
     RaiseEvent StatusInfo("", Nothing)
+    fgData.Redraw = True
     ' Shows the error, returns focus to the grid and restores the default cursor.
     MsgBoxTJ(LGS("msgErrorSearching", "An error occurred while searching.") & vbCrLf & vbCrLf & Me.Text & " - " & strError, MessageBoxButtons.OK, MessageBoxIcon.Warning)
     AutoSetFocus()
