@@ -280,11 +280,11 @@ EnableButton:
         If mstrSelectedAccount.Length > 0 Then
             fgData.Row = fgData.FindRow(mstrSelectedAccount, 0, fgData.Cols("ACCOUNT_NUMBER").Index, False, True, True)
         End If
-        ' Preview is enabled only when the top visible row has a non-null ITEMS count above zero
+        ' Preview is enabled only when the selected row has a non-null ITEMS count above zero
         ' and the selection carries the "Include" style.
-        btnPreviewLetters.Enabled = Not IsDBNull(fgData.Item(fgData.TopRow, fgData.Cols("ITEMS").Index)) AndAlso
+        btnPreviewLetters.Enabled = Not IsDBNull(fgData.Item(fgData.Row, fgData.Cols("ITEMS").Index)) AndAlso
                                    fgData.Selection.Style.Name = "Include" AndAlso
-                                   fgData.Item(fgData.TopRow, fgData.Cols("ITEMS").Index) > 0
+                                   fgData.Item(fgData.Row, fgData.Cols("ITEMS").Index) > 0
     End Sub
     ''' <summary>
     ''' Attached only to template previews; when one closes, the letter grid is refreshed with True
@@ -515,7 +515,7 @@ EnableButton:
                     ' The selected value is saved before RowFilter changes, because changing the
                     ' filter can drop the selection; it is reapplied afterwards.
                     Dim strSelectedValue As String = ""
-                    If cbo.SelectedIndex > -1 Then
+                    If cbo.SelectedIndex > -1 AndAlso Not IsDBNull(cbo.SelectedValue) Then
                         strSelectedValue = CStr(cbo.SelectedValue)
                     End If
                     mblnFilteringDropDowns = True
