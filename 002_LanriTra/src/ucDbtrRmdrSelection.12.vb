@@ -132,13 +132,13 @@ Partial Public Class ucDbtrRmdrSelection
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
 
-        ' When the help call returns True, this method returns False without calling the base
+        ' When the help call returns True, this method returns True without calling the base
         ' handler. Otherwise the base result is returned.
         If Not hlpREMINDER.ProcessCmdKeyForHelp(keyData, Me.ParentForm, "", "", gApp.FMADevMode) Then
             Return MyBase.ProcessCmdKey(msg, keyData)
         End If
 
-        Return False
+        Return True
 
     End Function
 
