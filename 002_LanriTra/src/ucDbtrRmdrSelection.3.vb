@@ -382,10 +382,10 @@ Partial Public Class ucDbtrRmdrSelection
     ''' <summary>
     ''' Reads the template's reminder number: 0 gives DBNull (left blank), 1 gives two spaces, and
     ''' larger values give the previous number as two digits, e.g. 3 gives "02" and 12 gives "11".
-    ''' The lookup uses FMACompany, not the source company RefreshLetters may read from.
+    ''' The lookup uses the same source company RefreshLetters reads the templates from.
     ''' </summary>
     Private Function PreviousReminderDefault() As Object
-        Dim intReminderNumber As Integer = CInt(CNullLng(GetField("SELECT REMINDER_NUMBER_COLUMN FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '" & FMACompany & "' AND LETTER_ID = " & mintLetterId)))
+        Dim intReminderNumber As Integer = CInt(CNullLng(GetField("SELECT REMINDER_NUMBER_COLUMN FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '" & LetterSourceCompany() & "' AND LETTER_ID = " & mintLetterId)))
         If intReminderNumber = 0 Then
             Return DBNull.Value
         ElseIf intReminderNumber = 1 Then
@@ -393,6 +393,13 @@ Partial Public Class ucDbtrRmdrSelection
         Else
             Return (intReminderNumber - 1).ToString("00") 'display what was produced last as previous reminder
         End If
+    End Function
+
+    '   Company the letter templates are read from, as in RefreshLetters
+    Private Function LetterSourceCompany() As String
+        Dim strDataSource As String = FMACompany
+        If GetField(SQLSpecificDB("SELECT count(PAR_DATA) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'")) > 0 Then strDataSource = GetField(SQLSpecificDB("SELECT SUBSTR(PAR_DATA,1,3) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'"))
+        Return strDataSource
     End Function
 
     '   Routine used when leaving the screen or creating a new search
@@ -434,13 +441,13 @@ Partial Public Class ucDbtrRmdrSelection
 
     ''' <summary>
     ''' Stamps the current user and the database clock on the chosen letter; SYSDATE becomes
-    ''' GETDATE() on SQL Server. The row is matched by LetterId and FMACompany.
+    ''' GETDATE() on SQL Server. The row is matched by LetterId and the letter source company.
     ''' </summary>
     Private Sub UpdateSelectedByAt()
         Dim strSQL As String
         strSQL = "UPDATE EUROBS.REMINDER_LETTERS SET SELECTED_BY = '" & gApp.CurrentFMAUser.UserID & _
             "', SELECTED_AT = SYSDATE WHERE LETTER_ID = " & LetterId & _
-            " AND COMPANY = '" & FMACompany & "'"
+            " AND COMPANY = '" & LetterSourceCompany() & "'"
         If DBIsSQLServer() Then strSQL = strSQL.Replace("SYSDATE", "GETDATE()")
         ExecuteSQL(strSQL)
     End Sub
@@ -452,7 +459,7 @@ Partial Public Class ucDbtrRmdrSelection
         Dim strSQL As String
         strSQL = "UPDATE EUROBS.REMINDER_LETTERS SET PRODUCED_BY = '" & gApp.CurrentFMAUser.UserID & _
             "', PRODUCED_AT = SYSDATE WHERE LETTER_ID = " & LetterId & _
-            " AND COMPANY = '" & FMACompany & "'"
+            " AND COMPANY = '" & LetterSourceCompany() & "'"
         If DBIsSQLServer() Then strSQL = strSQL.Replace("SYSDATE", "GETDATE()")
         ExecuteSQL(strSQL)
     End Sub
