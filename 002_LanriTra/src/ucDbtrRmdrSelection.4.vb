@@ -204,13 +204,13 @@ Partial Public Class ucDbtrRmdrSelection
                 'Alternate shading...
                 Dim stylAlt As CellStyle
                 ' Shading is applied to column 0 only, every second row from the first data row.
-                ' With one fixed row and six rows, the loop stops at 4, so rows 1 and 3 are
+                ' With one fixed row and six rows, the loop stops at 5, so rows 1, 3 and 5 are
                 ' shaded.
                 If .Rows.Count > .Rows.Fixed Then
                     stylAlt = .Styles.Add("altFrozen")
                     stylAlt.BackColor = Color.FromArgb(213, 255, 200)
                     Dim i As Integer
-                    For i = .Rows.Fixed To .Rows.Count - 2 Step 2
+                    For i = .Rows.Fixed To .Rows.Count - 1 Step 2
                         .SetCellStyle(i, 0, stylAlt)
                     Next
 
@@ -278,8 +278,8 @@ Partial Public Class ucDbtrRmdrSelection
 
         Exit Sub
 
-' Only the select and abort buttons, focus and cursor are restored here. The panels, radio buttons
-' and grid redraw keep the state set at the start, and the status text is cleared.
+' Only the select and abort buttons, radio buttons, grid redraw, focus and cursor are restored here.
+' The panels keep the state set at the start, and the status text is cleared.
 RefreshData_Error:
         Dim lngErrNumber As Integer = 0
         Dim strErr As String = ""
@@ -293,6 +293,9 @@ RefreshData_Error:
 
         btnSelectItems.Enabled = True
         btnAbort.Enabled = True
+        rbtnZENVIVIASearch.Enabled = True
+        rbtnSearchNow.Enabled = True
+        fgData.Redraw = True
         AutoSetFocus()
         Me.Cursor = Cursors.Default
 
