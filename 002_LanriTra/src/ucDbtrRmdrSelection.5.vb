@@ -68,11 +68,13 @@ Partial Public Class ucDbtrRmdrSelection
                     ' row being handled once.
                     .Rows(intRow).Selected = False
 
-                    ' Exclude zeroes both totals. Whichever column the grid is sorted on is
-                    ' written last.
+                    ' Exclude zeroes both totals of rows whose flag it toggled. Whichever column
+                    ' the grid is sorted on is written last.
                     If sender.name = "btnExclude" Then
                         ' EXCLUDE selected transactions - clear totals to zero
-                        If fgData.SortColumn IsNot Nothing AndAlso fgData.SortColumn.Name.Equals("TOTAL") Then
+                        If .Rows(intRow)("ACCOUNT_EXCLUDED") >= 2 Then
+                            ' Flag 2 or more was not updated, so its totals stay as they are.
+                        ElseIf fgData.SortColumn IsNot Nothing AndAlso fgData.SortColumn.Name.Equals("TOTAL") Then
                             ' Sorted on TOTAL, so ITEMS is set first and the sort column TOTAL
                             ' last.
                             .Rows(intRow)("ITEMS") = 0
