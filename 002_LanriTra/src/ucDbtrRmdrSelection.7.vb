@@ -235,6 +235,7 @@ Partial Public Class ucDbtrRmdrSelection
       Exit Function
     End If
 
+    value = strTempAccount
     strSQL = ""
     ' The display form used in messages, for example 1234567 becomes 1.234567.
     strAccount = Mid(value, 1, 1) & "." & Mid(value, 2, 6)
@@ -278,7 +279,7 @@ Partial Public Class ucDbtrRmdrSelection
         End If
 
 AddAccount:
-        ' The saved untrimmed value is passed on, so it must be the same 7 characters that were
+        ' The trimmed value is passed on, so it is the same 7 characters that were
         ' checked above.
         UpdateAccounts(value, True)
 
