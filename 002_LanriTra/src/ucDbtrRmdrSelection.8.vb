@@ -495,7 +495,7 @@ Partial Public Class ucDbtrRmdrSelection
                                         "ELSE (g04.OPEN_AMOUNT_CURR/" & FMACurrencyDivider(FMACompany) & ") " &
                               "END AMOUNT_CURR, " &
                               "CASE g04.REM_SELECT " &
-                                   "WHEN 'Y' THEN  (g04.OPEN_AMOUNT_CURR/" & FMACurrencyDivider(FMACompany) & ") " &
+                                   "WHEN 'Y' THEN  CASE g04.CURRENCY_CODE WHEN '00' THEN (g04.OPEN_AMOUNT/" & FMACurrencyDivider(FMACompany) & ") ELSE (g04.OPEN_AMOUNT_CURR/" & FMACurrencyDivider(FMACompany) & ") END " &
                                    "ELSE 0 " &
                               "END AS AMOUNT_SELECTED_CURR,"
         Else
@@ -509,7 +509,7 @@ Partial Public Class ucDbtrRmdrSelection
                                         "ELSE (CAST(g04.OPEN_AMOUNT_CURR AS DECIMAL)/" & FMACurrencyDivider(FMACompany) & ") " &
                               "END AMOUNT_CURR, " &
                               "CASE g04.REM_SELECT " &
-                                   "WHEN 'Y' THEN  (CAST(g04.OPEN_AMOUNT_CURR AS DECIMAL)/" & FMACurrencyDivider(FMACompany) & ") " &
+                                   "WHEN 'Y' THEN  CASE g04.CURRENCY_CODE WHEN '00' THEN (CAST(g04.OPEN_AMOUNT AS DECIMAL)/" & FMACurrencyDivider(FMACompany) & ") ELSE (CAST(g04.OPEN_AMOUNT_CURR AS DECIMAL)/" & FMACurrencyDivider(FMACompany) & ") END " &
                                    "ELSE 0 " &
                               "END AS AMOUNT_SELECTED_CURR,"
         End If
