@@ -8,10 +8,10 @@ Partial Public Class ucDbtrRmdrSelection
   Private Function BuildSQL(ByVal SQL_G04 As String) As String
     Dim strSQL As String
 
-    ' On HOST_HPUX, day counts are the absolute date difference; otherwise DATEDIFF counts days
+    ' On HOST_HPUX, day counts are the signed date difference; otherwise DATEDIFF counts days
     ' from the stored date up to now.
     If gApp.HostType = modAppPublic.HostTypes.HOST_HPUX Then
-      SQL_G04 = "SELECT g04.*, ABS(SYSDATE - DUE_DATE) OVERDUE_DAYS, ABS(SYSDATE - REMINDER_DATE) REMINDER_DAYS" & " FROM (" & SQL_G04 & ") g04"
+      SQL_G04 = "SELECT g04.*, (SYSDATE - DUE_DATE) OVERDUE_DAYS, (SYSDATE - REMINDER_DATE) REMINDER_DAYS" & " FROM (" & SQL_G04 & ") g04"
     Else
       SQL_G04 = "SELECT g04.*, DATEDIFF(D,DUE_DATE,GetDate()) OVERDUE_DAYS, DATEDIFF(D,REMINDER_DATE,GetDate()) REMINDER_DAYS" & " FROM (" & SQL_G04 & ") g04"
     End If
