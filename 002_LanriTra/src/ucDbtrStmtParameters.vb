@@ -88,7 +88,7 @@ Public Class ucDbtrStmtParameters
     ''' </summary>
     Friend Sub DefaultCancelButton(ByVal sender As Object, ByVal e As System.EventArgs)
         If dspPreview.Visible Then
-            dspPreview.Visible = False
+            dspPreview_UserClose(True)
         Else
             btnCancel_Click(sender, e)
         End If
