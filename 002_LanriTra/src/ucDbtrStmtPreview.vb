@@ -437,6 +437,8 @@ Public Class ucDbtrStmtPreview
             ' not shown at all.
             If pdStatementsPrint.ShowDialog <> Windows.Forms.DialogResult.OK Then
                 mdvAccounts.RowFilter = ""
+                tspbDocumentProgress.Visible = False
+                tsslblProgress.Visible = False
                 btnOK.Enabled = True
                 btnClose.Enabled = True
                 Me.Cursor = Cursors.Default
@@ -532,12 +534,14 @@ Public Class ucDbtrStmtPreview
             ' Save the prints of the statements as PDF files
             ' -------------------------------------------------------------------------
             lngUpperBound = mdvAccounts.Count - 1
+            Try
             ' Each emailable account gets its own PDF and message; progress continues from the
             ' printed count, for example 10/100 then 11/100.
             For ndxAccount = 0 To lngUpperBound
                 ' GetTempFileName creates an empty uniquely named file. The export overwrites it,
                 ' and it is deleted once the email call returns.
                 Dim strOutputFile As String = System.IO.Path.GetTempFileName
+                Try
                 gstrAttachFilePath = strOutputFile
                 ReportEnhancer.GenerateReport(c1rStatements, clsReportEnhancer.DocRenderMode.drmShowPDF, FMACompany, "ACC_NO = '" & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString & "'", True)
 
@@ -577,16 +581,24 @@ Public Class ucDbtrStmtPreview
                 End If
 
 
-                ' The temporary file is removed right after the send call for each account.
+                Finally
+                ' The temporary file is removed after each account, even when a step fails.
                 System.IO.File.Delete(strOutputFile)
+                End Try
                 datEnd = Now
             Next
-
+            Finally
             c1rStatements.Dispose()
 
             myCI = Thread.CurrentThread.CurrentCulture
             SetUICultureFormat(myCI, FMACompany)
             Thread.CurrentThread.CurrentCulture = myCI
+            btnOK.Enabled = True
+            btnClose.Enabled = True
+            Me.Cursor = Cursors.Default
+            tspbDocumentProgress.Visible = False
+            tsslblProgress.Visible = False
+            End Try
         End If
         ' Controls, cursor and progress display are restored before the host is told the run
         ' completed.
@@ -619,6 +631,7 @@ Public Class ucDbtrStmtPreview
 
             ' Column 0 is ACCOUNT_NUMBER of the first account. For account 1234567 the suggested
             ' name is "Statement-Account 1.234567".
+            mdvAccounts.RowFilter = ""
             .FileName = LGS("litStatement", "Statement") & "-" & LGS("litAccount", "Account") & " " & mdvAccounts(0)(0).ToString.Substring(0, 1) & "." & mdvAccounts(0)(0).ToString.Substring(1)
             .AddExtension = True
             ' If the user selects cancel then abort the process.
