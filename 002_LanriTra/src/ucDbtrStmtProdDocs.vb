@@ -257,7 +257,7 @@ PROC_ERR:
                     If tjtxtAccountFromTextBox.Text.Replace(".", "").Trim.Length = 7 Then
                         ' Both accounts numbers are specified - check the correct order is given and swap if
                         ' not
-                        If CLng(tjtxtAccountFromTextBox.Text) > CLng(tjtxtAccountToTextBox.Text) Then
+                        If CLng(tjtxtAccountFromTextBox.Text.Replace(".", "").Trim) > CLng(tjtxtAccountToTextBox.Text.Replace(".", "").Trim) Then
                             tjtxtAccountFromTextBox.Focus()
                             If MsgBoxTJ(LGS("msgAccountFromMustBeLessThanTo", "The ""From"" Account number be less than the ""To"" Account number, do you want to swap the values?"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
                                 Return False
@@ -551,6 +551,8 @@ PROC_ERR:
             If msg <> Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
     End Function
 
