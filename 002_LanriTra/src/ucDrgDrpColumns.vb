@@ -347,7 +347,7 @@ Public Class ucDrgDrpColumns
                 Styles(1) = .Styles.Add("onRow")
                 With Styles(1)
                     .Border.Style = C1.Win.C1FlexGrid.BorderStyleEnum.Flat
-                    .Border.Direction = C1.Win.C1FlexGrid.BorderDirEnum.Vertical
+                    .Border.Direction = C1.Win.C1FlexGrid.BorderDirEnum.Horizontal
                     .Border.Color = SystemColors.Highlight
                     .Border.Width = 2
                 End With
