@@ -91,6 +91,10 @@ Public Class ucEventLogEnq
         btnExport.Enabled = False
         chkWeekStarting.Checked = True
         chkWeekEnding.Checked = True
+        c1deWeekStarting.Enabled = True
+        c1deWeekStarting.ReadOnly = False
+        c1deWeekEnding.Enabled = True
+        c1deWeekEnding.ReadOnly = False
         c1deWeekStarting.Value = Now()
         c1deWeekEnding.Value = Now()
         ' Must be False before the call below, otherwise PopulateAllFilterDropDowns(True) would
@@ -411,6 +415,7 @@ Public Class ucEventLogEnq
         Return True
 
 ErrTrap:
+        fgData.Redraw = True
         MsgBoxTJ("Unable to display list." & vbNewLine & vbNewLine &
                  Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Tag)
 
@@ -928,6 +933,8 @@ ErrTrap:
         ' Keys the help handler does not consume fall through to normal command-key processing.
         If Not hlpEVENTLOG.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) Then
             ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
+        Else
+            ProcessCmdKey = True
         End If
 
     End Function
