@@ -343,8 +343,8 @@ Public Class ucExpenseAccruals
             If Not .Rows.Count <= .Rows.Fixed Then
                 Dim cs As CellStyle = .Styles.Add("NewStyle12")
                 cs.BackColor = FMAGridAltColour(30)
-                For i = .Rows.Fixed + 1 To .Rows.Count - 1
-                    If .Item(i, 0).ToString <> .Item(i - 1, 0).ToString Or .Item(i, 1).ToString <> .Item(i - 1, 1).ToString Or .Item(i, 2).ToString <> .Item(i - 1, 2).ToString Then
+                For i = .Rows.Fixed To .Rows.Count - 1
+                    If i = .Rows.Fixed OrElse (.Item(i, 0).ToString <> .Item(i - 1, 0).ToString Or .Item(i, 1).ToString <> .Item(i - 1, 1).ToString Or .Item(i, 2).ToString <> .Item(i - 1, 2).ToString) Then
                         If blnAltColour Then blnAltColour = False Else blnAltColour = True
                     End If
                     If blnAltColour Then
@@ -374,6 +374,7 @@ Exit_Proc:
         Exit Function
 
 PROC_ERR:
+        fgData.Redraw = 1
         MsgBoxTJ("Unable to display list." & vbNewLine & vbNewLine & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Warning, CStr(Me.Tag), 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
         GoTo Exit_Proc
 
