@@ -269,7 +269,7 @@ Public Class ucFADataSets
                             .ColFormat = StrDup(.Length - .DecPls - 1, strFlexLenFormat) & "0"
                         End If
                         If Len(.ColFormat) > 3 Then
-                            .ColFormat = Strings.Left(.ColFormat, Len(.ColFormat) - 3) & "," & Mid(.ColFormat, Len(.ColFormat) - 3)
+                            .ColFormat = Strings.Left(.ColFormat, Len(.ColFormat) - 3) & "," & Mid(.ColFormat, Len(.ColFormat) - 2)
                         End If
                         If .DecPls > 0 Then
                             .ColFormat = .ColFormat & "." & StrDup(.DecPls, "0")
