@@ -432,7 +432,9 @@ Public Class ucFAFlexible
         ' text and lets GetValue and DataChanged read it back from Text.
         SQL = "SELECT ASSET_FLEX_DATA as CODE, ASSET_FLEX_DATA as NAME FROM (" & SQL & ") AD2L ORDER BY ASSET_FLEX_DATA"
         dvListData = GetView(SQLSpecificDB(SQL), True)
-        Call tjcboData(Index).LoadCombo(Company, "", dvListData.ToTable)
+        If Not dvListData Is Nothing Then
+            Call tjcboData(Index).LoadCombo(Company, "", dvListData.ToTable)
+        End If
 
     End Sub
 
