@@ -240,7 +240,7 @@ Partial Class ucFMAAccountMaster
         Me.c1tabData.Indent = 10
         Me.c1tabData.Location = New System.Drawing.Point(0, 240)
         Me.c1tabData.Name = "c1tabData"
-        Me.c1tabData.SelectedIndex = 2
+        Me.c1tabData.SelectedIndex = 0
         Me.c1tabData.Size = New System.Drawing.Size(1052, 308)
         Me.c1tabData.TabAreaBackColor = System.Drawing.Color.Transparent
         Me.c1tabData.TabIndex = 20
@@ -915,7 +915,7 @@ Partial Class ucFMAAccountMaster
         Me.tjcboTaxCountry_2.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
         Me.tjcboTaxCountry_2.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.tjcboTaxCountry_2.ComboType = LanriTra.ucTJCombo.ComboTypes.COMBO_TAX_COUNTRY
-        Me.tjcboTaxCountry_2.ComboUsage = LanriTra.ucTJCombo.ComboUsages.COMBO_RANGE_FILTER
+        Me.tjcboTaxCountry_2.ComboUsage = LanriTra.ucTJCombo.ComboUsages.COMBO_VALIDATION
         Me.tjcboTaxCountry_2.DataBinding = ""
         Me.tjcboTaxCountry_2.DelayValidation = False
         Me.tjcboTaxCountry_2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
