@@ -61,6 +61,8 @@ Partial Public Class ucFMAAccountMaster
 
             Else
 
+                btnDelete.Enabled = True
+
                 ' An inner exception whose Source is "TJ" is treated as a business rule failure:
                 ' only its message is shown. Any other exception is rethrown to the Catch below,
                 ' which shows the generic error together with the exception details.
