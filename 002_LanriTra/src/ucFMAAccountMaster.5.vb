@@ -164,7 +164,7 @@ Partial Public Class ucFMAAccountMaster
                     Return False
 
                 ElseIf .GetFMAValue("STATUS") = mStatus.Inactive Then
-                    If sFVals.Length = 0 Then
+                    If sFVals(2) Is Nothing Then
                         sFVals(2) = "WARNING - A-Code is inactive"
                     End If
                 End If
