@@ -397,6 +397,8 @@ Public Class ucFMAAdvancedExport
         ucUserSelectionList.c1FlexGrid.Redraw = True
         ucMasterList.c1FlexGrid.Redraw = True
 
+        ProfileOpened = True
+
     End Function
 
     ''' <summary>
@@ -470,7 +472,7 @@ Public Class ucFMAAdvancedExport
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         ' OK only if got anything selected, else just close
-        If ucUserSelectionList.c1FlexGrid.Rows.Count >= ucUserSelectionList.c1FlexGrid.Rows.Fixed Then      'Some Selection
+        If ucUserSelectionList.c1FlexGrid.Rows.Count > ucUserSelectionList.c1FlexGrid.Rows.Fixed Then      'Some Selection
             ' "1" is sent to FMA to report a selection. This branch does not raise FinishClose.
             gApp.SendDataToFMA("1")
         Else
