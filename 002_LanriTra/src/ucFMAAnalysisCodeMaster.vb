@@ -418,13 +418,15 @@ Public Class ucFMAAnalysisCodeMaster
 
     End Sub
     ''' <summary>
-    ''' Switches the header into amend mode. The title and status fields unlock only when Delete is
-    ''' enabled; the edit flag is set either way.
+    ''' Switches the header into amend mode. Nothing happens unless Delete is enabled, which
+    ''' means a code is loaded.
     ''' </summary>
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
 
-            ' This is set before anything else so that the tab strip is locked even if a later
+            If Not (btnDelete.Enabled) Then Exit Sub
+
+            ' This is set before the later steps so that the tab strip is locked even if a later
             ' step fails.
             mblnEditMode = True
 
@@ -524,6 +526,7 @@ Public Class ucFMAAnalysisCodeMaster
                 Me.Cursor = Cursors.Default
 
             Else
+                Me.btnDelete.Enabled = True
                 ' An inner exception whose Source is "TJ" is shown as a plain message; any other
                 ' error is rethrown to the generic handler below.
                 If Not mEx.InnerException Is Nothing AndAlso mEx.InnerException.Source = "TJ" Then
