@@ -339,8 +339,8 @@ Partial Public Class ucFMAAnalysisCodeTabs
 			End If
 
 			' SaveData returns its failure instead of throwing it. A failure whose inner
-			' exception's Source is "TJ" is shown as a plain message and dropped; anything else is
-			' rethrown to the Catch below.
+			' exception's Source is "TJ" is shown as a plain message and the save stops in edit
+			' mode; anything else is rethrown to the Catch below.
 			mEx = mClass.SaveData()
 
 			If Not mEx Is Nothing Then
@@ -348,6 +348,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
 					If mEx.InnerException.Source = "TJ" Then
 						MsgBoxTJ(mEx.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
 						mEx = Nothing
+						Exit Sub
 					End If
 				End If
 				If Not mEx Is Nothing Then Throw mEx
