@@ -71,7 +71,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                                         ' analysis code to match after trimming and
                                                         ' upper-casing, so " ab1 " matches "AB1". The same
                                                         ' code under a different account is allowed.
-                                                        If .Rows(R).Item("ACCOUNT_NO").ToString.Trim.ToUpper = _
+                                                        If Not IsDeleted(fgData(I), R) AndAlso .Rows(R).Item("ACCOUNT_NO").ToString.Trim.ToUpper = _
                                                            .Rows(iRow).Item("ACCOUNT_NO").ToString.Trim.ToUpper AndAlso .Rows(R).Item(iCol).ToString.Trim.ToUpper = _
                                                            .Rows(iRow).Item(iCol).ToString.Trim.ToUpper() Then
                                                             Msg = LGS("W51-ASSIGNED-ERROR-1", "This analysis code has already been assigned")
@@ -122,7 +122,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                                 If I = 2 Then
                                                     If iRow > .Rows.Fixed Then
                                                         For R As Integer = iRow - 1 To .Rows.Fixed Step -1
-                                                            If .Rows(R).Item(iCol).ToString.Trim.ToUpper = StrAllocTotals Then
+                                                            If Not IsDeleted(fgData(I), R) AndAlso .Rows(R).Item(iCol).ToString.Trim.ToUpper = StrAllocTotals Then
                                                                 Msg = LGS("W51-ASSIGNED-ERROR-3", "This cycle has already been assigned")
                                                                 Exit For
                                                             End If
@@ -132,11 +132,11 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                                         'need to check that the cycle has not been assigned on the other tab
                                                         With fgData(1)
                                                             ' Every row of grid 1 is scanned here, including its
-                                                            ' last row and deleted rows. The column index taken
+                                                            ' last row but not deleted rows. The column index taken
                                                             ' from grid 2 is reused, so both grids must keep
                                                             ' CYCLE at the same index.
                                                             For R As Integer = .Rows.Fixed To .Rows.Count - 1
-                                                                If .Rows(R).Item(iCol).ToString.Trim.ToUpper = StrAllocTotals Then
+                                                                If Not IsDeleted(fgData(1), R) AndAlso .Rows(R).Item(iCol).ToString.Trim.ToUpper = StrAllocTotals Then
                                                                     Msg = LGS("W51-ASSIGNED-ERROR-3", "This cycle has already been assigned")
                                                                     Exit For
                                                                 End If
@@ -200,9 +200,9 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                             End If
 
                                             If Msg.Length = 0 Then
-                                                iCol = fgData(I).Cols("ACCOUNT_IN").Index
+                                                iCol = fgData(I).Cols("ACCOUNT_OUT").Index
                                                 strTemp = fgData(I).Rows(0).Item(iCol) & "/" & fgData(I).Rows(1).Item(iCol)
-                                                ' This step tests ACCOUNT_IN against
+                                                ' This step tests ACCOUNT_OUT against
                                                 ' ACCOUNT_OUT_NAME and the nines value. A blank
                                                 ' account is allowed.
                                                 If (CNullStr(fgData(I).Rows(iRow).Item(iCol)).Length > 0) Then
@@ -217,8 +217,8 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                             If Msg.Length = 0 Then
                                                 iCol = fgData(I).Cols("ACCOUNT_IN").Index
                                                 strTemp = fgData(I).Rows(0).Item(iCol) & "/" & fgData(I).Rows(1).Item(iCol)
-                                                ' The same column is checked again, this time
-                                                ' requiring ACCOUNT_IN_NAME to be filled.
+                                                ' ACCOUNT_IN is checked the same way, against
+                                                ' ACCOUNT_IN_NAME and the nines value.
                                                 If CNullStr(fgData(I).Rows(iRow).Item(iCol)).Length > 0 Then
                                                     If CNullStr(fgData(I).Rows(iRow).Item("ACCOUNT_IN_NAME")).Length = 0 Then
                                                         Msg = LGS("msgFieldInvalid", "%1 Is invalid.", , strTemp)
@@ -233,7 +233,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                                 If iRow > fgData(I).Rows.Fixed Then
                                                     iCol = fgData(I).Cols("FROM_ACCOUNT").Index
                                                     For r As Integer = iRow - 1 To fgData(I).Rows.Fixed Step -1
-                                                        If fgData(I).Rows(r).Item("CYCLE").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("CYCLE").ToString.Trim.ToUpper _
+                                                        If Not IsDeleted(fgData(I), r) AndAlso fgData(I).Rows(r).Item("CYCLE").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("CYCLE").ToString.Trim.ToUpper _
                                                             AndAlso fgData(I).Rows(r).Item(iCol).ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item(iCol).ToString.Trim.ToUpper Then
                                                             Msg = LGS("W51-ASSIGNED-ERROR-2", "This account has already been assigned")
                                                             Exit For
@@ -281,7 +281,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                             ' above this row, is reported on the later row.
                                             If iRow > fgData(I).Rows.Fixed Then
                                                 For R As Integer = iRow - 1 To fgData(I).Rows.Fixed Step -1
-                                                    If fgData(I).Rows(R).Item("ANALYSIS_CODE").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("ANALYSIS_CODE").ToString.Trim.ToUpper Then
+                                                    If Not IsDeleted(fgData(I), R) AndAlso fgData(I).Rows(R).Item("ANALYSIS_CODE").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("ANALYSIS_CODE").ToString.Trim.ToUpper Then
                                                         Msg = LGS("W59-DUPLICATE-TO-CODE", "Reallocations to this analysis code already exist ")
                                                         fgData(I).Col = fgData(I).Cols("ANALYSIS_CODE").Index
                                                         Exit For
@@ -324,7 +324,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                                             ' unit is reported.
                                             If iRow > fgData(I).Rows.Fixed Then
                                                 For R As Integer = iRow - 1 To fgData(I).Rows.Fixed Step -1
-                                                    If fgData(I).Rows(R).Item("G03U_UNIT").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("G03U_UNIT").ToString.Trim.ToUpper Then
+                                                    If Not IsDeleted(fgData(I), R) AndAlso fgData(I).Rows(R).Item("G03U_UNIT").ToString.Trim.ToUpper = fgData(I).Rows(iRow).Item("G03U_UNIT").ToString.Trim.ToUpper Then
                                                         Msg = LGS("W51-ASSIGNED-ERROR-4", "This unit has already been assigned")
                                                         fgData(I).Col = fgData(I).Cols("G03U_UNIT").Index
                                                         Exit For
