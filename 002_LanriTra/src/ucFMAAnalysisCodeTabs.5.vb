@@ -354,7 +354,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                     StartRow = .Rows.Fixed
                     EndRow = .Rows.Count - 2
                 Else
-                    If Deleted AndAlso Not Me(sender, Row) Then
+                    If Deleted AndAlso Not IsDeleted(sender, Row) Then
                         Dim Msg As String = LGS("litDeleteRow", "Delete this Row")
                         Dim Lvl As MessageBoxButtons = MessageBoxButtons.YesNo
                         ' Unsaved new rows default to Yes. Rows that already exist default to No.
