@@ -616,6 +616,7 @@ Public Class ucFMAFAFlexData
 
         Catch ex As Exception
 
+            fgData.Redraw = True
             MsgBoxTJ("An error occurred while Loading Data.", , , Me.Title, , , ex)
             RefreshGrid = False
 
