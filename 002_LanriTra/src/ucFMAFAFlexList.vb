@@ -266,6 +266,7 @@ Partial Public Class ucFMAFAFlexList
                 If .Visible = False Then .Visible = True
             End With
         Catch ex As Exception
+            fgData.Redraw = True
             MsgBoxTJ("An error occurred while Loading Data.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, , ex)
             RefreshGrid = False
         End Try
