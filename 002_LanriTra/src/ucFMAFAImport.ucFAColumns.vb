@@ -393,7 +393,7 @@ Public Class ucFAColumns
 
             Styles(1) = .Styles.Add("onRow")
             Styles(1).Border.Style = C1.Win.C1FlexGrid.BorderStyleEnum.Flat
-            Styles(1).Border.Direction = C1.Win.C1FlexGrid.BorderDirEnum.Vertical
+            Styles(1).Border.Direction = C1.Win.C1FlexGrid.BorderDirEnum.Horizontal
             Styles(1).Border.Color = SystemColors.Highlight
             Styles(1).Border.Width = 2
 
