@@ -469,6 +469,11 @@ Public Class ucFMAFAImport
             End With
         Catch ex As Exception
             MsgBoxTJ(Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
+            If ctl IsNot Nothing Then
+                ctl.Cols(0).Visible = True
+                ctl.Cols.Fixed = 1
+                ctl.Redraw = True
+            End If
         End Try
     End Sub
     ''' <summary>
