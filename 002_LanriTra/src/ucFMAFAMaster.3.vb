@@ -328,12 +328,15 @@ Partial Public Class ucFMAFAMaster
         End If
       Else
         MsgBoxTJ("An error occurred while updating " & sender.text & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , mEx)
+        mblnEditMode = True
+        btnSave.Enabled = True
+        Exit Sub
       End If
     Catch ex As Exception
       MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)
     End Try
 
-    ' Runs after success and failure alike, outside the Try, with btnSave as sender, so there is
+    ' Runs after a successful save or an exception, outside the Try, with btnSave as sender, so there is
     ' no cancel prompt and no restore or reload of mstrAsset, since those branches test for
     ' btnCancel.
     btnCancel_Click(sender, Nothing)
@@ -447,9 +450,9 @@ Partial Public Class ucFMAFAMaster
           mClass.ColChanged(.tag)
         End If
 
-        ' Only method set 1 is handled here, and an empty selection counts as NoDepreciation.
-        If .Equals(tjcboDepMethod(1)) Then
-          Dim intIndex As Integer = 1
+        ' Each method set is handled here, and an empty selection counts as NoDepreciation.
+        If .Equals(tjcboDepMethod(1)) Or .Equals(tjcboDepMethod(2)) Or .Equals(tjcboDepMethod(3)) Then
+          Dim intIndex As Integer = GetIndex(.Name)
 
           Dim intDepMethod As Object = .SelectedValue
           If intDepMethod Is Nothing Then intDepMethod = ucFMAFAMaster.mDepMethods.NoDepreciation
@@ -623,8 +626,8 @@ Partial Public Class ucFMAFAMaster
 
   Private Sub tjdDate_Validated(sender As Object, e As EventArgs) Handles tjdatDepEnd_1.Validated, tjdatDepStart_1.Validated, tjdatDepStart_2.Validated, tjdatDepEnd_2.Validated, tjdatDepStart_3.Validated, tjdatDepEnd_3.Validated
     If mblnEditMode Then
-      ' Every start and end date box recalculates only the end date of set 1.
-      SetDepEndDate(1)
+      ' Every start and end date box recalculates the end date of its own set.
+      SetDepEndDate(GetIndex(CType(sender, Control).Name))
     End If
   End Sub
 
@@ -640,7 +643,7 @@ Partial Public Class ucFMAFAMaster
     Dim intIndex As Integer
 
     If mblnEditMode Then
-      intIndex = 1
+      intIndex = GetIndex(CType(sender, Control).Name)
 
       ' For method 1 an entered life clears and locks percent, and a blank life opens percent
       ' again.
