@@ -297,7 +297,13 @@ Partial Public Class ucFMAFAMaster
                                                 Dim Index As Integer = GetIndex(CStr(.Tag))
                                                 ' Prepends the 3-character ledger code, e.g. ledger
                                                 ' "FA1" and text "000123" give "FA1000123".
-                                                mValue = tjcboRelatedLedger(Index).SelectedValue.ToString & mValue
+                                                ' With no ledger selected, the stored prefix (or
+                                                ' three spaces) keeps the number at position 4.
+                                                If tjcboRelatedLedger(Index).SelectedValue IsNot Nothing Then
+                                                    mValue = tjcboRelatedLedger(Index).SelectedValue.ToString & mValue
+                                                Else
+                                                    mValue = Strings.Left(mClass.GetOrigValue(.Tag) & "   ", 3) & mValue
+                                                End If
                                             End If
                                         End If
                                         If .Tag = "DISPOSAL_VOUCHER" Then
