@@ -1237,7 +1237,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepLife_2.DataType = GetType(Decimal)
         Me.tjnumDepLife_2.DecimalPlaces = 0
         Me.tjnumDepLife_2.Font = New System.Drawing.Font("Segoe UI", 9.75!)
-        Me.tjnumDepLife_2.Location = New System.Drawing.Point(390, 135)
+        Me.tjnumDepLife_2.Location = New System.Drawing.Point(390, 110)
         Me.tjnumDepLife_2.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.tjnumDepLife_2.Maximum = 0R
         Me.tjnumDepLife_2.MaxLength = 32767
@@ -1246,7 +1246,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepLife_2.ParentBackColor = System.Drawing.SystemColors.Control
         Me.tjnumDepLife_2.ReadOnly = False
         Me.tjnumDepLife_2.Size = New System.Drawing.Size(30, 22)
-        Me.tjnumDepLife_2.TabIndex = 34
+        Me.tjnumDepLife_2.TabIndex = 29
         Me.tjnumDepLife_2.Tag = "ASSET_LIFE_B"
         Me.tjnumDepLife_2.Value = CType(resources.GetObject("tjnumDepLife_2.Value"), Object)
         Me.tjnumDepLife_2.Visible = False
@@ -1260,7 +1260,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepPercent_2.DataType = GetType(Decimal)
         Me.tjnumDepPercent_2.DecimalPlaces = 2
         Me.tjnumDepPercent_2.Font = New System.Drawing.Font("Segoe UI", 9.75!)
-        Me.tjnumDepPercent_2.Location = New System.Drawing.Point(440, 135)
+        Me.tjnumDepPercent_2.Location = New System.Drawing.Point(440, 110)
         Me.tjnumDepPercent_2.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.tjnumDepPercent_2.Maximum = 100R
         Me.tjnumDepPercent_2.MaxLength = 32767
@@ -1269,7 +1269,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepPercent_2.ParentBackColor = System.Drawing.SystemColors.Control
         Me.tjnumDepPercent_2.ReadOnly = False
         Me.tjnumDepPercent_2.Size = New System.Drawing.Size(60, 22)
-        Me.tjnumDepPercent_2.TabIndex = 35
+        Me.tjnumDepPercent_2.TabIndex = 30
         Me.tjnumDepPercent_2.Tag = "DEP_PERCENTAGE_B"
         Me.tjnumDepPercent_2.Value = CType(resources.GetObject("tjnumDepPercent_2.Value"), Object)
         Me.tjnumDepPercent_2.Visible = False
@@ -1342,7 +1342,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepPercent_3.DataType = GetType(Decimal)
         Me.tjnumDepPercent_3.DecimalPlaces = 2
         Me.tjnumDepPercent_3.Font = New System.Drawing.Font("Segoe UI", 9.75!)
-        Me.tjnumDepPercent_3.Location = New System.Drawing.Point(440, 110)
+        Me.tjnumDepPercent_3.Location = New System.Drawing.Point(440, 135)
         Me.tjnumDepPercent_3.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.tjnumDepPercent_3.Maximum = 100R
         Me.tjnumDepPercent_3.MaxLength = 32767
@@ -1351,7 +1351,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepPercent_3.ParentBackColor = System.Drawing.SystemColors.Control
         Me.tjnumDepPercent_3.ReadOnly = False
         Me.tjnumDepPercent_3.Size = New System.Drawing.Size(60, 22)
-        Me.tjnumDepPercent_3.TabIndex = 30
+        Me.tjnumDepPercent_3.TabIndex = 35
         Me.tjnumDepPercent_3.Tag = "DEP_PERCENTAGE_C"
         Me.tjnumDepPercent_3.Value = CType(resources.GetObject("tjnumDepPercent_3.Value"), Object)
         Me.tjnumDepPercent_3.Visible = False
@@ -1365,7 +1365,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepLife_3.DataType = GetType(Decimal)
         Me.tjnumDepLife_3.DecimalPlaces = 0
         Me.tjnumDepLife_3.Font = New System.Drawing.Font("Segoe UI", 9.75!)
-        Me.tjnumDepLife_3.Location = New System.Drawing.Point(390, 110)
+        Me.tjnumDepLife_3.Location = New System.Drawing.Point(390, 135)
         Me.tjnumDepLife_3.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.tjnumDepLife_3.Maximum = 0R
         Me.tjnumDepLife_3.MaxLength = 32767
@@ -1374,7 +1374,7 @@ Partial Class ucFMAFAMaster
         Me.tjnumDepLife_3.ParentBackColor = System.Drawing.SystemColors.Control
         Me.tjnumDepLife_3.ReadOnly = False
         Me.tjnumDepLife_3.Size = New System.Drawing.Size(30, 22)
-        Me.tjnumDepLife_3.TabIndex = 29
+        Me.tjnumDepLife_3.TabIndex = 34
         Me.tjnumDepLife_3.Tag = "ASSET_LIFE_C"
         Me.tjnumDepLife_3.Value = CType(resources.GetObject("tjnumDepLife_3.Value"), Object)
         Me.tjnumDepLife_3.Visible = False
