@@ -302,7 +302,7 @@ Public Class ucFMAPDFViewer
     Private Sub SetZoom()
 
         ' finally set the zoom (if the zoom was previously used) to ensure that the view mode has correctly defaulted first
-        Dim DocMode As TJPDFViewer.PDFViewer.ViewMode = My.Computer.Registry.GetValue(File_Root_Registry_Key, "PDFViewer_ViewMode", TJPDFViewer.PDFViewer.ViewMode.FitToPage)
+        Dim DocMode As TJPDFViewer.PDFViewer.ViewMode = If(My.Computer.Registry.GetValue(File_Root_Registry_Key, "PDFViewer_ViewMode", TJPDFViewer.PDFViewer.ViewMode.FitToPage), TJPDFViewer.PDFViewer.ViewMode.FitToPage)
 
         If DocMode = TJPDFViewer.PDFViewer.ViewMode.ZoomToPercentage Then
             ' Defaults to 100 percent if a zoom mode was saved without a percentage.
