@@ -521,6 +521,8 @@ ErrorHandler:
         pnlSearch.Enabled = True
         btnFindNow.Enabled = True
         btnNewSearch.Enabled = True
+        btnStop.Enabled = False
+        mblnSearchCancelled = False
         AutoSetFocus()
         Me.Cursor = Cursors.Default
         On Error GoTo 0
@@ -582,7 +584,7 @@ ErrorHandler:
 
         ' See if there were any Wildcard characters.
         For i = 1 To (Len(strBuf))
-            Select Case Mid(CStr(Asc(strBuf)), i, 1)
+            Select Case Mid(strBuf, i, 1)
                 Case "%", "_"
                     'OK
                 Case Else
