@@ -99,6 +99,7 @@ Partial Public Class ucFMASearch
                 End If
             Next loop_Renamed
 
+            Status = 0
         Else
             ' All three boxes are checked here. Without a mode the fragment stays empty, and with
             ' a mode only the first character of ANALYSIS_TYPE_ST is matched.
@@ -197,7 +198,7 @@ Partial Public Class ucFMASearch
             If .Rows.Count > .Rows.Fixed Then
                 ' Colours every other data row, starting with the first. Example: with Fixed = 1
                 ' and Count = 5, rows 1 and 3 are shaded and rows 2 and 4 are not.
-                For lngNumCols = .Rows.Fixed To .Rows.Count - 2 Step 2
+                For lngNumCols = .Rows.Fixed To .Rows.Count - 1 Step 2
                     .Rows(lngNumCols).StyleNew.BackColor = FMAGridAltColour()
                 Next
 
