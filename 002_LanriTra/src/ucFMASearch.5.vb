@@ -30,12 +30,12 @@ Partial Public Class ucFMASearch
 			With optAccountSearchWithin_1
 				' Name and Address goes 10 pixels to the right of the Name option; Top and Width
 				' are kept.
-				.SetBounds(optAccountSearchWithin_0.Left + optAccountSearchWithin_0.Width + 10, .Top, .Width, .HasChildren)
+				.SetBounds(optAccountSearchWithin_0.Left + optAccountSearchWithin_0.Width + 10, .Top, .Width, .Height)
 			End With
 			optAccountType_0.Text = LGS("cmdlblNominalLedger", "&Nominal Ledger")
 			optAccountType_1.Text = LGS("cmdlblSubledger", "&Subledger(s)")
 			With optAccountType_1
-				.SetBounds(optAccountType_0.Left + optAccountType_0.Width + 10, .Top, .Width, .HasChildren)
+				.SetBounds(optAccountType_0.Left + optAccountType_0.Width + 10, .Top, .Width, .Height)
 			End With
 			lblStatus.Text = LGS("cmdlblStatus", "Stat&us", TextSuffixes.tsColon)
 			chkStatus_1.Text = LGS("litFMAStatusActive", "Active")
@@ -43,10 +43,10 @@ Partial Public Class ucFMASearch
 			chkStatus_3.Text = LGS("litFMAStatusInactive", "Inactive")
 			' Inactive is placed after Active first, so Closed can then be placed after Inactive.
 			With chkStatus_3
-				.SetBounds(chkStatus_1.Left + chkStatus_1.Width + 10, .Top, .Width, .HasChildren)
+				.SetBounds(chkStatus_1.Left + chkStatus_1.Width + 10, .Top, .Width, .Height)
 			End With
 			With chkStatus_2
-				.SetBounds(chkStatus_3.Left + chkStatus_3.Width + 10, .Top, .Width, .HasChildren)
+				.SetBounds(chkStatus_3.Left + chkStatus_3.Width + 10, .Top, .Width, .Height)
 			End With
 			lblPostcode.Text = LGS("cmdlblPostcode", "&Postcode", TextSuffixes.tsColon)
 			lblTelephone.Text = LGS("cmdlblTelephone", "&Telephone", TextSuffixes.tsColon)
@@ -54,10 +54,10 @@ Partial Public Class ucFMASearch
 			' Right-aligns the telephone box with the right edge of the search text box, so both
 			' end at the same x.
 			With tjtxtAccountPhone
-				.SetBounds(tjtxtSearchString.Left + tjtxtSearchString.Width - .Width, .Top, .Width, .HasChildren)
+				.SetBounds(tjtxtSearchString.Left + tjtxtSearchString.Width - .Width, .Top, .Width, .Height)
 			End With
 			With lblTelephone
-				.SetBounds(tjtxtAccountPhone.Left - 10 - .Width, .Top, .Width, Height)
+				.SetBounds(tjtxtAccountPhone.Left - 10 - .Width, .Top, .Width, .Height)
 			End With
 			With lblVAT
 				' Centres the VAT label, 10-pixel gap and VAT box as one group between the
