@@ -59,6 +59,7 @@ Public Class ucFMAWSO
     ''' before discarding updated balances.
     ''' </summary>
     Private mblnBalanceUpdated As Boolean = False
+    Private mblnDataSaved As Boolean = False
 
     Private mintDataSetId As Integer = 0
     Private mstrDataSetName As String = ""
@@ -702,23 +703,25 @@ Public Class ucFMAWSO
     End Sub 'btnSave_Click
 
     ''' <summary>
-    ''' In balances mode, exporting clears ProfileChanged, and with it the Save button;
+    ''' In balances mode, a successful export clears ProfileChanged, and with it the Save button;
     ''' BalanceUpdated is cleared in every mode so Back no longer asks for confirmation.
     ''' </summary>
     Friend Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
+
+        SaveData()
+        If Not mblnDataSaved Then Exit Sub
 
         If ForBalances Then
             ProfileChanged = False
         End If
 
         BalanceUpdated = False
-        SaveData()
 
     End Sub
 
     ''' <summary>
-    ''' Returns True to let the caller go on: Yes saves first, No goes on without saving, and only
-    ''' Cancel returns False. Balances mode never asks.
+    ''' Returns True to let the caller go on: Yes saves first, No goes on without saving; Cancel,
+    ''' or a save that was cancelled or failed, returns False. Balances mode never asks.
     ''' </summary>
     Friend Function ChangeProfile() As Boolean
 
@@ -727,6 +730,7 @@ Public Class ucFMAWSO
                 Case vbYes
                     SaveProfile()
                     System.Windows.Forms.Application.DoEvents()
+                    If ProfileChanged Then Return False
                 Case vbCancel
                     Return False
             End Select
@@ -1260,6 +1264,7 @@ Public Class ucFMAWSO
     Friend Sub SaveData()
 
         Dim ixCaller As Integer = 0
+        mblnDataSaved = False
 
         Try
 
@@ -1342,6 +1347,7 @@ Public Class ucFMAWSO
                         ixCaller = 14
                         tjfgUpdate.ExportToExcel(Strings.Left(mstrDataSetName, 31), strFile)
                     End If
+                    mblnDataSaved = True
 
                     ixCaller = 15
 
@@ -1364,6 +1370,7 @@ Public Class ucFMAWSO
                     ' .csv choice writes no file.
                     If tjfgDataGrid.Visible Then
                         tjfgDataGrid.ExportToCSV(strFile)
+                        mblnDataSaved = True
                     End If
 
             End Select
