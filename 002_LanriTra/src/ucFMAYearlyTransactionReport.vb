@@ -338,15 +338,15 @@ Public Class ucFMAYearlyTransactionReport
                             Exit Sub
                         End If
 
+                        ' Opening the writer replaces any existing file, which the dialog has
+                        ' already confirmed; the Finally below closes it.
+                        Dim strm As New StreamWriter(strSaveFileName)
+
                         ' The current culture's decimal separator is switched to a comma for
                         ' FormatNumber below, and restored in the Finally block even when a write
                         ' fails.
                         Dim stringDev As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                         System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = ","
-
-                        ' Opening the writer replaces any existing file, which the dialog has
-                        ' already confirmed; the Finally below closes it.
-                        Dim strm As New StreamWriter(strSaveFileName)
                         'Write the column header line:
 
                         Try
@@ -482,11 +482,6 @@ Public Class ucFMAYearlyTransactionReport
         Else
             strSQL = strSQL & vbNewLine & vbTab &
                 "DECODE(AH.VOUCHER_GROUP, '00', 'Brought/Fwd', NVL(T71.T71_VOUCHER_DESC, 'N/A')) ""JournalLib""," &
-                vbNewLine & vbTab & "AH.VOUCHER_NUMBER ""EcritureNum"","
-
-
-            strSQL = strSQL & vbNewLine & vbTab &
-                "T71.T71_VOUCHER_DESC ""JournalLib""," &
                 vbNewLine & vbTab & "AH.VOUCHER_NUMBER ""EcritureNum"","
 
 
