@@ -534,20 +534,23 @@ Public Class ucFennofenBuyers
                 strTag = CStr(.Tag)
                 .Tag = Me.AccessibleDescription
 
-                SendFlexGridToExcel({fgData}, strHead)
+                Try
+                    SendFlexGridToExcel({fgData}, strHead)
+                Finally
+                    .Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+                    .Tag = strTag
+                    .Redraw = True
 
-                .Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
-                .Tag = strTag
-                .Redraw = True
-
-                Application.DoEvents()
+                    Application.DoEvents()
+                End Try
             End With 'fgData
-            pnlButtons.Enabled = True : Me.Cursor = Cursors.Default
 
         Catch ex As Exception
             MsgBoxTJ(
             "An error occurred in " & sender.text.ToString.Replace("&", "") & ".",
             , , Title, , , ex)
+        Finally
+            pnlButtons.Enabled = True : Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -1326,6 +1329,8 @@ Public Class ucFennofenBuyers
                 mDB.Commit() ' Successfully commited database changes
                 Add_ET_CC = True
 
+            Else
+                mDB.Rollback()
             End If
 
         Catch ex As Exception
