@@ -499,6 +499,11 @@ Public Class ucFennofenExpenses
             Me.Cursor = Windows.Forms.Cursors.Default
         Catch ex As Exception
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, , , ex)
+        Finally
+            fgData.Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+            fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Me.Cursor = Windows.Forms.Cursors.Default
         End Try
     End Sub
 #End Region
@@ -899,6 +904,8 @@ Public Class ucFennofenExpenses
                 Step_Renamed = 5
                 mDB.Commit()
                 AddData2 = True
+            Else
+                mDB.Rollback()
             End If
         Catch ex As Exception
             mDB.Rollback()
