@@ -556,6 +556,10 @@ Public Class ucFennofenItems
             pnlButtons.Enabled = True
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            fgData.Styles.Alternate.BackColor = Color.FromArgb(&HFF, &HFF, &HDC)
+            fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Me.Cursor = Cursors.Default
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex)
         End Try
     End Sub
@@ -740,7 +744,7 @@ Public Class ucFennofenItems
             ' iSuppliers was counted before this delete, so 0 here means the last supplier link is
             ' gone. E.g. 2 links go down to 1, and only the link is removed.
             iSuppliers -= 1
-            If iSuppliers = 0 Then
+            If iSuppliers <= 0 Then
                 _iStep = 3
                 ' Create Update Log, this may be empty
                 _iUpdateLogId = mDB.GetUpdateId("ITEMS", modFennofen.UpdateLogTypes.ultDeleted, Id)
