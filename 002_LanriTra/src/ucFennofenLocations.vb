@@ -470,6 +470,10 @@ Public Class ucFennofenLocations
             Me.Cursor = Cursors.Default
 
         Catch ex As System.Exception
+            fgData.Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+            fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Me.Cursor = Cursors.Default
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex)
         End Try
     End Sub
