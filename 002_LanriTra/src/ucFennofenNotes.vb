@@ -93,7 +93,7 @@ Public Class ucFennofenNotes
                 Select Case mNoteType
                     Case FennofenNoteTypes.ntAddressSpecialInstructions
                         blRetn = Not FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umSpecialInstructions_Edit)
-                    Case FennofenNoteTypes.ntSpecialAuthorisationCode_Supplier
+                    Case FennofenNoteTypes.ntSpecialAuthorisationCode_Supplier, FennofenNoteTypes.ntSpecialAuthorisationCode_Controlling, FennofenNoteTypes.ntSpecialAuthorisationCode_ExpenseType
                         blRetn = Not FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umBuyers_Edit)
                     Case FennofenNoteTypes.ntStandardNarrative
                         blRetn = Not FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umNarratives_Edit)
@@ -522,6 +522,10 @@ Public Class ucFennofenNotes
             Cursor = Cursors.Default
 
         Catch Ex As Exception
+            fgData.Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+            fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Cursor = Cursors.Default
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", , , Title, , , Ex)
         End Try
     End Sub
