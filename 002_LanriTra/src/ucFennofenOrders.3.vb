@@ -429,7 +429,7 @@ Partial Public Class ucFennofenOrders
                     strStep = "PAID"
                     .Cols(.Cols.Item(strStep).Index).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
                     .Cols(.Cols.Item(strStep).Index).ImageAlign = C1.Win.C1FlexGrid.ImageAlignEnum.CenterCenter
-                    crA = .GetCellRange(0, .Cols.Item(strStep).Index, 0, .Cols.Item(strStep).Index)
+                    crA = .GetCellRange(intStart, .Cols.Item(strStep).Index, intEnd, .Cols.Item(strStep).Index)
                     crA.Data = LGS("fennofenPaid", "Paid")
 
                     strStep = "Invoice_Status_Name"
