@@ -266,6 +266,10 @@ Partial Public Class ucFennofenOrders
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.fgData.Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+            Me.fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Me.Cursor = Cursors.Default
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)
         End Try
 
