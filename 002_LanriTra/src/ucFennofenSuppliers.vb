@@ -655,6 +655,11 @@ Public Class ucFennofenSuppliers
 
         Catch ex As Exception
 
+            fgData.Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
+            fgData.Redraw = True
+            pnlButtons.Enabled = True
+            Me.Cursor = Cursors.Default
+
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".",
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title,,, ex)
 
