@@ -475,12 +475,14 @@ Public Class ucFennofenUserSecurity
             SwitchCellCheck(.Row, .Col)
           End If
         End With
-      ' F5 discards any clicked sort and reloads with the default order.
+      ' In view mode, F5 discards any clicked sort and reloads with the default order.
       Case Windows.Forms.Keys.F5
-        miSortDirection = C1.Win.C1FlexGrid.SortFlags.Descending
-        miSortColumn = -1
-        mstrSort = ""
-        Call RefreshData()
+        If Not mblnEdit Then
+          miSortDirection = C1.Win.C1FlexGrid.SortFlags.Descending
+          miSortColumn = -1
+          mstrSort = ""
+          Call RefreshData()
+        End If
     End Select
   End Sub
 
