@@ -276,14 +276,14 @@ Public Class ucFennofenUsers
                 strCol = ""
 
                 intStep = 6
-                ' Gives the frozen columns of every second data row, starting at the first data
+                ' Gives the frozen columns of every second data row, starting at the second data
                 ' row, the alternate-row back colour so they match the banding. With no frozen
                 ' columns the inner loop does nothing.
                 Dim sStyle As CellStyle = .Styles.Add("altFrozen")
                 sStyle.BackColor = .Styles.Alternate.BackColor
                 Dim iRow As Integer
                 Dim iCol As Integer
-                For iRow = .Rows.Fixed To .Rows.Count - 1 Step 2
+                For iRow = .Rows.Fixed + 1 To .Rows.Count - 1 Step 2
                     For iCol = 0 To .Cols.Frozen - 1
                         .SetCellStyle(iRow, iCol, sStyle)
                     Next
