@@ -81,8 +81,10 @@ Public Class ucFennofenViewDoc
             tStep = 3
             ' A new report is built on every refresh and bound to the preview, replacing any
             ' earlier document.
+            Dim previousDoc As C1.C1Report.C1Report = c1rFennofenDoc
             c1rFennofenDoc = New C1.C1Report.C1Report With {.ReportName = "PO Document"}
             c1ppcFennofenDoc.Document = c1rFennofenDoc
+            If previousDoc IsNot Nothing Then previousDoc.Dispose()
 
             tStep = 4
             ' Returns False without any message when the data view cannot be set; the layout is
@@ -106,8 +108,9 @@ Public Class ucFennofenViewDoc
             ReportEnhancer.SetFennofenDocData(c1rFennofenDoc)
 
             tStep = 8
-            ' The count is read before Render; with 3 pages, both labels are shown and every
+            ' The count is read after a first Render; with 3 pages, both labels are shown and every
             ' "NumberOfPages" in the OnPage script becomes "3".
+            c1rFennofenDoc.Render()
             Dim pages As Integer = c1rFennofenDoc.C1Document.Pages.Count
             If c1rFennofenDoc.C1Document.Pages.Count > 1 Then
                 c1rFennofenDoc.Fields("lblPages").Visible = True
@@ -132,6 +135,11 @@ Public Class ucFennofenViewDoc
             ' message box closes.
             ex.Data.Add("TJ_PO_Id", PO_Id)
             If tStep > 0 Then ex.Data.Add("TJ_Step", tStep)
+            If tStep >= 5 Then
+                With Threading.Thread.CurrentThread
+                    SetUICultureFormat(.CurrentCulture, ZENVIVIACompany)
+                End With
+            End If
             MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise") & " (" & tStep & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)
         End Try
     End Function
