@@ -322,6 +322,10 @@ Public Class ucGRNEnquiry
             pnlButtons.Enabled = True
             Cursor = Cursors.Default
         Catch Ex As Exception
+            fgData(1).Redraw = True
+            fgData(3).Redraw = True
+            pnlButtons.Enabled = True
+            Cursor = Cursors.Default
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", Ex, CType(-1, MessageBoxDefaultButton))
         End Try
     End Sub
@@ -332,12 +336,12 @@ Public Class ucGRNEnquiry
     ''' trimmed match voucher group, voucher number and match date. Nothing happens when no data row
     ''' is current or the row has no match voucher group.
     ''' </summary>
-    Private Sub btnDocument_Click(sender As Object, e As EventArgs) Handles btnDocument_1.Click
+    Private Sub btnDocument_Click(sender As Object, e As EventArgs) Handles btnDocument_1.Click, btnDocument_2.Click
         Try
             Dim strDocument As String = "002"
             Dim strTemp As String = ""
-            ' lngIndex picks the grid and the "_1" suffix of the hidden column names read below.
-            Dim lngIndex As Integer = 1
+            ' lngIndex picks the grid and the "_1" or "_2" suffix of the hidden column names read below.
+            Dim lngIndex As Integer = If(sender.Equals(btnDocument_2), 2, 1)
 
             With fgData(lngIndex)
                 If .Row >= .Rows.Fixed Then
@@ -413,8 +417,8 @@ Public Class ucGRNEnquiry
                 strSQL &= " (CAST(D.LINE_COST AS NUMERIC(18, 2)) / 100) AS LINE_COST,"
                 ' MATCH_FLAG sorts each line into columns. M fills the invoiced column, and P the
                 ' provisionally matched column. S fills the stopped cost, date and user columns.
-                ' Any non-null flag other than S puts the line cost in the unmatched column.
-                strSQL &= " CASE WHEN D.MATCH_FLAG <> 'S' OR D.MATCH_FLAG = 'M' OR D.MATCH_FLAG = 'P' THEN (CAST(D.LINE_COST AS NUMERIC(18, 2)) / 100) ELSE NULL END AS UNMATCHED_COST,"
+                ' Any non-null flag other than S, M or P puts the line cost in the unmatched column.
+                strSQL &= " CASE WHEN D.MATCH_FLAG <> 'S' AND D.MATCH_FLAG <> 'M' AND D.MATCH_FLAG <> 'P' THEN (CAST(D.LINE_COST AS NUMERIC(18, 2)) / 100) ELSE NULL END AS UNMATCHED_COST,"
                 strSQL &= " CASE WHEN D.MATCH_FLAG = 'M' THEN (CAST(D.INVOICED_AMT AS NUMERIC(18, 2)) / 100) ELSE NULL END AS INVOICED_AMT_D,"
                 strSQL &= " CASE D.MATCH_V_NUMBER WHEN '000000' THEN NULL ELSE D.MATCH_V_GROUP + '-' + D.MATCH_V_NUMBER END AS MATCH_VOUCHER_D,"
                 strSQL &= " CASE D.MATCH_DATE WHEN '00000000' THEN NULL ELSE CONVERT(DATETIME, D.MATCH_DATE) END AS MATCH_DATE_D, D.MATCH_USER AS MATCH_USER_D,"
