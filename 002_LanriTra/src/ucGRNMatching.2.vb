@@ -223,12 +223,12 @@ Partial Public Class ucGRNMatching
             lblVoucherText.Text = mstrVoucherGroup & " - " & mstrVoucherNumber
             lblVoucherRefText.Text = GetCharTrans(mstrReference)
             lblInvoiceAmountText.Text = mdecInvoiceNet.ToString(mstrDefaultNumberFormat)
-            ' The currency code is added to the existing text, for example "Invoice Amount"
+            ' The currency code is added to the base text, for example "Invoice Amount"
             ' becomes "Invoice Amount EUR:".
-            lblInvoiceAmount.Text += " " & mstrCurrencyCode & ":"
-            lblExpProdCost.Text += " " & mstrCurrencyCode & ":"
-            lblProdVar.Text += " " & mstrCurrencyCode & ":"
-            lblInvGRNProdCost.Text += " " & mstrCurrencyCode & ":"
+            lblInvoiceAmount.Text = LGS("litInvoiceNet", "Invoice Amount", TextSuffixes.tsNone) & " " & mstrCurrencyCode & ":"
+            lblExpProdCost.Text = LGS("litProductCost", "Product Cost", TextSuffixes.tsNone) & " " & mstrCurrencyCode & ":"
+            lblProdVar.Text = LGS("litVariance", "Variance", TextSuffixes.tsNone) & " " & mstrCurrencyCode & ":"
+            lblInvGRNProdCost.Text = LGS("litInvoiceLower", "Invoiced", TextSuffixes.tsNone) & " " & mstrCurrencyCode & ":"
             ' The totals start at zero.
             lblSelGRNValText.Text = "0.00"
             lblExpProdCostText.Text = "0.00"
