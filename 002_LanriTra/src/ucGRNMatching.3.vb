@@ -31,9 +31,12 @@ Partial Public Class ucGRNMatching
                         .Parameters("Account").Value = mstrSupplierAccount
                     End With
 
-                    ' Clear removes the rows of every table in the dataset, header and cached
-                    ' detail tables alike, before the header is refetched.
+                    ' Clear removes the rows of every table in the dataset, and the cached
+                    ' detail tables are dropped so they are fetched again, before the header is refetched.
                     mdsData.Clear()
+                    For i As Integer = mdsData.Tables.Count - 1 To 0 Step -1
+                        If mdsData.Tables(i).TableName.StartsWith("Detail") Then mdsData.Tables.RemoveAt(i)
+                    Next i
                     mGRNHeaderDataAdapter.Fill(mdsData, "Header")
 
                     ' set the grid up
@@ -249,11 +252,10 @@ Partial Public Class ucGRNMatching
                             ' only reached when ShowAll is False.
                             If txtPONumberSearch.Text.Trim.Length > 0 Then
                                 ' Both sides numeric means a numeric comparison, so "00123"
-                                ' matches "123". And evaluates both operands, and a value beyond
-                                ' Int32, e.g. "9999999999", makes CInt throw OverflowException,
-                                ' which lands in the Catch below.
+                                ' matches "123". And evaluates both operands, and the values are
+                                ' compared as Decimal, so numbers such as "9999999999" fit.
                                 If IsNumber(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) And IsNumber(txtPONumberSearch.Text.Trim) Then
-                                    .Rows(lngRow).Visible = CInt(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) = CInt(txtPONumberSearch.Text.Trim)
+                                    .Rows(lngRow).Visible = CDec(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) = CDec(txtPONumberSearch.Text.Trim)
                                 Else
                                     ' Otherwise the comparison is case-insensitive text, so
                                     ' "po-12" matches "PO-12".
@@ -295,7 +297,7 @@ Partial Public Class ucGRNMatching
                     ElseIf mmmMode = MatchingMode.mmNew Or mmmMode = MatchingMode.mmRegistration Then
                         If txtPONumberSearch.Text.Trim.Length > 0 Then
                             If IsNumber(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) And IsNumber(txtPONumberSearch.Text.Trim) Then
-                                .Rows(lngRow).Visible = CInt(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) = CInt(txtPONumberSearch.Text.Trim)
+                                .Rows(lngRow).Visible = CDec(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) = CDec(txtPONumberSearch.Text.Trim)
                             Else
                                 .Rows(lngRow).Visible = LCase(.Rows(lngRow).Item("PO_NUMBER").ToString.Trim) = LCase(txtPONumberSearch.Text.Trim)
                             End If
