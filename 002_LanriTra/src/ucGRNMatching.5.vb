@@ -92,12 +92,15 @@ Partial Public Class ucGRNMatching
     ''' <summary>
     ''' Pro-rates the order line total by the matched share of the quantity. For example, a cost of
     ''' 100 and quantity 3 with 2 matched gives 100 × (2 / 3) = 66.666…, while matching all 3 gives
-    ''' exactly 100. LineQuantity must be nonzero, because Decimal division by zero throws.
+    ''' exactly 100. A zero LineQuantity has no share to pro-rate, so the whole LineCost is returned.
     ''' </summary>
     Private Function CalculateLineToMatchValue(ByVal LineCost As Decimal, ByVal QuantityToMatch As Decimal, ByVal LineQuantity As Decimal) As Decimal
         'Base the value on the Orders Line total not the Orders unit price
         'otherwise you could encounter rounding differences causing problems
         'with the Sage poster when trying to match the entire quantity.
+        If LineQuantity = 0 Then
+            Return LineCost
+        End If
         Return (LineCost * (QuantityToMatch / LineQuantity))
     End Function
 
