@@ -508,7 +508,7 @@ Button1_Exit:
 #Region "Help"
     ''' <summary>
     ''' The help handler sees each key first. Keys it does not take are passed to the base class,
-    ''' which supplies the result; for handled keys the function returns False.
+    ''' which supplies the result; for handled keys the function returns True.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
@@ -518,6 +518,8 @@ Button1_Exit:
             If msg <> Nothing Then
                 ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            ProcessCmdKey = True
         End If
 
     End Function

@@ -875,6 +875,8 @@ ProcError:
             If Not msg = Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
 
     End Function
