@@ -105,7 +105,7 @@ Public Class ucDbtrRmdrLetterTemplates
     ' Preview Window
     If dspPreview.Visible Then
       ' Esc hides the preview first, so the user returns to editing instead of closing the form.
-      dspPreview.Visible = False
+      dspPreview_UserClose(True)
     Else
       ' With no preview showing, Esc behaves like Cancel and goes through the cancel-confirmation
       ' path.
