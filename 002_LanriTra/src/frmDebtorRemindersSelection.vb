@@ -267,8 +267,8 @@ Public Class frmDebtorRemindersSelection
         Dim strSubKey As String = Me.UcDbtrRmdrAccounts.RegistryKey
         With My.Computer.Registry
             Dim formScreen As Rectangle = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
-            Me.Left = .GetValue(strSubKey, "WinLeft", Me.Left)
-            Me.Top = .GetValue(strSubKey, "WinTop", Me.Top)
+            Me.Left = If(.GetValue(strSubKey, "WinLeft", Me.Left), Me.Left)
+            Me.Top = If(.GetValue(strSubKey, "WinTop", Me.Top), Me.Top)
 
             'prevent the form from appearing off screen
             PositionFormOnScreen(Me, formScreen)
