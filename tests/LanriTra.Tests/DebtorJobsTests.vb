@@ -30,6 +30,25 @@ Public Class DebtorJobsTests
     End Sub
 
     <Fact>
+    Public Sub DebtorItemMatchingSendsAnInvoiceWithoutDueDateWhole()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            ' Voucher group RL's menu runs the invoicing program, so its vouchers are invoices with days late;
+            ' invoice 102's due date is stored as zeros, so the query gives no DUE_DATE.
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.ESPPAR (PAR_DBKEY, PAR_DATA) VALUES ('000181 RL', '   CBOOKI')")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), '000000', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
+            Assert.Equal("1", host.SendCode("DEBTORIM2000060"))
+            ' Its row is written to its end: the text column after the days late.
+            Assert.Contains("Invoice 102", HostLog(host))
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPPAR WHERE PAR_DBKEY = '000181 RL'")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), 'C60331', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InitialiseRunsTheApplicationsAndQuitClosesTheirWindows()
         Dim host = StartHost()
         Try
@@ -227,6 +246,41 @@ Public Class DebtorJobsTests
             Assert.Equal("TST", CStr(saved(0)("UPDATED_BY")).Trim())
             Assert.True(template.IsDisposed)
         Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReminderSelectionLeavesOutItemsNotYetDue()
+        ' Invoice 102 falls due in 30 days: its key date is the decade letter, the year's last digit, month and day.
+        Dim due As Date = Today.AddDays(30)
+        Dim dueText As String = ChrW(AscW("A"c) + (due.Year - 2000) \ 10) & (due.Year Mod 10) & due.ToString("MMdd")
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), '" & dueText & "', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, UPDATED_BY) " &
+                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 0, 'TST')")
+            host.SendCode("REMINDER 6")
+            Dim selection = WaitFor(Of ucDbtrRmdrSelection)()
+            With selection.fgLetters
+                .Row = Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CInt(.Rows(r)("LETTER_ID")) = 9)
+            End With
+            selection.btnUseThisTemplate.PerformClick()
+            Application.DoEvents()
+            ' Items more than one day overdue.
+            selection.c1cboOverdueDays.SelectedValue = "01"
+            selection.btnSelectItems.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Y", modDatabase.GetField("SELECT REM_SELECT FROM EUROBS.ESPG04D WHERE G04_DBKEY = '0012000060RL000101' AND REM_LETTER = 9"))
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G04_DBKEY = '0012000060RL000102' AND REM_LETTER = 9"))
+        Finally
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), 'C60331', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE REM_LETTER = 9")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
             CloseHost(host)
         End Try
     End Sub
