@@ -240,6 +240,7 @@ Public Class ucDbtrRmdrLettersControls
             End With
             Application.DoEvents()
         Catch oErr As Exception
+            fgLetters.Redraw = True
             ' Load errors are shown to the user and traced; the grid keeps whatever it held before
             ' the failure.
             MsgBoxTJ("An Error Occurred whilst loading Letters." & vbNewLine & vbNewLine & oErr.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", Err.Number, Err.Description)

@@ -175,6 +175,7 @@ Partial Public Class ucDbtrRmdrSelection
             Application.DoEvents()
 
         Catch ex As Exception
+            fgLetters.Redraw = True
             ' After the message the panel and caption code below still runs.
             MsgBoxTJ("An Error Occurred whilst loading Letters." & vbNewLine & vbNewLine & _
                      ex.Message,
