@@ -631,7 +631,7 @@ Public Class clsFMAFAMaster
   Friend Function DepreciationStarted() As Boolean
     If mdvAssetMaster IsNot Nothing AndAlso mdvAssetMaster.Count > 0 Then
       With mdvAssetMaster.Item(0)
-        If CNullInt64(.Item("TOTAL_COST")) <> CNullInt64(.Item("NET_BOOK_VALUE_A")) Then
+        If CNullDec(.Item("TOTAL_COST")) <> CNullDec(.Item("NET_BOOK_VALUE_A")) Then
           Return True
         End If
       End With
