@@ -155,7 +155,7 @@ Partial Public Class ucWSODataSets
                             ' Only formats longer than three characters get a comma, and the comma
                             ' makes the numeric format group thousands.
                             If Len(.ColFormat) > 3 Then
-                                .ColFormat = Strings.Left(.ColFormat, Len(.ColFormat) - 3) & "," & Mid(.ColFormat, Len(.ColFormat) - 3)
+                                .ColFormat = Strings.Left(.ColFormat, Len(.ColFormat) - 3) & "," & Mid(.ColFormat, Len(.ColFormat) - 2)
                             End If
                             If DecPlaces > 0 Then
                                 .ColFormat = .ColFormat & "." & StrDup(DecPlaces, "0")
