@@ -263,6 +263,33 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
+    Public Sub FixedAssetStartDateOfAnAnnualFormulaIsTheAcquisitionYearsPeriod()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            ' A company on periods whose ledger formula A starts depreciation at period 00 of the
+            ' acquisition year; the periods of 2025 come first in the table.
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T94_VIEW SET T94_PROCESSING_CYCLE = 'P' WHERE T94_CO = '001'")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.TF1_VIEW_ALL_CO (TF1_CO, TF1_DESCRIPTION, TF1_START_DATE_FORMULA) VALUES ('001', 'Book', 'A')")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.T87_VIEW_ALL_CO (T87_CO, T87_KEY, T87_PERIOD_END_DMY) VALUES ('001', '2500', '010125')")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.T87_VIEW_ALL_CO (T87_CO, T87_KEY, T87_PERIOD_END_DMY) VALUES ('001', '2600', '010126')")
+            Assert.Equal("1", host.SendCode("FAMAST  A"))
+            Dim master = WaitFor(Of ucFMAFAMaster)()
+            master.tjcboLedger.SelectedValue = "FA1"
+            Application.DoEvents()
+            Click(master, "btnAdd")
+            master.tjdatAcquisition.Value = New Date(2026, 3, 15)
+            GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(master.tjdatAcquisition.c1Date, {EventArgs.Empty})
+            Assert.Equal(New Date(2026, 1, 1), master.tjdatDepStart_1.Value)
+        Finally
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T94_VIEW SET T94_PROCESSING_CYCLE = NULL WHERE T94_CO = '001'")
+            modDatabase.ExecuteSQL("DELETE FROM FMAVIEW.TF1_VIEW_ALL_CO WHERE TF1_CO = '001'")
+            modDatabase.ExecuteSQL("DELETE FROM FMAVIEW.T87_VIEW_ALL_CO WHERE T87_CO = '001'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FixedAssetAdditionalDataDefinesAField()
         Dim host = StartHost()
         Try
@@ -323,6 +350,23 @@ Public Class EnquiryJobsTests
             Assert.Equal("001", import.tjfgDataGrid.LedgerNo)
         Finally
             Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FixedAssetImportFormatsANumericAdditionalItemToItsWidth()
+        Dim host = StartHost()
+        Try
+            Assert.Equal("1", host.SendCode("FAMASTS  "))
+            Dim import = WaitFor(Of ucFMAFAImport)()
+            ' A number of 8 places with 2 decimals, shown with leading zeros: six integer digits.
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.ASSET_DATA_2F (COMPANY, ASSET_LEDGER, ASSET_FLEX_ID, ASSET_FLEX_SEQ, ASSET_FLEX_TYPE, ASSET_FLEX_NAME, ASSET_FLEX_LEN, ASSET_FLEX_DEC, ASSET_FLEX_MIN, ASSET_FLEX_MAX, ASSET_FLEX_SLZ, STATUS) " &
+                                   "VALUES ('001', '001', 1, 1, 'N', 'Meter reading', 8, 2, 0, 999999.99, 0, 1)")
+            import.RefreshAdditionalColumns("001")
+            Assert.Equal("000,000.00;(000,000.00)", import.mAdditionalItems(1).ColFormat)
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '001' AND ASSET_LEDGER = '001'")
             CloseHost(host)
         End Try
     End Sub
