@@ -158,6 +158,9 @@ Namespace Excel
 			Application.ActiveWorkbook = Me
 		End Sub
 
+		Public Sub Protect()
+		End Sub
+
 		''' <summary>FileFormat 51 (xlOpenXMLWorkbook) writes .xlsx, -4143 (xlNormal) or 56 .xls; without it the
 		''' extension decides.</summary>
 		Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing)
