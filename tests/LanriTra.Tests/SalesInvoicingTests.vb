@@ -286,6 +286,85 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>An invoice of account 2000070 (VAT style 0: with the VAT breakdown) of the given number
+    ''' of lines, each 10.00 net and 2.00 VAT; its id.</summary>
+    Private Shared Function InsertInvoice(grossAmounts As Integer, lines As Integer) As Integer
+        DeleteNewInvoices()
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICES (COMPANY, ACCOUNT, ACCOUNT_NAME, VOUCHER_GROUP, VOUCHER_NUMBER, VOUCHER_DATE, BOOK_DATE, CURRENCY_CODE, INVOICE_LANGUAGE, INVOICE_VAT_STYLE, USE_GROSS_AMOUNTS) VALUES ('001', '2000070', 'Customer Ltd', 'RL', '900001', DATE '2020-08-17', DATE '2020-08-17', 'EUR', 0, 0, " & grossAmounts & ")")
+        Dim id As Integer = CInt(modDatabase.GetField("SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '2000070'"))
+        For line As Integer = 1 To lines
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.INVOICE_LINES (INVOICE_ID, INVOICE_LINE_ID, NARRATIVE, AMOUNT_NET, AMOUNT_VAT, AMOUNT_GROSS, VAT_CODE, VAT_RATE) VALUES (" & id & ", " & line & ", 'Consulting services', 10, 2, 12, 'V1', 20)")
+        Next
+        Return id
+    End Function
+
+    ''' <summary>The invoice document of the invoice, as PDF.</summary>
+    Private Shared Function InvoicePdf(invoiceId As Integer) As Byte()
+        Dim rpt = New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, "001").GetReportDocument(invoiceId)
+        rpt.Run()
+        Dim pdf As New MemoryStream
+        Call New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport().Export(rpt.Document, pdf)
+        Return pdf.ToArray
+    End Function
+
+    ''' <summary>Job 15: an invoice in gross amounts shows its gross total only, without the net and VAT subtotals.</summary>
+    <Fact>
+    Public Sub GrossAmountInvoiceDocumentShowsNoNetOrVATSubtotal()
+        Dim host = StartHost()
+        Try
+            StartApps(host)
+            Dim text As String = PdfText(InvoicePdf(InsertInvoice(1, 1)))
+            Assert.Contains("Consulting services", text)
+            Assert.DoesNotContain("Subtotal Net", text)
+        Finally
+            DeleteNewInvoices()
+            CloseHost(host)
+        End Try
+    End Sub
+
+    ''' <summary>Job 15: the VAT breakdown of an invoice of several pages is printed on its last page
+    ''' (poppler's pdftotext leaves out what lies off the page).</summary>
+    <Fact>
+    Public Sub LongInvoiceShowsTheVATBreakdownOnItsLastPage()
+        Dim pdf As String = Path.GetTempFileName
+        Dim host = StartHost()
+        Try
+            StartApps(host)
+            File.WriteAllBytes(pdf, InvoicePdf(InsertInvoice(0, 60)))
+            Dim pages As Integer = SP.IO.PdfReader.Open(pdf, SP.IO.PdfDocumentOpenMode.Import).PageCount
+            Assert.True(pages > 1)
+            Dim info As New ProcessStartInfo("pdftotext", "-f " & pages & " -l " & pages & " " & pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Using p As Process = Process.Start(info)
+                Assert.Contains("Net Amount", p.StandardOutput.ReadToEnd)
+            End Using
+        Finally
+            DeleteNewInvoices()
+            CloseHost(host)
+            File.Delete(pdf)
+        End Try
+    End Sub
+
+    ''' <summary>Job 33: a document saved as PDF into a folder that holds one of its name already is
+    ''' saved beside it with "(1)" added, not over it.</summary>
+    <Fact>
+    Public Sub InvoicePdfSavedTwiceKeepsTheFirst()
+        Dim folder As String = Path.Combine(Path.GetTempPath, "si_pdf_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim host = StartHost()
+        Try
+            StartApps(host)
+            Dim doc As New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, "001") With {.DocumentId = InsertInvoice(0, 1)}
+            For i As Integer = 1 To 2
+                doc.GenerateDocument(False, False, "Invoice RL-900001", True, folder, False, Nothing, "001")
+            Next
+            Assert.Equal({"Invoice RL-900001(1).pdf", "Invoice RL-900001.pdf"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+        Finally
+            DeleteNewInvoices()
+            CloseHost(host)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     ''' <summary>Runs the message loop a while: the enquiry loads the selected invoice's preview on its timer.</summary>
     Private Shared Sub LetThePreviewLoad()
         Dim until As Date = Now.AddSeconds(2)
