@@ -117,6 +117,20 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
+    Public Sub SearchWithoutACompanyKeepsItsDefaultText()
+        Dim host = StartHost()
+        Try
+            ' The company left blank (the user's company is taken), the default search text after it.
+            Assert.Equal("1", host.SendCode("SEARCH08" & Space(15) & "example"))
+            Dim search = WaitFor(Of ucFMASearch)()
+            Assert.NotNull(search)
+            Assert.Equal("example", search.SearchString)
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WorksheetOrganiserBuildsANominalBalancesWorksheet()
         Dim host = StartHost()
         Try
