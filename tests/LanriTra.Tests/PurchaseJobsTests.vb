@@ -46,6 +46,24 @@ Public Class PurchaseJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReopenedGRNMatchingShowsItsLabelsAndLinesOnce()
+        Dim host = StartHost()
+        Try
+            ' The host takes the screen away (other subcommand) and opens it again: the control is kept.
+            host.SendCode("GRNMATCH0011" & Invoice)
+            Dim matching = WaitFor(Of ucGRNMatching)()
+            host.SendCode("GRNMATCH000")
+            host.SendCode("GRNMATCH0011" & Invoice)
+            Assert.Same(matching, WaitFor(Of ucGRNMatching)())
+            Assert.Equal("Invoice Amount EUR:", matching.Controls.Find("lblInvoiceAmount", True).Single().Text)
+            Dim lines = CType(matching.Controls.Find("fgGRNDetail", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal("WIDGET", lines(lines.Rows.Count - 1, "PRODUCT_CODE"))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Goods received note 0000101 as seeded: outstanding and unmatched.</summary>
     Private Shared Sub ResetGoodsReceivedNote()
         modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET MATCH_FLAG = ' ', MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ', INVOICED_AMT = 0, QUANTITY = 20000, LINE_COST = 10000, GENERATION_COUNT = '0' WHERE GRN_KEY = '0010000101'")
