@@ -64,6 +64,24 @@ Public Class PurchaseJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TickedGRNWithAZeroQuantityLineMatchesTheLineCost()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET QUANTITY = 0 WHERE GRN_KEY = '0010000101'")
+            host.SendCode("GRNMATCH0011" & Invoice)
+            Dim matching = WaitFor(Of ucGRNMatching)()
+            Dim grns = CType(matching.Controls.Find("fgGRNs", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            grns.Select(grns.Rows.Fixed, grns.Cols("PROV_MATCH").Index)
+            PressKey(grns, Keys.Space)
+            Assert.Equal("0.00", matching.Controls.Find("lblOutstandingText", True).Single().Text)
+        Finally
+            ResetGoodsReceivedNote()
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Goods received note 0000101 as seeded: outstanding and unmatched.</summary>
     Private Shared Sub ResetGoodsReceivedNote()
         modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET MATCH_FLAG = ' ', MATCH_V_GROUP = '  ', MATCH_V_NUMBER = '000000', MATCH_DATE = '00000000', MATCH_USER = '   ', INVOICED_AMT = 0, QUANTITY = 20000, LINE_COST = 10000, GENERATION_COUNT = '0' WHERE GRN_KEY = '0010000101'")
