@@ -281,6 +281,25 @@ Public Class PurchaseJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub GRNEnquiryShowsAnInvoicedLineAsInvoicedOnly()
+        Dim host = StartHost()
+        Try
+            host.SendCode("GRENQ       ")
+            modDatabase.ExecuteSQL("UPDATE EGRN.PRODSD SET MATCH_FLAG = 'M', INVOICED_AMT = 10000 WHERE GRN_KEY = '0010000101'")
+            Dim enquiry = WaitFor(Of ucGRNEnquiry)()
+            CType(enquiry.Controls.Find("tjtxtGRN", True).Single(), ucTJTextBox).Text = "0000101"
+            CType(enquiry.Controls.Find("btnSearchNow", True).Single(), Button).PerformClick()
+            Dim lines = CType(enquiry.Controls.Find("fgData_2", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
+            Assert.Equal(lines.Rows.Fixed + 1, lines.Rows.Count)
+            Assert.Equal(100D, CDec(lines(lines.Rows.Fixed, "INVOICED_AMT_D")))
+            Assert.Equal("", CNullStr(lines(lines.Rows.Fixed, "UNMATCHED_COST")))
+        Finally
+            ResetGoodsReceivedNote()
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>What the host window has logged: the replies and what the applications sent it.</summary>
     Private Shared Function HostLog(Host As Form) As String
         Return Host.Controls.OfType(Of TextBox)().Single(Function(t) t.Multiline).Text
