@@ -473,6 +473,32 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 34: a header saved without touching the contact keeps the stored one (not in the list).</summary>
+    <Fact>
+    Public Sub BsinvhSevenKeepsTheStoredContactWhenOtherFieldsChange()
+        Dim host = StartHost()
+        Try
+            host.SendCode("7BSINVH")
+            Dim frm = WaitFor(Of frmSalesInvEnquiry)()
+            StageInvoice(100)
+            host.SendCode("SINVIF   N")
+            Dim id As String = modDatabase.GetField("SELECT INVOICE_ID FROM FMA_INV.INVOICES WHERE COMPANY = '001' AND ACCOUNT = '1234567'")
+            modDatabase.ExecuteSQL("UPDATE FMA_INV.INVOICES SET OUR_CONTACT = 'ZZ' WHERE INVOICE_ID = " & id)
+            frm.btnSearch.PerformClick()
+            frm.fgData.Row = frm.fgData.FindRow(id, frm.fgData.Rows.Fixed, frm.fgData.Cols("INVOICE_ID").Index, False, True, False)
+            frm.btnAmend.PerformClick()
+            Dim hdr = WaitFor(Of frmSalesInvHeader)()
+            hdr.tjtxtCustomerRef.Text = "PO-88"
+            hdr.btnSave.PerformClick()
+            LetThePreviewLoad()
+
+            Assert.Equal("ZZ", CStr(modDatabase.GetField("SELECT OUR_CONTACT FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id)).Trim)
+        Finally
+            DeleteStagedInvoice()
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>An invoice in FMA of customer 1234567 and its open deferred-revenue voucher RL 900001
     ''' (one line) in the RV register.</summary>
     Private Shared Sub InsertRevenueVoucher()
