@@ -150,7 +150,7 @@ Public Class clsLogANALYSIS
                         Optional ByVal ValueTo As Object = Nothing,
                         Optional ByVal DataFileKey As String = "")
 
-        If Not IsDate(UpdatedAt) Then UpdatedAt = ServerDateTime
+        If UpdatedAt = Date.MinValue Then UpdatedAt = ServerDateTime
 
         ' Dots are removed before trimming, so "CC.100 " is stored as "CC100".
         DataKey = DataKey.Replace(".", "").Trim
