@@ -73,6 +73,7 @@ Partial Public Class ucFMASearch
 			If msg = Nothing Then Exit Function
 			Return MyBase.ProcessCmdKey(msg, keyData)
 		End If
+		Return True
 
 	End Function
 
