@@ -606,6 +606,7 @@ Public Class ucFMAAnalysisCodeMaster
                 If Not mEx.InnerException Is Nothing AndAlso mEx.InnerException.Source = "TJ" Then
                     MsgBoxTJ(mEx.Message, , , Title)
                     mEx = Nothing
+                    Exit Try
                 End If
 
                 If Not mEx Is Nothing Then Throw mEx
