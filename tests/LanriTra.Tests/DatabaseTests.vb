@@ -1,7 +1,7 @@
 Imports LanriTra
 
 ''' <summary>
-''' modDatabase's error path, as the jobs rely on it, against the database that
+''' modDatabase's error path, as the jobs rely on it, and modAppPublic's VAT sum, against the database that
 ''' stubs/Database/start-db.sh starts, with the host stand-in's application object.
 ''' </summary>
 <Collection("gApp")>
@@ -16,6 +16,12 @@ Public Class DatabaseTests
         Dim message As String = ""
         Assert.Equal(-1, modDatabase.ExecuteSQL("UPDATE EUROBS.NO_SUCH_TABLE SET X = 1", message))
         Assert.Contains("NO_SUCH_TABLE", message, StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    <Fact>
+    Public Sub CalcVATKeepsTheCentsOfALargeAmount()
+        ' 20% of 1,234,567.89 is 246,913.578; single precision gave 246,913.60.
+        Assert.Equal(246913.58D, modAppPublic.CalcVAT(1234567.89D, 20))
     End Sub
 
 End Class
