@@ -83,6 +83,14 @@ Namespace C1.Win.C1Command
             mOwner.Controls.Add(page)
         End Sub
 
+        Public Sub Remove(page As C1DockingTabPage)
+            mOwner.Controls.Remove(page)
+        End Sub
+
+        Public Function IndexOf(page As C1DockingTabPage) As Integer
+            Return mOwner.PageList.IndexOf(page)
+        End Function
+
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return mOwner.PageList.ToArray().GetEnumerator()
         End Function
