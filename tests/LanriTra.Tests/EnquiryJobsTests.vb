@@ -168,6 +168,16 @@ Public Class EnquiryJobsTests
             Assert.Equal(sheet.Rows.Fixed + 1, sheet.Rows.Count)
             Assert.Equal("4000000", CStr(sheet(sheet.Rows.Fixed, "ACCOUNT_NUMBER")))
             Assert.Equal(-119D, CDec(sheet(sheet.Rows.Fixed, "PERIOD_1_MOVEMENT")))
+            ' Save Data cancelled in its dialog keeps the updated balances to be confirmed by Back.
+            wso.BalanceUpdated = True
+            Dim cancel As New Timer With {.Interval = 100}
+            AddHandler cancel.Tick, Sub()
+                                        Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Text = "Save Worksheet Data" AndAlso x.Visible)
+                                        If dialog IsNot Nothing Then cancel.Dispose() : dialog.DialogResult = DialogResult.Cancel
+                                    End Sub
+            cancel.Start()
+            wso.btnExport_Click(wso, EventArgs.Empty)
+            Assert.True(wso.BalanceUpdated)
             ' Save Data writes the worksheet, budget included, to a workbook.
             Dim excelDir As String = Path.Combine(Path.GetTempPath(), "wso-" & Guid.NewGuid.ToString("N"))
             Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", excelDir)

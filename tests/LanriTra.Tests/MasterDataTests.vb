@@ -179,6 +179,21 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub AScreenThatRefusesToOpenLeavesNoEmptyTab()
+        Dim host = StartHost()
+        Try
+            ' The additional-data screen has no enquiry, so FAMASTF without "A" is refused.
+            host.SendCode("FAMASTF")
+            host.SendCode("ACMAST  AN")
+            Dim container = Application.OpenForms.OfType(Of frmContainer)().Single()
+            Assert.Equal(1, container.c1Tab.TabPages.Count)
+            Assert.NotNull(WaitFor(Of ucFMAAccountMaster)())
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AccountNotesOpenFromTheHostWithTheAccountsActiveNotes()
         modDatabase.ExecuteSQL("DELETE FROM ACCNOTES.ACCOUNT_NOTES WHERE COMPANY = '001' AND ACCOUNT = '1000205'")
         Dim host = StartHost()
