@@ -9,9 +9,8 @@ Imports System.Data.OleDb
 Public Class clsFennofenControl
 
     ''' <summary>
-    ''' Shared state between calls. SelectCmd rebuilds mstrColList and mstrValues on each call, but
-    ''' only New clears mstrUpdate, so UpdateData keeps appending to whatever earlier calls left in
-    ''' it.
+    ''' Shared state between calls. SelectCmd rebuilds mstrColList and mstrValues on each call, and
+    ''' UpdateData rebuilds mstrUpdate.
     ''' </summary>
     Private mstrColList, mstrUpdate, mstrValues As String
     ''' <summary>
@@ -240,6 +239,7 @@ Public Class clsFennofenControl
         Dim strFieldName As String = ""
         Dim obj As Object
 
+        mstrUpdate = ""
         For intCount = 0 To dict.Count - 1
             strFieldName = dict.Keys(intCount)
             obj = dict.Values(intCount)
@@ -432,9 +432,7 @@ Public Class clsFennofenExpenseTypes
 
     End Function
     ''' <summary>
-    ''' Updates row 0 and appends to mstrUpdate in the same way as the CONTROL version. Because
-    ''' mstrUpdate persists between calls, entries from earlier calls carry over into the next
-    ''' UpdateCmd.
+    ''' Updates row 0 and rebuilds mstrUpdate in the same way as the CONTROL version.
     ''' </summary>
     Friend Function UpdateData(ByRef dt As DataTable, ByVal dict As Dictionary(Of String, Object)) As Boolean
 
@@ -443,6 +441,7 @@ Public Class clsFennofenExpenseTypes
         Dim strFieldName As String = ""
         Dim obj As Object
 
+        mstrUpdate = ""
         For intCount = 0 To dict.Count - 1
             strFieldName = dict.Keys(intCount)
             obj = dict.Values(intCount)
