@@ -7,7 +7,7 @@ Public Class clsFennofenItems
     ''' </summary>
     Private mstrColList As String = ""
     ''' <summary>
-    ''' SET clause text made of COLUMN=token pairs. UpdateData appends to it and UpdateCmd embeds
+    ''' SET clause text made of COLUMN=token pairs. UpdateData rebuilds it and UpdateCmd embeds
     ''' it, so UpdateData must run before UpdateCmd on the same instance.
     ''' </summary>
     Private mstrUpdate As String = ""
@@ -185,6 +185,7 @@ Public Class clsFennofenItems
         Dim strFieldname As String = ""
         Dim objValue As Object
 
+        mstrUpdate = ""
         For i As Integer = 0 To dict.Count - 1
             strFieldname = dict.Keys(i)
             objValue = dict.Values(i)

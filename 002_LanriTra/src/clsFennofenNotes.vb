@@ -209,6 +209,7 @@ Public Class clsFennofenNotes
 
         Dim strName As String = ""
 
+        mstrUpdate = ""
         For intCols As Integer = 0 To dict.Count - 1
 
             strName = dict.Keys(intCols)

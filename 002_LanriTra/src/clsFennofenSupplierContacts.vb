@@ -197,6 +197,7 @@ Public Class clsFennofenSupplierContacts
 
         Dim strName As String = ""
 
+        mstrUpdate = ""
         For intCols As Integer = 0 To dict.Count - 1
 
             strName = dict.Keys(intCols)

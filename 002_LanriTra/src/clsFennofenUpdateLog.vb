@@ -7,8 +7,7 @@ Public Class clsFennofenSuppliers
     ''' </summary>
     Dim mstrColList As String = ""
     ''' <summary>
-    ''' Holds the SET clause that UpdateData builds up and UpdateCmd uses. No method of this class
-    ''' resets it, so entries from repeated UpdateData calls on one instance add up.
+    ''' Holds the SET clause that UpdateData builds anew on each call and UpdateCmd uses.
     ''' </summary>
     Dim mstrUpdate As String = ""
     Dim mstrValues As String = ""
@@ -182,6 +181,7 @@ Public Class clsFennofenSuppliers
         Dim objValue As Object
         UpdateData = False
 
+        mstrUpdate = ""
         For intLoop As Integer = 0 To dict.Count - 1
             strField = dict.Keys(intLoop)
             objValue = dict.Values(intLoop)
