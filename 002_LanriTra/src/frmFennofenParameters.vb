@@ -189,7 +189,7 @@ Public Class frmFennofenParameters
             ' relies on.
             If DataChanged() Or mMode = ContactFormOpenMode.cfomAdd Then
                 If ValidData() Then
-                    SaveData()
+                    If Not SaveData() Then Exit Sub
                 Else
                     ' Leaves the form open with focus on the offending combo so the user can
                     ' correct it.
