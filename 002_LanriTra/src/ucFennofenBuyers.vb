@@ -421,11 +421,11 @@ Public Class ucFennofenBuyers
                 ''''''''' Freeze the appropriate Columns '''''''''
                 iStep = 6
                 ' Gives the frozen columns the alternate tint on every second data row, starting
-                ' at the first data row; with no frozen columns the inner loop does nothing.
+                ' at the second data row; with no frozen columns the inner loop does nothing.
                 Dim sty As CellStyle = .Styles.Add("altFrozen")
                 sty.BackColor = .Styles.Alternate.BackColor
                 Dim r, c As Integer
-                For r = .Rows.Fixed To .Rows.Count - 1 Step 2
+                For r = .Rows.Fixed + 1 To .Rows.Count - 1 Step 2
                     For c = 0 To .Cols.Frozen - 1
                         .SetCellStyle(r, c, sty)
                     Next

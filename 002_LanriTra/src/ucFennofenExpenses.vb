@@ -254,11 +254,11 @@ Public Class ucFennofenExpenses
                 ' Cleared so errors after this point are not tagged with a column key.
                 lstrColName = ""
                 Step_Renamed = 6
-                ' Every second data row, starting at the first, gets the alternate back colour in
+                ' Every second data row, starting at the second, gets the alternate back colour in
                 ' its frozen columns; if no columns are frozen, the inner loop does nothing.
                 c1style = .Styles.Add("altFrozen")
                 c1style.BackColor = .Styles.Alternate.BackColor
-                For iRow = .Rows.Fixed To .Rows.Count - 1 Step 2
+                For iRow = .Rows.Fixed + 1 To .Rows.Count - 1 Step 2
                     For j = 0 To .Cols.Frozen - 1
                         .SetCellStyle(iRow, j, c1style)
                     Next

@@ -332,9 +332,9 @@ Public Class ucFennofenItems
                 _iStep = 6
                 Dim _csAlt As C1.Win.C1FlexGrid.CellStyle = .Styles.Add("altRow")
                 _csAlt.BackColor = .Styles.Alternate.BackColor
-                ' Applies the alternate background to every second data row, starting at the first
+                ' Applies the alternate background to every second data row, starting at the second
                 ' data row, but only to columns 0 to Frozen-1.
-                For _y As Integer = .Rows.Fixed To .Rows.Count - 1 Step 2
+                For _y As Integer = .Rows.Fixed + 1 To .Rows.Count - 1 Step 2
                     For _x As Integer = 0 To .Cols.Frozen - 1
                         .SetCellStyle(_y, _x, _csAlt)
                     Next

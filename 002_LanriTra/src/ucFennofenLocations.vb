@@ -275,10 +275,10 @@ Public Class ucFennofenLocations
             'colour alternate rows
             Dim altColours As CellStyle = fgReference.Styles.Add("altFrozen")
             altColours.BackColor = fgReference.Styles.Alternate.BackColor
-            ' Every second data row, starting at the first non-fixed row, gets the alternate
+            ' Every second data row, starting at the second non-fixed row, gets the alternate
             ' background in its frozen columns; if no columns are frozen the inner loop does
             ' nothing.
-            For i As Integer = fgReference.Rows.Fixed To fgReference.Rows.Count - 1 Step 2
+            For i As Integer = fgReference.Rows.Fixed + 1 To fgReference.Rows.Count - 1 Step 2
                 For j As Integer = 0 To fgReference.Cols.Frozen - 1
                     fgReference.SetCellStyle(i, j, altColours)
                 Next

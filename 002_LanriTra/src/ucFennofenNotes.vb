@@ -351,10 +351,10 @@ Public Class ucFennofenNotes
                 st.BackColor = .Styles.Alternate.BackColor
 
                 Dim i As Integer, c As Integer
-                ' Paints every second data row, starting with the first, in the alternate back
-                ' colour across columns 0 to Frozen - 1; with Fixed 1 and Frozen 4, rows 1, 3, 5
+                ' Paints every second data row, starting with the second, in the alternate back
+                ' colour across columns 0 to Frozen - 1; with Fixed 1 and Frozen 4, rows 2, 4, 6
                 ' and so on have cells 0 to 3 restyled.
-                For i = .Rows.Fixed To .Rows.Count - 1 Step 2
+                For i = .Rows.Fixed + 1 To .Rows.Count - 1 Step 2
                     For c = 0 To .Cols.Frozen - 1
                         .SetCellStyle(i, c, st)
                     Next

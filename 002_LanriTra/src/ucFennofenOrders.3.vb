@@ -557,7 +557,7 @@ Partial Public Class ucFennofenOrders
                         Dim x As Integer
                         Dim y As Integer
 
-                        For x = .Rows.Fixed To .Rows.Count - 2 Step 2
+                        For x = .Rows.Fixed + 1 To .Rows.Count - 2 Step 2
                             For y = 0 To .Cols.Frozen - 1
                                 .SetCellStyle(x, y, sr)
                             Next
