@@ -202,4 +202,36 @@ Public Class FennofenTests
         modDatabase.ExecuteSQL(Reset)
         modDatabase.ExecuteSQL(DropNotes)
     End Sub
+
+    <Fact>
+    Public Sub AUserRegisteredAtHisFirstStartIsLoadedAtOnce()
+        Dim host As New TestHostApp
+        modAppPublic.gApp = host
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+        Dim apps As New FMAClient_Interface
+        apps.Initialise(host)
+        apps.Communicate(False, "FENNOFEN    C   ")
+
+        ' His new row is the one in use; once he has a PO limit he may place orders.
+        Assert.Equal(CInt(modDatabase.GetField("SELECT USER_ID FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")), FennofenUser.Id)
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        modDatabase.ExecuteSQL("UPDATE FENNOFEN.USERS SET PO_LIMIT = 500 WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+        apps.Communicate(False, "FENNOFEN    C   ")
+        Assert.True(FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umPlaceOrders))
+        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
+        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
+    End Sub
+
+    <Fact>
+    Public Sub PurchasingParametersSaveTheFirstSubledger()
+        modAppPublic.gApp = New TestHostApp
+        Dim db As New clsFennofenDBHandler
+        db.Begin()
+        db.ResetData()
+        db.SetData("LEDGER1_SUPP", 2)
+        db.UpdateData("CONTROL", 1)
+        db.Commit()
+        Assert.Equal("2", modDatabase.GetField("SELECT LEDGER1_SUPP FROM FENNOFEN.CONTROL WHERE COMPANY = '001'"))
+        modDatabase.ExecuteSQL("UPDATE FENNOFEN.CONTROL SET LEDGER1_SUPP = 0 WHERE COMPANY = '001'")
+    End Sub
 End Class
