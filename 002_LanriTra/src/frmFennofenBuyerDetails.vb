@@ -32,6 +32,7 @@ Public Class frmFennofenBuyerDetails
     ''' Set once the Save path finishes, so FormClosing skips the discard prompt.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
 
     ''' <summary>
     ''' Key of the row being edited. It is used in the subordinate-location query, the update and
@@ -510,6 +511,8 @@ Public Class frmFennofenBuyerDetails
         Dim iStep As Integer
         Dim iUpdateId As Integer = 0
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         mDB = New clsFennofenDBHandler 'need to re-instantiate
 
         Try
@@ -631,6 +634,8 @@ Public Class frmFennofenBuyerDetails
             If mDB IsNot Nothing Then mDB.SetExData(Ex)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , Ex)
 
+        Finally
+            mblnSaving = False
         End Try
 
         Application.DoEvents()

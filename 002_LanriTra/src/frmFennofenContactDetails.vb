@@ -19,6 +19,7 @@ Public Class frmFennofenContactDetails
     ''' </summary>
     Private mblnChanged As Boolean = False
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
 
     ''' <summary>
     ''' Zero means the row does not exist yet, so SaveData inserts and then reads back the new key.
@@ -241,6 +242,8 @@ Public Class frmFennofenContactDetails
         Dim iStep As Integer = 0
         Dim UpdateId As Integer = 0
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         Me.mDB = New clsFennofenDBHandler
 
         Try
@@ -324,6 +327,8 @@ Public Class frmFennofenContactDetails
 
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, , , ex)
 
+        Finally
+            mblnSaving = False
         End Try
 
         Application.DoEvents()

@@ -27,6 +27,7 @@ Public Class frmFennofenItemDetails
     ''' Set after a save click, so FormClosing no longer asks to discard changes.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
     ''' <summary>
     ''' True when the form opened without a supplier id, so the supplier row must be inserted rather
     ''' than modified and a supplier is required.
@@ -547,6 +548,8 @@ Public Class frmFennofenItemDetails
         Dim iUpdateId As Integer = 0
         Dim eLogType As UpdateLogTypes
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         mDB = New clsFennofenDBHandler
         Try
             iStep = 1
@@ -670,6 +673,8 @@ Public Class frmFennofenItemDetails
             If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If mDB IsNot Nothing Then mDB.SetExData(ex)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), , , Title,,, ex)
+        Finally
+            mblnSaving = False
         End Try
 
         Application.DoEvents()

@@ -23,6 +23,7 @@ Public Class frmFennofenLocations
     ''' the form then closes itself.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
     ''' <summary>
     ''' Zero means a new address with no ADDRESSES row yet; SaveData replaces it with the new key.
     ''' </summary>
@@ -188,6 +189,8 @@ Public Class frmFennofenLocations
         Dim lintNewVersion As Integer = 0
         Dim lenmUpdateType As UpdateLogTypes
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         mDB = New clsFennofenDBHandler
 
         Try
@@ -317,6 +320,8 @@ Public Class frmFennofenLocations
             If Not mDB Is Nothing Then mDB.SetExData(lexcError)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, exMsg:=lexcError)
             Exit Function
+        Finally
+            mblnSaving = False
         End Try
 
         System.Windows.Forms.Application.DoEvents()

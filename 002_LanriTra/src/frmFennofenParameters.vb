@@ -25,6 +25,7 @@ Public Class frmFennofenParameters
     ''' prompt on that path.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
 	''' <summary>
 	''' Chosen in Updated. Add when the company has no CONTROL row, Edit or Enquiry when it has one;
 	''' SaveData uses it to choose between inserting and updating.
@@ -231,6 +232,8 @@ Public Class frmFennofenParameters
         Dim intUpdateId As Integer = 0
         Dim Ledger As Int32
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         ' A fresh handler is used so the save runs in its own transaction, separate from the one
         ' used for loading.
         mDB = New clsFennofenDBHandler
@@ -329,6 +332,8 @@ Public Class frmFennofenParameters
             If lStep > 0 Then excep.Data.Add("TJ_Step", lStep)
             If mDB IsNot Nothing Then mDB.SetExData(excep)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Warning, Title, , , excep)
+        Finally
+            mblnSaving = False
         End Try
         Application.DoEvents()
     End Function

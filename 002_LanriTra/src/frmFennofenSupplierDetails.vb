@@ -23,6 +23,7 @@ Public Class frmFennofenSupplierDetails
     ''' discarding changes on the Close that follows.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
     Private mintSupplierId As Integer = 0     ' Primary Key of FENNOFEN.SUPPLIERS
     Private mintAddressId As Integer = 0      ' ID of the address in FENNOFEN.ADDRESSES, FENNOFEN.ADDRESS_DETAILS
     ''' <summary>
@@ -442,6 +443,8 @@ Public Class frmFennofenSupplierDetails
         Dim iVersion As Integer = 0
         Dim ulType As UpdateLogTypes
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         mDB = New clsFennofenDBHandler
 
         Try
@@ -641,6 +644,8 @@ Public Class frmFennofenSupplierDetails
 
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), , , Title, , , exCode)
 
+        Finally
+            mblnSaving = False
         End Try
 
         ' SaveData is only set to True after Commit, so every failure path returns the default

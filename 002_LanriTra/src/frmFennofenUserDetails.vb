@@ -29,6 +29,7 @@ Public Class frmFennofenUserDetails
     ''' Set just before a successful close so FormClosing skips the discard-changes prompt.
     ''' </summary>
     Private mblnUpdated As Boolean = False
+    Private mblnSaving As Boolean = False
     Private mblnIsBuyer As Boolean = False
     ''' <summary>
     ''' Zero means no row exists yet; SaveData replaces it with the new key after the first insert.
@@ -429,6 +430,8 @@ Public Class frmFennofenUserDetails
         Dim lngUpdateId As Integer = 0
         Dim strSQL As String = ""
 
+        If mblnSaving Then Return False
+        mblnSaving = True
         mDB = New clsFennofenDBHandler
 
         Try
@@ -545,6 +548,8 @@ Public Class frmFennofenUserDetails
 
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)
 
+        Finally
+            mblnSaving = False
         End Try
 
         Application.DoEvents()
