@@ -542,12 +542,14 @@ Public Class ucFMAAdvancedExport
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
         ' For F1, the base class handles the key only when DisplayHelp returns False. When
-        ' DisplayHelp returns True, the function returns the default False. Other keys go straight
+        ' DisplayHelp returns True, the key is reported handled. Other keys go straight
         ' to the base class unless the message is empty.
         If keyData = Keys.F1 Then
             If DisplayHelp() = False Then                           'form-level help not defined, set for help through line above and consume this event
                 If msg = Nothing Then Exit Function
                 ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
+            Else
+                ProcessCmdKey = True
             End If
         Else
             If msg = Nothing Then Exit Function

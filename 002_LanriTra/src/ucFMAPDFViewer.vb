@@ -151,6 +151,8 @@ Public Class ucFMAPDFViewer
                     ' empty Message, as from the help button, skips the base call and returns
                     ' False.
                     If msg <> Nothing Then ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
+                Else
+                    ProcessCmdKey = True
                 End If
 
             Case Else

@@ -1623,7 +1623,7 @@ Public Class ucFMAWSO
         ' separator or indexing throws.
         Dim Targs() As String = Split(hlpFMAWSO.HelpKeysFromControlNames(Me.ParentForm, 2), "::")
 
-        ' When the help handler takes the key this returns False, and base processing runs only
+        ' When the help handler takes the key this returns True, and base processing runs only
         ' when it does not.
         If Not hlpFMAWSO.ProcessCmdKeyForHelp(keyData, Me.ParentForm, Targs(0), Targs(1), gApp.FMADevMode) Then
 
@@ -1631,6 +1631,8 @@ Public Class ucFMAWSO
                 Cancel = MyBase.ProcessCmdKey(msg, keyData)
             End If
 
+        Else
+            Cancel = True
         End If
         Return Cancel
 

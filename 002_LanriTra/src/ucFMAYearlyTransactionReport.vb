@@ -839,6 +839,8 @@ Public Class ucFMAYearlyTransactionReport
 
         If Not hlpFRTRANS.ProcessCmdKeyForHelp(keyData, Me.ParentForm, varHelpKeys(0), varHelpKeys(1), gApp.FMADevMode) Then
             If Not msg = Nothing Then blnHandled = MyBase.ProcessCmdKey(msg, keyData)
+        Else
+            blnHandled = True
         End If
 
         Return blnHandled

@@ -239,14 +239,15 @@ Partial Public Class ucGRNMatching
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, _
                                                ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' F1 goes to the help system first and reaches the base class only when DisplayHelp
-        ' returns False. When help is shown, the function falls through and returns the Boolean
-        ' default. When msg equals the default Message, as it does when called from the help
+        ' returns False. When help is shown, the key is reported handled. When msg equals the default Message, as it does when called from the help
         ' button, the base class is never called.
         If keyData = Keys.F1 Then
             If DisplayHelp() = False Then
                 If msg <> Nothing Then
                     Return MyBase.ProcessCmdKey(msg, keyData)
                 End If
+            Else
+                Return True
             End If
         Else
             If msg <> Nothing Then

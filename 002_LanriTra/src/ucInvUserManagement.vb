@@ -644,6 +644,8 @@ Public Class ucInvUserManagement
             If Not msg = Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
     End Function
 

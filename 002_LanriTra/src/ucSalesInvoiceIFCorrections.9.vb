@@ -49,6 +49,8 @@ Partial Public Class ucSalesInvoiceIFCorrections
             If msg <> Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
 
     End Function

@@ -143,6 +143,8 @@ Public Class ucSalesInvoiceIFImport
             If Not msg = Nothing Then
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End If
+        Else
+            Return True
         End If
         Return False
     End Function
