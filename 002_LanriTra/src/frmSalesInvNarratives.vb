@@ -332,7 +332,7 @@ Public Class frmSalesInvNarratives
                     ' Otherwise the focus goes to the next editable cell, wrapping to the
                     ' following row if needed. KeyDownEdit repeats this so it also works while a
                     ' cell editor is open.
-                    If ((.Row = (.Rows.Count - 1)) And (FindEditableCell(.Col + 1, .Cols.Count - 1, .Row) = -1)) Then
+                    If ((.Row = (.Rows.Count - 1)) And (.Col = .Cols.Count - 1 OrElse FindEditableCell(.Col + 1, .Cols.Count - 1, .Row) = -1)) Then
                         TabToNextControl()
                     Else
                         GridMoveToNextCell(.Col + 1, .Row)
@@ -347,7 +347,7 @@ Public Class frmSalesInvNarratives
 
         With CType(sender, C1FlexGrid)
             If e.KeyCode = Keys.Tab And e.Shift = False Then
-                If ((.Row = (.Rows.Count - 1)) And (FindEditableCell(.Col + 1, .Cols.Count - 1, .Row) = -1)) Then
+                If ((.Row = (.Rows.Count - 1)) And (.Col = .Cols.Count - 1 OrElse FindEditableCell(.Col + 1, .Cols.Count - 1, .Row) = -1)) Then
                     TabToNextControl()
                 Else
                     GridMoveToNextCell(.Col + 1, .Row)

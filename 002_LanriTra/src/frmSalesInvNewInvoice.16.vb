@@ -273,7 +273,7 @@ Partial Public Class frmSalesInvNewInvoice
                 ' this row. On the last row that means focus leaves the grid. On any other row,
                 ' GridMoveToNextCell carries the search onward.
                 intRetval = FindEditableCell(fgFlex.Col + 1, fgFlex.Cols.Count - 1, fgFlex.Row, sender)
-                If blnMoveBeyondLastEditable And intRetval = -1 Then
+                If blnMoveBeyondLastEditable And (fgFlex.Col = fgFlex.Cols.Count - 1 OrElse intRetval = -1) Then
                     TabToNextControl(sender)
                 Else
                     GridMoveToNextCell(fgFlex.Col + 1, fgFlex.Row, sender, False)
