@@ -286,6 +286,28 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 33: a stored exchange rate without a separator (a whole number, here 2) is the
+    ''' rate the new invoice takes when its currency is chosen.</summary>
+    <Fact>
+    Public Sub BsinvhOneTakesAWholeNumberExchangeRate()
+        Dim host = StartHost()
+        Try
+            host.SendCode("BSINVH  1RL2020081720200817")
+            Dim frm = WaitFor(Of frmSalesInvNewInvoice)()
+            Assert.NotNull(frm)
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '2        150126' WHERE PAR_DBKEY = '000156USD'")
+            modFMASalesInvCachedData.FMAExchangeRates(True)
+            frm.tjcboCurrency.SelectedValue = "USD"
+            frm.ValidateChildren()
+            Assert.Equal(2D, CDec(frm.tjnumCurrencyRate.Value))
+        Finally
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
+            modFMASalesInvCachedData.FMAExchangeRates(True)
+            AnswerNextMessageBox(DialogResult.Yes)    ' drop the changed invoice on closing
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>An invoice of account 2000070 (VAT style 0: with the VAT breakdown) of the given number
     ''' of lines, each 10.00 net and 2.00 VAT; its id.</summary>
     Private Shared Function InsertInvoice(grossAmounts As Integer, lines As Integer) As Integer
