@@ -18,12 +18,9 @@ Partial Public Class ucDbtrRmdrSelection
         Dim rngFormat As CellRange
         rngFormat = New CellRange()
 
-        Dim strDataSource As String
-        strDataSource = FMACompany
-        ' The letter source company defaults to FMACompany; when a matching ESPPAR row exists, the
-        ' first three characters of its PAR_DATA replace it, so templates may come from another
-        ' company while the in-progress counts below still use FMACompany.
-        If GetField(SQLSpecificDB("SELECT count(PAR_DATA) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'")) > 0 Then strDataSource = GetField(SQLSpecificDB("SELECT SUBSTR(PAR_DATA,1,3) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'"))
+        ' Templates may come from another company while the in-progress counts below still use
+        ' FMACompany.
+        Dim strDataSource As String = LetterSourceCompany()
         'Get Letters List
         Try
             ' IN_PROGRESS is a correlated count of ESPG04D rows for this company whose REM_LETTER
@@ -396,7 +393,8 @@ Partial Public Class ucDbtrRmdrSelection
         End If
     End Function
 
-    '   Company the letter templates are read from, as in RefreshLetters
+    '   Company the letter templates are read from: FMACompany, or, when a matching ESPPAR row
+    '   exists, the first three characters of its PAR_DATA
     Private Function LetterSourceCompany() As String
         Dim strDataSource As String = FMACompany
         If GetField(SQLSpecificDB("SELECT count(PAR_DATA) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'")) > 0 Then strDataSource = GetField(SQLSpecificDB("SELECT SUBSTR(PAR_DATA,1,3) Co FROM EUROBS.ESPPAR WHERE SUBSTR(PAR_DBKEY,2,9) = '" & FMACompany & "T1  TR'"))
