@@ -191,17 +191,11 @@ Public Class frmContainer2
                             mdecErrorId = 24
                             Call AddControls(cfh, ctl)
                         Else
-                            c1Tab.TabPages.Remove(dtp)
-                            pnlLoading.Visible = False
-                            Me.Cursor = Cursors.Default
                             Return False
                         End If
 
                     Case Else
                         ' This shouldn't happen, add() may have enabled a program that is not coded anywhere.
-                        c1Tab.TabPages.Remove(dtp)
-                        pnlLoading.Visible = False
-                        Me.Cursor = Cursors.Default
                         Return False
                 End Select
 
@@ -227,17 +221,19 @@ Public Class frmContainer2
 
             mdecErrorId = 999
             Application.DoEvents()
-            ' The success path hides the panel and restores the cursor here; the failure paths
-            ' and the Catch below do the same.
+            ' The success path hides the panel and restores the cursor here; the Finally below
+            ' does the same on every path.
             pnlLoading.Visible = False
             Me.Cursor = Cursors.Default
             Return True
 
         Catch ex As Exception
             MsgBoxTJ("An error occurred while opening tab """ & ProgramName & """ (" & mdecErrorId & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex, CType(-1, MessageBoxDefaultButton))
-            pnlLoading.Visible = False
+            Me.Cursor = Cursors.Default
+        Finally
             ' A page added by this call but left without a screen is removed.
             If c1Tab.TabPages.Count > 0 AndAlso c1Tab.TabPages(c1Tab.TabPages.Count - 1).Controls.Count = 0 Then c1Tab.TabPages.Remove(c1Tab.TabPages(c1Tab.TabPages.Count - 1))
+            pnlLoading.Visible = False
             Me.Cursor = Cursors.Default
         End Try
 
