@@ -258,18 +258,11 @@ Public Class DebtorJobsTests
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            DeleteTemplateNine()
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), '" & dueText & "', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, UPDATED_BY) " &
                                    "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 0, 'TST')")
-            host.SendCode("REMINDER 6")
-            Dim selection = WaitFor(Of ucDbtrRmdrSelection)()
-            With selection.fgLetters
-                .Row = Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CInt(.Rows(r)("LETTER_ID")) = 9)
-            End With
-            selection.btnUseThisTemplate.PerformClick()
-            Application.DoEvents()
+            Dim selection = UseTemplateNine(host)
             ' Items more than one day overdue.
             selection.c1cboOverdueDays.SelectedValue = "01"
             selection.btnSelectItems.PerformClick()
@@ -279,8 +272,7 @@ Public Class DebtorJobsTests
         Finally
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), 'C60331', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE REM_LETTER = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            DeleteTemplateNine()
             CloseHost(host)
         End Try
     End Sub
@@ -294,19 +286,12 @@ Public Class DebtorJobsTests
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
+            DeleteTemplateNine()
             modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & debtors)
             modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
                                    "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
-            host.SendCode("REMINDER 6")
-            Dim selection = WaitFor(Of ucDbtrRmdrSelection)()
-            With selection.fgLetters
-                .Row = Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CInt(.Rows(r)("LETTER_ID")) = 9)
-            End With
-            selection.btnUseThisTemplate.PerformClick()
-            Application.DoEvents()
+            Dim selection = UseTemplateNine(host)
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
             Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
@@ -349,6 +334,24 @@ Public Class DebtorJobsTests
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
         End Try
+    End Sub
+
+    ''' <summary>Opens the reminder selection (REMINDER 6) and uses template 9, which the test has written.</summary>
+    Private Shared Function UseTemplateNine(host As FMAClient.frmFMAClient) As ucDbtrRmdrSelection
+        host.SendCode("REMINDER 6")
+        Dim selection = WaitFor(Of ucDbtrRmdrSelection)()
+        With selection.fgLetters
+            .Row = Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CInt(.Rows(r)("LETTER_ID")) = 9)
+        End With
+        selection.btnUseThisTemplate.PerformClick()
+        Application.DoEvents()
+        Return selection
+    End Function
+
+    ''' <summary>Template 9 and its saved selections removed.</summary>
+    Private Shared Sub DeleteTemplateNine()
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_SELECTIONS WHERE COMPANY = '001' AND LETTER_ID = 9")
+        modDatabase.ExecuteSQL("DELETE FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '001' AND LETTER_ID = 9")
     End Sub
 
 End Class

@@ -143,11 +143,7 @@ Public Class SalesInvoicingTests
             Assert.Equal("Customer Ltd", CStr(inv(0)("ACCOUNT_NAME")).Trim)
             Assert.Equal("1", modDatabase.GetField("SELECT COUNT(*) FROM FMAIF.TRANS_INV_HEADER WHERE INVOICE_ID = " & inv(0)("INVOICE_ID").ToString))
 
-            Dim rpt = New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, "001").GetReportDocument(CInt(inv(0)("INVOICE_ID")))
-            rpt.Run()
-            Dim pdf As New MemoryStream
-            Call New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport().Export(rpt.Document, pdf)
-            Dim text As String = PdfText(pdf.ToArray)
+            Dim text As String = PdfText(InvoicePdf(CInt(inv(0)("INVOICE_ID"))))
             Assert.Contains("Consulting services December", text)
             Assert.Contains("Subtotal Net", text)
             Assert.DoesNotContain("Inv Doc", text)
