@@ -109,8 +109,8 @@ Partial Public Class ucGRNMatching
     ''' <summary>
     ''' Writes all detail tables and then the header in one transaction and sends the host a code
     ''' for the outcome. CloseForm becomes False after approval, True after either register case,
-    ''' and otherwise keeps the caller's value. On an exception it rolls back if a transaction was
-    ''' started, reports the error, sends 0, raises FinishClose itself and returns False.
+    ''' and otherwise keeps the caller's value. On an exception it rolls back a transaction not yet
+    ''' committed, reports the error, sends 0, raises FinishClose itself and returns False.
     ''' </summary>
     Private Function SaveGRNMatching(Optional ByRef CloseForm As Boolean = True) As Boolean
         Dim SQLTransaction As OleDbTransaction = Nothing
@@ -134,6 +134,7 @@ Partial Public Class ucGRNMatching
             Me.mGRNHeaderDataAdapter.Update(mdsData.Tables("Header"))
             ' Codes below are sent only after the commit succeeds.
             SQLTransaction.Commit()
+            SQLTransaction = Nothing
             ' Approval keeps the control open with a wait cursor and Cancel disabled; no
             ' FinishClose follows from this path.
             If ExitMode = ExitType.etApprove Then
@@ -152,7 +153,7 @@ Partial Public Class ucGRNMatching
             SaveGRNMatching = True
         Catch ex As Exception
             ' Transaction is Nothing when the failure came before BeginTransaction, such as while
-            ' opening the connection.
+            ' opening the connection, or after the commit.
             If Not SQLTransaction Is Nothing Then
                 SQLTransaction.Rollback()
             End If
@@ -273,7 +274,7 @@ Partial Public Class ucGRNMatching
         If InvDocument.Length > 0 AndAlso FileExists(InvDocument) Then
             strFileName = Path.GetFileName(InvDocument)
             strNewFilePath = AddBackslash(Path.GetTempPath) & strFileName
-            File.Copy(InvDocument, strNewFilePath)
+            File.Copy(InvDocument, strNewFilePath, True)
         End If
         emlEmail.Email("Invoice/GRN Approval Request", strBody, strFileName, strNewFilePath)
         ' Temporary copy is removed once the Email call returns.
