@@ -320,6 +320,10 @@ Partial Public Class ucGRNMatching
                 objTrans.Rollback()
             End If
 
+            If Not mCnn Is Nothing Then
+                mCnn.Close()
+            End If
+
             Me.Cursor = Cursors.Default
 
             gTrace.TraceException(ex)
