@@ -35,7 +35,7 @@ Public Class ucImportInvoices
         Dim sFiles As String = ""
         Dim iCount As Integer
         Dim iStep As Integer
-        Dim ofdFile As OpenFileDialog
+        Dim ofdFile As OpenFileDialog = Nothing
 
         ' iStep records the last stage reached, so the error message shows where a failure
         ' happened.
@@ -78,6 +78,7 @@ Public Class ucImportInvoices
 
             iStep = 12
             Me.Cursor = Cursors.Default
+            ofdFile.Dispose()
             ofdFile = Nothing
 
         Catch ex As Exception
@@ -85,6 +86,8 @@ Public Class ucImportInvoices
             ' appended in brackets.
             MsgBoxTJ(Err.Description & " (" & iStep & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
             Me.Cursor = Cursors.Default
+        Finally
+            If ofdFile IsNot Nothing Then ofdFile.Dispose()
         End Try
 
     End Sub
@@ -99,6 +102,7 @@ Public Class ucImportInvoices
             ' Repainting is suspended while rows and columns are rebuilt and is turned back on
             ' before the grid is shown.
             .Redraw = False
+            Try
             ' One fixed row is kept to receive the headers that ResetHeaders copies up from the
             ' first data row.
             .Rows.Count = 1 'Headers only
@@ -135,6 +139,9 @@ Public Class ucImportInvoices
             ' Count leaves out the header row, so a grid of 1 fixed row and 11 rows in total gives
             ' 10.
             Count = .Rows.Count - .Rows.Fixed
+            Finally
+                .Redraw = True
+            End Try
         End With
 
         Application.DoEvents()

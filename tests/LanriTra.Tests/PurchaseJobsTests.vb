@@ -157,6 +157,28 @@ Public Class PurchaseJobsTests
     End Sub
 
     <Fact>
+    Public Sub SupplierWorkbookWithoutDataLeavesTheGridRepainting()
+        Dim workbook As String = Path.Combine(Path.GetTempPath(), "FMAIFINV_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim book As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        book.CreateSheet("Invoices").CreateRow(0).CreateCell(0).SetCellValue("INVOICE")
+        Using fs As New FileStream(workbook, FileMode.Create)
+            book.Write(fs)
+        End Using
+
+        Dim host = StartHost()
+        Try
+            host.SendCode("FMAIFINV0013000030")
+            Dim import = WaitFor(Of ucImportInvoices)()
+            ' Headers only: there is nothing to import, and the grid goes on repainting.
+            Assert.False(import.ImportFromExcel(workbook))
+            Assert.True(CType(import.Controls.Find("fgData", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid).Redraw)
+        Finally
+            CloseHost(host)
+            File.Delete(workbook)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ApprovalWebPagesOpenInTheDefaultBrowser()
         ' Mono hands no URL to a desktop handler, so the code takes its fallback: the default browser
         ' registered for http. Here that is a script that notes the address it is given.
