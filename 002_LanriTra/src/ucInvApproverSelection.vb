@@ -151,7 +151,7 @@ Public Class ucInvApproverSelection
         ' becomes 123.45.
         If strApprovalAmount.Length > 0 Then
             mblnApprovalLimit = True
-            mdecAmount = CDbl(strApprovalAmount) / FMACurrencyDivider(gApp.CurrentFMAUser.Company.Number)
+            mdecAmount = CDbl(strApprovalAmount) / FMACurrencyDivider(FMACompany)
         Else
             mblnApprovalLimit = False
             mdecAmount = 0
@@ -317,10 +317,9 @@ Public Class ucInvApproverSelection
 
     ''' <summary>
     ''' Returns -1 for "no limit", which covers an empty limit column, a key not in the list and a
-    ''' missing view. Otherwise CInt rounds the stored limit to a whole number, so 2500.75 becomes
-    ''' 2501.
+    ''' missing view. Otherwise the stored limit is returned as it is, so 2500.75 stays 2500.75.
     ''' </summary>
-    Private Function GetApproverLimit(ByVal ApproverId As String) As Integer
+    Private Function GetApproverLimit(ByVal ApproverId As String) As Decimal
 
         Dim strApprovalLimit As String = ""
 
@@ -330,7 +329,7 @@ Public Class ucInvApproverSelection
                 strApprovalLimit = mdvApprovers.Item(0).Item("FMA_APPROVER_LIMIT").ToString
             Else
                 ' The Integer -1 becomes the string "-1", which passes the length test below and
-                ' comes back as -1 through CInt.
+                ' comes back as -1 through CDec.
                 strApprovalLimit = -1
             End If
         End If
@@ -340,7 +339,7 @@ Public Class ucInvApproverSelection
             'No approver limit 
             GetApproverLimit = -1
         Else
-            GetApproverLimit = CInt(strApprovalLimit)
+            GetApproverLimit = CDec(strApprovalLimit)
         End If
 
     End Function
@@ -364,8 +363,7 @@ Public Class ucInvApproverSelection
                         mstrInvApproversSelectionAndComment &= .SelectedValue
                         'MAR1123 Loop through approvers till the correct limit has been reached.
                         If mblnApprovalLimit Then
-                            ' The Integer limit widens to Decimal, so the -1 marker is still
-                            ' recognised below.
+                            ' The -1 marker for no limit is recognised below.
                             Dim decApprovalLimit As Decimal = GetApproverLimit(CStr(cboApprover.SelectedValue))
                             If decApprovalLimit <> -1 Then
                                 'Limit is applied to this user - check if it satisfies the mdecAmount
@@ -746,10 +744,11 @@ Public Class ucInvApproverSelection
         If btn.Focused Then
             Dim PenColor As Color = Color.Black
             Dim PenWidth As Single = 1.0
-            Dim p As Pen = New Pen(PenColor, PenWidth)
-            p.DashStyle = Drawing2D.DashStyle.Dot
-            Dim r As Rectangle = New Rectangle(4, 4, btn.Width - 9, btn.Height - 9)
-            e.Graphics.DrawRectangle(p, r)
+            Using p As Pen = New Pen(PenColor, PenWidth)
+                p.DashStyle = Drawing2D.DashStyle.Dot
+                Dim r As Rectangle = New Rectangle(4, 4, btn.Width - 9, btn.Height - 9)
+                e.Graphics.DrawRectangle(p, r)
+            End Using
         End If
     End Sub
 

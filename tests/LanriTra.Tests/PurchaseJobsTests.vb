@@ -251,6 +251,34 @@ Public Class PurchaseJobsTests
     End Sub
 
     <Fact>
+    Public Sub ApproverLimitIsComparedWithItsPence()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            ' Carl Deputy may approve up to 2500.75, and an approver within the limit is required (7).
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T84_VIEW_ALL_CO SET T84_MAXIMUM = '2500.75' WHERE T84_KEY = 'CD2'")
+            ' 2500.90 is over his limit: OK is refused.
+            host.SendCode("PINVA   0047 00000250090" & "CD2".PadRight(135))
+            host.SendCode("PINVA   0045")
+            Dim selection = WaitFor(Of ucInvApproverSelection)()
+            Dim shown As String = Nothing
+            AnswerNextMessageBox(DialogResult.OK, Sub(text) shown = text)
+            CType(selection.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+            Assert.Equal("Error: Approval Limits", shown)
+            Assert.DoesNotContain("SendDataToFMA: 01", HostLog(host))
+            ' 2500.50 is within it.
+            host.SendCode("PINVA   0047 00000250050" & "CD2".PadRight(135))
+            host.SendCode("PINVA   0045")
+            CType(selection.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+            Assert.EndsWith("SendDataToFMA: 01" & vbCrLf, HostLog(host))
+            host.SendCode("PINVA   0043")
+        Finally
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T84_VIEW_ALL_CO SET T84_MAXIMUM = '00000100000' WHERE T84_KEY = 'CD2'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ApprovalStatusGivesTheLastAndNextApprover()
         Dim host = StartHost()
         Try
