@@ -321,9 +321,12 @@ Public Class ucLogEnquiry
 				' Alternate-row shading is cleared so it is not exported, then set back to a fixed
 				' pale yellow rather than to its earlier colour.
 				.Styles.Alternate.Clear()
-				Call SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {fgData}, strHead)
-				.Styles.Alternate.BackColor = Drawing.Color.FromArgb(255, 255, 220)
-				.Redraw = True
+				Try
+					Call SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {fgData}, strHead)
+				Finally
+					.Styles.Alternate.BackColor = Drawing.Color.FromArgb(255, 255, 220)
+					.Redraw = True
+				End Try
 			End With
 		Catch ex As Exception
 			MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, , , ex)
