@@ -95,7 +95,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
        & "' WHEN " & CStr(342) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
        & "' WHEN " & CStr(343) & " THEN '" _
-       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAnalysisCode", "Project")), "'", "''") _
+       & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAnalysisCode", "Analysis Code")), "'", "''") _
        & "' WHEN " & CStr(330) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCostCentre", "Cost Centre")), "'", "''") _
        & "' WHEN " & CStr(331) & " THEN '" _
@@ -103,7 +103,7 @@ Partial Public Class ucSalesInvoiceIFCorrections
        & "' WHEN " & CStr(332) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
        & "' WHEN " & CStr(333) & " THEN '" _
-       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAnalysisCode", "Project")), "'", "''") _
+       & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAnalysisCode", "Analysis Code")), "'", "''") _
        & "' WHEN " & CStr(350) & " THEN '" _
        & Replace(LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89)."), "'", "''") _
        & "' WHEN " & CStr(400) & " THEN '" _
