@@ -68,9 +68,13 @@ Public Class ucTJLabel
             Return Me.txtLabel.Font.Size
         End Get
         Set(ByVal Value As Single)
-            ' The new font keeps only the family and uses the default style. lblAutoSize keeps its
-            ' own font, so the auto-size width is measured in a font this setter does not change.
-            Me.txtLabel.Font = New System.Drawing.Font(txtLabel.Font.FontFamily, Value)
+            ' The new font keeps the family and the style. lblAutoSize is given the same font, so the
+            ' auto-size width is measured in the font this setter applies.
+            Me.txtLabel.Font = New System.Drawing.Font(txtLabel.Font.FontFamily, Value, txtLabel.Font.Style)
+            lblAutoSize.Font = txtLabel.Font
+            If AutoSize Then
+                Me_Resize(txtLabel, Nothing)
+            End If
         End Set
     End Property
 
