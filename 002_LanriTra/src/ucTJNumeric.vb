@@ -54,6 +54,7 @@ Public Class ucTJNumeric
             End If
             Me.BackColor = Me.c1Numeric.BackColor
             Me.c1Numeric.ReadOnly = Value
+            Me.Invalidate()
             ' Re-applies the fixed height and editor width, then DoEvents lets the new colour
             ' paint at once.
             Me_Resize(Me, Nothing)
