@@ -767,7 +767,7 @@ Public Class ucTJTextBox
             ' Nothing opens without a company.
             If FMACompany.Length = 0 Then Exit Sub
             ' The parent is disabled before the dialog is created; if anything below throws, the
-            ' Catch enables it again.
+            ' Catch enables it again and shows the error.
             EnableParentFrom(False)
             SetupSearch()
             ' A leading backslash marks free text: "\smith" seeds the search with "smith", which
@@ -803,6 +803,7 @@ Public Class ucTJTextBox
 
         Catch ex As Exception
             EnableParentFrom(True)
+            MsgBoxTJ("An error occurred during Search", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, , , , ex)
         End Try
     End Sub
 
