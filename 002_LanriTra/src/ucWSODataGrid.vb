@@ -136,9 +136,11 @@ Public Class ucWSODataGrid
         objGridItem = Me.c1FlexGrid
         objGridItem.Redraw = False
 
-        ' Redraw was just switched off. It is switched back on only at the end of a successful
-        ' load.
-        If DataLoaded = 0 Or DataLoaded > MaximumRows(False) Then Exit Function
+        ' Redraw was just switched off. It is switched back on before the function returns.
+        If DataLoaded = 0 Or DataLoaded > MaximumRows(False) Then
+            objGridItem.Redraw = True
+            Exit Function
+        End If
 
         ' Get the calculated sort sequence
         For iIndex = 0 To UBound(mParent.mSorts)
@@ -238,6 +240,8 @@ Public Class ucWSODataGrid
         Exit Function
 
 DataLoaded_Error:
+
+        Me.c1FlexGrid.Redraw = True
 
         ' The error text is shown to the user, and the -1 below tells the caller the load failed.
         MsgBoxTJ(Err.Description, MsgBoxStyle.Exclamation, MessageBoxIcon.Exclamation, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
@@ -361,9 +365,7 @@ DataLoaded_Error:
                 ' trailing " %". Example: "Account Code Description" breaks at 13, giving "Account
                 ' Code" over "Description".
                 iStart = InStr(1, Trim$(lblAutoSize.Text), ":")
-                If iStart > 0 Then
-                    iStart = iStart + 1
-                Else
+                If iStart = 0 Then
                     iStart = InStr(1, Trim$(lblAutoSize.Text), " (")
                     If iStart = 0 Then
                         iStart = InStr(1, Trim$(lblAutoSize.Text), " ")
@@ -380,7 +382,7 @@ DataLoaded_Error:
                 End If
                 ' In balances mode, the item's Index number is put above the caption on its own
                 ' line or lines, using the taller header row set up in Initialise.
-                If mParent.ForBalances Then
+                If mParent.ForBalances AndAlso lngIndex <= mParent.tjfgColumns(1).ColsCount Then
                     iPos = mParent.mCols(lngIndex).Item
                     iPos = mParent.mItems(iPos).Index
                 End If
@@ -388,11 +390,11 @@ DataLoaded_Error:
                 ' break point was found.
                 If .Cols(lngIndex).Width > lblAutoSize.Width Or iStart = 0 Then
                     .Rows(0).Item(lngIndex) = lblAutoSize.Text
-                    If mParent.ForBalances Then .Rows(0).Item(lngIndex) = iPos & " " & vbCrLf & vbCrLf & .Rows(0).Item(lngIndex)
+                    If mParent.ForBalances AndAlso lngIndex <= mParent.tjfgColumns(1).ColsCount Then .Rows(0).Item(lngIndex) = iPos & " " & vbCrLf & vbCrLf & .Rows(0).Item(lngIndex)
                 Else
                     .Cols(lngIndex).AllowMerging = True
-                    .Rows(0).Item(lngIndex) = Mid$(lblAutoSize.Text, 1, iStart) & vbCrLf & Trim$(Mid$(lblAutoSize.Text, iStart, Len(lblAutoSize.Text)))
-                    If mParent.ForBalances Then .Rows(0).Item(lngIndex) = iPos & " " & vbCrLf & .Rows(0).Item(lngIndex)
+                    .Rows(0).Item(lngIndex) = Mid$(lblAutoSize.Text, 1, iStart) & vbCrLf & Trim$(Mid$(lblAutoSize.Text, iStart + 1, Len(lblAutoSize.Text)))
+                    If mParent.ForBalances AndAlso lngIndex <= mParent.tjfgColumns(1).ColsCount Then .Rows(0).Item(lngIndex) = iPos & " " & vbCrLf & .Rows(0).Item(lngIndex)
                 End If
                 ' The caption is copied to the last fixed row, and the column is auto-sized again
                 ' so the wrapped caption fits.
@@ -444,9 +446,9 @@ DataLoaded_Error:
         ' as 1,5 stays in one field.
         If mParent.LocaleDecSep = "," Then
             c1FlexGrid.ClipSeparators = ";" & vbCr
-            c1FlexGrid.SaveGrid(Filename, C1.Win.C1FlexGrid.FileFormatEnum.TextTab)
+            c1FlexGrid.SaveGrid(Filename, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom)
         Else
-            c1FlexGrid.SaveGrid(Filename, C1.Win.C1FlexGrid.FileFormatEnum.Binary)
+            c1FlexGrid.SaveGrid(Filename, C1.Win.C1FlexGrid.FileFormatEnum.TextComma)
         End If
 
     End Sub
