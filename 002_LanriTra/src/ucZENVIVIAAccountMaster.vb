@@ -183,18 +183,18 @@ Partial Public Class ucFMAAccountMaster
                         Me.tjcboStatus_1.SelectedValue = 1
                         Me.tjcboStatus_1.Tag = Me.tjcboStatus_1.SelectedValue
                         Me.tjcboCurrency_1.SelectedValue = mClass.GetCurrencyCode(mClass.DefaultCurrency, "SHORT_CODE")
-                        Me.tjcboCurrency_1.Tag = Me.tjcboCurrency_1.Text
+                        Me.tjcboCurrency_1.Tag = Me.tjcboCurrency_1.SelectedValue
 
 
                     Else
                         tjcboStatus_2.SelectedValue = 1
                         tjcboStatus_2.Tag = Me.tjcboStatus_2.SelectedValue
                         tjcboCountry_2.SelectedValue = mClass.DefaultCountry
-                        tjcboCountry_2.Tag = Me.tjcboCountry_2.Text
+                        tjcboCountry_2.Tag = Me.tjcboCountry_2.SelectedValue
                         tjtxtAddressLine_6.Text = ""
 
                         tjcboCurrency_2.SelectedValue = mClass.GetCurrencyCode(mClass.DefaultCurrency, "SHORT_CODE")
-                        tjcboCurrency_2.Tag = Me.tjcboCurrency_2.Text
+                        tjcboCurrency_2.Tag = Me.tjcboCurrency_2.SelectedValue
 
                         ' Payment terms are preset only when a non-empty default exists; otherwise
                         ' the combo keeps whatever the load left there.
@@ -258,6 +258,7 @@ Partial Public Class ucFMAAccountMaster
                         ' always can.
                         btnDelete.Enabled = mClass.DeleteNominal
 
+                        mpnlData(0).Visible = False
                         mpnlData(1).Visible = True
                         mpnlData(2).Visible = False
 
