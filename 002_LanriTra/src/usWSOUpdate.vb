@@ -169,6 +169,7 @@ Public Class usWSOUpdate
         Me.ParentForm.Enabled = False
         While IsNothing(XLSheets) = False
           If FMAClient_Interface.IsFMAAutoClose Then
+            EndFailedImport(strFileName)
             Return False
           End If
           Application.DoEvents()
@@ -180,6 +181,7 @@ Public Class usWSOUpdate
         ' instead of a message.
         If miSheet < 0 Then
           Msg = Nothing
+          EndFailedImport(strFileName)
           Return False
 
         Else
@@ -220,10 +222,12 @@ Public Class usWSOUpdate
         ' IsValid cuts the grid to its recognised columns and builds the SQL before AccessDenied
         ' scans those columns for the company field.
         If Not IsValid() Then
+          EndFailedImport(strFileName)
           Return False
         End If
 
         If AccessDenied(Msg) Then
+          EndFailedImport(strFileName)
           Return False
         End If
 
@@ -232,10 +236,12 @@ Public Class usWSOUpdate
         TrimGrid()
 
       Else
+        EndFailedImport(strFileName)
         Return False
       End If
 
     Else
+      EndFailedImport(strFileName)
       Return False
     End If
 
@@ -344,6 +350,20 @@ Public Class usWSOUpdate
     Return True
 
   End Function
+
+  ''' <summary>
+  ''' Turns redraw back on and deletes the temporary copy, if any, when an import stops early.
+  ''' </summary>
+  Private Sub EndFailedImport(ByVal TempFile As String)
+
+    c1FlexGrid.Redraw = True
+    If System.IO.Path.GetExtension(TempFile) = ".tmp" Then
+      On Error Resume Next
+      Kill(TempFile)
+      On Error GoTo 0
+    End If
+
+  End Sub
 
   ''' <summary>
   ''' Records the picked sheet's index in the list that was passed to Init.
@@ -617,7 +637,7 @@ Public Class usWSOUpdate
           Select Case mParent.mItems(iItem).Field
             ' A column is a key when its field is one of these or the chosen matching field; the
             ' table is taken from the first key column met.
-            Case "COMPANY_NUMBER", "FINANCIAL_YEAR", "COST_CENTRE", "PROJECT_CODE", "A-CODE", strKnowField
+            Case "COMPANY_NUMBER", "FINANCIAL_YEAR", "COST_CENTRE", "PROJECT_CODE", "A_CODE", strKnowField
 
               ' The column whose item Index is 1001 sets blnProjectCode, which suppresses the
               ' default company filter below, and also supplies strCompanyMin and strCompanyMax.
