@@ -87,6 +87,9 @@ Friend Class frmHelp
                         End If
 
                     End If
+                    If Not IO.Directory.Exists(HelpHandler.HelpFilesPath) Then
+                        HelpHandler.HelpFilesPath = IO.Path.GetDirectoryName(HelpHandler.HelpFilesPath) & "\" & IO.Path.GetFileNameWithoutExtension(HelpHandler.HelpFilesPath)
+                    End If
                 End If
 
                 TempPathRoot = HlpHandler.HelpFilesPath & "\"
@@ -227,7 +230,7 @@ Friend Class frmHelp
     ''' </summary>
     Private Sub WebBrowser_Navigated(sender As Object, e As WebBrowserNavigatedEventArgs) Handles WebBrowser.Navigated
         Dim NavUrlLocalPath As String = e.Url.LocalPath
-        If NavUrlLocalPath.Equals(TreeView.SelectedNode.Tag.ToString, StringComparison.InvariantCultureIgnoreCase) Then
+        If TreeView.SelectedNode IsNot Nothing AndAlso NavUrlLocalPath.Equals(TreeView.SelectedNode.Tag.ToString, StringComparison.InvariantCultureIgnoreCase) Then
             Return
         End If
         Dim FoundNode As TreeNode = Nothing
