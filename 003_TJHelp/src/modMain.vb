@@ -90,7 +90,7 @@ Module modMain
 
             ' A "CloseHelp" key only asks a running viewer to close, so this instance opens no
             ' form for it.
-            If Args.KeyToFocus Is Nothing OrElse Not Args.KeyToFocus.Equals("CloseHelp") Then
+            If m_objHelpVieweHandler IsNot Nothing AndAlso (Args.KeyToFocus Is Nothing OrElse Not Args.KeyToFocus.Equals("CloseHelp")) Then
                 Application.Run(m_objHelpVieweHandler.HelpForm)
             End If
 
@@ -118,6 +118,7 @@ Module modMain
             ' while the value is cut from the original argument and keeps its case; "/Key=Orders"
             ' yields "/key" and "Orders".
             strKey = myargs.ToLower.Split("="c).First
+            If Not myargs.Contains("=") Then myargs &= "="
             Select Case strKey
                 ' Constants containing capitals are lowercased here so they can match the
                 ' lowercased switch name.
