@@ -94,7 +94,7 @@ Public Class ucInvUserManagement
         Dim dvApprovers As DataView
 
         dvApprovers = GetView("SELECT SUBSTRING(PAR_DBKEY,8,3) FMA_APPROVER_ID" _
-            & ", SUBSTRING(PAR_DATA,0,24) FMA_APPROVER_NAME" _
+            & ", SUBSTRING(PAR_DATA,1,24) FMA_APPROVER_NAME" _
             & " FROM FMAVIEW.PAR_TABLES PAR" _
             & " WHERE PAR_TABLE = '84'" _
             & " AND PAR_CO='" & FMACompany & "'" _
@@ -115,7 +115,7 @@ Public Class ucInvUserManagement
         Dim dvUsers As DataView
 
         dvUsers = GetView("SELECT SUBSTRING(PAR_DBKEY,8,3) FMA_USER_ID" _
-            & ", SUBSTRING(PAR_DATA,0,24) FMA_USER_NAME" _
+            & ", SUBSTRING(PAR_DATA,1,24) FMA_USER_NAME" _
             & " FROM FMAVIEW.PAR_TABLES PAR" _
             & " WHERE PAR_TABLE = 'T4'" _
             & " AND PAR_CO='" & FMACompany & "'", False)
@@ -628,7 +628,7 @@ Public Class ucInvUserManagement
             &         " AND LUa.SERIAL_VOU_NO = I.UNIQUE_INVOICE_ID " _
             & " LEFT JOIN EUROBS.LOG_UNAPPROVED LU ON LU.ORDAT_SEQUENCE = LUa.ORDAT_SEQUENCE" _
             & " WHERE IA.USER_ID = " & UserId _
-            & " AND LU.ACTION <> 'APPROVE' AND LU.ACTION <> 'DELETE'", False)
+            & " AND (LU.ACTION IS NULL OR (LU.ACTION <> 'APPROVE' AND LU.ACTION <> 'DELETE'))", False)
 
         If dvApprovals.Count > 0 Then
             Return False
