@@ -708,14 +708,16 @@ ErrTrap:
             ' exported rows carry no alternate shading.
             .Styles.Alternate.Clear()
 
-            SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {Me.fgData},
-                                strSubTitles,
-                                True,
-                                False,
-                                False)
-
-            .Styles.Alternate.BackColor = Color.FromArgb(&HFF, &HFF, &HDC)
-            .Redraw = True
+            Try
+                SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {Me.fgData},
+                                    strSubTitles,
+                                    True,
+                                    False,
+                                    False)
+            Finally
+                .Styles.Alternate.BackColor = Color.FromArgb(&HFF, &HFF, &HDC)
+                .Redraw = True
+            End Try
         End With
 
     End Sub

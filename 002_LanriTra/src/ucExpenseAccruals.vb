@@ -688,8 +688,11 @@ PROC_ERR:
             .Styles.Alternate.Clear()
             ' Declare array fo flex grids that you wanted the data into
             Dim vfGrid() As C1.Win.C1FlexGrid.C1FlexGrid = {Me.fgData}
-            Call modExcel.SendFlexGridToExcel(vfGrid, arrData, True, False, False, Nothing, "", "", "", Nothing, True, False, False, False, False, True, False, False, False)
-            .Redraw = True
+            Try
+                Call modExcel.SendFlexGridToExcel(vfGrid, arrData, True, False, False, Nothing, "", "", "", Nothing, True, False, False, False, False, True, False, False, False)
+            Finally
+                .Redraw = True
+            End Try
         End With
 
     End Sub

@@ -322,6 +322,7 @@ Public Class ucGRNEnquiry
             pnlButtons.Enabled = True
             Cursor = Cursors.Default
         Catch Ex As Exception
+            fgData(1).Styles.Alternate.BackColor = Color.FromArgb(255, 255, 220)
             fgData(1).Redraw = True
             fgData(3).Redraw = True
             pnlButtons.Enabled = True

@@ -96,8 +96,11 @@ Partial Public Class ucGRNMatching
         Dim strGRNMatchingGrids As C1.Win.C1FlexGrid.C1FlexGrid()
         ' Grids are passed in this order, detail grid first and GRN list second.
         strGRNMatchingGrids = {fgGRNDetail, fgGRNs}
-        excelExport.SendFlexGridToExcel(strGRNMatchingGrids, strReportInfo, True, False, True)
-        fgGRNDetail.Redraw = True
+        Try
+            excelExport.SendFlexGridToExcel(strGRNMatchingGrids, strReportInfo, True, False, True)
+        Finally
+            fgGRNDetail.Redraw = True
+        End Try
     End Sub
     Private Sub chSelected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chSelected.Click
         Dim blnWasChecked As Boolean = chSelected.Checked
