@@ -205,6 +205,7 @@ Imports C1.Win.C1List
             ' neither typing nor the dropdown can change the value.
             btnSearch.Enabled = Not (Value)
             txtText.ReadOnly = Value
+            Me.Invalidate()
             ' Moves the search button past the right edge when read-only, or back into place
             ' otherwise.
             Me_Resize(Me, Nothing)
