@@ -155,6 +155,7 @@ Public Class ucTJDate
 
             ' set the TextBox properties
             c1Date.ReadOnly = Value
+            Me.Invalidate()
             ' Me_Resize ignores its arguments, so passing Nothing for the event args is harmless.
             Me_Resize(Me, Nothing)
             Application.DoEvents()
