@@ -304,6 +304,29 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 33: going back to the home currency locks the rate box, and its border is
+    ''' redrawn at once in the read-only colour, not left in the editable one.</summary>
+    <Fact>
+    Public Sub BsinvhOneRedrawsTheRateBoxWhenTheHomeCurrencyLocksIt()
+        Dim host = StartHost()
+        Try
+            host.SendCode("BSINVH  1RL2020081720200817")
+            Dim frm = WaitFor(Of frmSalesInvNewInvoice)()
+            frm.tjcboCurrency.SelectedValue = "USD"
+            frm.ValidateChildren()
+            Assert.False(frm.tjnumCurrencyRate.ReadOnly)
+            Dim painted As Rectangle = Rectangle.Empty
+            AddHandler frm.tjnumCurrencyRate.Paint, Sub(s, e) painted = Rectangle.Union(painted, e.ClipRectangle)
+            frm.tjcboCurrency.SelectedValue = modFMASalesInvCachedData.FMAHomeCompany()(0)("FMA_CO_CURRENCY").ToString
+            frm.ValidateChildren()
+            Assert.True(frm.tjnumCurrencyRate.ReadOnly)
+            Assert.Equal(frm.tjnumCurrencyRate.ClientRectangle, painted)
+        Finally
+            AnswerNextMessageBox(DialogResult.Yes)    ' drop the changed invoice on closing
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>An invoice of account 2000070 (VAT style 0: with the VAT breakdown) of the given number
     ''' of lines, each 10.00 net and 2.00 VAT; its id.</summary>
     Private Shared Function InsertInvoice(grossAmounts As Integer, lines As Integer) As Integer
