@@ -188,7 +188,8 @@ Namespace C1.Win.C1FlexGrid
         End Sub
         ''' <summary>
         ''' Saves the grid's cells (the fixed ones too with IncludeFixedCells): Excel as .xls, or .xlsx with
-        ''' OpenXml; the text formats (and Binary, which this stand-in writes as tab-separated text) one line a row.
+        ''' OpenXml; the text formats (and Binary, which this stand-in writes as tab-separated text) one line a row,
+        ''' TextCustom with the first character of ClipSeparators between the cells.
         ''' </summary>
         Public Sub SaveGrid(fileName As String, format As FileFormatEnum, flags As FileFlags)
             FinishEditing(False)
@@ -237,6 +238,7 @@ Namespace C1.Win.C1FlexGrid
                 Return
             End If
             Dim sep As String = If(format = FileFormatEnum.TextComma, ",", vbTab)
+            If format = FileFormatEnum.TextCustom AndAlso Not String.IsNullOrEmpty(ClipSeparators) Then sep = ClipSeparators.Substring(0, 1)
             Using w As New StreamWriter(fileName, False, System.Text.Encoding.UTF8)
                 For r As Integer = r0 To mRows.Count - 1
                     If (visibleOnly AndAlso Not mRows(r).IsShown) OrElse mRows(r).mIsNew Then Continue For
