@@ -194,6 +194,7 @@ Public Class ucFADataGrid
       End If
       If .Rows.Count = .Rows.Fixed Then
         Msg = LGS("LitNoDataFound", "No data found on this spreadsheet.")
+        .Redraw = True
         Return False
       Else
         ResetRowHeight()
@@ -202,8 +203,10 @@ Public Class ucFADataGrid
       ' Order matters. ValidCompany and ValidLegder rely on the column positions set by
       ' ResetColumns. ValidLegder may then insert a column or the check-box row, shifting
       ' mData.mColumns. So DefaultDates and CustomiseGrid must run after it, on the final layout.
-      If Not ValidCompany(Msg) Then Return False
-      If Not ValidLegder(Msg) Then Return False
+      If Not ValidCompany(Msg) OrElse Not ValidLegder(Msg) Then
+        .Redraw = True
+        Return False
+      End If
 
       DefaultDates()
 
