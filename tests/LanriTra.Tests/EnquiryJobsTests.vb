@@ -186,10 +186,48 @@ Public Class EnquiryJobsTests
             Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook(book)
                 Assert.Equal(-100, wb.GetSheetAt(0).GetRow(1).GetCell(3).NumericCellValue)
             End Using
+            ' Save Data as .csv separates the cells with commas, or with semicolons where the decimal separator is a comma.
+            Dim csv As String = Path.Combine(excelDir, "balances.csv")
+            wso.tjfgDataGrid.ExportToCSV(csv)
+            Assert.Contains("4000000,", File.ReadAllText(csv))
+            wso.LocaleDecSep = ","
+            wso.tjfgDataGrid.ExportToCSV(csv)
+            Assert.Contains("4000000;", File.ReadAllText(csv))
+            ' A run that finds no rows leaves the worksheet grid drawing.
+            Assert.Equal(0, wso.tjfgDataGrid.DataLoaded(New DataView(New DataTable())))
+            Assert.True(sheet.Redraw)
             Directory.Delete(excelDir, True)
         Finally
             Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
             CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorksheetOrganiserRefusesAWorkbookOfNoDataSet()
+        Dim host = StartHost()
+        Dim excelDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "wsoupd-" & Guid.NewGuid.ToString("N"))).FullName
+        Try
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", excelDir)
+            Assert.Equal("1", host.SendCode("FMAWSO  DB"))
+            Dim wso = WaitFor(Of ucFMAWSO)()
+            ' Open Workbook on a sheet that names no data set: the update grid draws again and the temporary copy is deleted.
+            ' The file name follows a backslash, as in the Windows paths SaveExcelFileToTemp takes apart.
+            Dim name As String = "notes" & Guid.NewGuid.ToString("N")
+            Dim book As String = excelDir & "\" & name & ".xlsx"
+            Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+                wb.CreateSheet("Notes").CreateRow(0).CreateCell(0).SetCellValue("Account Number")
+                Using fs As FileStream = File.Create(book)
+                    wb.Write(fs)
+                End Using
+            End Using
+            Assert.False(wso.tjfgUpdate.ImportFromExcel(book))
+            Assert.True(wso.tjfgUpdate.c1FlexGrid.Redraw)
+            Assert.False(File.Exists(Path.Combine(Path.GetTempPath(), name & ".tmp")))
+        Finally
+            Environment.SetEnvironmentVariable("COMSERVERS_EXCEL_DIR", Nothing)
+            CloseHost(host)
+            Directory.Delete(excelDir, True)
         End Try
     End Sub
 
