@@ -53,6 +53,17 @@ Public Class HelpViewerTests
     End Sub
 
     ''' <summary>
+    ''' With /unzipped a path naming the archive reads the folder of the same name beside it.
+    ''' </summary>
+    <Fact>
+    Public Sub HelpFolder_OpensWhenThePathNamesTheArchive()
+        Dim Folder As String = WriteHelpFolder("SALES")
+        Using Handler As clsHelpViewerHandler = NewHandler(Folder & ".zip", "frmOrder")
+            Assert.Equal("frmOrder", Handler.HelpForm.TreeView.SelectedNode.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The applications start the viewer as "...\Help Files\TJHelp.exe"; Mono then seeks its
     ''' assemblies before the path's last "/", not in Help Files, so the resources its window loads
     ''' must be read by mscorlib's own reader (a preserialized icon names one of another assembly).
