@@ -256,7 +256,7 @@ Public Class ucFMAPDFViewer
 
             ' we cant attach the actual file as it breaks the merge logic, therefore just name the temp file with the address book details
 
-            System.IO.File.Copy(Path, strTemp)
+            System.IO.File.Copy(Path, strTemp, True)
 
             ' The temp file's own name is passed as well as its path, so the attachment carries
             ' the short name, not the source file's name.
