@@ -227,6 +227,12 @@ Public Class PurchaseJobsTests
             Assert.Equal("Test User", modDatabase.GetField("SELECT NAME FROM CREDAP.USERS WHERE COMPANY = '001' AND FMA_USER_ID = 'TST' AND STATUS = 1"))
             Dim grid = CType(users.Controls.Find("fgUsers", True).Single(), C1.Win.C1FlexGrid.C1FlexGrid)
             Assert.Equal({"Anne Approver", "Test User"}, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Select(Function(r) CStr(grid(r, "NAME"))).ToArray())
+
+            ' On no approval track, the user can be removed again.
+            grid.Row = grid.Rows.Count - 1
+            AnswerNextMessageBox(DialogResult.Yes)
+            CType(users.Controls.Find("btnRemove", True).Single(), Button).PerformClick()
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM CREDAP.USERS WHERE FMA_USER_ID = 'TST' AND STATUS = 1"))
         Finally
             modDatabase.ExecuteSQL("DELETE FROM CREDAP.USERS WHERE FMA_USER_ID = 'TST'")
             CloseHost(host)
