@@ -548,7 +548,7 @@ Namespace Global.System.Data.OleDb
             Functions(tokens)
             DateDifference(tokens)
             Top(tokens)
-            Concatenation(tokens)
+            Concatenation(tokens, connection)
             OuterJoins(tokens, connection)
             ReservedAliases(tokens)
         End Sub
@@ -694,11 +694,13 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>
         ''' SQL Server joins strings with +. A chain of + whose operands include a string literal or a
-        ''' call that gives text becomes a chain of ||; additions of numbers stay.
+        ''' call that gives text, or whose operands are all columns that hold text, becomes a chain
+        ''' of ||; additions of numbers stay.
         ''' </summary>
-        Private Shared Sub Concatenation(tokens As List(Of SqlToken))
+        Private Shared Sub Concatenation(tokens As List(Of SqlToken), connection As OdbcConnection)
             Dim s As List(Of Integer) = Sig(tokens)
             Dim chain As New List(Of Integer)
+            Dim columns As New List(Of String)
             Dim stringy As Boolean = False
             For k As Integer = 0 To s.Count
                 Dim t As SqlToken = If(k < s.Count, tokens(s(k)), Nothing)
@@ -706,13 +708,17 @@ Namespace Global.System.Data.OleDb
                     chain.Add(s(k))
                     If (k > 0 AndAlso IsText(tokens, s, k - 1, True)) OrElse (k + 1 < s.Count AndAlso IsText(tokens, s, k + 1, False)) Then stringy = True
                 ElseIf t Is Nothing OrElse (t.Kind = "P"c AndAlso t.Text <> ".") OrElse t.IsWord("AND", "OR", "AS", "FROM", "WHERE", "THEN", "ELSE", "WHEN", "SELECT", "ON", "IS", "LIKE", "IN", "BETWEEN", "CASE", "SET", "VALUES", "ORDER", "GROUP", "BY", "NOT") Then
+                    If chain.Count > 0 AndAlso Not stringy AndAlso columns.Count = chain.Count + 1 Then stringy = columns.TrueForAll(Function(c) IsTextColumn(c, connection))
                     If stringy Then
                         For Each i In chain
                             tokens(i).Text = "||"
                         Next
                     End If
                     chain.Clear()
+                    columns.Clear()
                     stringy = False
+                ElseIf t.Kind = "W"c AndAlso Not (k + 1 < s.Count AndAlso (tokens(s(k + 1)).Text = "." OrElse tokens(s(k + 1)).Kind = "G"c)) Then
+                    columns.Add(t.Text)
                 End If
             Next
         End Sub
@@ -892,6 +898,30 @@ Namespace Global.System.Data.OleDb
                 into.Add(cond)
             End If
         End Sub
+
+        ''' <summary>Whether every column of that name in the database holds text.</summary>
+        Private Shared Function IsTextColumn(column As String, connection As OdbcConnection) As Boolean
+            Dim key As String = "text:" & column
+            SyncLock ColumnCache
+                If ColumnCache.ContainsKey(key) Then Return ColumnCache(key)
+            End SyncLock
+            Dim text As Boolean = False
+            If connection IsNot Nothing AndAlso connection.State = ConnectionState.Open Then
+                Using cmd As New OdbcCommand("SELECT MIN(CASE WHEN DATA_TYPE IN ('char', 'varchar', 'text') THEN 1 ELSE 0 END) FROM information_schema.COLUMNS WHERE UPPER(COLUMN_NAME) = UPPER(?)", connection)
+                    cmd.Parameters.Add(New OdbcParameter("c", column))
+                    Try
+                        Dim v As Object = cmd.ExecuteScalar()
+                        text = Not IsDBNull(v) AndAlso CInt(v) = 1
+                    Catch ex As InvalidOperationException
+                        Return False    ' the connection is in a transaction this command is not part of
+                    End Try
+                End Using
+            End If
+            SyncLock ColumnCache
+                ColumnCache(key) = text
+            End SyncLock
+            Return text
+        End Function
 
         ''' <summary>Whether the table of a FROM item has the column (for unqualified (+) columns).</summary>
         Private Shared Function HasColumn(item As List(Of SqlToken), column As String, connection As OdbcConnection) As Boolean
