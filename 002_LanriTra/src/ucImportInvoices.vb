@@ -78,8 +78,6 @@ Public Class ucImportInvoices
 
             iStep = 12
             Me.Cursor = Cursors.Default
-            ofdFile.Dispose()
-            ofdFile = Nothing
 
         Catch ex As Exception
             ' Err.Description carries the caught exception's message, with the stage number

@@ -207,13 +207,8 @@ Public Class usWSOUpdate
 
         Application.DoEvents()
         c1FlexGrid.LoadExcel(strFileName, SheetName)
-        ' A path ending in .tmp is the temporary copy and is deleted once loaded; any error while
-        ' deleting is ignored.
-        If System.IO.Path.GetExtension(strFileName) = ".tmp" Then
-          On Error Resume Next
-          Kill(strFileName)
-          On Error GoTo 0
-        End If
+        ' The temporary copy is deleted once loaded.
+        DeleteTempCopy(strFileName)
 
         ' Row 1 now holds the sheet's heading text, so the value scans in BuildSQL, which IsValid
         ' calls, must start one row lower.
@@ -357,6 +352,16 @@ Public Class usWSOUpdate
   Private Sub EndFailedImport(ByVal TempFile As String)
 
     c1FlexGrid.Redraw = True
+    DeleteTempCopy(TempFile)
+
+  End Sub
+
+  ''' <summary>
+  ''' A path ending in .tmp is the temporary copy and is deleted; any error while deleting is
+  ''' ignored.
+  ''' </summary>
+  Private Sub DeleteTempCopy(ByVal TempFile As String)
+
     If System.IO.Path.GetExtension(TempFile) = ".tmp" Then
       On Error Resume Next
       Kill(TempFile)
