@@ -19,6 +19,8 @@ Public Class FennofenTests
         apps.Communicate(False, "FENNOFEN    C   ")
 
         Assert.Equal("Test User", modDatabase.GetField("SELECT FULL_NAME FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'"))
+        ' His new row is the one in use.
+        Assert.Equal(CInt(modDatabase.GetField("SELECT USER_ID FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")), FennofenUser.Id)
         Dim window As Form = Application.OpenForms.OfType(Of frmFMAFennofen)().Single()
         Dim tabs As TabControl = window.Controls.OfType(Of TabControl)().Single()
         Assert.Single(tabs.TabPages.Cast(Of TabPage)().Single().Controls.OfType(Of ucFennofenOrders)())
@@ -44,7 +46,10 @@ Public Class FennofenTests
         Assert.Equal(0, tabs.TabPages.Count)
         close.PerformClick()
         Assert.True(window.IsDisposed)
+        ' Once he has a PO limit, he may place orders.
+        modDatabase.ExecuteSQL("UPDATE FENNOFEN.USERS SET PO_LIMIT = 500 WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
         apps.Communicate(False, "FENNOFEN    C   ")
+        Assert.True(FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umPlaceOrders))
         Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
         modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
     End Sub
@@ -201,25 +206,6 @@ Public Class FennofenTests
         Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
         modDatabase.ExecuteSQL(Reset)
         modDatabase.ExecuteSQL(DropNotes)
-    End Sub
-
-    <Fact>
-    Public Sub AUserRegisteredAtHisFirstStartIsLoadedAtOnce()
-        Dim host As New TestHostApp
-        modAppPublic.gApp = host
-        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
-        Dim apps As New FMAClient_Interface
-        apps.Initialise(host)
-        apps.Communicate(False, "FENNOFEN    C   ")
-
-        ' His new row is the one in use; once he has a PO limit he may place orders.
-        Assert.Equal(CInt(modDatabase.GetField("SELECT USER_ID FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")), FennofenUser.Id)
-        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
-        modDatabase.ExecuteSQL("UPDATE FENNOFEN.USERS SET PO_LIMIT = 500 WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
-        apps.Communicate(False, "FENNOFEN    C   ")
-        Assert.True(FennofenUser.UserCanMaintain(clsFennofenUser.UserMaintenance.umPlaceOrders))
-        Application.OpenForms.OfType(Of frmFMAFennofen)().Single().Close()
-        modDatabase.ExecuteSQL("DELETE FROM FENNOFEN.USERS WHERE COMPANY = '001' AND ZENVIVIA_USER_ID = 'TST'")
     End Sub
 
     <Fact>
