@@ -283,7 +283,8 @@ Public Class SalesInvoicingTests
     End Sub
 
     ''' <summary>Job 33: a stored exchange rate without a separator (a whole number, here 2) is the
-    ''' rate the new invoice takes when its currency is chosen.</summary>
+    ''' rate the new invoice takes when its currency is chosen; going back to the home currency
+    ''' locks the rate box, and its border is redrawn at once in the read-only colour.</summary>
     <Fact>
     Public Sub BsinvhOneTakesAWholeNumberExchangeRate()
         Dim host = StartHost()
@@ -296,24 +297,6 @@ Public Class SalesInvoicingTests
             frm.tjcboCurrency.SelectedValue = "USD"
             frm.ValidateChildren()
             Assert.Equal(2D, CDec(frm.tjnumCurrencyRate.Value))
-        Finally
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
-            modFMASalesInvCachedData.FMAExchangeRates(True)
-            AnswerNextMessageBox(DialogResult.Yes)    ' drop the changed invoice on closing
-            CloseHost(host)
-        End Try
-    End Sub
-
-    ''' <summary>Job 33: going back to the home currency locks the rate box, and its border is
-    ''' redrawn at once in the read-only colour, not left in the editable one.</summary>
-    <Fact>
-    Public Sub BsinvhOneRedrawsTheRateBoxWhenTheHomeCurrencyLocksIt()
-        Dim host = StartHost()
-        Try
-            host.SendCode("BSINVH  1RL2020081720200817")
-            Dim frm = WaitFor(Of frmSalesInvNewInvoice)()
-            frm.tjcboCurrency.SelectedValue = "USD"
-            frm.ValidateChildren()
             Assert.False(frm.tjnumCurrencyRate.ReadOnly)
             Dim painted As Rectangle = Rectangle.Empty
             AddHandler frm.tjnumCurrencyRate.Paint, Sub(s, e) painted = Rectangle.Union(painted, e.ClipRectangle)
@@ -322,6 +305,8 @@ Public Class SalesInvoicingTests
             Assert.True(frm.tjnumCurrencyRate.ReadOnly)
             Assert.Equal(frm.tjnumCurrencyRate.ClientRectangle, painted)
         Finally
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
+            modFMASalesInvCachedData.FMAExchangeRates(True)
             AnswerNextMessageBox(DialogResult.Yes)    ' drop the changed invoice on closing
             CloseHost(host)
         End Try
