@@ -1,4 +1,0 @@
-Partial Class frmSalesInvNewInvoice
-    Inherits System.Windows.Forms.Form
-
-End Class
