@@ -475,7 +475,7 @@ Public Class EnquiryJobsTests
             Assert.Equal(1.085D, CDec(rates.fgData(row, "CURR_RATE")))
             rates.fgData(row, "NEW_RATE") = "1.1"
             Assert.True(rates.UpdateData())
-            Assert.Equal("1.1      150126", CStr(modDatabase.GetField("SELECT PAR_DATA FROM EUROBS.ESPPAR WHERE PAR_DBKEY = '000156USD'")).TrimEnd())
+            Assert.Equal("1.1      150126", modDatabase.GetField("SELECT PAR_DATA FROM EUROBS.ESPPAR WHERE PAR_DBKEY = '000156USD'").TrimEnd())
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
         Finally
             CloseHost(host)

@@ -518,7 +518,7 @@ Public Class SalesInvoicingTests
             hdr.btnSave.PerformClick()
             LetThePreviewLoad()
 
-            Assert.Equal("ZZ", CStr(modDatabase.GetField("SELECT OUR_CONTACT FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id)).Trim)
+            Assert.Equal("ZZ", modDatabase.GetField("SELECT OUR_CONTACT FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id).Trim)
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
