@@ -117,7 +117,7 @@ Public Class TestHostApp
     Public SessionNumber As String = "1"
     Public FMAThemeName As String = ""
     Public FMADevMode As Boolean = False
-    Public HostType As Integer = 1    ' HOST_HPUX: the Oracle paths
+    Public HostType As Integer = LanriTra.modAppPublic.HostTypes.HOST_HPUX    ' the Oracle paths
     Public DBConnectString As String = "Provider=MSDAORA;Data Source=127.0.0.1:" & If(Environment.GetEnvironmentVariable("FMA_DB_PORT"), "3306") & ";Persist Security Info=False;"
     Public LostConnection As Integer = 0
     Public FMATraceFileName As String = Path.Combine(Path.GetTempPath(), "LanriTra.Tests.fmaclient.log")
