@@ -261,10 +261,10 @@ Friend Class frmHelp
     End Sub
 
     ''' <summary>
-    ''' Despite its name this handles KeyUp, so the text already includes the key just typed; every
-    ''' key rebuilds the tree from scratch.
+    ''' Handles KeyUp, so the text already includes the key just typed; every key rebuilds the tree
+    ''' from scratch.
     ''' </summary>
-    Private Sub txtSearch_KeyPress(sender As Object, e As KeyEventArgs) Handles txtSearch.KeyUp
+    Private Sub txtSearch_KeyUp(sender As Object, e As KeyEventArgs) Handles txtSearch.KeyUp
 
         DefaultFilterText = txtSearch.Text.Trim.Length = 0
 
