@@ -403,7 +403,7 @@ Friend Class frmHelp
 
         End If
 
-        If key Is Nothing OrElse key.ToString.Trim.Length = 0 Then
+        If key Is Nothing OrElse key.Trim.Length = 0 Then
 
             If TreeView.Nodes.Count > 0 Then TreeView.SelectedNode = TreeView.Nodes(0)
 
