@@ -711,7 +711,7 @@ Public Class ucFMAAnalysisCodeMaster
                 If tbl.FMAValidated Then
                     ' Only codes that passed validation are recorded as most recently used,
                     ' together with their description.
-                    MostRecentlyUsed(tbl.FMADescription) = CType(tbl.Text.Trim, String)
+                    MostRecentlyUsed(tbl.FMADescription) = tbl.Text.Trim
                 Else
 
                     ' Example: with the label "Project:" the message reads "Nonexistent Project.",

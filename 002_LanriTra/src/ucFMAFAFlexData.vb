@@ -1393,7 +1393,7 @@ Public Class ucFMAFAFlexData
                 If Not obj.tag Is Nothing And Not (TypeOf obj Is Label) Then
                     If obj.tag = ColName Then
                         If TypeOf obj Is ucTJTextBox Then
-                            GetValue = GetCharTrans(CType(obj, ucTJTextBox).Text.ToString.Trim, True)
+                            GetValue = GetCharTrans(CType(obj, ucTJTextBox).Text.Trim, True)
                         ElseIf TypeOf obj Is ucTJCombo Then
                             With CType(obj, ucTJCombo)
                                 If .SelectedValue IsNot Nothing Then

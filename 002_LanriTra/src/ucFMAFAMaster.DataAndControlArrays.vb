@@ -287,7 +287,7 @@ Partial Public Class ucFMAFAMaster
                                     If .IsTextBox Then
                                         ' Plain text boxes return their trimmed text; padding to
                                         ' the column format happens only when the value is loaded.
-                                        mValue = .Text.ToString.Trim
+                                        mValue = .Text.Trim
                                     Else
                                         ' An empty related-asset text yields "" and the ledger
                                         ' combo is then ignored, so a ledger alone is never saved.
