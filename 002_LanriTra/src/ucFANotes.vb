@@ -68,7 +68,7 @@ Public Class ucFANotes
                 ' Lines load only when exactly one master row matches; none or several leave them
                 ' blank.
                 If (dvData.Count = 1) Then
-                    Dim drv As DataRowView = CType(dvData.Item(0), DataRowView)
+                    Dim drv As DataRowView = dvData.Item(0)
                     For ctr As Integer = 1 To 6
                         tjtxtNotes(ctr).Text = CNullStr(drv("ASSET_TEXT" & CStr(ctr))).Trim
                         ' The trimmed loaded text is the baseline that DataChanged compares
