@@ -124,7 +124,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
 
         Catch ex As Exception
             ' The sender is read late-bound for its name, so the message shows which grid failed.
-            MsgBoxTJ("An error occurred in ""BeforeEdit"" on " & CType(sender, Object).name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
+            MsgBoxTJ("An error occurred in ""BeforeEdit"" on " & sender.name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
         End Try
     End Sub
 
@@ -267,7 +267,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
             fg = Nothing
 
         Catch ex As Exception
-            MsgBoxTJ("An error occurred in ""ValidateEdit"" on " & CType(sender, Object).name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
+            MsgBoxTJ("An error occurred in ""ValidateEdit"" on " & sender.name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
         End Try
     End Sub
 
@@ -283,7 +283,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
 
 
         Catch ex As Exception
-            MsgBoxTJ("An error occurred in ""PreviewKeyDown"" on " & CType(sender, Object).name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
+            MsgBoxTJ("An error occurred in ""PreviewKeyDown"" on " & sender.name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
         End Try
     End Sub
     ''' <summary>
@@ -298,7 +298,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
 
 
         Catch ex As Exception
-            MsgBoxTJ("An error occurred in ""KeyDown"" on " & CType(sender, Object).name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
+            MsgBoxTJ("An error occurred in ""KeyDown"" on " & sender.name.ToString & ".", MessageBoxButtons.OK, MessageBoxIcon.Warning, Me.Title, 0, "", ex)
         End Try
     End Sub
     ''' <summary>
