@@ -1272,11 +1272,11 @@ Public Class ucFennofenBuyers
                     If .Rows(iRow).Selected Then
                         iStep = 3
                         If mintKeyId2 = 0 Then
-                            IntExType = DirectCast(.Rows(iRow), C1.Win.C1FlexGrid.Row).Item("ReturnKey")
+                            IntExType = .Rows(iRow).Item("ReturnKey")
                             strUpdate = "ET" & IntExType.ToString()
                         Else
                             IntExType = mintKeyId2
-                            strCC = DirectCast(.Rows(iRow), C1.Win.C1FlexGrid.Row).Item("ReturnKey").ToString()
+                            strCC = .Rows(iRow).Item("ReturnKey").ToString()
                             strUpdate = "ET" & IntExType.ToString() & " CC" & strCC
                         End If
 
