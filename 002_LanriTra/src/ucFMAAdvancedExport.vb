@@ -360,7 +360,7 @@ Public Class ucFMAAdvancedExport
 
         If Len(Filename) > 0 Then                                                       'Load selections in file
             If Not ValidProfile(Filename, strSelectedList) Then
-                Err.Raise(CInt(vbObjectError + 515), , LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litProfile", "Profile")))
+                Err.Raise(vbObjectError + 515, , LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litProfile", "Profile")))
                 Exit Function
             End If
         Else
