@@ -166,7 +166,7 @@ Public Class ucFennofenExpenses
     Friend Function RefreshData(Optional ByVal Id As Integer = 0) As Boolean
         ' Stage counter stored in the exception data as TJ_Step, so an error report shows how far
         ' the load got; lstrColName likewise records the column being looked up.
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim lstrSql As String = ""
         Dim lstrColName As String = ""
         Dim TableRange As C1.Win.C1FlexGrid.CellRange = Nothing
@@ -179,7 +179,7 @@ Public Class ucFennofenExpenses
 
             Me.Cursor = Windows.Forms.Cursors.WaitCursor
             RaiseEvent StatusChange(LGS("litPleaseWait", "Please wait..."))
-            Step_Renamed = 1
+            iStep = 1
 
             ' Both joins are LEFT, so expense types without a note or a matching account still
             ' appear. SA_CODE_DESC is null when there is no code; otherwise it is the code and
@@ -203,11 +203,11 @@ Public Class ucFennofenExpenses
             mDB.SetData("@NoteStatus", FennofenStatuses.stFENNOFENActive)
             mDB.SetData("@Company", FMACompany)
             mDB.SetData("@Status", FennofenStatuses.stFENNOFENActive)
-            Step_Renamed = 2
+            iStep = 2
             dv = mDB.GetView(lstrSql)
 
             With fgData
-                Step_Renamed = 3
+                iStep = 3
                 ' Drawing stays off while binding and formatting. fgData_RowColChange exits while
                 ' Redraw is False, so the selection changes made here do not reload nominals until
                 ' drawing is back on.
@@ -219,13 +219,13 @@ Public Class ucFennofenExpenses
                 ' header texts in the fixed row merge into one heading.
                 .Rows(0).AllowMerging = True
 
-                Step_Renamed = 4
+                iStep = 4
                 ' Must be set before SortData, which appends mstrSort to any user column and
                 ' assigns the result to the bound view.
                 If mstrSort.Length = 0 Then mstrSort = mColName_Name & " Asc"
                 Call SortData()
 
-                Step_Renamed = 5
+                iStep = 5
                 lstrColName = mColName_Id
                 ' The id stays in the view for lookups and reselection but is hidden from the
                 ' user.
@@ -253,7 +253,7 @@ Public Class ucFennofenExpenses
 
                 ' Cleared so errors after this point are not tagged with a column key.
                 lstrColName = ""
-                Step_Renamed = 6
+                iStep = 6
                 ' Every second data row, starting at the second, gets the alternate back colour in
                 ' its frozen columns; if no columns are frozen, the inner loop does nothing.
                 c1style = .Styles.Add("altFrozen")
@@ -264,7 +264,7 @@ Public Class ucFennofenExpenses
                     Next
                 Next
 
-                Step_Renamed = 7
+                iStep = 7
                 .AutoSizeRows()
                 .AutoSizeCols()
                 ' Long category texts are capped at 150 pixels after auto-sizing, and the
@@ -280,7 +280,7 @@ Public Class ucFennofenExpenses
                 .Col = -1
                 .Redraw = True
 
-                Step_Renamed = 8
+                iStep = 8
                 RaiseEvent HeaderChange(Me.AccessibleDescription & " (" & dv.ToTable().Rows.Count & ")")
                 Application.DoEvents()
 
@@ -297,7 +297,7 @@ Public Class ucFennofenExpenses
                 btnExport.Enabled = (dv.ToTable().Rows.Count > 0)
 
                 If Id > 0 Then
-                    Step_Renamed = 9
+                    iStep = 9
                     For i = .Rows.Fixed To .Rows.Count - 1
                         ' The matching row is scrolled into view and selected, which fires
                         ' fgData_RowColChange and loads its nominals.
@@ -308,14 +308,14 @@ Public Class ucFennofenExpenses
                         End If
                     Next i
                 Else
-                    Step_Renamed = 10
+                    iStep = 10
                     If dv.ToTable().Rows.Count > 0 Then
                         ' Selecting the first data row fires fgData_RowColChange, which fills the
                         ' selection fields and the nominal grid.
                         .Row = .Rows.Fixed
                         .Col = 0
                     Else
-                        Step_Renamed = 11
+                        iStep = 11
                         ' With no rows, no RowColChange follows, so the selection is cleared here
                         ' and the nominal grid is reloaded for id 0.
                         mintExpenseTypeId = 0
@@ -327,7 +327,7 @@ Public Class ucFennofenExpenses
 
             RefreshData = True
         Catch ex As Exception
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If lstrColName.Length > 0 Then ex.Data.Add("TJ_ColKey", lstrColName)
             MsgBoxTJ(LGS("msgErrorSearching", "An error occurred whilst searching."), , , Title, , , ex)
         End Try
@@ -642,26 +642,26 @@ Public Class ucFennofenExpenses
     ''' every step, shows the error with id, step and handler details, and leaves the result False.
     ''' </summary>
     Private Function DeleteData(ByVal Id As Integer) As Boolean
-        Dim Step_Renamed As Integer = 0
-        Dim Update_Renamed As Integer = 0
+        Dim iStep As Integer = 0
+        Dim iUpdateId As Integer = 0
         Dim SQL As String
 
         mDB = New clsFennofenDBHandler
 
         Try
-            Step_Renamed = 1
+            iStep = 1
             mDB.Begin()
 
-            Step_Renamed = 2
-            Update_Renamed = mDB.GetUpdateId("EXPENSE_TYPES", UpdateLogTypes.ultDeleted, Id)
+            iStep = 2
+            iUpdateId = mDB.GetUpdateId("EXPENSE_TYPES", UpdateLogTypes.ultDeleted, Id)
 
-            Step_Renamed = 3
+            iStep = 3
             SQL = "Delete From FENNOFEN.EXPENSE_TYPE_NOMINALS Where Expense_Type_Id = ?"
             mDB.ResetData()
             mDB.SetData("@Expense_Type_ID", Id)
             mDB.UpdateSQL(SQL)
 
-            Step_Renamed = 4
+            iStep = 4
             SQL = "Update FENNOFEN.Items Set Expense_Type_Id = Null Where Expense_Type_Id = ? And Company = ?"
             mDB.ResetData()
             mDB.SetData("@Expense_Type_ID", Id)
@@ -669,15 +669,15 @@ Public Class ucFennofenExpenses
             mDB.UpdateSQL(SQL)
             mDB.UpdateSQL(SQL)
 
-            Step_Renamed = 5
+            iStep = 5
             SQL = "Update FENNOFEN.EXPENSE_TYPES Set Status=?, Update_Id=? Where Expense_Type_Id=?"
             mDB.ResetData()
             mDB.SetData("@Status", FennofenStatuses.stFENNOFENInactive)
-            mDB.SetData("@Update_Id", Update_Renamed)
+            mDB.SetData("@Update_Id", iUpdateId)
             mDB.SetData("@Expense_Type_ID", Id)
             mDB.UpdateSQL(SQL)
 
-            Step_Renamed = 6
+            iStep = 6
             mDB.Commit()
             DeleteData = True
         Catch ex As Exception
@@ -685,7 +685,7 @@ Public Class ucFennofenExpenses
             ' changed.
             mDB.Rollback()
             If Id > 0 Then ex.Data.Add("TJ_Id", Id)
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If mDB IsNot Nothing Then mDB.SetExData(ex)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), , , Title, , , ex)
         End Try
@@ -700,14 +700,14 @@ Public Class ucFennofenExpenses
     ''' changes and after each link is added or removed.
     ''' </summary>
     Private Sub RefreshData_Nominals()
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim lstrSql As String = ""
         Dim lstrColName As String = ""
         Dim TableRange As C1.Win.C1FlexGrid.CellRange = Nothing
         Dim dv As DataView
         Try
             Me.Cursor = Windows.Forms.Cursors.WaitCursor
-            Step_Renamed = 1
+            iStep = 1
 
             ' Accounts are shown as the first character, a dot and the next six, as in
             ' RefreshData. Each link joins the account table on characters 4 to 10 of its key, and
@@ -726,11 +726,11 @@ Public Class ucFennofenExpenses
             ' positional: the pattern first, then the expense type id.
             mDB.SetData("@Company", FMACompany & "_______00")
             mDB.SetData("@Expense_Type_ID", mintExpenseTypeId)
-            Step_Renamed = 2
+            iStep = 2
             dv = mDB.GetView(lstrSql)
 
             With fgData2
-                Step_Renamed = 3
+                iStep = 3
                 ' Drawing is off, so fgData2_RowColChange ignores the rebinding and the cleared
                 ' selection.
                 .Redraw = False
@@ -739,11 +739,11 @@ Public Class ucFennofenExpenses
 
                 .Rows(0).AllowMerging = True
 
-                Step_Renamed = 4
+                iStep = 4
                 mstrSort2 = "Account Asc"
                 CType(fgData2.DataSource, DataView).Sort = mstrSort2
 
-                Step_Renamed = 5
+                iStep = 5
                 lstrColName = "Account"
                 ' Both columns get the same header text, so the fixed row can merge them into one
                 ' heading.
@@ -755,9 +755,9 @@ Public Class ucFennofenExpenses
                 TableRange.Data = LGS("fennofenNominalAccounts", "Nominal Accounts")
 
                 lstrColName = ""
-                Step_Renamed = 6
+                iStep = 6
 
-                Step_Renamed = 7
+                iStep = 7
                 .AutoSizeRows()
                 .AutoSizeCols()
                 .Cols("Account").Width = 70
@@ -766,7 +766,7 @@ Public Class ucFennofenExpenses
                 .Col = -1
                 .Redraw = True
 
-                Step_Renamed = 8
+                iStep = 8
                 ' Scrolls to the first nominal when there is one; ShowCell only scrolls and
                 ' selects no row.
                 If dv.ToTable().Rows.Count > 0 Then
@@ -779,7 +779,7 @@ Public Class ucFennofenExpenses
                 .Visible = True
             End With
         Catch ex As Exception
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If lstrColName.Length > 0 Then ex.Data.Add("TJ_ColKey", lstrColName)
             MsgBoxTJ(LGS("msgErrorSearching", "An error occurred whilst searching."), , , Title, , , ex)
         End Try
@@ -865,24 +865,24 @@ Public Class ucFennofenExpenses
     ''' </summary>
     Private Function AddData2(ByVal fgListBox As C1.Win.C1FlexGrid.C1FlexGrid) As Boolean
         Dim Row As Integer = 0
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim SQL As String
         Dim UpdateId As Integer = 0
 
         mDB = New clsFennofenDBHandler
 
         Try
-            Step_Renamed = 1
+            iStep = 1
             mDB.Begin()
 
-            Step_Renamed = 2
+            iStep = 2
             With fgListBox
                 For Row = .Rows.Fixed To .Rows.Count - 1
                     If .Rows(Row).Selected Then
-                        Step_Renamed = 3
+                        iStep = 3
                         UpdateId = mDB.GetUpdateId("EXPENSE_TYPE_NOMINALS", UpdateLogTypes.ultNew, mintExpenseTypeId, .Rows(Row)("ReturnKey").ToString())
 
-                        Step_Renamed = 4
+                        iStep = 4
                         ' The conditional insert needs the id and account twice, once as values
                         ' and once for the existence check, so five positional values are set in
                         ' question-mark order.
@@ -901,7 +901,7 @@ Public Class ucFennofenExpenses
             End With
 
             If UpdateId > 0 Then
-                Step_Renamed = 5
+                iStep = 5
                 mDB.Commit()
                 AddData2 = True
             Else
@@ -911,7 +911,7 @@ Public Class ucFennofenExpenses
             mDB.Rollback()
             If mintExpenseTypeId > 0 Then ex.Data.Add("TJ_Id", mintExpenseTypeId)
             If Row > 0 Then ex.Data.Add("TJ_Row", Row)
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If mDB IsNot Nothing Then mDB.SetExData(ex)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), , , Title, , , ex)
         End Try
@@ -967,34 +967,34 @@ Public Class ucFennofenExpenses
     ''' leave the result False.
     ''' </summary>
     Private Function DeleteData2(ByVal Account As String) As Boolean
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim SQL As String
 
         mDB = New clsFennofenDBHandler
 
         Try
-            Step_Renamed = 1
+            iStep = 1
             mDB.Begin()
 
-            Step_Renamed = 2
+            iStep = 2
             Dim UpdateId As Integer = mDB.GetUpdateId("EXPENSE_TYPE_NOMINALS", UpdateLogTypes.ultDeleted,
               mintExpenseTypeId, Account)
 
-            Step_Renamed = 3
+            iStep = 3
             SQL = "Delete From FENNOFEN.EXPENSE_TYPE_NOMINALS Where EXPENSE_TYPE_ID = ? And ACCOUNT = ?"
             mDB.ResetData()
             mDB.SetData("@Expense_Type_ID", mintExpenseTypeId)
             mDB.SetData("@Account", Account)
             mDB.UpdateSQL(SQL)
 
-            Step_Renamed = 4
+            iStep = 4
             mDB.Commit()
 
             DeleteData2 = True
         Catch ex As Exception
             mDB.Rollback()
             If Account.Length > 0 Then ex.Data.Add("TJ_Account", Account)
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             If mDB IsNot Nothing Then mDB.SetExData(ex)
             MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), , , Title, , , ex)
         End Try

@@ -188,9 +188,9 @@ Public Class ucFennofenLocations
     ''' </summary>
     Friend Function RefreshData(Optional Id As Integer = 0) As Boolean
 
-        ' Step_Renamed records how far the load got, and ColName the column being formatted; both
+        ' iStep records how far the load got, and ColName the column being formatted; both
         ' are attached to the exception data for the error report.
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim Sql As String = ""
         Dim ColName As String = ""
         Dim Range1 As CellRange
@@ -202,7 +202,7 @@ Public Class ucFennofenLocations
             RaiseEvent StatusChange(LGS("litPleaseWait", "Please wait..."))
 
             ' load dataview from database
-            Step_Renamed = 1
+            iStep = 1
             ' The parameters are positional question marks, so the SetData calls below must stay
             ' in this order: country key, company, status, type. The inner subquery keeps only the
             ' highest Version of each address's details, and because the Where clause tests
@@ -220,11 +220,11 @@ Public Class ucFennofenLocations
             mDB.SetData("@Status", FennofenStatuses.stFENNOFENActive)
             mDB.SetData("@Type", FennofenAddressTypes.atCompany)
 
-            Step_Renamed = 2
+            iStep = 2
             dsource = mDB.GetView(Sql)
 
             Dim fgReference As C1.Win.C1FlexGrid.C1FlexGrid = fgData
-            Step_Renamed = 3
+            iStep = 3
             ' Redraw stays off until formatting is done; fgData_RowColChange ignores changes while
             ' it is off, so binding and clearing the selection do not toggle the buttons.
             fgReference.Redraw = False
@@ -232,14 +232,14 @@ Public Class ucFennofenLocations
             Application.DoEvents()
 
             'set field display sorts
-            Step_Renamed = 4
+            iStep = 4
             ' Applying the sort after binding keeps any column the user clicked before a refresh,
             ' since SortData reads the remembered column and direction.
             If mstrSort.Length = 0 Then mstrSort = "Address_Name Asc"
             SortData()
 
             'set field format
-            Step_Renamed = 5
+            iStep = 5
             ColName = mColName_Id
             ' The identifier stays in the bound data for lookups but is hidden from the user.
             fgReference.Cols(ColName).Visible = False
@@ -270,7 +270,7 @@ Public Class ucFennofenLocations
 
             ColName = ""
 
-            Step_Renamed = 6
+            iStep = 6
 
             'colour alternate rows
             Dim altColours As CellStyle = fgReference.Styles.Add("altFrozen")
@@ -284,7 +284,7 @@ Public Class ucFennofenLocations
                 Next
             Next
 
-            Step_Renamed = 7
+            iStep = 7
             fgReference.AutoSizeRows()
             fgReference.AutoSizeCols()
 
@@ -294,7 +294,7 @@ Public Class ucFennofenLocations
             fgReference.Col = -1
             fgReference.Redraw = True
 
-            Step_Renamed = 8
+            iStep = 8
             RaiseEvent HeaderChange(Me.AccessibleDescription & " (" & dsource.ToTable.Rows.Count & ")")
             Application.DoEvents()
             fgReference.Visible = True
@@ -311,7 +311,7 @@ Public Class ucFennofenLocations
 
             If Id > 0 Then
 
-                Step_Renamed = 9
+                iStep = 9
                 ' Looks for the identifier among the data rows and scrolls it into view; if no row
                 ' matches, nothing is selected and Edit and Delete stay disabled.
                 For RowId As Integer = fgReference.Rows.Fixed To fgReference.Rows.Count - 1
@@ -324,7 +324,7 @@ Public Class ucFennofenLocations
 
             Else
 
-                Step_Renamed = 10
+                iStep = 10
                 If dsource.ToTable.Rows.Count > 0 Then
                     fgReference.Row = fgReference.Rows.Fixed
                     fgReference.Col = 0
@@ -335,8 +335,8 @@ Public Class ucFennofenLocations
             RefreshData = True
 
         Catch ex As System.Exception
-            If Step_Renamed > 0 Then
-                ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then
+                ex.Data.Add("TJ_Step", iStep)
             End If
             If ColName.Length > 0 Then
                 ex.Data.Add("TJ_ColKey", ColName)
@@ -513,7 +513,7 @@ Public Class ucFennofenLocations
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim Id As Integer = 0
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim Msg As String = ""
         Try
 
@@ -521,9 +521,9 @@ Public Class ucFennofenLocations
                 If .Row < .Rows.Fixed Then Exit Sub
                 Id = .Rows(.Row).Item(mColName_Id)
                 ' ValidDelete decides whether the address may be removed and fills Msg with the
-                ' reason when it may not; Step_Renamed is passed so that its progress reaches the
+                ' reason when it may not; iStep is passed so that its progress reaches the
                 ' error report.
-                If Not ucFennofenAddress.ValidDelete(Id, Msg, Step_Renamed) Then
+                If Not ucFennofenAddress.ValidDelete(Id, Msg, iStep) Then
                     MsgBoxTJ(Msg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title)
                     Exit Sub
                 End If
@@ -546,7 +546,7 @@ Public Class ucFennofenLocations
             End With
 
         Catch ex As System.Exception
-            If Step_Renamed > 0 Then ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
             MsgBoxTJ("An error occurred in " & sender.text.ToString.Replace("&", "") & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Title, 0, "", ex)
         End Try
     End Sub
@@ -559,7 +559,7 @@ Public Class ucFennofenLocations
     ''' True only after a successful commit.
     ''' </summary>
     Private Function DeleteData(ByVal Id As Integer) As Boolean
-        Dim Step_Renamed As Integer = 0
+        Dim iStep As Integer = 0
         Dim UpdateId As Integer = 0
         Dim SQL As String = ""
 
@@ -567,16 +567,16 @@ Public Class ucFennofenLocations
 
         Try
 
-            Step_Renamed = 1
+            iStep = 1
             mDB.Begin()
 
             ' If a row is deleted we insert the original values into the update_log table
-            Step_Renamed = 2
+            iStep = 2
             ' The log entry is created first so that its identifier can be stored on the address
             ' row within the same transaction.
             UpdateId = mDB.GetUpdateId("ADDRESSES", UpdateLogTypes.ultDeleted, Id, "Removed")
 
-            Step_Renamed = 3
+            iStep = 3
             SQL = "Update FENNOFEN.ADDRESSES Set Status=?, Update_Id=? Where Address_Id=?"
             mDB.ResetData()
             mDB.SetData("@Status", FennofenStatuses.stFENNOFENInactive)
@@ -584,7 +584,7 @@ Public Class ucFennofenLocations
             mDB.SetData("@Address_Id", Id)
             mDB.UpdateSQL(SQL)
 
-            Step_Renamed = 4
+            iStep = 4
             mDB.Commit()
             DeleteData = True
 
@@ -597,8 +597,8 @@ Public Class ucFennofenLocations
             If Id > 0 Then
                 ex.Data.Add("TJ_Id", Id)
             End If
-            If Step_Renamed > 0 Then
-                ex.Data.Add("TJ_Step", Step_Renamed)
+            If iStep > 0 Then
+                ex.Data.Add("TJ_Step", iStep)
             End If
             If Not (mDB Is Nothing) Then
                 mDB.SetExData(ex, "TJ", "")
