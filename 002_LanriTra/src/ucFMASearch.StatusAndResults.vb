@@ -22,7 +22,7 @@ Partial Public Class ucFMASearch
 
         Dim Status As Integer
         Dim strSQL As String
-        Dim loop_Renamed As Integer
+        Dim intLoop As Integer
         Dim ctlStatus As New clsControls
 
         strSQL = ""
@@ -33,11 +33,11 @@ Partial Public Class ucFMASearch
 
         ' Status starts at the Integer default of 0, so this loop leaves it holding the number of
         ' checked boxes, from 0 to 3.
-        For loop_Renamed = 1 To 3
-            If ctlStatus.IsChecked(loop_Renamed) Then
+        For intLoop = 1 To 3
+            If ctlStatus.IsChecked(intLoop) Then
                 Status = Status + 1
             End If
-        Next loop_Renamed
+        Next intLoop
 
         ' Build the required SQL in the variable strSQL. This establishes one of the conditions
         ' for listing the records here.
@@ -53,12 +53,12 @@ Partial Public Class ucFMASearch
             ' fails and Status rises to 2, then box 2 exits the loop, giving "And Status = '2' ".
             Status = 1
             ' find out which status is checked
-            For loop_Renamed = 1 To 3
-                If ctlStatus.IsChecked(loop_Renamed) Then
+            For intLoop = 1 To 3
+                If ctlStatus.IsChecked(intLoop) Then
                     Exit For
                 End If
                 Status = Status + 1
-            Next loop_Renamed
+            Next intLoop
 
             If Len(OraCPAMode) <> 0 Then
                 strSQL = "ANALYSIS_TYPE_ST = '" & OraCPAMode & CStr(Status) & "'"
@@ -76,28 +76,28 @@ Partial Public Class ucFMASearch
                 strSQL = strSQL & "And ("
             End If
 
-            For loop_Renamed = 1 To 3
-                If ctlStatus.IsChecked(loop_Renamed) Then
+            For intLoop = 1 To 3
+                If ctlStatus.IsChecked(intLoop) Then
                     If Status = 0 Then
                         If Len(OraCPAMode) <> 0 Then
-                            strSQL = "(ANALYSIS_TYPE_ST = '" & OraCPAMode & CStr(loop_Renamed) & "' OR "
+                            strSQL = "(ANALYSIS_TYPE_ST = '" & OraCPAMode & CStr(intLoop) & "' OR "
                         Else
-                            strSQL = strSQL & "STATUS = '" & CStr(loop_Renamed) & "' OR "
+                            strSQL = strSQL & "STATUS = '" & CStr(intLoop) & "' OR "
                         End If
                         ' Status now flags that the opening term is written, so the next checked
                         ' box closes the bracket.
                         Status = 1
                     Else
                         If Len(OraCPAMode) <> 0 Then
-                            strSQL = strSQL & "ANALYSIS_TYPE_ST = '" & OraCPAMode & CStr(loop_Renamed) & "')"
+                            strSQL = strSQL & "ANALYSIS_TYPE_ST = '" & OraCPAMode & CStr(intLoop) & "')"
                             Exit For
                         Else
-                            strSQL = strSQL & "STATUS = '" & CStr(loop_Renamed) & "') "
+                            strSQL = strSQL & "STATUS = '" & CStr(intLoop) & "') "
                             Exit For
                         End If
                     End If
                 End If
-            Next loop_Renamed
+            Next intLoop
 
             Status = 0
         Else
