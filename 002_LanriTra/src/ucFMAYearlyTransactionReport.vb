@@ -345,7 +345,7 @@ Public Class ucFMAYearlyTransactionReport
                         ' The current culture's decimal separator is switched to a comma for
                         ' FormatNumber below, and restored in the Finally block even when a write
                         ' fails.
-                        Dim stringDev As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Dim strDecimalSeparator As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                         System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = ","
                         'Write the column header line:
 
@@ -439,7 +439,7 @@ Public Class ucFMAYearlyTransactionReport
                             MsgBoxTJ(Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Finally
                             strm.Close()
-                            System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = stringDev
+                            System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = strDecimalSeparator
                         End Try
                     End If
                     ' Reached after a write, including one that stopped on an error, so the folder
