@@ -15,35 +15,35 @@ Partial Public Class ucFMAAnalysisCodeTabs
 			Dim fg As C1.Win.C1FlexGrid.C1FlexGrid = sender
 			' This variable stays Nothing for columns that have no drop-down, so the shared combo
 			' setup below runs only for the three unit or cycle cases.
-			Dim COMBOX_PRICE As clstjcboFlexgridEditor = Nothing
+			Dim COMBOBOX As clstjcboFlexgridEditor = Nothing
 			If Me.RecordType = mRecordTypes.Realloc Then
 				If e.Col = fg.Cols("CYCLE").Index() Then
-					COMBOX_PRICE = fg.Editor
-					COMBOX_PRICE.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
+					COMBOBOX = fg.Editor
+					COMBOBOX.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
 					' The list is reloaded every time the editor opens, so the choices always
 					' follow the parent's current company.
-					COMBOX_PRICE.LoadCombo(mParent.FMACompany, "", modAppPublic.GetReallocationCycles(mParent.FMACompany))
+					COMBOBOX.LoadCombo(mParent.FMACompany, "", modAppPublic.GetReallocationCycles(mParent.FMACompany))
 				End If
 			ElseIf Me.RecordType = mRecordTypes.BMU Then
 				If e.Col = fg.Cols("G03U_UNIT").Index() Then
-					COMBOX_PRICE = fg.Editor
-					COMBOX_PRICE.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
-					COMBOX_PRICE.LoadCombo(mParent.FMACompany, "", modAppPublic.GetManagementUnits(mParent.FMACompany))
+					COMBOBOX = fg.Editor
+					COMBOBOX.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
+					COMBOBOX.LoadCombo(mParent.FMACompany, "", modAppPublic.GetManagementUnits(mParent.FMACompany))
 				End If
 			ElseIf Me.RecordType = mRecordTypes.BCU Then
 				If e.Col = fg.Cols("G03U_UNIT").Index() Then
-					COMBOX_PRICE = fg.Editor
-					COMBOX_PRICE.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
-					COMBOX_PRICE.LoadCombo(mParent.FMACompany, "", modAppPublic.GetCoordinationUnits(mParent.FMACompany))
+					COMBOBOX = fg.Editor
+					COMBOBOX.ComboType = ucTJCombo.ComboTypes.COMBO_STANDARD
+					COMBOBOX.LoadCombo(mParent.FMACompany, "", modAppPublic.GetCoordinationUnits(mParent.FMACompany))
 				End If
 			End If
-			If COMBOX_PRICE IsNot Nothing Then
-				COMBOX_PRICE.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+			If COMBOBOX IsNot Nothing Then
+				COMBOBOX.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
 				' The cell's stored value is selected after the list is loaded, so the drop-down
 				' opens on the existing entry. Validation, which StartEdit created as delayed, is
 				' switched back on here.
-				COMBOX_PRICE.SelectedValue = fg.GetCellRange(e.Row, e.Col).Data
-				COMBOX_PRICE.DelayValidation = False
+				COMBOBOX.SelectedValue = fg.GetCellRange(e.Row, e.Col).Data
+				COMBOBOX.DelayValidation = False
 			End If
 
 			Dim NUMTEXTBOX As clstjnumFlexgridEditor = Nothing
