@@ -733,7 +733,7 @@ Public Class ucFAColumns
 
     End Sub
 
-    Private Sub blnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
+    Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
         ' Focus returns to the grid after each button so the keyboard keeps working on the list.
         mnuMoveDown_Click(Me, Nothing)
         Me.c1FlexGrid.Focus()
