@@ -347,7 +347,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                     If Deleted Then
                         ' In WinForms, 256 is MessageBoxDefaultButton.Button2, so No is the
                         ' default answer.
-                        If MsgBoxTJ(LGS("litDeleteAll", "Delete All"), MessageBoxButtons.YesNo + 256, MessageBoxIcon.Exclamation, Title) = Windows.Forms.DialogResult.No Then
+                        If MsgBoxTJ(LGS("litDeleteAll", "Delete All"), MessageBoxButtons.YesNo + MessageBoxDefaultButton.Button2, MessageBoxIcon.Exclamation, Title) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
                     End If
@@ -358,7 +358,7 @@ Partial Public Class ucFMAAnalysisCodeTabs
                         Dim Msg As String = LGS("litDeleteRow", "Delete this Row")
                         Dim Lvl As MessageBoxButtons = MessageBoxButtons.YesNo
                         ' Unsaved new rows default to Yes. Rows that already exist default to No.
-                        If Not IsNewRow(sender, Row) Then Lvl += 256
+                        If Not IsNewRow(sender, Row) Then Lvl += MessageBoxDefaultButton.Button2
                         If MsgBoxTJ(Msg, Lvl, MessageBoxIcon.Exclamation, Title) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
