@@ -54,10 +54,8 @@ Public Class ucFADataGrid
   ''' call reads FMACompany through mParent.
   ''' </summary>
   Public Sub Initialise(ByVal Parent As Object)
-    Dim ctl1 As Object
     mParent = Parent
-    ctl1 = Me
-    SetBackColour(ctl1)
+    SetBackColour(Me)
     c1FlexGrid.Styles.Alternate.BackColor = FMAGridAltColour(30)
     mData = New clsFMAFAImport
     mData.Initialise(Me, FMACompany, DecimalPlaces)
