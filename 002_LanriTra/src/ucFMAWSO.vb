@@ -1456,10 +1456,7 @@ Public Class ucFMAWSO
 
     Private Function IsFileReadOnly(FileName As String) As Boolean
 
-        Dim objFileInfo As FileInfo
-
-        objFileInfo = New FileInfo(FileName)
-        Return objFileInfo.IsReadOnly
+        Return New FileInfo(FileName).IsReadOnly
 
     End Function
 
