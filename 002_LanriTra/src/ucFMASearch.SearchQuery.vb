@@ -23,7 +23,7 @@ Partial Public Class ucFMASearch
         Dim intStatusBy As Integer = 0
         Dim intRowCount As Integer = 0
         Dim objCtrlTools As New clsControls
-        Dim lngX As SearchTypes
+        Dim SearchTypeToUse As SearchTypes
         Dim intRow As Integer
         Dim lngCol As Integer
         Dim strColumnName As String
@@ -40,14 +40,14 @@ Partial Public Class ucFMASearch
         RegSaveOptions()
 
         If mSearchType <> 0 Then
-            lngX = mSearchType
+            SearchTypeToUse = mSearchType
         Else
-            lngX = mSubSearchType
+            SearchTypeToUse = mSubSearchType
         End If
         ' Only code-12 asset searches validate the ledger first; calling the Validating handler
         ' directly with fresh CancelEventArgs reuses its checks, and a Cancel result returns focus
         ' to the ledger box without running any query.
-        If lngX = SearchTypes.SEARCH_TYPE_FIXEDASSETCODE12 Then
+        If SearchTypeToUse = SearchTypes.SEARCH_TYPE_FIXEDASSETCODE12 Then
             ' Validate the ledger code so that we can filter out all ledgers if
             ' the code is wrong.
             Dim objCancelArgs As New CancelEventArgs(blnCancel)
@@ -75,7 +75,7 @@ Partial Public Class ucFMASearch
         ' CreateStatusSQL fills intStatusBy and strStatusSQL by reference; the letter selects
         ' cost-centre, project or analysis-code status handling, blank for the rest. A nonzero
         ' intStatusBy adds a decoded status column, and strStatusSQL is added to the WHERE text.
-        Select Case lngX
+        Select Case SearchTypeToUse
             Case SearchTypes.SEARCH_TYPE_COSTCENTRE
                 CreateStatusSQL(intStatusBy, strStatusSQL, "C")
             Case SearchTypes.SEARCH_TYPE_PROJECT
@@ -85,7 +85,7 @@ Partial Public Class ucFMASearch
             Case Else
                 CreateStatusSQL(intStatusBy, strStatusSQL, "")
         End Select
-        Select Case lngX
+        Select Case SearchTypeToUse
             Case SearchTypes.SEARCH_TYPE_NOMINALACCOUNT
 
                 ' Account number is key char 4, a dot, then chars 5–10; e.g. G01_DBKEY
@@ -316,7 +316,7 @@ Partial Public Class ucFMASearch
                     ' The ledger is upper-cased and quote-doubled, and Upper on the key side makes
                     ' the six-character match case-insensitive.
                     strSQL = strSQL & "Upper(Substring(ASS_KEY,1,6)) = '" & strCompanySQL & Replace(UCase(tjtxtAssLedger.Text), "'", "''") & "' "
-                    If lngX = SearchTypes.SEARCH_TYPE_FIXEDASSETCODE12 Then
+                    If SearchTypeToUse = SearchTypes.SEARCH_TYPE_FIXEDASSETCODE12 Then
                         mstrAssetLedger = tjtxtAssLedger.Text
                     End If
                 Else
@@ -399,7 +399,7 @@ Partial Public Class ucFMASearch
 
                 ' Decode NAME_ADDRESS field if it appears in returned recordset.
 
-                If gApp.HostType = HostTypes.HOST_HPUX Or lngX = SearchTypes.SEARCH_TYPE_SUBLEDGERACCOUNT Or lngX = SearchTypes.SEARCH_TYPE_SUBLEDGER_CREDITORS Or lngX = SearchTypes.SEARCH_TYPE_SUBLEDGER_DEBTORS Then
+                If gApp.HostType = HostTypes.HOST_HPUX Or SearchTypeToUse = SearchTypes.SEARCH_TYPE_SUBLEDGERACCOUNT Or SearchTypeToUse = SearchTypes.SEARCH_TYPE_SUBLEDGER_CREDITORS Or SearchTypeToUse = SearchTypes.SEARCH_TYPE_SUBLEDGER_DEBTORS Then
                     ' Runs on HP-UX for every search type and on Windows only for sub-ledger
                     ' results. Windows rewrites just NAME_ADDRESS; HP-UX also passes each listed
                     ' text column through GetCharTrans.
@@ -462,7 +462,7 @@ Partial Public Class ucFMASearch
 
                             ' Post-process data when refresh completed.
 
-                            AfterDataRefresh(lngX)
+                            AfterDataRefresh(SearchTypeToUse)
 
                             If RunningUnderIDE() Then
                                 DebugPrint(4)
