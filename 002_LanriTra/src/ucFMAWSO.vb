@@ -1618,11 +1618,11 @@ Public Class ucFMAWSO
         Dim Cancel As Boolean
         ' The help key string is split on "::" and both parts are used, so it must contain that
         ' separator or indexing throws.
-        Dim Targs() As String = Split(hlpFMAWSO.HelpKeysFromControlNames(Me.ParentForm, 2), "::")
+        Dim strHelpKeys() As String = Split(hlpFMAWSO.HelpKeysFromControlNames(Me.ParentForm, 2), "::")
 
         ' When the help handler takes the key this returns True, and base processing runs only
         ' when it does not.
-        If Not hlpFMAWSO.ProcessCmdKeyForHelp(keyData, Me.ParentForm, Targs(0), Targs(1), gApp.FMADevMode) Then
+        If Not hlpFMAWSO.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) Then
 
             If Not msg = Nothing AndAlso Not msg = Nothing Then
                 Cancel = MyBase.ProcessCmdKey(msg, keyData)
