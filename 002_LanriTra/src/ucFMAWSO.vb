@@ -1624,7 +1624,7 @@ Public Class ucFMAWSO
         ' when it does not.
         If Not hlpFMAWSO.ProcessCmdKeyForHelp(keyData, Me.ParentForm, strHelpKeys(0), strHelpKeys(1), gApp.FMADevMode) Then
 
-            If Not msg = Nothing AndAlso Not msg = Nothing Then
+            If Not msg = Nothing Then
                 Cancel = MyBase.ProcessCmdKey(msg, keyData)
             End If
 
