@@ -330,7 +330,7 @@ Public Class ucFADataGrid
         For iCol As Integer = .Cols.Fixed To .Cols.Count - 1
           ' The space replacement is a single pass, so three spaces become two rather than one.
           ' Such a caption then fails to match an item text that has a single space.
-          If UCase(Replace(Replace(Replace(CNullStr(.Rows(.Rows.Fixed - 1)(iCol)).ToString, vbLf, ""), vbCr, ""), "  ", " ")) = UCase(mParent.mItems(j).Text) Then
+          If UCase(Replace(Replace(Replace(CNullStr(.Rows(.Rows.Fixed - 1)(iCol)), vbLf, ""), vbCr, ""), "  ", " ")) = UCase(mParent.mItems(j).Text) Then
             If mParent.mItems(j).Field = "COMPANY_NUMBER" Then
               mintColCompany = iCol
               Exit For
@@ -375,7 +375,7 @@ Public Class ucFADataGrid
     With c1FlexGrid
       For j As Integer = 0 To UBound(mParent.mAdditionalItems)
         For iCol As Integer = .Cols.Fixed To .Cols.Count - 1
-          If UCase(Replace(Replace(Replace(CNullStr(.Rows(.Rows.Fixed - 1)(iCol)).ToString, vbLf, ""), vbCr, ""), "  ", " ")) = UCase(mParent.mAdditionalItems(j).Text) Then
+          If UCase(Replace(Replace(Replace(CNullStr(.Rows(.Rows.Fixed - 1)(iCol)), vbLf, ""), vbCr, ""), "  ", " ")) = UCase(mParent.mAdditionalItems(j).Text) Then
             strWSOCol = mParent.mAdditionalItems(j).Text
             ReDim Preserve mData.mColumns(UBound(mData.mColumns) + 1)
             mData.mColumns(UBound(mData.mColumns)).ColName = strWSOCol

@@ -335,8 +335,8 @@ Public Class ucFAFlexible
                         ' 1 to 20 to fit the arrays and accessors.
                         lngFlexSeq = CNullLng(.Item("ASSET_FLEX_SEQ"))
                         mintFlexId(lngFlexSeq) = CNullLng(.Item("ASSET_FLEX_ID"))
-                        mstrFlexName(lngFlexSeq) = CNullStr(.Item("ASSET_FLEX_NAME")).ToString.Trim
-                        mstrFlexType(lngFlexSeq) = CNullStr(.Item("ASSET_FLEX_TYPE")).ToString.Trim
+                        mstrFlexName(lngFlexSeq) = CNullStr(.Item("ASSET_FLEX_NAME")).Trim
+                        mstrFlexType(lngFlexSeq) = CNullStr(.Item("ASSET_FLEX_TYPE")).Trim
 
                         ' The label's Tag keeps the bare name and its Text adds a colon, so
                         ' "Colour" displays as "Colour:".
@@ -486,11 +486,11 @@ Public Class ucFAFlexible
                                     If mstrFlexType(jCount) = "C" Then
                                         ' Loaded text passes through GetCharTrans with False;
                                         ' GetValue passes True on the way out.
-                                        tjtxtData(jCount).Tag = GetCharTrans(CNullStr(.Item("ASSET_FLEX_DATA")).ToString, False)
+                                        tjtxtData(jCount).Tag = GetCharTrans(CNullStr(.Item("ASSET_FLEX_DATA")), False)
                                         tjtxtData(jCount).Text = CStr(tjtxtData(jCount).Tag)
 
                                     ElseIf mstrFlexType(jCount) = "D" Then
-                                        tjdatData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_DATA")).ToString
+                                        tjdatData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_DATA"))
                                         ' An empty stored date leaves the control at DBNull while
                                         ' its Tag stays "".
                                         If Len(tjdatData(jCount).Tag) > 0 Then
@@ -502,13 +502,13 @@ Public Class ucFAFlexible
                                         ' The control is set only when IsNumericTJ accepts the
                                         ' stored text; otherwise it stays DBNull while Tag keeps
                                         ' the raw text.
-                                        tjnumData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_NO")).ToString
+                                        tjnumData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_NO"))
                                         If IsNumericTJ(tjnumData(jCount).Tag) Then
                                             tjnumData(jCount).Value = CDbl(NumberFromFMA(CStr(tjnumData(jCount).Tag), mintDecPls(jCount)))
                                         End If
 
                                     ElseIf mstrFlexType(jCount) = "L" Then
-                                        tjcboData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_DATA")).ToString
+                                        tjcboData(jCount).Tag = CNullStr(.Item("ASSET_FLEX_DATA"))
                                         If Len(tjcboData(jCount).Tag) > 0 Then
                                             ' Selecting by value works because the combo's CODE
                                             ' column equals the stored text.
