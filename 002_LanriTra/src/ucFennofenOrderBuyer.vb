@@ -98,10 +98,10 @@ Public Class ucFennofenOrderBuyer
     ''' </summary>
     Friend Function RefreshData(PurchOrderId As Integer, ByRef dvData As DataView) As Boolean
 
-        Dim mintStep As Integer = 0
+        Dim iStep As Integer = 0
         Try
 
-            mintStep = 1
+            iStep = 1
 
             Fennofen_SetControls(pnlData, dvData.ToTable)
 
@@ -110,7 +110,7 @@ Public Class ucFennofenOrderBuyer
         Catch ex As Exception
 
             If PurchOrderId > 0 Then ex.Data.Add("TJ_Id", PurchOrderId)
-            If mintStep > 0 Then ex.Data.Add("TJ_Step", mintStep)
+            If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
 
             MsgBoxTJ(LGS("msgErrorSearching", "An error occurred whilst searching."), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, _
                 Title, 0, "", ex)
