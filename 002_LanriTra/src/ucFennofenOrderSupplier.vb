@@ -110,7 +110,7 @@ Public Class ucFennofenOrderSupplier
             ' Status columns are picked by the user's language suffix; the invoice status is blank
             ' when PO_Matching_Status is 300.
             Dim sSQL As String = "Select PO.*, POS.Status_Name_" & FennofenUser.Language & " as PO_Status_Name, " _
-                              & "Case When PO.PO_Matching_Status = " & 300 & " Then '' Else IMS.Status_Name_" & FennofenUser.Language & " End As Invoice_Status_Name " _
+                              & "Case When PO.PO_Matching_Status = " & PurchaseOrderStatuses.posMatchingNotInvoiced & " Then '' Else IMS.Status_Name_" & FennofenUser.Language & " End As Invoice_Status_Name " _
                               & "from FENNOFEN.V_Purch_Order_Detail PO " _
                               & "Left Join FENNOFEN.PO_Statuses POS on POS.Status_Id = PO_Status " _
                               & "Left Join FENNOFEN.PO_Statuses IMS on IMS.Status_Id = PO_Matching_Status " _

@@ -104,7 +104,7 @@ Partial Public Class ucFennofenOrders
 		                        (Select G04_DBKEY, SERIAL_VOU_NO, COUNT(*) as OPEN_ITEMS From EUROBS.ESPG04D Group By G04_DBKEY, SERIAL_VOU_NO) D 
                                 ON D.G04_DBKEY = IM.COMPANY + IM.ACCOUNT + IM.VOUCHER_GROUP + IM.VOUCHER_NUMBER And D.SERIAL_VOU_NO = IM.FMA_ACCOUNT_INVOICE_ID) As PAID"
 
-            strPOSQL &= ",Case When PO.PO_MATCHING_STATUS = " & 300 & " Then '' Else IMS.Status_Name_" & FennofenUser.Language & " End As Invoice_Status_Name"
+            strPOSQL &= ",Case When PO.PO_MATCHING_STATUS = " & PurchaseOrderStatuses.posMatchingNotInvoiced & " Then '' Else IMS.Status_Name_" & FennofenUser.Language & " End As Invoice_Status_Name"
 
 
             strPOSQL &= ",PO.LAST_INVOICE_DATE,PO.SUPPLIER_REF"
@@ -120,7 +120,7 @@ Partial Public Class ucFennofenOrders
                 strPOSQL &= ",POL.Matched_Value"
                 'Status 
                 strPOSQL &= ",POLS.Status_Name_" & FennofenUser.Language & " as PO_Line_Status_Name"
-                strPOSQL &= ",Case When PO.PO_Matching_Status = " & 300 & " Then '' Else IMLS.Status_Name_" & FennofenUser.Language & " End As PO_Line_Matching_Status_Name"
+                strPOSQL &= ",Case When PO.PO_Matching_Status = " & PurchaseOrderStatuses.posMatchingNotInvoiced & " Then '' Else IMLS.Status_Name_" & FennofenUser.Language & " End As PO_Line_Matching_Status_Name"
                 strPOSQL &= ",SUBSTRING(POL.NOMINAL, 1, 1) || '.' || SUBSTRING(POL.NOMINAL,2,6) AS NOMINAL,POL.PROJECT,POL.COST_CENTRE"
             ElseIf mIndex = mEnquiries.poHousekeeping Then
                 strPOSQL &= ",PO.PO_STATUS"
@@ -173,20 +173,20 @@ Partial Public Class ucFennofenOrders
 
                 intPOL = 10
                 If mIndex = mEnquiries.poNotInvoiced Then
-                    strPOSQL &= " And Invoices_Diff > 0 And (PO_Matching_Status in (" & 300 & ", " & 310 & ")  Or (PO_Matching_Status = " & 320 & " And IsNull(Invoices_Reg, 0) > 0))"
+                    strPOSQL &= " And Invoices_Diff > 0 And (PO_Matching_Status in (" & PurchaseOrderStatuses.posMatchingNotInvoiced & ", " & PurchaseOrderStatuses.posMatchingPartInvoiced & ")  Or (PO_Matching_Status = " & PurchaseOrderStatuses.posMatchingFullyInvoiced & " And IsNull(Invoices_Reg, 0) > 0))"
                 Else
                     intPOL = 11
                     If tjcboStatus.SelectedValue IsNot Nothing Then
                         strPOSQL &= " And PO.PO_STATUS = '" & tjcboStatus.SelectedValue & "'"
                     ElseIf mIndex = mEnquiries.poHousekeeping Then
-                        strPOSQL &= " And PO.PO_STATUS In (" & 50 & "," & 40 & ")"
+                        strPOSQL &= " And PO.PO_STATUS In (" & PurchaseOrderStatuses.posFulfilled & "," & PurchaseOrderStatuses.posPartFulfilled & ")"
                     End If
                     intPOL = 12
                     If tjcboMStatus.SelectedValue IsNot Nothing Then
                         strPOSQL &= " And PO.PO_MATCHING_STATUS = '" & tjcboMStatus.SelectedValue & "'"
                     ElseIf mIndex = mEnquiries.poHousekeeping Then
                         'Strictly speaking not required, but has additional criteria involving PO_STATUS for housekeeping viz. = INITIATED, SENT TO SUPPLIER
-                        strPOSQL &= " And PO.PO_MATCHING_STATUS In (" & 300 & ", " & 310 & ")"
+                        strPOSQL &= " And PO.PO_MATCHING_STATUS In (" & PurchaseOrderStatuses.posMatchingNotInvoiced & ", " & PurchaseOrderStatuses.posMatchingPartInvoiced & ")"
                     End If
                 End If
 
