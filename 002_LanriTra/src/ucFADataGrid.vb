@@ -346,7 +346,7 @@ Public Class ucFADataGrid
               mData.mColumns(UBound(mData.mColumns)).RowItem = iCol
               ' DataType 7 marks a date field. GetValue later reformats such cells as dates, or
               ' blanks them when they are not dates.
-              If mParent.mItems(j).DataType = 7 Then
+              If mParent.mItems(j).DataType = ucFADataSets.DataTypes.flexDTDate Then
                 mData.mColumns(UBound(mData.mColumns)).IsDate = True
               Else
                 mData.mColumns(UBound(mData.mColumns)).IsDate = False
@@ -381,7 +381,7 @@ Public Class ucFADataGrid
             mData.mColumns(UBound(mData.mColumns)).ColName = strWSOCol
             mData.mColumns(UBound(mData.mColumns)).ColSize = mParent.mAdditionalItems(j).Length
             mData.mColumns(UBound(mData.mColumns)).RowItem = iCol
-            If mParent.mAdditionalItems(j).DataType = 7 Then
+            If mParent.mAdditionalItems(j).DataType = ucFADataSets.DataTypes.flexDTDate Then
               mData.mColumns(UBound(mData.mColumns)).IsDate = True
             Else
               mData.mColumns(UBound(mData.mColumns)).IsDate = False
@@ -1133,7 +1133,7 @@ Public Class ucFADataGrid
       strValue = GetValue(mParent.mAdditionalItems(i).Field, Row, Col, lLength, strPrompt, blnChecked)
       If mData.NewAsset Or blnChecked Then
         If (Len(strValue)) > 0 Then
-          If mParent.mAdditionalItems(i).DataType = 14 Then
+          If mParent.mAdditionalItems(i).DataType = ucFADataSets.DataTypes.flexDTDecimal Then
             If Not IsNumericTJ(strValue) Then
               Message = LGS("msgFieldInvalid", "%1 is invalid.", , strPrompt)
               Return False
@@ -1142,7 +1142,7 @@ Public Class ucFADataGrid
               Message = LGS("MsgFieldRangeValues", "%1 is not within the acceptable range of values.", , strPrompt)
               Return False
             End If
-          ElseIf mParent.mAdditionalItems(i).DataType = 7 Then
+          ElseIf mParent.mAdditionalItems(i).DataType = ucFADataSets.DataTypes.flexDTDate Then
             If Not mData.ValidDate(strValue) Then
               Message = LGS("msgFieldInvalid", "%1 is invalid.", , strPrompt)
               Return False

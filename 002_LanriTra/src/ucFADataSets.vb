@@ -28,10 +28,6 @@ Public Class ucFADataSets
     Public Const FMA_AD2 As String = "ASSET_DATA_2"
     Public Const FMA_FAM As String = "WSO_FIXED_ASSETS_MASTER_DATA"
 
-    ''' <summary>
-    ''' AddAdditionalFixedAssets assigns the raw numbers 8, 7 and 14, which match flexDTString,
-    ''' flexDTDate and flexDTDecimal here, so these values must stay in step with it.
-    ''' </summary>
     Public Enum DataTypes
         flexDTEmpty = 0
         flexDTString = 8
@@ -231,20 +227,20 @@ Public Class ucFADataSets
                 Select Case objADF("ASSET_FLEX_TYPE")
                     Case "C", "L"
                         .Field = "ASSET_FLEX_DATA"
-                        .Alignment = 1
-                        .DataType = 8
+                        .Alignment = TextAlignEnum.LeftCenter
+                        .DataType = DataTypes.flexDTString
                         .Expression = ""
                         .ColFormat = ""
                     Case "D"
                         .Field = "ASSET_FLEX_DATA"
-                        .Alignment = 10
-                        .DataType = 7
+                        .Alignment = TextAlignEnum.GeneralCenter
+                        .DataType = DataTypes.flexDTDate
                         .Expression = ""
                         .ColFormat = ""
                     Case "N"
                         .Field = "ASSET_FLEX_NO"
-                        .Alignment = 7
-                        .DataType = 14
+                        .Alignment = TextAlignEnum.RightCenter
+                        .DataType = DataTypes.flexDTDecimal
                         If IsDBNull(objADF("ASSET_FLEX_DEC")) Then
                             .DecPls = 0
                         Else
