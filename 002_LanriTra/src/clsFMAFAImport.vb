@@ -207,7 +207,7 @@ Public Class clsFMAFAImport
                     mstrMethod = CNullStr(.Item("TFA_METHOD_ID").ToString)
                     ' This is a string comparison: "1" or "10" turns depreciation on, while "0" or
                     ' an empty method turns it off.
-                    mblnDepreciation = CBool(mstrMethod > "0")
+                    mblnDepreciation = mstrMethod > "0"
                     mstrLife = CNullStr(.Item("TFA_LIFE").ToString)
                     mstrPercent = CNullStr(.Item("TFA_PERCENT").ToString)
                     ' A type flag of "T" makes the asset type compulsory, and a numbering flag of
@@ -398,7 +398,7 @@ Public Class clsFMAFAImport
 
         With mdvAssetMaster
             .RowFilter = "ASS_KEY='" & AssetKey & "'"
-            IsAsset = CBool(.Count > 0)
+            IsAsset = .Count > 0
         End With
     End Function
 
@@ -423,7 +423,7 @@ Public Class clsFMAFAImport
 
         With mdvAssetLedger
             .RowFilter = "ASSET_LEDGER='" & AssetLedger & "'"
-            IsLedger = CBool(.Count > 0)
+            IsLedger = .Count > 0
         End With
     End Function
 
