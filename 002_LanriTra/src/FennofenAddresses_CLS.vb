@@ -36,9 +36,9 @@ Public Class clsFennofenAddressDetails
                 ' The marker's first field names the parameter. clsFennofenAddresses.InsertCmd later
                 ' looks up "KeyId" by this name in Parameters, after GenerateParamsOleDbSQLCommand
                 ' has run.
-                GetValue = "~AddressId," & 131 & ",10,ADDRESS_ID~"
+                GetValue = "~AddressId," & OleDb.OleDbType.Numeric & ",10,ADDRESS_ID~"
             Case "VERSION"
-                GetValue = "~Version," & 131 & ",5,VERSION~"
+                GetValue = "~Version," & OleDb.OleDbType.Numeric & ",5,VERSION~"
             Case "ADDRESS_1"
                 GetValue = "~Address1," & GetOLEDBVarChar & ",50,ADDRESS_1~"
             Case "ADDRESS_2"
@@ -54,7 +54,7 @@ Public Class clsFennofenAddressDetails
             Case "COUNTRY_CODE"
                 GetValue = "~CountryCode," & GetOLEDBVarChar & ",2,COUNTRY_CODE~"
             Case "UPDATE_ID"
-                GetValue = "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                GetValue = "~UpdateId," & OleDb.OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 GetValue = ""
         End Select
@@ -229,19 +229,19 @@ Public Class clsFennofenAddresses
     Private Function GetValue(ByVal ColName As String) As String
         Select Case ColName
             Case "ADDRESS_ID"
-                GetValue = "~AddressId," & 131 & ",10,ADDRESS_ID~"
+                GetValue = "~AddressId," & OleDb.OleDbType.Numeric & ",10,ADDRESS_ID~"
             Case "COMPANY"
                 GetValue = "~Company," & GetOLEDBVarChar & ",3,COMPANY~"
             Case "TYPE"
-                GetValue = "~Type," & 131 & ",3,TYPE~"
+                GetValue = "~Type," & OleDb.OleDbType.Numeric & ",3,TYPE~"
             Case "STATUS"
-                GetValue = "~Status," & 131 & ",3,STATUS~"
+                GetValue = "~Status," & OleDb.OleDbType.Numeric & ",3,STATUS~"
             Case "ADDRESS_NAME"
                 GetValue = "~Name," & GetOLEDBVarChar & ",50,ADDRESS_NAME~"
             Case "NOTES"
                 GetValue = "~Notes," & GetOLEDBVarChar & ",200,NOTES~"
             Case "UPDATE_ID"
-                GetValue = "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                GetValue = "~UpdateId," & OleDb.OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 GetValue = ""
         End Select
@@ -314,7 +314,7 @@ Public Class clsFennofenAddresses
         ' the KeyId marker. The command then marks KeyId as an output parameter so the caller can
         ' read the new ADDRESS_ID after execution. Looking up Parameters("KeyId") throws if no
         ' parameter of that name was created.
-        strSQL &= "; Set ~KeyId," & 131 & ",10,ADDRESS_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & OleDb.OleDbType.Numeric & ",10,ADDRESS_ID~ = SCOPE_IDENTITY();"
 
 
         ' Command

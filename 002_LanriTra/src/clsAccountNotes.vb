@@ -39,7 +39,7 @@ Public Class clsAccountNotes
         ' empty string.
         Select Case ColName
             Case "ACCOUNT_NOTE_ID"
-                Return "~AccountNoteId," & 131 & ",9,ACCOUNT_NOTE_ID~"
+                Return "~AccountNoteId," & OleDbType.Numeric & ",9,ACCOUNT_NOTE_ID~"
             Case "COMPANY"
                 Return "~Company," & modDatabase.GetOLEDBVarChar & ",3,COMPANY~"
             Case "ACCOUNT"
@@ -47,15 +47,15 @@ Public Class clsAccountNotes
             Case "NOTE"
                 Return "~Note," & modDatabase.GetOLEDBVarChar & ",5000,NOTE~"
             Case "STATUS"
-                Return "~Status," & 14 & ",4,STATUS~"
+                Return "~Status," & OleDbType.Decimal & ",4,STATUS~"
             Case "CREATED_BY"
-                Return "~CreatedBy," & 129 & ",3,CREATED_BY~"
+                Return "~CreatedBy," & OleDbType.Char & ",3,CREATED_BY~"
             Case "CREATED_AT"
-                Return "~CreatedAt," & 7 & ",0,CREATED_AT~"
+                Return "~CreatedAt," & OleDbType.Date & ",0,CREATED_AT~"
             Case "UPDATED_BY"
-                Return "~UpdatedBy," & 129 & ",3,UPDATED_BY~"
+                Return "~UpdatedBy," & OleDbType.Char & ",3,UPDATED_BY~"
             Case "UPDATED_AT"
-                Return "~UpdatedAt," & 7 & ",0,UPDATED_AT~"
+                Return "~UpdatedAt," & OleDbType.Date & ",0,UPDATED_AT~"
             Case Else
                 Return ""
         End Select

@@ -33,17 +33,17 @@ Public Class clsFennofenItemSuppliers
     Private Function GetValue(ByVal ColName As String) As String
         Select Case ColName.ToUpper
             Case "ITEM_ID"
-                Return "~ItemId," & 131 & ",10,ITEM_ID~"
+                Return "~ItemId," & OleDbType.Numeric & ",10,ITEM_ID~"
             Case "SUPPLIER_ID"
-                Return "~SupplierId," & 131 & ",10,SUPPLIER_ID~"
+                Return "~SupplierId," & OleDbType.Numeric & ",10,SUPPLIER_ID~"
             Case "SUPPLIER_CODE"
                 Return "~SupplierCode," & GetOLEDBVarChar & ",20,SUPPLIER_CODE~"
             Case "APPROVED_CURRENCY"
                 Return "~ApprovedCurrency," & GetOLEDBVarChar & ",3,APPROVED_CURRENCY~"
             Case "APPROVED_PRICE"
-                Return "~ApprovedPrice," & 14 & ",13,APPROVED_PRICE~"
+                Return "~ApprovedPrice," & OleDbType.Decimal & ",13,APPROVED_PRICE~"
             Case "UPDATE_ID"
-                Return "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                Return "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 Return ""
         End Select

@@ -29,7 +29,7 @@ Public Class clsFennofenItems
     Private Function GetValue(ByVal ColName As String) As String
         Select Case ColName.ToUpper
             Case "ITEM_ID"
-                Return "~ItemId," & 131 & ",10,ITEM_ID~"
+                Return "~ItemId," & OleDbType.Numeric & ",10,ITEM_ID~"
             Case "COMPANY"
                 Return "~Company," & GetOLEDBVarChar & ",3,COMPANY~"
             Case "ITEM_CODE"
@@ -37,19 +37,19 @@ Public Class clsFennofenItems
             Case "ITEM_DESC"
                 Return "~ItemDesc," & GetOLEDBVarChar & ",200,ITEM_DESC~"
             Case "ITEM_TYPE"
-                Return "~ItemType," & 131 & ",3,ITEM_TYPE~"
+                Return "~ItemType," & OleDbType.Numeric & ",3,ITEM_TYPE~"
             Case "APPROVED_CURRENCY"
                 Return "~ApprovedCurrency," & GetOLEDBVarChar & ",3,APPROVED_CURRENCY~"
             Case "APPROVED_PRICE"
-                Return "~ApprovedPrice," & 14 & ",13,APPROVED_PRICE~"
+                Return "~ApprovedPrice," & OleDbType.Decimal & ",13,APPROVED_PRICE~"
             Case "EXPENSE_TYPE_ID"
-                Return "~ExpenseTypeId," & 131 & ",10,EXPENSE_TYPE_ID~"
+                Return "~ExpenseTypeId," & OleDbType.Numeric & ",10,EXPENSE_TYPE_ID~"
             Case "STYLE"
                 Return "~Style," & GetOLEDBVarChar & ",20,STYLE~"
             Case "STATUS"
-                Return "~Status," & 131 & ",3,STATUS~"
+                Return "~Status," & OleDbType.Numeric & ",3,STATUS~"
             Case "UPDATE_ID"
-                Return "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                Return "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 Return ""
         End Select
@@ -128,7 +128,7 @@ Public Class clsFennofenItems
             "VALUES (" & mstrValues & ")"
         ' SCOPE_IDENTITY returns the identity value the INSERT just created in this scope. It is
         ' assigned to the KeyId token so the new ITEM_ID can be read back.
-        strSQL &= "; Set ~KeyId," & 131 & ",10,ITEM_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & OleDbType.Numeric & ",10,ITEM_ID~ = SCOPE_IDENTITY();"
         cmd = New OleDbCommand(SQLSpecificDB(strSQL), connection, transaction)
         GenerateParamsOleDbSQLCommand(cmd)
         ' Relies on GenerateParamsOleDbSQLCommand having produced a parameter named KeyId from the

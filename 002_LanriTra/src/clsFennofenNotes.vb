@@ -36,19 +36,19 @@ Public Class clsFennofenNotes
 
         Select Case ColName
             Case "NOTE_ID"
-                Return "~NoteId," & 131 & ",10,NOTE_ID~"
+                Return "~NoteId," & OleDbType.Numeric & ",10,NOTE_ID~"
             Case "COMPANY"
                 Return "~Company," & GetOLEDBVarChar & ",3,COMPANY~"
             Case "NOTE_TYPE"
-                Return "~NoteType," & 131 & ",3,NOTE_TYPE~"
+                Return "~NoteType," & OleDbType.Numeric & ",3,NOTE_TYPE~"
             Case "SHORT_CODE"
                 Return "~ShortCode," & GetOLEDBVarChar & ",8,SHORT_CODE~"
             Case "NOTE"
                 Return "~Note," & GetOLEDBVarChar & ",500,NOTE~"
             Case "STATUS"
-                Return "~Status," & 131 & ",3,STATUS~"
+                Return "~Status," & OleDbType.Numeric & ",3,STATUS~"
             Case "UPDATE_ID"
-                Return "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                Return "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 Return ""
         End Select
@@ -146,7 +146,7 @@ Public Class clsFennofenNotes
 
         ' A second statement writes the new identity into the KeyId placeholder, which the caller
         ' can read after execution.
-        strSQL &= "; Set ~KeyId," & 131 & ",10,NOTE_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & OleDbType.Numeric & ",10,NOTE_ID~ = SCOPE_IDENTITY();"
 
         InsertCmd = New OleDbCommand(SQLSpecificDB(strSQL), connection, transaction)
 

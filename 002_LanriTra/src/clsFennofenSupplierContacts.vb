@@ -24,9 +24,9 @@ Public Class clsFennofenSupplierContacts
 
         Select Case ColName
             Case "SUPPLIER_CONTACT_ID"
-                Return "~SupplierContactId," & 131 & ",10,SUPPLIER_CONTACT_ID~"
+                Return "~SupplierContactId," & OleDbType.Numeric & ",10,SUPPLIER_CONTACT_ID~"
             Case "SUPPLIER_ID"
-                Return "~SupplierId," & 131 & ",10,SUPPLIER_ID~"
+                Return "~SupplierId," & OleDbType.Numeric & ",10,SUPPLIER_ID~"
             Case "FULL_NAME"
                 Return "~FullName," & GetOLEDBVarChar & ",50,FULL_NAME~"
             Case "PHONE"
@@ -38,9 +38,9 @@ Public Class clsFennofenSupplierContacts
             Case "EMAIL"
                 Return "~Email," & GetOLEDBVarChar & ",64,EMAIL~"
             Case "STATUS"
-                Return "~Status," & 131 & ",3,STATUS~"
+                Return "~Status," & OleDbType.Numeric & ",3,STATUS~"
             Case "UPDATE_ID"
-                Return "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                Return "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 Return ""
         End Select
@@ -132,7 +132,7 @@ Public Class clsFennofenSupplierContacts
 
         ' Writes the new identity into the KeyId placeholder, so the caller can read the new
         ' SUPPLIER_CONTACT_ID after execution.
-        strSQL &= "; Set ~KeyId," & 131 & ",10,SUPPLIER_CONTACT_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & OleDbType.Numeric & ",10,SUPPLIER_CONTACT_ID~ = SCOPE_IDENTITY();"
 
         InsertCmd = New OleDbCommand(SQLSpecificDB(strSQL), connection, transaction)
 

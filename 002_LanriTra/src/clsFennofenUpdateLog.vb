@@ -25,7 +25,7 @@ Public Class clsFennofenSuppliers
     Private Function GetValue(ColName As String) As String
         Select Case ColName
             Case "SUPPLIER_ID"
-                GetValue = "~SupplierId," & 131 & ",10,SUPPLIER_ID~"
+                GetValue = "~SupplierId," & OleDbType.Numeric & ",10,SUPPLIER_ID~"
             Case "COMPANY"
                 GetValue = "~Company," & GetOLEDBVarChar & ",3,COMPANY~"
             Case "ACCOUNT"
@@ -33,17 +33,17 @@ Public Class clsFennofenSuppliers
             Case "SA_CODE"
                 GetValue = "~SACode," & GetOLEDBVarChar & ",1,SA_CODE~"
             Case "ADDRESS_ID"
-                GetValue = "~Address," & 131 & ",10,ADDRESS_ID~"
+                GetValue = "~Address," & OleDbType.Numeric & ",10,ADDRESS_ID~"
             Case "ADDRESS_ID_ZENVIVIA"
-                GetValue = "~AddressZENVIVIA," & 131 & ",10,ADDRESS_ID_ZENVIVIA~"
+                GetValue = "~AddressZENVIVIA," & OleDbType.Numeric & ",10,ADDRESS_ID_ZENVIVIA~"
             Case "RESTRICT_ITEMS_ONLY"
-                GetValue = "~RestrictItemsOnly," & 131 & ",1,RESTRICT_ITEMS_ONLY~"
+                GetValue = "~RestrictItemsOnly," & OleDbType.Numeric & ",1,RESTRICT_ITEMS_ONLY~"
             Case "EXPENSE_TYPE_ID"
-                GetValue = "~ExpenseType," & 131 & ",10,EXPENSE_TYPE_ID~"
+                GetValue = "~ExpenseType," & OleDbType.Numeric & ",10,EXPENSE_TYPE_ID~"
             Case "STATUS"
-                GetValue = "~Status," & 131 & ",3,STATUS~"
+                GetValue = "~Status," & OleDbType.Numeric & ",3,STATUS~"
             Case "UPDATE_ID"
-                GetValue = "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                GetValue = "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case Else
                 GetValue = ""
         End Select
@@ -121,7 +121,7 @@ Public Class clsFennofenSuppliers
 
         ' Before any SelectCmd call, both lists are empty and this builds "()" on each side.
         strSQL = "INSERT INTO FENNOFEN.SUPPLIERS (" & mstrColList & ") VALUES (" & mstrValues & ")"
-        strSQL &= "; Set ~KeyId," & 131 & ",10,SUPPLIER_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & OleDbType.Numeric & ",10,SUPPLIER_ID~ = SCOPE_IDENTITY();"
 
         InsertCmd = New OleDbCommand(modDatabase.SQLSpecificDB(strSQL), connection, transaction)
         modDatabase.GenerateParamsOleDbSQLCommand(InsertCmd)
@@ -223,19 +223,19 @@ Public Class clsFennofenUpdateLog
     Private Function GetValue(ColName As String) As String
         Select Case ColName
             Case "UPDATE_ID"
-                GetValue = "~UpdateId," & 131 & ",10,UPDATE_ID~"
+                GetValue = "~UpdateId," & OleDbType.Numeric & ",10,UPDATE_ID~"
             Case "TABLE_ID"
-                GetValue = "~TableId," & 131 & ",2,TABLE_ID~"
+                GetValue = "~TableId," & OleDbType.Numeric & ",2,TABLE_ID~"
             Case "TYPE"
-                GetValue = "~LogType," & 131 & ",4,TYPE~"
+                GetValue = "~LogType," & OleDbType.Numeric & ",4,TYPE~"
             Case "KEY_ID"
-                GetValue = "~KeyId," & 131 & ",10,KEY_ID~"
+                GetValue = "~KeyId," & OleDbType.Numeric & ",10,KEY_ID~"
             Case "COMMENT"
                 GetValue = "~LogComment," & GetOLEDBVarChar & ",80,COMMENT~"
             Case "UPDATED_BY"
-                GetValue = "~UpdatedBy," & 131 & ",10,UPDATED_BY~"
+                GetValue = "~UpdatedBy," & OleDbType.Numeric & ",10,UPDATED_BY~"
             Case "UPDATED_AT"
-                GetValue = "~UpdatedAt," & 7 & ",0,UPDATED_AT~"
+                GetValue = "~UpdatedAt," & OleDbType.Date & ",0,UPDATED_AT~"
             Case Else
                 GetValue = ""
         End Select

@@ -36,10 +36,10 @@ Public Class clsFennofenUsers
     Private Function GetValue(ColName As String) As String
 
         Select Case ColName
-            Case "USER_ID" : Return "~UserId," & CStr(131) & ",10,USER_ID~"
+            Case "USER_ID" : Return "~UserId," & CStr(OleDb.OleDbType.Numeric) & ",10,USER_ID~"
             Case "COMPANY" : Return "~Company," & LanriTra.modDatabase.GetOLEDBVarChar & ",3,COMPANY~"
             Case "ZENVIVIA_USER_ID" : Return "~ZENVIVIAUserId," & LanriTra.modDatabase.GetOLEDBVarChar & ",3,ZENVIVIA_USER_ID~"
-            Case "BASED_AT_ADDRESS_ID" : Return "~BasedAt," & CStr(131) & ",10,BASED_AT_ADDRESS_ID~"
+            Case "BASED_AT_ADDRESS_ID" : Return "~BasedAt," & CStr(OleDb.OleDbType.Numeric) & ",10,BASED_AT_ADDRESS_ID~"
             Case "FENNOFEN_USER" : Return "~FennofenUser," & LanriTra.modDatabase.GetOLEDBVarChar & ",50,FENNOFEN_USER~"
             Case "FENNOFEN_PASSWORD" : Return "~Password," & LanriTra.modDatabase.GetOLEDBVarChar & ",10,FENNOFEN_PASSWORD~"
             Case "FULL_NAME" : Return "~FullNme," & LanriTra.modDatabase.GetOLEDBVarChar & ",50,FULL_NAME~"
@@ -48,31 +48,31 @@ Public Class clsFennofenUsers
             Case "MOBILE" : Return "~Mobile," & LanriTra.modDatabase.GetOLEDBVarChar & ",20,MOBILE~"
             Case "EMAIL" : Return "~Email," & LanriTra.modDatabase.GetOLEDBVarChar & ",64,EMAIL~"
             Case "COST_CENTRE" : Return "~CostCentre," & LanriTra.modDatabase.GetOLEDBVarChar & ",5,COST_CENTRE~"
-            Case "BUYS_FOR_ADDRESS_ID" : Return "~BuysFor," & CStr(131) & ",10,BUYS_FOR_ADDRESS_ID~"
+            Case "BUYS_FOR_ADDRESS_ID" : Return "~BuysFor," & CStr(OleDb.OleDbType.Numeric) & ",10,BUYS_FOR_ADDRESS_ID~"
 
-            Case "PO_LIMIT" : Return "~POLimit," & CStr(14) & ",13,PO_LIMIT~"
-            Case "AUTHORISER" : Return "~Authoriser," & CStr(131) & ",10,AUTHORISER~"
+            Case "PO_LIMIT" : Return "~POLimit," & CStr(OleDb.OleDbType.Decimal) & ",13,PO_LIMIT~"
+            Case "AUTHORISER" : Return "~Authoriser," & CStr(OleDb.OleDbType.Numeric) & ",10,AUTHORISER~"
             Case "SA_CODE" : Return "~SACode," & LanriTra.modDatabase.GetOLEDBVarChar & ",1,SA_CODE~"
 
-            Case "MAINTAIN_SUPPLIERS_EDIT" : Return "~Maintain_01," & CStr(131) & ",1,MAINTAIN_SUPPLIERS_EDIT~"
-            Case "MAINTAIN_SUPPLIERS_REG" : Return "~Maintain_02," & CStr(131) & ",1,MAINTAIN_SUPPLIERS_REG~"
-            Case "MAINTAIN_BUYERS_EDIT" : Return "~Maintain_03," & CStr(131) & ",1,MAINTAIN_BUYERS_EDIT~"
-            Case "MAINTAIN_BUYERS_REG" : Return "~Maintain_04," & CStr(131) & ",1,MAINTAIN_BUYERS_REG~"
-            Case "MAINTAIN_ORDER_FULFILEMT" : Return "~Maintain_05," & CStr(131) & ",1,MAINTAIN_ORDER_FULFILEMT~"
-            Case "MAINTAIN_ORDER_MARK_AS_LAPSED" : Return "~Maintain_06," & CStr(131) & ",1,MAINTAIN_ORDER_MARK_AS_LAPSED~"
-            Case "MAINTAIN_ITEMS_EDIT" : Return "~Maintain_07," & CStr(131) & ",1,MAINTAIN_ITEMS_EDIT~"
-            Case "MAINTAIN_ITEMS_APPROVE_PRICES" : Return "~Maintain_08," & CStr(131) & ",1,MAINTAIN_ITEMS_APPROVE_PRICES~"
-            Case "MAINTAIN_LOCATIONS_EDIT" : Return "~Maintain_09," & CStr(131) & ",1,MAINTAIN_LOCATIONS_EDIT~"
-            Case "MAINTAIN_CONTROL_EDIT" : Return "~Maintain_10," & CStr(131) & ",1,MAINTAIN_CONTROL_EDIT~"
-            Case "MAINTAIN_EXPENSE_TYPES_EDIT" : Return "~Maintain_11," & CStr(131) & ",1,MAINTAIN_EXPENSE_TYPES_EDIT~"
-            Case "MAINTAIN_SPECIAL_INS_EDIT" : Return "~Maintain_12," & CStr(131) & ",1,MAINTAIN_SPECIAL_INS_EDIT~"
-            Case "MAINTAIN_NARRATIVES_EDIT" : Return "~Maintain_13," & CStr(131) & ",1,MAINTAIN_NARRATIVES_EDIT~"
-            Case "MAINTAIN_USERS_EDIT" : Return "~Maintain_14," & CStr(131) & ",1,MAINTAIN_USERS_EDIT~"
-            Case "MAINTAIN_USERS_ADDREMOVE" : Return "~Maintain_15," & CStr(131) & ",1,MAINTAIN_USERS_ADDREMOVE~"
+            Case "MAINTAIN_SUPPLIERS_EDIT" : Return "~Maintain_01," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_SUPPLIERS_EDIT~"
+            Case "MAINTAIN_SUPPLIERS_REG" : Return "~Maintain_02," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_SUPPLIERS_REG~"
+            Case "MAINTAIN_BUYERS_EDIT" : Return "~Maintain_03," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_BUYERS_EDIT~"
+            Case "MAINTAIN_BUYERS_REG" : Return "~Maintain_04," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_BUYERS_REG~"
+            Case "MAINTAIN_ORDER_FULFILEMT" : Return "~Maintain_05," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_ORDER_FULFILEMT~"
+            Case "MAINTAIN_ORDER_MARK_AS_LAPSED" : Return "~Maintain_06," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_ORDER_MARK_AS_LAPSED~"
+            Case "MAINTAIN_ITEMS_EDIT" : Return "~Maintain_07," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_ITEMS_EDIT~"
+            Case "MAINTAIN_ITEMS_APPROVE_PRICES" : Return "~Maintain_08," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_ITEMS_APPROVE_PRICES~"
+            Case "MAINTAIN_LOCATIONS_EDIT" : Return "~Maintain_09," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_LOCATIONS_EDIT~"
+            Case "MAINTAIN_CONTROL_EDIT" : Return "~Maintain_10," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_CONTROL_EDIT~"
+            Case "MAINTAIN_EXPENSE_TYPES_EDIT" : Return "~Maintain_11," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_EXPENSE_TYPES_EDIT~"
+            Case "MAINTAIN_SPECIAL_INS_EDIT" : Return "~Maintain_12," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_SPECIAL_INS_EDIT~"
+            Case "MAINTAIN_NARRATIVES_EDIT" : Return "~Maintain_13," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_NARRATIVES_EDIT~"
+            Case "MAINTAIN_USERS_EDIT" : Return "~Maintain_14," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_USERS_EDIT~"
+            Case "MAINTAIN_USERS_ADDREMOVE" : Return "~Maintain_15," & CStr(OleDb.OleDbType.Numeric) & ",1,MAINTAIN_USERS_ADDREMOVE~"
 
-            Case "STATUS" : Return "~Status," & CStr(131) & ",3,STATUS~"
+            Case "STATUS" : Return "~Status," & CStr(OleDb.OleDbType.Numeric) & ",3,STATUS~"
 
-            Case "UPDATE_ID" : Return "~UpdateId," & CStr(131) & ",10,UPDATE_ID~"
+            Case "UPDATE_ID" : Return "~UpdateId," & CStr(OleDb.OleDbType.Numeric) & ",10,UPDATE_ID~"
 
             Case Else : Return ""
         End Select
@@ -198,7 +198,7 @@ Public Class clsFennofenUsers
         strSQL = "INSERT INTO FENNOFEN.USERS (" & mstrColList & ") " & "VALUES (" & mstrValues & ")"
         ' A second statement assigns SCOPE_IDENTITY() to a KeyId token, so the new row's identity
         ' can come back from the same command.
-        strSQL &= "; Set ~KeyId," & CStr(131) & ",10,USER_ID~ = SCOPE_IDENTITY();"
+        strSQL &= "; Set ~KeyId," & CStr(OleDb.OleDbType.Numeric) & ",10,USER_ID~ = SCOPE_IDENTITY();"
 
         InsertCmd = New OleDb.OleDbCommand(SQLSpecificDB(strSQL), connection, transaction)
 

@@ -64,10 +64,10 @@ Public Class clsLogACCOUNTS
         mstrValues &= ",~DataKey," & modDatabase.GetOLEDBVarChar & ",7,DATA_KEY~"
 
         mstrColList &= ",DATA_FILE"
-        mstrValues &= ",~DataFile," & 131 & ",1,DATA_FILE~"
+        mstrValues &= ",~DataFile," & OleDb.OleDbType.Numeric & ",1,DATA_FILE~"
 
         mstrColList &= ",UPDATE_TYPE"
-        mstrValues &= ",~UpdateType," & 131 & ",1,UPDATE_TYPE~"
+        mstrValues &= ",~UpdateType," & OleDb.OleDbType.Numeric & ",1,UPDATE_TYPE~"
 
         mstrColList &= ",UPDATE_SESSION"
         mstrValues &= ",~UpdateSession," & modDatabase.GetOLEDBVarChar & ",6,UPDATE_SESSION~"
@@ -82,10 +82,10 @@ Public Class clsLogACCOUNTS
         mstrValues &= ",~UpdatedByName," & modDatabase.GetOLEDBVarChar & ",24,UPDATED_BY_NAME~"
 
         mstrColList &= ",UPDATED_AT"
-        mstrValues &= ",~UpdatedAt," & 7 & ",8,UPDATED_AT~"
+        mstrValues &= ",~UpdatedAt," & OleDb.OleDbType.Date & ",8,UPDATED_AT~"
 
         mstrColList &= ",UPDATED_TJ"
-        mstrValues &= ",~UpdatedTJ," & 131 & ",1,UPDATED_TJ~"
+        mstrValues &= ",~UpdatedTJ," & OleDb.OleDbType.Numeric & ",1,UPDATED_TJ~"
 
         'Amendment
         mstrColList &= ",DATA_FIELD"

@@ -153,7 +153,7 @@ Public Class clsREALLOCF
             Case "AMENDED_DATE" : GetValue = "~Date," & GetOLEDBVarChar & ",8,AMENDED_DATE~"
             Case "AMENDED_TIME" : GetValue = "~Time," & GetOLEDBVarChar & ",6,AMENDED_TIME~"
             Case "AMENDED_BY_S" : GetValue = "~User," & GetOLEDBVarChar & ",4,AMENDED_BY_S~"
-            Case "ORDAT_SEQUENCE" : GetValue = "~OrdatSequence," & CStr(131) & ",10,ORDAT_SEQUENCE~"
+            Case "ORDAT_SEQUENCE" : GetValue = "~OrdatSequence," & CStr(OleDb.OleDbType.Numeric) & ",10,ORDAT_SEQUENCE~"
             Case Else : GetValue = ""
         End Select
 
