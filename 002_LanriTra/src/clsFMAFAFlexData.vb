@@ -338,44 +338,35 @@ Public Class clsFMAFAFlexData
 
     Private Function GetNextFlexId() As Integer
         Dim strSQL As String = ""
-        Dim intId As Integer
 
         ' Example: if the highest id in this company and ledger is 7, the next id is 8.
         strSQL = "SELECT MAX(ASSET_FLEX_ID) FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '" & Replace(CompanyNo, "'", "''") & "'"
         strSQL &= " AND ASSET_LEDGER = '" & Replace(AssetLedger, "'", "''") & "'"
 
-        intId = 1 + CNullInt(GetField(SQLSpecificDB(strSQL), False))
-
-        Return intId
+        Return 1 + CNullInt(GetField(SQLSpecificDB(strSQL), False))
 
     End Function
 
     Friend Function GetNextSequence() As Integer
         Dim strSQL As String = ""
-        Dim intSeq As Integer
 
         ' Counts only active (STATUS = 1) definitions with a non-null ASSET_FLEX_SEQ, so three
         ' active fields give 4.
         strSQL = "SELECT COUNT(ASSET_FLEX_SEQ) FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '" & Replace(CompanyNo, "'", "''") & "'"
         strSQL &= " AND ASSET_LEDGER = '" & Replace(AssetLedger, "'", "''") & "' AND STATUS = 1"
 
-        intSeq = 1 + CNullInt(GetField(SQLSpecificDB(strSQL), False))
-
-        Return intSeq
+        Return 1 + CNullInt(GetField(SQLSpecificDB(strSQL), False))
 
     End Function
 
     Friend Function GetOrdatSequence() As Integer
         Dim strSQL As String = ""
-        Dim intKey As Integer
 
         ' Returns the highest ORDAT_SEQUENCE for the company across all ledgers, with nothing
         ' added.
         strSQL = "SELECT MAX(ORDAT_SEQUENCE) FROM EUROBS.ASSET_DATA_2F WHERE COMPANY = '" & Replace(CompanyNo, "'", "''") & "'"
 
-        intKey = CNullInt(GetField(SQLSpecificDB(strSQL), False))
-
-        Return intKey
+        Return CNullInt(GetField(SQLSpecificDB(strSQL), False))
 
     End Function
 
