@@ -247,7 +247,7 @@ Partial Public Class FMAClient_Interface
                     End If
                 Next iLoop
                 gTrace.Trace("Quit - Forms still open:-" & strStillOpen)
-                Err.Raise(&H80040000, My.Application.Info.Title & ".FMAClient_Interface.Unload", My.Application.Info.Title & " is unable to close at this time. (" & strStillOpen & ")")
+                Err.Raise(vbObjectError, My.Application.Info.Title & ".FMAClient_Interface.Unload", My.Application.Info.Title & " is unable to close at this time. (" & strStillOpen & ")")
             End If
             strFunction = "Debtor Statements"
 
