@@ -114,7 +114,7 @@ Friend Class FMASalesInvoice
         Else
             ' The [%...%] codes in this text are translated by the later
             ' ReplaceLanguageCodesForSection call.
-            lblOurContact.Text = "[%litInvDocOurContact%]: " & modDatabase.CNullStr(viewIDs(0)("OUR_CONTACT")) & Chr(13) & Chr(10) & "[%litInvDocOurContactTel%]: " & modDatabase.CNullStr(viewIDs(0)("OUR_CONTACT_TEL"))
+            lblOurContact.Text = "[%litInvDocOurContact%]: " & modDatabase.CNullStr(viewIDs(0)("OUR_CONTACT")) & vbCrLf & "[%litInvDocOurContactTel%]: " & modDatabase.CNullStr(viewIDs(0)("OUR_CONTACT_TEL"))
         End If
 
         'FMA-1329 - Do not show Our Reference field it is empty.

@@ -1032,7 +1032,7 @@ Public Class clsReportEnhancer
                     ''''''''''''''''''''''
                     ' OnPrint Translation:
                     '   Firstly remove quotes:
-                    strOnPrintFieldString = Replace(.OnPrint, Chr(34), "")
+                    strOnPrintFieldString = Replace(.OnPrint, ControlChars.Quote, "")
 
                     ' The scan runs over a copy with double quotes removed, so a tag inside a
                     ' quoted script literal is found like any other. The replacement then works on
@@ -1068,7 +1068,7 @@ Public Class clsReportEnhancer
                     '''''''''''''''''''''
                     ' OnFormat Translation:
                     '   Firstly remove quotes:
-                    strOnPrintFieldString = Replace(.OnFormat, Chr(34), "")
+                    strOnPrintFieldString = Replace(.OnFormat, ControlChars.Quote, "")
 
                     intCount = 1
                     'Loop through the on Print string seeking out all tags of the form: [%TagName%]
@@ -1082,7 +1082,7 @@ Public Class clsReportEnhancer
                             ' Double quotes in the translation are doubled because the text lands
                             ' inside a quoted script string: a translation reading say "hi" is
                             ' inserted as say ""hi"".
-                            .OnFormat = Replace(.OnFormat, strTagValue, LGS(strField, , , , , , , TranslationCulture).Replace(Chr(34), Chr(34) & Chr(34)))
+                            .OnFormat = Replace(.OnFormat, strTagValue, LGS(strField, , , , , , , TranslationCulture).Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote))
 
                             intCount = InStr(intCount, strOnPrintFieldString, "%]") + 2                  'Count past the tag value and carry on
                         Else
@@ -1102,7 +1102,7 @@ Public Class clsReportEnhancer
                         ''''''''''''''''''''''
                         ' OnPrint Translation:
                         '   Firstly remove quotes:
-                        strOnPrintFieldString = Replace(strOnPrintFieldString, Chr(34), "")
+                        strOnPrintFieldString = Replace(strOnPrintFieldString, ControlChars.Quote, "")
 
                         intCount = 1
                         'Loop through the on print string seeking out all tags of the form: [%TagName%]
@@ -1115,7 +1115,7 @@ Public Class clsReportEnhancer
 
                                 ' Quotes in the translation are doubled so it remains a single
                                 ' string literal inside the generated statement.
-                                .OnPrint = .OnPrint + vbCrLf + strFieldName + ".Text = Replace(" + strFieldName + ".Text,""" + strTagValue + """,""" + LGS(strField, , , , , , , TranslationCulture).Replace(Chr(34), Chr(34) & Chr(34)) + """)"
+                                .OnPrint = .OnPrint + vbCrLf + strFieldName + ".Text = Replace(" + strFieldName + ".Text,""" + strTagValue + """,""" + LGS(strField, , , , , , , TranslationCulture).Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) + """)"
 
                                 intCount = InStr(intCount, strOnPrintFieldString, "%]") + 2                  'Count past the tag value and carry on
                             Else
