@@ -740,28 +740,28 @@ Partial Public Class FMAClient_Interface
             Case Left(strFunction.TrimEnd, 6) = "SEARCH"
                 ' Handle cached searches
                 ' Get the scope number
-                Dim intSCOPE As String = Mid$(strFunction, 7, 1)
-                Dim intNUMBER As String = Mid$(strFunction, 8, 1)
+                Dim strScope As String = Mid$(strFunction, 7, 1)
+                Dim strNumber As String = Mid$(strFunction, 8, 1)
 
                 ' The scope is a String compared against Integer cases. With Option Strict Off the
                 ' text is converted for the comparison, so "0" matches Case 0.
-                Select Case intSCOPE
+                Select Case strScope
                     Case 0
-                        LoadSearch(fFMASearch_0, intSCOPE, intNUMBER, strExtraInfo)
+                        LoadSearch(fFMASearch_0, strScope, strNumber, strExtraInfo)
                     Case 1
-                        Select Case intNUMBER
+                        Select Case strNumber
                             Case "1"
-                                LoadSearch(fFMASearch_1, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_1, strScope, strNumber, strExtraInfo)
                             Case "2"
-                                LoadSearch(fFMASearch_2, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_2, strScope, strNumber, strExtraInfo)
                             Case "3"
-                                LoadSearch(fFMASearch_3, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_3, strScope, strNumber, strExtraInfo)
                             Case "4"
-                                LoadSearch(fFMASearch_4, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_4, strScope, strNumber, strExtraInfo)
                             Case "5"
-                                LoadSearch(fFMASearch_5, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_5, strScope, strNumber, strExtraInfo)
                             Case "6"
-                                LoadSearch(fFMASearch_6, intSCOPE, intNUMBER, strExtraInfo)
+                                LoadSearch(fFMASearch_6, strScope, strNumber, strExtraInfo)
                         End Select
 
                 End Select

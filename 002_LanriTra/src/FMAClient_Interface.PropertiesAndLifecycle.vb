@@ -330,8 +330,8 @@ FAILED:
 
 
     Private Sub LoadAssAndMethods()
-        Dim assemblys() As Type = System.Reflection.Assembly.GetExecutingAssembly.GetTypes
-        For Each runtimeType As Type In assemblys
+        Dim assemblyTypes() As Type = System.Reflection.Assembly.GetExecutingAssembly.GetTypes
+        For Each runtimeType As Type In assemblyTypes
             For Each methodInfo As MethodInfo In runtimeType.GetMethods(BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
                 Try
                     System.Runtime.CompilerServices.RuntimeHelpers.PrepareMethod(methodInfo.MethodHandle)

@@ -178,8 +178,8 @@ L0:
     ''' </summary>
     Friend Sub DisplayHelp(ByRef CommandLineArguments As String, Optional DevMode As Boolean = False)
         If DevMode Then
-            Dim mstrDevFolder As String = mstrHelpFilePath.Substring(InStrRev(mstrHelpFilePath, "\", mstrHelpFilePath.Length - 1))
-            If Directory.Exists("\\fileserver.example\Company\FMA Helps Dev\" & mstrDevFolder) Then
+            Dim strDevFolder As String = mstrHelpFilePath.Substring(InStrRev(mstrHelpFilePath, "\", mstrHelpFilePath.Length - 1))
+            If Directory.Exists("\\fileserver.example\Company\FMA Helps Dev\" & strDevFolder) Then
                 System.Diagnostics.Process.Start(mstrHelpEXEPath, CommandLineArguments)
             End If
         Else
