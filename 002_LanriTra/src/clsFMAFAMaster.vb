@@ -128,9 +128,9 @@ Public Class clsFMAFAMaster
     If dvTemp.Count > 0 Then
       With dvTemp(0)
         'Default Dep Channel
-        mParent.lblDepChannel_1.Text = "(A) " & CNullStr(.Item("TF1_DESCRIPTION")).ToString.Trim
+        mParent.lblDepChannel_1.Text = "(A) " & CNullStr(.Item("TF1_DESCRIPTION")).Trim
         ' The formula codes handled by DefaultStartDate are Q, Q+, A, A+, P and P+.
-        mstrFormula = CNullStr(.Item("TF1_START_DATE_FORMULA")).ToString.Trim
+        mstrFormula = CNullStr(.Item("TF1_START_DATE_FORMULA")).Trim
       End With
     End If
 

@@ -285,7 +285,7 @@ Public Class clsTJCombo
                         ' of raising an error.
                         Try
                             If DBString(CNullStr(.Rows(g)(CodeName))).Equals(Code) Or _
-                                (CNullStr(.Rows(g)(CodeName)).ToString().Trim.Length = 0 And Code.Trim().Length = 0) Then
+                                (CNullStr(.Rows(g)(CodeName)).Trim.Length = 0 And Code.Trim().Length = 0) Then
                                 GetFMAValue = .Rows(g)(ItemName)
                                 Exit Function
                             End If
