@@ -181,7 +181,7 @@ Partial Public Class FMAClient_Interface
                 If SearchMode = 0 Then .IsModal = True : .Show() Else Call .Show()
                 ' The start entry is written only when the form is newly shown, not when an open
                 ' one is refocused.
-                AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "FMASearch Type=" & CInt(.SearchType) & " Mode=" & CInt(.SearchMode), "1", "000")
+                AddToEventsLog(gApp.SessionNumber, mstrFMAUserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "FMASearch Type=" & CInt(.SearchType) & " Mode=" & CInt(.SearchMode), EventsStartEnd.eseStart, "000")
             Else
                 .Focus()
             End If
