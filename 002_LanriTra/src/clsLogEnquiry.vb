@@ -123,13 +123,13 @@ Public Class clsLogEnquiry
                     Dim intDataFile As Integer = 0
                     If LogData = mLogData.CostCentres Then
                         strSQL = strSQL & ",LA.DATA_KEY as COST_CENTRE"
-                        intDataFile = 10
+                        intDataFile = clsLogANALYSIS.LogFiles.CostCentre
                     ElseIf LogData = mLogData.Projects Then
                         strSQL = strSQL & ",LA.DATA_KEY as PROJECT"
-                        intDataFile = 20
+                        intDataFile = clsLogANALYSIS.LogFiles.Project
                     ElseIf LogData = mLogData.A_Codes Then
                         strSQL = strSQL & ",LA.DATA_KEY as A_CODE"
-                        intDataFile = 30
+                        intDataFile = clsLogANALYSIS.LogFiles.ACode
                     End If
 
                     ' With no tab chosen, the generic field, from and to layout is used. Each tab
