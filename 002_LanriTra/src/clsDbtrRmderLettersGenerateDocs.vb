@@ -21,7 +21,7 @@ Public Class clsDbtrRmderLettersGenerateDocs
                 Optional datAdditionalDate As DateTime = #1/1/1970#,
                 Optional ByVal strLetterCompany As String = ""
             ) As Boolean
-        Dim xls As New clsReportEnhancer
+        Dim ReportEnhancer As New clsReportEnhancer
 
         'Get the letter language so we can set the culture...
         Dim iLetterLanguage As Integer = GetField("SELECT LETTER_LANG FROM EUROBS.REMINDER_LETTERS " & _
@@ -95,9 +95,9 @@ Public Class clsDbtrRmderLettersGenerateDocs
 
                 Dim rptReminderLetters As New C1.C1Report.C1Report
                 'Both these calls are trying to Generate Dynamic Headers
-                xls.SetDbtrRmdrBodyDataView(strFMACompany, True, "O V E R D U E    A C C O U N T", "", False, 0, "", "", "", "", False, iLetterId, G01SQL, datAdditionalDate, strLetterCompany, -1)
-                xls.LoadReport(rptReminderLetters, My.Resources.Reports.ReminderLetters, "Debtor Reminder Letter", strFMACompany, Thread.CurrentThread.CurrentCulture)
-                xls.SetDbtrRmdrData(rptReminderLetters)
+                ReportEnhancer.SetDbtrRmdrBodyDataView(strFMACompany, True, "O V E R D U E    A C C O U N T", "", False, 0, "", "", "", "", False, iLetterId, G01SQL, datAdditionalDate, strLetterCompany, -1)
+                ReportEnhancer.LoadReport(rptReminderLetters, My.Resources.Reports.ReminderLetters, "Debtor Reminder Letter", strFMACompany, Thread.CurrentThread.CurrentCulture)
+                ReportEnhancer.SetDbtrRmdrData(rptReminderLetters)
 
                 rptReminderLetters.Document.PrinterSettings = pdReminderLettersPrint.PrinterSettings
 
@@ -107,7 +107,7 @@ Public Class clsDbtrRmderLettersGenerateDocs
                     iLetterCount += 1
 
                     gTrace.Trace("Start" & StrDup(15, vbTab) & strAccountNumberFilter & vbTab & "Total Time:- " & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", objStopWatch.Elapsed.Hours, objStopWatch.Elapsed.Minutes, objStopWatch.Elapsed.Seconds, objStopWatch.Elapsed.Milliseconds), 0)
-                    xls.GenerateReminderLetters(rptReminderLetters, clsReportEnhancer.DocRenderMode.drmPrintDirectly, strAccountNumberFilter)
+                    ReportEnhancer.GenerateReminderLetters(rptReminderLetters, clsReportEnhancer.DocRenderMode.drmPrintDirectly, strAccountNumberFilter)
 
                     StatusLabelImported.Text = iLetterCount
                     StatusLabelPrinted.Text = iLetterCount
@@ -116,8 +116,8 @@ Public Class clsDbtrRmderLettersGenerateDocs
 
                     Application.DoEvents()
 
-                    LogDocument(xls.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.PrintedDocument, strFMACompany)
-                    UpdateReminderNumber(xls.DbtrRmdrDataView, strFMACompany)
+                    LogDocument(ReportEnhancer.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.PrintedDocument, strFMACompany)
+                    UpdateReminderNumber(ReportEnhancer.DbtrRmdrDataView, strFMACompany)
                 Next
                 rptReminderLetters.Dispose()
                 'Need to reset cultureinfo back to UI Culture setting
@@ -163,9 +163,9 @@ Public Class clsDbtrRmderLettersGenerateDocs
 
                 Dim rptReminderLetters As New C1.C1Report.C1Report
                 'Both these calls are trying to Generate Dynamic Headers
-                xls.SetDbtrRmdrBodyDataView(strFMACompany, True, "O V E R D U E    A C C O U N T", "", False, 0, "", "", "", "", False, iLetterId, G01SQL, datAdditionalDate, strLetterCompany, -1)
-                xls.LoadReport(rptReminderLetters, My.Resources.Reports.ReminderLetters, "Debtor Reminder Letter", strFMACompany, Thread.CurrentThread.CurrentCulture)
-                xls.SetDbtrRmdrData(rptReminderLetters)
+                ReportEnhancer.SetDbtrRmdrBodyDataView(strFMACompany, True, "O V E R D U E    A C C O U N T", "", False, 0, "", "", "", "", False, iLetterId, G01SQL, datAdditionalDate, strLetterCompany, -1)
+                ReportEnhancer.LoadReport(rptReminderLetters, My.Resources.Reports.ReminderLetters, "Debtor Reminder Letter", strFMACompany, Thread.CurrentThread.CurrentCulture)
+                ReportEnhancer.SetDbtrRmdrData(rptReminderLetters)
 
                 Dim Pdfe As New C1.C1Preview.Export.PdfExporter
                 Pdfe.Document = rptReminderLetters
@@ -179,7 +179,7 @@ Public Class clsDbtrRmderLettersGenerateDocs
                     iLetterCount += 1
                     iLetterCount3 += 1
                     gTrace.Trace("Start" & StrDup(15, vbTab) & strAccountNumberFilter & vbTab & "Total Time:- " & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", objStopWatch.Elapsed.Hours, objStopWatch.Elapsed.Minutes, objStopWatch.Elapsed.Seconds, objStopWatch.Elapsed.Milliseconds), 0)
-                    xls.GenerateReminderLetters(rptReminderLetters, clsReportEnhancer.DocRenderMode.drmToFile, strAccountNumberFilter)
+                    ReportEnhancer.GenerateReminderLetters(rptReminderLetters, clsReportEnhancer.DocRenderMode.drmToFile, strAccountNumberFilter)
                     rptReminderLetters.C1Document.Outlines.Clear()
                     Pdfe.Export(strTempFileName)
 
@@ -202,8 +202,8 @@ Public Class clsDbtrRmderLettersGenerateDocs
 
                     System.IO.File.Delete(strTempFileName)
 
-                    LogDocument(xls.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.eMail, strFMACompany)
-                    UpdateReminderNumber(xls.DbtrRmdrDataView, strFMACompany)
+                    LogDocument(ReportEnhancer.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.eMail, strFMACompany)
+                    UpdateReminderNumber(ReportEnhancer.DbtrRmdrDataView, strFMACompany)
 
                     Application.DoEvents()
 
