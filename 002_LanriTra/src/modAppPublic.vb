@@ -422,7 +422,7 @@ Module modAppPublic
 		If lngAsAtDate = 0 Then
 			'End of last month
 			With Now.AddMonths(-1)
-				dteTmp = Date.ParseExact(.Year.ToString("0000") & CStr(Now.AddMonths(-1).Month.ToString("00")) & CStr(Date.DaysInMonth(Now.AddMonths(-1).Year, CInt(Now.AddMonths(-1).Month)).ToString("00")), "yyyyMMdd", Nothing)
+				dteTmp = Date.ParseExact(.Year.ToString("0000") & Now.AddMonths(-1).Month.ToString("00") & Date.DaysInMonth(Now.AddMonths(-1).Year, Now.AddMonths(-1).Month).ToString("00"), "yyyyMMdd", Nothing)
 			End With
 		ElseIf lngAsAtDate = 99 Then
 			'Today
@@ -431,18 +431,18 @@ Module modAppPublic
 			If lngAsAtDate <= Now.Day Then
 				'In current month
 				With Now
-					dteTmp = Date.ParseExact(.Year.ToString("0000") & CStr(Now.Month.ToString("00")) & CStr(lngAsAtDate.ToString("00")), "yyyyMMdd", Nothing)
+					dteTmp = Date.ParseExact(.Year.ToString("0000") & Now.Month.ToString("00") & lngAsAtDate.ToString("00"), "yyyyMMdd", Nothing)
 				End With
 			Else
 				'In last month
-				If Date.DaysInMonth(Now.AddMonths(-1).Year, CInt(Now.AddMonths(-1).Month)) <= lngAsAtDate Then
+				If Date.DaysInMonth(Now.AddMonths(-1).Year, Now.AddMonths(-1).Month) <= lngAsAtDate Then
 					'End of last month
 					With Now.AddMonths(-1)
-						dteTmp = Date.ParseExact(.Year.ToString("0000") & CStr(Now.AddMonths(-1).Month.ToString("00")) & CStr(Date.DaysInMonth(Now.AddMonths(-1).Year, CInt(Now.AddMonths(-1).Month)).ToString("00")), "yyyyMMdd", Nothing)
+						dteTmp = Date.ParseExact(.Year.ToString("0000") & Now.AddMonths(-1).Month.ToString("00") & Date.DaysInMonth(Now.AddMonths(-1).Year, Now.AddMonths(-1).Month).ToString("00"), "yyyyMMdd", Nothing)
 					End With
 				Else
 					With Now.AddMonths(-1)
-						dteTmp = Date.ParseExact(.Year.ToString("0000") & CStr(Now.AddMonths(-1).Month.ToString("00")) & CStr(lngAsAtDate.ToString("00")), "yyyyMMdd", Nothing)
+						dteTmp = Date.ParseExact(.Year.ToString("0000") & Now.AddMonths(-1).Month.ToString("00") & lngAsAtDate.ToString("00"), "yyyyMMdd", Nothing)
 					End With
 				End If
 			End If
@@ -1399,7 +1399,7 @@ Error_Renamed:
 		ElseIf InStr(Email, "@") = 1 Then 
 			ValidEmail = False
 			Exit Function
-		ElseIf InStr(Email, "@") > 1 And CStr(Left(Email, 1)) = "." Then 
+		ElseIf InStr(Email, "@") > 1 And Left(Email, 1) = "." Then 
 			ValidEmail = False
 			Exit Function
 		ElseIf InStr(Email, "@") > 1 And CStr(Mid(Email, InStr(Email, "@") - 1, 1)) = "." Then 
