@@ -284,7 +284,7 @@ Partial Module modFMASalesInvoiceImport
 
                                     'Now validate currency conversion rate where applicable
                                     Dim blnCurrencySpecified As Boolean = False
-                                    Dim blnConvRateInverse As Double = 1
+                                    Dim dblConvRateMultiplier As Double = 1
                                     If GetParameterisedField("SELECT COUNT(T90_HOME_CURRENCY) FROM FMAVIEW.T90_VIEW WHERE T90_CO = ? and T90_HOME_CURRENCY = ?", FMACompany, CNullStr(dvInvoice.Table.Rows(0).Item("CURRENCY_CODE"))) = 0 Then
 
                                         If IsDBNull(dvInvoice.Table.Rows(0).Item("CURRENCY_CONV_RATE")) Then
@@ -310,9 +310,9 @@ Partial Module modFMASalesInvoiceImport
 
                                         'Swap the value of Forex formula divide/multiply
                                         If CNullStr(GetParameterisedField("SELECT T55_FORMULA FROM FMAVIEW.T55_VIEW_ALL_CO WHERE T55_CO = ? AND T55_SYMBOL = ?", FMACompany, CNullStr(dvInvoice.Table.Rows(0).Item("CURRENCY_CODE")))) = "D" Then
-                                            blnConvRateInverse = 1 / .Rows(0).Item("CURRENCY_CONV_RATE")
+                                            dblConvRateMultiplier = 1 / .Rows(0).Item("CURRENCY_CONV_RATE")
                                         Else
-                                            blnConvRateInverse = .Rows(0).Item("CURRENCY_CONV_RATE")
+                                            dblConvRateMultiplier = .Rows(0).Item("CURRENCY_CONV_RATE")
                                         End If
                                     Else
                                         .Rows(0).Item("CURRENCY_CONV_RATE") = 1
@@ -665,9 +665,9 @@ Partial Module modFMASalesInvoiceImport
                                                                 Else
                                                                     .Rows(.Rows.Count - 1).Item("VAT_ACTUAL") = DBValueCorrection(LineVat.LineVAT(dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL"), dvPostingLines.Table.Rows(lngPostingLineCounter).Item("VAT_RATE"), False))
                                                                 End If
-                                                                .Rows(.Rows.Count - 1).Item("NET_AMOUNT_HOME") = DBValueCorrection(Math.Round((decTotalAmount + dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL")) * blnConvRateInverse, 2, MidpointRounding.AwayFromZero)) - decTNetHome
+                                                                .Rows(.Rows.Count - 1).Item("NET_AMOUNT_HOME") = DBValueCorrection(Math.Round((decTotalAmount + dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL")) * dblConvRateMultiplier, 2, MidpointRounding.AwayFromZero)) - decTNetHome
                                                                 decTGrossActual += DBValueCorrectionRev(.Rows(.Rows.Count - 1).Item("VAT_ACTUAL")) + dvPostingLines.Table.Rows(lngPostingLineCounter).Item("AMOUNT_NET_ACTUAL")
-                                                                Dim decTGrossHome As Decimal = DBValueCorrection(Math.Round(decTGrossActual * blnConvRateInverse, 2, MidpointRounding.AwayFromZero)) - decTNetHome
+                                                                Dim decTGrossHome As Decimal = DBValueCorrection(Math.Round(decTGrossActual * dblConvRateMultiplier, 2, MidpointRounding.AwayFromZero)) - decTNetHome
                                                                 decTNetHome += .Rows(.Rows.Count - 1).Item("NET_AMOUNT_HOME")
                                                                 .Rows(.Rows.Count - 1).Item("VAT_HOME") = decTGrossHome - .Rows(.Rows.Count - 1).Item("NET_AMOUNT_HOME") - decTVatHome
                                                                 decTVatHome += .Rows(.Rows.Count - 1).Item("VAT_HOME")
@@ -897,7 +897,7 @@ Partial Module modFMASalesInvoiceImport
                                                                     .Rows(.Rows.Count - 1).Item("CURR_AMT_FINAL") = DBValueCorrection(decNFV)
 
                                                                     If blnCurrencySpecified Then
-                                                                        Dim decLineAmount As Decimal = Math.Round(drvRevenue.Item("AMOUNT_NET_ACTUAL") * blnConvRateInverse, 2, MidpointRounding.AwayFromZero)
+                                                                        Dim decLineAmount As Decimal = Math.Round(drvRevenue.Item("AMOUNT_NET_ACTUAL") * dblConvRateMultiplier, 2, MidpointRounding.AwayFromZero)
                                                                         If intRevenueRow = dvRevenue.Count - 1 Then
                                                                             decLineAmount = DBValueCorrectionRev(mdtPostingsLines.Rows(mdtPostingsLines.Rows.Count - 1).Item("NET_AMOUNT_HOME")) - decAmountTotal
                                                                         End If
@@ -1018,9 +1018,9 @@ Partial Module modFMASalesInvoiceImport
                                                         With mdtPostingsTotals
                                                             .Rows(0).Item("INVOICE_ID") = lngInvoiceId
                                                             If blnCurrencySpecified Then
-                                                                .Rows(0).Item("GROSS_HOME") = DBValueCorrection(Math.Round((decTotalNetAmounts + decTotalVatAmounts) * blnConvRateInverse, 2, MidpointRounding.AwayFromZero))
+                                                                .Rows(0).Item("GROSS_HOME") = DBValueCorrection(Math.Round((decTotalNetAmounts + decTotalVatAmounts) * dblConvRateMultiplier, 2, MidpointRounding.AwayFromZero))
                                                                 .Rows(0).Item("GROSS_ACTUAL") = DBValueCorrection(decTotalNetAmounts + decTotalVatAmounts)
-                                                                .Rows(0).Item("VAT_HOME") = .Rows(0).Item("GROSS_HOME") - DBValueCorrection(Math.Round(decTotalNetAmounts * blnConvRateInverse, 2, MidpointRounding.AwayFromZero))
+                                                                .Rows(0).Item("VAT_HOME") = .Rows(0).Item("GROSS_HOME") - DBValueCorrection(Math.Round(decTotalNetAmounts * dblConvRateMultiplier, 2, MidpointRounding.AwayFromZero))
                                                                 .Rows(0).Item("VAT_ACTUAL") = DBValueCorrection(decTotalVatAmounts)
                                                             Else
                                                                 .Rows(0).Item("GROSS_HOME") = DBValueCorrection(decTotalNetAmounts + decTotalVatAmounts)
