@@ -343,8 +343,7 @@ Module modDatabase
         If Len(Format) = 0 Then Format = "yyyyMMdd"
         ' DateIn goes into the literal unchanged, so it must already match Format, which defaults
         ' to yyyyMMdd.
-        Dim FMADate As String = "TO_DATE('" + DateIn + "','" + Format + "')"
-        Return FMADate
+        Return "TO_DATE('" + DateIn + "','" + Format + "')"
     End Function
     Public Function DatetoFMADate(ByVal DateIn As Date) As String
         Dim DateText As String = DateIn.ToString("yyMMdd")
