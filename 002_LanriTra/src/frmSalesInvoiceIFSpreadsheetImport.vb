@@ -674,7 +674,7 @@ Public Class frmSalesInvoiceIFSpreadsheetImport
 
                             'Do they match to make any sense for Process Edits?
                             If dicSQLCommands(Entity.EntityTable).FieldValue.ContainsKey("NARRATIVE") AndAlso CNothingStr(strQuantity).ToString.Length > 0 AndAlso CNothingStr(strPrice).ToString.Length > 0 AndAlso CDec(strQuantity) <> 0 AndAlso CDec(strPrice) <> 0 Then
-                                dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") = dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") & Chr(13) & Chr(10) & CDec(strQuantity).ToString("#,##0.########;(#,##0.########)") & " @ " & CDec(strPrice).ToString("#,##0.00########;(#,##0.00########)")
+                                dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") = dicSQLCommands(Entity.EntityTable).FieldValue("NARRATIVE") & vbCrLf & CDec(strQuantity).ToString("#,##0.########;(#,##0.########)") & " @ " & CDec(strPrice).ToString("#,##0.00########;(#,##0.00########)")
                             Else
                                 If CNothingStr(strQuantity).ToString.Length > 0 AndAlso CDec(strQuantity) > 0 Then
                                     If CNothingStr(strPrice).ToString.Length = 0 OrElse CDec(strPrice) = 0 Then
