@@ -37,8 +37,8 @@ Module modLogEvents
         Try
             Dim sSQL As String
             Dim sErrText As String = Nothing
-            Dim x As OleDbConnection = Nothing
-            Dim y As OleDbTransaction = Nothing
+            Dim cnn As OleDbConnection = Nothing
+            Dim trans As OleDbTransaction = Nothing
 
             Data = Data.Trim()
 
@@ -76,7 +76,7 @@ Module modLogEvents
             sErrText = Nothing
             ' The connection and transaction variables are still Nothing here; the statement's
             ' outcome text goes into sErrText, which is not examined afterwards.
-            ExecuteSQL(sSQL, sErrText, x, y)
+            ExecuteSQL(sSQL, sErrText, cnn, trans)
 
         Catch ex As Exception
             ' Only the exception message is traced; the row is simply not written.
