@@ -20,14 +20,14 @@ Partial Public Class frmSalesInvNewInvoice
     ' ------------------------------------------------------------------------------
 
     If tjtxtPosBookText.Text.Trim.Length = 0 Then
-		  MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, LGS("litBookText", "Book text")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+		  MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, LGS("litBookText", "Book text")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 		  ActiveControl = tjtxtPosBookText
 		  Return False
     End If
 
     ' A null due date must be caught here, because the comparison below reads tjdatDueDate.Value.
     If tjdatDueDate.ValueIsDbNull Then
-      MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, LGS("litDueDate", "Due Date")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, LGS("litDueDate", "Due Date")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       ActiveControl = tjdatDueDate
       Return False
     End If
@@ -35,7 +35,7 @@ Partial Public Class frmSalesInvNewInvoice
     'Vouchers date check,Checks canot be previous to voucher date
     If mdatVoucherDate.CompareTo(tjdatDueDate.Value) > 0 Then
       ' CompareTo is positive only when the invoice date is later than the due date.
-      MsgBoxTJ(LGS("msgInvDateTooEarly", "%1 cannot be earlier than %2.", 0, LGS("litDueDate", "Due Date"), LGS("litInvInvoiceDate", "Invoice Date")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MsgBoxTJ(LGS("msgInvDateTooEarly", "%1 cannot be earlier than %2.", TextSuffixes.tsNone, LGS("litDueDate", "Due Date"), LGS("litInvInvoiceDate", "Invoice Date")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       ActiveControl = tjdatDueDate
       Return False
     End If
@@ -63,20 +63,20 @@ Partial Public Class frmSalesInvNewInvoice
 
 					If CNullStr(.Rows(iRow).Item(iCol)).Trim.Length = 0 Then
 
-						MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, LGS("litInvContraAccount", "Contra Account")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+						MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, LGS("litInvContraAccount", "Contra Account")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
 						GoTo PostingError
 
           ElseIf Not (objValidFMAPostings.ValidContraAccount(.Rows(iRow).Item(iCol)) And _
                         objValidFMAPostings.ValidContraAccountCurrency(.Rows(iRow).Item(iCol), tjcboCurrency.SelectedValue)) Then
 
-            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", 0, LGS("litInvContraAccount", "Contra Account") & " " & .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, LGS("litInvContraAccount", "Contra Account") & " " & .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             GoTo PostingError
 
             ElseIf Not IsAccountRangeAllowed("NOM", FMACompany, .Rows(iRow).Item(iCol), "P") Then
 
-                MsgBoxTJ(LGS("litInvAccessDeniedNominal", "Nominal %1 : Access denied", 0, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MsgBoxTJ(LGS("litInvAccessDeniedNominal", "Nominal %1 : Access denied", TextSuffixes.tsNone, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                 GoTo PostingError
 
@@ -111,7 +111,7 @@ Partial Public Class frmSalesInvNewInvoice
 
                 If Not objValidFMAPostings.AnalysisCodeValid(objValidFMAPostings.GetAnalysisTypeEnum(.Cols(iCol).Name), strCode, .Rows(iRow).Item("CONTRA_ACCOUNT")) Or _
                       Not objValidFMAPostings.AnalysisCodeAllowed(objValidFMAPostings.GetAnalysisTypeEnum(.Cols(iCol).Name), strACode, strLog) Then
-					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", 0, .Rows(1).Item(iCol) & " " & strCode), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+					MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, .Rows(1).Item(iCol) & " " & strCode), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                   GoTo PostingError
                 End If
 
@@ -123,13 +123,13 @@ Partial Public Class frmSalesInvNewInvoice
                   Select Case .Cols(iCol).Name
 
                       Case "COST_CENTRE"
-                          MsgBoxTJ(LGS("litInvAccessDeniedCostCentre", "Cost Centre %1 : Access denied", 0, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                          MsgBoxTJ(LGS("litInvAccessDeniedCostCentre", "Cost Centre %1 : Access denied", TextSuffixes.tsNone, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                       Case "PROJECT"
-                          MsgBoxTJ(LGS("litInvAccessDeniedProject", "Project %1 : Access denied", 0, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                          MsgBoxTJ(LGS("litInvAccessDeniedProject", "Project %1 : Access denied", TextSuffixes.tsNone, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                       Case "A_CODE"
-                          MsgBoxTJ(LGS("litInvAccessDeniedACode", "A Code %1 : Access denied", 0, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                          MsgBoxTJ(LGS("litInvAccessDeniedACode", "A Code %1 : Access denied", TextSuffixes.tsNone, .Rows(iRow).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                   End Select
 
@@ -139,7 +139,7 @@ Partial Public Class frmSalesInvNewInvoice
 
           ElseIf objValidFMAPostings.AnalysisCodeRequired(objValidFMAPostings.GetAnalysisTypeEnum(.Cols(iCol).Name), _
                    strACode, strLog) Then
-							MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, .Rows(1).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+							MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, .Rows(1).Item(iCol)), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
 							GoTo PostingError
 						End If
@@ -149,7 +149,7 @@ Partial Public Class frmSalesInvNewInvoice
 					' Each line also needs its own book text, besides the header book text.
 					If CNullStr(.Rows(iRow).Item(iCol)).Trim.Length = 0 Then
 
-						MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, LGS("litBookText", "Book Text")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+						MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, LGS("litBookText", "Book Text")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
 						GoTo PostingError
 					End If
@@ -164,7 +164,7 @@ Partial Public Class frmSalesInvNewInvoice
 				.Rows(iRow).Item("PROJECT"), .Rows(iRow).Item("COST_CENTRE"), _
 				.Rows(iRow).Item("A_CODE"), DBIsSQLServer) Then
 
-          MsgBoxTJ(LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89).", 0), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MsgBoxTJ(LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89).", TextSuffixes.tsNone), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
           ' After the column loop iCol equals Cols.Count, which is not a valid column, so the
           ' contra account cell is chosen for selection.

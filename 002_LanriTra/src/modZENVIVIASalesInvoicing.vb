@@ -335,13 +335,13 @@ Module modFMASalesInvoicing
         End If
         Select Case GetVoucherType(VoucherGroup)
             Case "ID"
-                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
+                strValue = LGS(s & "Invoice", "INVOICE", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "CD"
-                strValue = LGS(s & "CreditNote", "CREDIT NOTE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
+                strValue = LGS(s & "CreditNote", "CREDIT NOTE", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "IC"
-                strValue = LGS(s & "DebitNote", "DEBIT NOTE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
+                strValue = LGS(s & "DebitNote", "DEBIT NOTE", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case "CC"
-                strValue = LGS(s & "Invoice", "INVOICE", 0, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
+                strValue = LGS(s & "Invoice", "INVOICE", TextSuffixes.tsNone, "", "", False, False, LanguageCultureFromFMALanguageCode(LanguageCode))
             Case Else
                 strValue = ""
         End Select

@@ -116,8 +116,8 @@ Public Class ucDbtrRmdrLetterTemplates
   Friend ReadOnly Property FormCaption As String
     Get
       ' Caption is built from the two translated literals plus the FMA company code.
-      Return GetFormCaption(LGS("litReminderLetters", "Reminder Letters", 0, "", "", False, False, Nothing),
-                            LGS("litTemplates", "Templates", 0, "", "", False, False, Nothing), FMACompany)
+      Return GetFormCaption(LGS("litReminderLetters", "Reminder Letters", TextSuffixes.tsNone, "", "", False, False, Nothing),
+                            LGS("litTemplates", "Templates", TextSuffixes.tsNone, "", "", False, False, Nothing), FMACompany)
     End Get
   End Property
   Friend Property LetterId() As Integer
@@ -481,9 +481,9 @@ Public Class ucDbtrRmdrLetterTemplates
 ErrorHandler:
     ' The message shows the error description; the host gets False and should not show the
     ' control.
-    MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise", 0, "", "", False, False, Nothing) & " " &
-             LGS("litReminderLetters", "Reminder Letters", 0, "", "", False, False, Nothing) & "-" & _
-             LGS("litTemplates", "Templates", 0, "", "", False, False, Nothing) & vbNewLine & vbNewLine & Err.Description,
+    MsgBoxTJ(LGS("msgFailedToInitialise", "Failed to initialise", TextSuffixes.tsNone, "", "", False, False, Nothing) & " " &
+             LGS("litReminderLetters", "Reminder Letters", TextSuffixes.tsNone, "", "", False, False, Nothing) & "-" & _
+             LGS("litTemplates", "Templates", TextSuffixes.tsNone, "", "", False, False, Nothing) & vbNewLine & vbNewLine & Err.Description,
              MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
     Initialise = False
 
@@ -592,9 +592,9 @@ ErrorHandler:
     If dsReminderLetters.HasChanges Then
       ' New templates keep -1 until saved, so the heading says New until RowUpdating sets an id.
       If LetterId >= 0 Then
-        strHdr = LGS("cmdEditTemplate", "Edit%1Template", 0, " ", "", False, False, Nothing)
+        strHdr = LGS("cmdEditTemplate", "Edit%1Template", TextSuffixes.tsNone, " ", "", False, False, Nothing)
       Else
-        strHdr = LGS("cmdNewTemplate", "New%1Template", 0, " ", "", False, False, Nothing)
+        strHdr = LGS("cmdNewTemplate", "New%1Template", TextSuffixes.tsNone, " ", "", False, False, Nothing)
       End If
       If txtLetterName.Text.Length > 0 Then
         strHdr &= " - " & txtLetterName.Text
@@ -611,13 +611,13 @@ ErrorHandler:
       If mblnUserCancelled Then
         ' FormManager does not set the value when called before Closing but after CLOSE Menu selection was done.
         ' Tricky code therefore contains the class level variable so not needed in FormMan
-        If MsgBoxTJ(strHdr & LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", 0, "", "", False, False, Nothing),
+        If MsgBoxTJ(strHdr & LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", TextSuffixes.tsNone, "", "", False, False, Nothing),
             MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton)) = DialogResult.Cancel Then
           Return False
         End If
       Else
 
-        Select Case MsgBoxTJ(strHdr & LGS("msgSaveChanges", "Do you want to save the changes?", 0, "", "", False, False, Nothing),
+        Select Case MsgBoxTJ(strHdr & LGS("msgSaveChanges", "Do you want to save the changes?", TextSuffixes.tsNone, "", "", False, False, Nothing),
             MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
           ' No falls through to Return True and closes without saving.
           Case System.Windows.Forms.DialogResult.No
@@ -641,7 +641,7 @@ ErrorHandler:
 
     ' The trimmed name is checked, so a name of spaces only counts as empty.
     If txtLetterName.Text.Trim.Length = 0 Then
-      MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", 0, lblLetterName.Text, "", False, False, Nothing),
+      MsgBoxTJ(LGS("msgFieldReqd", "%1 is required.", TextSuffixes.tsNone, lblLetterName.Text, "", False, False, Nothing),
                MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
       txtLetterName.Focus()
       ' Exit Function returns the default False.
@@ -679,7 +679,7 @@ ErrorHandler:
     If CDbl(GetField(SQLSpecificDB("SELECT COUNT(LETTER_ID) FROM EUROBS.REMINDER_LETTERS WHERE COMPANY = '" & LetterCo &
                               "' AND LETTER_ID <> " & mLetterId & " AND NLS_UPPER(LTRIM(RTRIM(LETTER_NAME))) = '" &
                               DBString(txtLetterName.Text.Trim.ToUpper) & "'"), False)) > 0 Then
-      MsgBoxTJ(LGS("msgThisTemplateAlreadyExists", "This Template already exists", 0, "", "", False, False, Nothing),
+      MsgBoxTJ(LGS("msgThisTemplateAlreadyExists", "This Template already exists", TextSuffixes.tsNone, "", "", False, False, Nothing),
                MessageBoxButtons.OK, MessageBoxIcon.Warning, "", 0L, "", Nothing, CType(-1, MessageBoxDefaultButton))
       ' True stops Preview and Save, and also keeps focus in the name box during Validating.
       Return True
@@ -719,53 +719,53 @@ ErrorHandler:
     Dim strSQL As String
 
     ' Label texts are replaced by their translations, with the English text as the default.
-    lblLetterName.Text = LGS("litReminderTemplateName", "Template Name", 0, "", "", False, False, Nothing)
-    lblTitle.Text = LGS("litLetterTitle", "Letter Title", 0, "", "", False, False, Nothing)
-    lblDatePrefix.Text = LGS("litDatePrefix", "Date Prefix", 0, "", "", False, False, Nothing)
-    chkPrintLetterhead.Text = LGS("litPrintLetterhead", "Apply heading to printed documents", 0, "", "", False, False, Nothing)
-    lblHeadingNarrative.Text = LGS("litNarrativeHeading", "Heading Narrative", 0, "", "", False, False, Nothing)
-    lblAboveGrdTotText.Text = LGS("litSubtotalNarrativeAboveGrid", "Total Above the Detailed Items (single currency letters)", 0, "", "", False, False, Nothing)
-    chkSingleAmountColumn.Text = LGS("litSingleAmountColumn", "Single Amount Column (append ""c"" to credit amounts)", 0, "", "", False, False, Nothing)
-    lblBelowGrdTotText.Text = LGS("litSubtotalNarrativeBelowGrid", "Total Below the Detailed Items", 0, "", "", False, False, Nothing)
-    lblFooterNarrative.Text = LGS("litNarrativeFooter", "Footer Narrative", 0, "", "", False, False, Nothing)
-    lblAutoEmailing.Text = LGS("litAutoEmailing", "Auto E-mailing", 0, "", "", False, False, Nothing)
-    chkAllowAutoEmail.Text = LGS("litAllowDocsEmailedAutomatically", "Allow documents to be e-mailed automatically", 0, "", "", False, False, Nothing)
-    lblEmailSubject.Text = LGS("litEmailSubject", "E-mail Subject", 1, "", "", False, False, Nothing)
-    lblEmailMessage.Text = LGS("litEmailMessage", "E-mail Message", 1, "", "", False, False, Nothing)
+    lblLetterName.Text = LGS("litReminderTemplateName", "Template Name", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblTitle.Text = LGS("litLetterTitle", "Letter Title", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblDatePrefix.Text = LGS("litDatePrefix", "Date Prefix", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    chkPrintLetterhead.Text = LGS("litPrintLetterhead", "Apply heading to printed documents", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblHeadingNarrative.Text = LGS("litNarrativeHeading", "Heading Narrative", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblAboveGrdTotText.Text = LGS("litSubtotalNarrativeAboveGrid", "Total Above the Detailed Items (single currency letters)", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    chkSingleAmountColumn.Text = LGS("litSingleAmountColumn", "Single Amount Column (append ""c"" to credit amounts)", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblBelowGrdTotText.Text = LGS("litSubtotalNarrativeBelowGrid", "Total Below the Detailed Items", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblFooterNarrative.Text = LGS("litNarrativeFooter", "Footer Narrative", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblAutoEmailing.Text = LGS("litAutoEmailing", "Auto E-mailing", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    chkAllowAutoEmail.Text = LGS("litAllowDocsEmailedAutomatically", "Allow documents to be e-mailed automatically", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblEmailSubject.Text = LGS("litEmailSubject", "E-mail Subject", TextSuffixes.tsColon, "", "", False, False, Nothing)
+    lblEmailMessage.Text = LGS("litEmailMessage", "E-mail Message", TextSuffixes.tsColon, "", "", False, False, Nothing)
 
-    btnPreview.Text = LGS("cmdPreview", "Preview", 0, "", "", False, False, Nothing)
-    btnSaveParameters.Text = LGS("cmdSave", "Save", 0, "", "", False, False, Nothing)
-    btnCancel.Text = LGS("cmdCancel", "Cancel", 0, "", "", False, False, Nothing)
+    btnPreview.Text = LGS("cmdPreview", "Preview", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    btnSaveParameters.Text = LGS("cmdSave", "Save", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    btnCancel.Text = LGS("cmdCancel", "Cancel", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
     UcTJContlsFormHeader1.HelpButton = True
-    UcTJContlsFormHeader1.HelpToolTip = LGS("litHelpFormSuffix", "Help", 0, "", "", False, False, Nothing)
+    UcTJContlsFormHeader1.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.tsNone, "", "", False, False, Nothing)
     ' This runs before the bindings fill the name. txtLetterName_TextChanged rebuilds the same
     ' caption once the name appears.
     If mLetterId = -1 Then
-      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateNew", "New Template", 0, "", "", False, False, Nothing)
+      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateNew", "New Template", TextSuffixes.tsNone, "", "", False, False, Nothing)
     Else
-      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateEdit", "Edit Template", 0, "", "", False, False, Nothing) & " - " & txtLetterName.Text
+      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateEdit", "Edit Template", TextSuffixes.tsNone, "", "", False, False, Nothing) & " - " & txtLetterName.Text
     End If
 
     ' ========================================= Setup Language Label Controls ======================================
-    lblLanguage.Text = LGS("litLanguage", "Language", 0, "", "", False, False, Nothing)
+    lblLanguage.Text = LGS("litLanguage", "Language", TextSuffixes.tsNone, "", "", False, False, Nothing)
     ' The language list is built as a union of constant rows with translated names, codes 0-4.
     ' Oracle needs FROM DUAL and SQL Server must not have it.
     If DBIsSQLServer() Then
       strSQL = "" _
-         & "SELECT 0 AS LANGUAGE_CODE, '" & LGS("litEnglish", "English", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
-             "UNION SELECT 1 AS LANGUAGE_CODE, '" & LGS("litGerman", "German", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
-             "UNION SELECT 2 AS LANGUAGE_CODE, '" & LGS("litFrench", "French", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
-             "UNION SELECT 3 AS LANGUAGE_CODE, '" & LGS("litAmerican", "Anerican", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
-             "UNION SELECT 4 AS LANGUAGE_CODE, '" & LGS("litDutch", "Dutch", 0, "", "", False, False, Nothing) &
+         & "SELECT 0 AS LANGUAGE_CODE, '" & LGS("litEnglish", "English", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
+             "UNION SELECT 1 AS LANGUAGE_CODE, '" & LGS("litGerman", "German", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
+             "UNION SELECT 2 AS LANGUAGE_CODE, '" & LGS("litFrench", "French", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
+             "UNION SELECT 3 AS LANGUAGE_CODE, '" & LGS("litAmerican", "Anerican", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT " &
+             "UNION SELECT 4 AS LANGUAGE_CODE, '" & LGS("litDutch", "Dutch", TextSuffixes.tsNone, "", "", False, False, Nothing) &
              "' AS LANGUAGE_TEXT"
     Else
       strSQL = "" _
-         & "SELECT 0 AS LANGUAGE_CODE, '" & LGS("litEnglish", "English", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
-             "UNION SELECT 1 AS LANGUAGE_CODE, '" & LGS("litGerman", "German", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
-             "UNION SELECT 2 AS LANGUAGE_CODE, '" & LGS("litFrench", "French", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
-             "UNION SELECT 3 AS LANGUAGE_CODE, '" & LGS("litAmerican", "Anerican", 0, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
-             "UNION SELECT 4 AS LANGUAGE_CODE, '" & LGS("litDutch", "Dutch", 0, "", "", False, False, Nothing) &
+         & "SELECT 0 AS LANGUAGE_CODE, '" & LGS("litEnglish", "English", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
+             "UNION SELECT 1 AS LANGUAGE_CODE, '" & LGS("litGerman", "German", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
+             "UNION SELECT 2 AS LANGUAGE_CODE, '" & LGS("litFrench", "French", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
+             "UNION SELECT 3 AS LANGUAGE_CODE, '" & LGS("litAmerican", "Anerican", TextSuffixes.tsNone, "", "", False, False, Nothing) & "' AS LANGUAGE_TEXT FROM DUAL " &
+             "UNION SELECT 4 AS LANGUAGE_CODE, '" & LGS("litDutch", "Dutch", TextSuffixes.tsNone, "", "", False, False, Nothing) &
              "' AS LANGUAGE_TEXT FROM DUAL"
     End If
     With c1cboLanguage
@@ -783,8 +783,8 @@ ErrorHandler:
     End With
 
     ' Reminder Number
-    lblReminder.Text = LGS("litReminderNumber", "Reminder Number", 0, "", "", False, False, Nothing)
-    lblLanguage.Text = LGS("litLanguage", "Language", 0, "", "", False, False, Nothing)
+    lblReminder.Text = LGS("litReminderNumber", "Reminder Number", TextSuffixes.tsNone, "", "", False, False, Nothing)
+    lblLanguage.Text = LGS("litLanguage", "Language", TextSuffixes.tsNone, "", "", False, False, Nothing)
     If DBIsSQLServer() Then
       ' Note that the + symbol MUST be enclosed within a text string,
       ' else it performs an addition operation on sort codes, produces a very unexpected
@@ -896,9 +896,9 @@ ErrorHandler:
 
     ' Keeps the header caption in step with the name box; only edited templates show the name.
     If mLetterId = -1 Then
-      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateNew", "New Template", 0, "", "", False, False, Nothing)
+      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateNew", "New Template", TextSuffixes.tsNone, "", "", False, False, Nothing)
     Else
-      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateEdit", "Edit Template", 0, "", "", False, False, Nothing) & " - " & txtLetterName.Text
+      UcTJContlsFormHeader1.CaptionLeft = LGS("litTemplateEdit", "Edit Template", TextSuffixes.tsNone, "", "", False, False, Nothing) & " - " & txtLetterName.Text
     End If
 
   End Sub
@@ -922,11 +922,11 @@ ErrorHandler:
     With tb
       If .Text.Length = 0 Then
         ' An empty box counts as 0 lines instead of the 1 that GetLineFromCharIndex would give.
-        strLinesUsed = LGS("litLinesUsedOfMax", "%1 Lines used out of a Maximum %2", 0, "0", CStr(MaxNarrativeLines), False, False, Nothing)
+        strLinesUsed = LGS("litLinesUsedOfMax", "%1 Lines used out of a Maximum %2", TextSuffixes.tsNone, "0", CStr(MaxNarrativeLines), False, False, Nothing)
       Else
         ' The line count is the line holding the end of the text plus one: "1" CRLF "2" gives 2,
         ' and a trailing CRLF counts one more line.
-        strLinesUsed = LGS("litLinesUsedOfMax", "%1 Lines used out of a Maximum %2", 0, CStr(.GetLineFromCharIndex(.Text.Length) + 1), CStr(MaxNarrativeLines), False, False, Nothing)
+        strLinesUsed = LGS("litLinesUsedOfMax", "%1 Lines used out of a Maximum %2", TextSuffixes.tsNone, CStr(.GetLineFromCharIndex(.Text.Length) + 1), CStr(MaxNarrativeLines), False, False, Nothing)
       End If
     End With
 

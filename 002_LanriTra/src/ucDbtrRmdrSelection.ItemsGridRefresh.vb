@@ -187,7 +187,7 @@ Partial Public Class ucDbtrRmdrSelection
                                 .Style.ForeColor = Color.Red
                             End With
                         Case "ON_HOLD"
-                            .Cols(intCol).Caption = LGS("litOnHoldItemsSelected", "%1 On Hold", 0, "+")
+                            .Cols(intCol).Caption = LGS("litOnHoldItemsSelected", "%1 On Hold", TextSuffixes.tsNone, "+")
                             CType(.Cols(intCol), C1.Win.C1FlexGrid.Column).DataType = GetType(Boolean)
                             With .GetCellRange(0, intCol)
                                 .Style = .StyleNew
@@ -250,7 +250,7 @@ Partial Public Class ucDbtrRmdrSelection
 
             ' %1 receives the row count and %2 the summed TOTAL_ITEMS.
             mstrSearchResults = LGS("litSearchCompleteAccountsFound", "Selection completed.  Accounts: %1, Items %2",
-                                     0, lngAccounts, lngItems)
+                                     TextSuffixes.tsNone, lngAccounts, lngItems)
 
             RaiseEvent StatusInfo(mstrSearchResults)
 

@@ -155,7 +155,7 @@ Partial Public Class ucDbtrRmdrSelection
                     btnUseThisTemplate.Enabled = True
                     ' The record count replaces %1 in the localised text, e.g. 5 letters give "5
                     ' record(s) found.".
-                    RaiseEvent StatusInfo(LGS("litRecordsFound", "%1 record(s) found.", 0, CStr(dvwLetterList.Count)))
+                    RaiseEvent StatusInfo(LGS("litRecordsFound", "%1 record(s) found.", TextSuffixes.tsNone, CStr(dvwLetterList.Count)))
                 Else
                     ' With no letters the grid and button are disabled, so neither double-click
                     ' nor the button can continue.

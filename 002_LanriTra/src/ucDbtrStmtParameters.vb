@@ -792,16 +792,16 @@ ProcError:
         lblMarkOverdueLine.Text = LGS("litMarkOverdueLine", "Character to identify overdue lines")
         chkIncludeOverdueSummary.Text = LGS("litIncludeOverdueSummary", "Include overdue summary")
         chkIncludeMultiCurrencySummary.Text = LGS("litIncludeMultiCurrencySummary", "On multi-currency statements include overdue summary in home currency")
-        lblNarrative.Text = LGS("litNarrative", "Narrative", 1)
+        lblNarrative.Text = LGS("litNarrative", "Narrative", TextSuffixes.tsColon)
         lblDefaultSelection.Text = LGS("litDefaultSelection", "Default Selection")
-        lblAsAtDate.Text = LGS("litAsAtDate", """As at"" Date", 1)
+        lblAsAtDate.Text = LGS("litAsAtDate", """As at"" Date", TextSuffixes.tsColon)
         rbtnBookDateEndOfPrecedingMonth.Text = LGS("litEndOfPrecedingMonth", "End of preceding month")
         rbtnBookDateBeforeUserDayInMonth.Text = LGS("litDay", "Day")
         lblOfMonth.Text = LGS("litOfMonth", "of month")
         rbtnBookDateInPast.Text = LGS("litStatementDate", "Statement date")
-        lblAccounts.Text = LGS("litAccountRanges", "Account Ranges", 1)
-        lblFrom1.Text = LGS("litFrom", "from", 1)
-        lblTo1.Text = LGS("litTo", "to", 1)
+        lblAccounts.Text = LGS("litAccountRanges", "Account Ranges", TextSuffixes.tsColon)
+        lblFrom1.Text = LGS("litFrom", "from", TextSuffixes.tsColon)
+        lblTo1.Text = LGS("litTo", "to", TextSuffixes.tsColon)
         ' Rows 2 to 4 reuse row 1's translated From/To text, so only one pair of translations is
         ' looked up.
         lblFrom2.Text = lblFrom1.Text
@@ -812,15 +812,15 @@ ProcError:
         lblTo4.Text = lblTo1.Text
         ' The home currency is read from T90_VIEW for this company and placed in the caption,
         ' replacing the fixed "GBP" from the designer.
-        chkAllowAccountBalance.Text = LGS("litAccountBalanceCurrency", "Account Balance (%1)", 0, GetField("SELECT T90_HOME_CURRENCY FROM FMAVIEW.T90_VIEW WHERE T90_CO = '" & Replace(FMACompany, "'", "''") & "'"))
-        lblCreditType.Text = LGS("litCreditType", "Credit Type", 1)
+        chkAllowAccountBalance.Text = LGS("litAccountBalanceCurrency", "Account Balance (%1)", TextSuffixes.tsNone, GetField("SELECT T90_HOME_CURRENCY FROM FMAVIEW.T90_VIEW WHERE T90_CO = '" & Replace(FMACompany, "'", "''") & "'"))
+        lblCreditType.Text = LGS("litCreditType", "Credit Type", TextSuffixes.tsColon)
         lblAutoEmailing.Text = LGS("litAutoEmailing", "Auto E-mailing")
         chkAllowAutoEmail.Text = LGS("litAllowDocsEmailedAutomatically", "Allow documents to be e-mailed automatically")
-        lblEmailSubject.Text = LGS("litEmailSubject", "E-mail Subject", 1)
-        lblEmailMessage.Text = LGS("litEmailMessage", "E-mail Message", 1)
+        lblEmailSubject.Text = LGS("litEmailSubject", "E-mail Subject", TextSuffixes.tsColon)
+        lblEmailMessage.Text = LGS("litEmailMessage", "E-mail Message", TextSuffixes.tsColon)
 
         'Buttons
-        btnPreview.Text = LGS("cmdPreview", "Preview", 0)
+        btnPreview.Text = LGS("cmdPreview", "Preview", TextSuffixes.tsNone)
         btnSaveParameters.Text = LGS("cmdSave", "Save")
         btnCancel.Text = LGS("cmdCancel", "Cancel")
 

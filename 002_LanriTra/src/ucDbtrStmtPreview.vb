@@ -567,13 +567,13 @@ Public Class ucDbtrStmtPreview
                     ' first digit, for example 1234567 becomes "Account 1.234567". The attachment
                     ' is named from the company name, "Statement" and the as-at date in the
                     ' document culture's short date pattern.
-                    MyEmail.Email(mstrEmailSubject.Replace(LGS("litAccount", "Account", 0, "", "", False, True) & " #", LGS("litAccount", "Account", 0, "", "", False, True) & " " & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(0, 1) & "." & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(1)), _
+                    MyEmail.Email(mstrEmailSubject.Replace(LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, True) & " #", LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, True) & " " & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(0, 1) & "." & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(1)), _
                                   mstrEmailMessage & vbCrLf & "Send To - " & mdvAccounts(CInt(ndxAccount))("EMAIL").ToString, _
                                   GetFMACompanyName(FMACompany) & " - " & LGS("litStatement", "Statement") & " " & mdatAsAtDate.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", _
                                   strOutputFile, _
                                   "", DevelopmentEmailAddress, AutoSendEmailsStatements, True)
                 Else
-                    MyEmail.Email(mstrEmailSubject.Replace(LGS("litAccount", "Account", 0, "", "", False, True) & " #", LGS("litAccount", "Account", 0, "", "", False, True) & " " & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(0, 1) & "." & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(1)), _
+                    MyEmail.Email(mstrEmailSubject.Replace(LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, True) & " #", LGS("litAccount", "Account", TextSuffixes.tsNone, "", "", False, True) & " " & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(0, 1) & "." & mdvAccounts(CInt(ndxAccount))("ACCOUNT_NUMBER").ToString.Substring(1)), _
                                   mstrEmailMessage, _
                                   GetFMACompanyName(FMACompany) & " - " & LGS("litStatement", "Statement") & " " & mdatAsAtDate.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", _
                                   strOutputFile, _
