@@ -1402,7 +1402,7 @@ Error_Renamed:
 		ElseIf InStr(Email, "@") > 1 And Left(Email, 1) = "." Then 
 			ValidEmail = False
 			Exit Function
-		ElseIf InStr(Email, "@") > 1 And CStr(Mid(Email, InStr(Email, "@") - 1, 1)) = "." Then 
+		ElseIf InStr(Email, "@") > 1 And Mid(Email, InStr(Email, "@") - 1, 1) = "." Then 
 			ValidEmail = False
 			Exit Function
 		ElseIf InStr(Email, "@") > 1 Then 
