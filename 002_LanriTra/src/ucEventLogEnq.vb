@@ -57,7 +57,7 @@ Public Class ucEventLogEnq
     ''' Company language used to look up the localised "All" literal, which must match exactly
     ''' between the drop-down rows and the check in AddSQLWhereFromC1Combo.
     ''' </summary>
-    Private mblnLanguage As modLanguage.Languages = modLanguage.Languages.langEnglish
+    Private mLanguage As modLanguage.Languages = modLanguage.Languages.langEnglish
 
     ''' <summary>
     ''' Widths for the 16 columns in the order CustomizeGrid places them, from UPDATED_AT at index 0
@@ -101,7 +101,7 @@ Public Class ucEventLogEnq
         ' return straight away and leave stale lists.
         btnUpdateLists.Enabled = False
 
-        mblnLanguage = gApp.CurrentFMAUser.Company.Language
+        mLanguage = gApp.CurrentFMAUser.Company.Language
 
         'populate all fields
         PopulateAllFilterDropDowns(True)
@@ -172,7 +172,7 @@ Public Class ucEventLogEnq
             strPrevious = .Text
             ' A combo with no rows yet has never been populated, so its text defaults to the
             ' localised "All".
-            If .ListCount = 0 Then strPrevious = LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage))
+            If .ListCount = 0 Then strPrevious = LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage))
             If ClearList Then
                 .DataSource = EmptyDDdv(FieldName)
             Else
@@ -182,7 +182,7 @@ Public Class ucEventLogEnq
                     ' to it. Because '0' sorts before '1', the ascending sort always puts "All"
                     ' first, followed by the values in their own order.
                     strSQL = "SELECT '0   ' AS " & FieldName & "_ORDER, " &
-                             "CAST('" & LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage)) & "' AS VARCHAR) AS " & FieldName
+                             "CAST('" & LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage)) & "' AS VARCHAR) AS " & FieldName
                     ' Null values are listed as the text 'NULL', which AddSQLWhereFromC1Combo
                     ' later turns back into an IS NULL test.
                     If Not ClearList Then strSQL = strSQL &
@@ -195,7 +195,7 @@ Public Class ucEventLogEnq
                     ' Non-Windows hosts use the DUAL, || and NVL dialect, with GROUP BY in place
                     ' of DISTINCT; the result columns are the same as in the Windows branch.
                     strSQL = "SELECT '0   ' AS " & FieldName & "_ORDER, '" &
-                              LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage)) & "' AS " & FieldName & " FROM DUAL"
+                              LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage)) & "' AS " & FieldName & " FROM DUAL"
                     If Not ClearList Then strSQL = strSQL &
                              " UNION " &
                              "SELECT '1'||" & FieldName & " AS " &
@@ -301,11 +301,11 @@ Public Class ucEventLogEnq
 
         If gApp.HostType = HostTypes.HOST_WINDOWS Then
             Return "SELECT '0   ' AS " & FieldName & "_ORDER, " &
-                   "CAST('" & LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage)) &
+                   "CAST('" & LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage)) &
                    "' AS VARCHAR) AS " & FieldName
         Else
             Return "SELECT '0   ' AS " & FieldName & "_ORDER, '" &
-                   LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage)) & "' AS " & FieldName & " FROM DUAL"
+                   LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage)) & "' AS " & FieldName & " FROM DUAL"
         End If
 
     End Function
@@ -477,7 +477,7 @@ ErrTrap:
         'However, if the list is blank or has the text "All" then the text will be ignored
 
         With c1Combo
-            If Not (.Text.Equals(LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mblnLanguage))) _
+            If Not (.Text.Equals(LGS("litAll", "All", , , , , , LanguageCultureFromFMALanguageCode(mLanguage))) _
             Or (.Text.Length = 0)) Then
                 If AddWhereStatement Then
                     SQL = SQL & " WHERE "
