@@ -717,7 +717,7 @@ Public Class ucDrgDrpColumns
 	''' Each button runs the matching menu handler and then returns focus to the grid, so keyboard
 	''' use continues in the list.
 	''' </summary>
-	Private Sub blnMoveDown_Click(sender As Object, e As EventArgs) Handles btnMoveDown.Click
+	Private Sub btnMoveDown_Click(sender As Object, e As EventArgs) Handles btnMoveDown.Click
         mnuMoveDown_Click(Me, Nothing)
         c1FlexGrid.Focus()
 	End Sub
