@@ -551,7 +551,7 @@ ErrorHandler:
   ''' <param name="sender"></param>
   ''' <param name="e"></param>
   ''' <remarks></remarks>
-  Private Sub DebtorStatementsParameters_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+  Private Sub ucDbtrRmdrLetterTemplates_Resize(sender As Object, e As EventArgs) Handles Me.Resize
     ' The preview covers the whole client area below the header, so it is resized with the control
     ' whether or not it is visible.
     dspPreview.Left = 0
