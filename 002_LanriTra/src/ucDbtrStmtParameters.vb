@@ -507,7 +507,7 @@ ProcError:
     ''' <summary>
     ''' Code 0 stands for end of the preceding month.
     ''' </summary>
-    Private Sub rbtnBookDateEndOfLastCandarMonth_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbtnBookDateEndOfPrecedingMonth.CheckedChanged
+    Private Sub rbtnBookDateEndOfPrecedingMonth_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbtnBookDateEndOfPrecedingMonth.CheckedChanged
         If rbtnBookDateEndOfPrecedingMonth.Checked = True Then
             numBookDateDayOfMonth.Enabled = False
             numBookDate.Value = 0
