@@ -141,7 +141,7 @@ Partial Public Class frmSalesInvNewInvoice
 	Private Sub InitialiseDetailsData()
 
 		Dim strSQL As String
-		Dim strVCHARLength As String
+		Dim strNarrativeParamType As String
 
 		' WHERE 1=2 returns no rows, so Fill only supplies the column schema and the grid starts
 		' empty.
@@ -154,9 +154,9 @@ Partial Public Class frmSalesInvNewInvoice
 
 		' The enum value is written into the token as a number; the narrative column is sent as
 		' Char, or as VarChar on SQL Server.
-		strVCHARLength = CStr(OleDb.OleDbType.Char)
+		strNarrativeParamType = CStr(OleDb.OleDbType.Char)
 		If DBIsSQLServer() Then
-			strVCHARLength = CStr(OleDb.OleDbType.VarChar)
+			strNarrativeParamType = CStr(OleDb.OleDbType.VarChar)
 		End If
 
 		' Each "~Name,type,size,COLUMN~" token gives the parameter name, OLE DB type, size and
@@ -170,7 +170,7 @@ Partial Public Class frmSalesInvNewInvoice
 								"~InvoiceLineId," & _
 								CStr(OleDb.OleDbType.Numeric) & ",6,INVOICE_LINE_ID~," & _
 								"~Narrative," & _
-								strVCHARLength & ",500,NARRATIVE~," & _
+								strNarrativeParamType & ",500,NARRATIVE~," & _
 								"~AmountGross," & _
 								CStr(OleDb.OleDbType.Numeric) & ",11,AMOUNT_GROSS~," & _
 								"~VATRate," & _
