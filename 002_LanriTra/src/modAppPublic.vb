@@ -1936,7 +1936,7 @@ Error_Renamed:
                     Value = Right(CNullStr(.Rows(intCtr).Item("G03_DBKEY")), 12).Trim
                     Type = Left(CNullStr(.Rows(intCtr).Item("ANALYSIS_TYPE_ST")), 1).Trim
                     CheckCombination = GetCombinationsValue(Company, Type, Value)
-                    CheckValue = CNullStr(.Rows(intCtr).Item("AC_CC_USAGE")).ToString
+                    CheckValue = CNullStr(.Rows(intCtr).Item("AC_CC_USAGE"))
 
                     If CheckCombination <> CheckValue Then
                     End If
@@ -1951,7 +1951,7 @@ Error_Renamed:
                     sAnalRules = CNullStr(.Rows(intCtr).Item("ANALYSIS_RULE")).Trim
                     Type = "N"
                     CheckCombination = GetCombinationsValue(Company, Type, Value, sAnalRules)
-                    CheckValue = CNullStr(.Rows(intCtr).Item("T89_VALUE")).ToString
+                    CheckValue = CNullStr(.Rows(intCtr).Item("T89_VALUE"))
 
 
                     If CheckCombination <> CheckValue Then

@@ -79,7 +79,7 @@ Partial Module modFMASalesInvoiceImport
                 ' returns the account's CURRENCY_SYMBOL, not the code itself.
                 If CNullStr(.Item(0)("CURRENCY_CODE")).Length = 0 Then
                     CurrencyCode = GetField("SELECT T90_HOME_CURRENCY FROM FMAVIEW.T90_VIEW WHERE T90_CO = '" & Replace(FMACompany, "'", "''") & "'", False)
-                ElseIf CNullStr(.Item(0)("CURRENCY_CODE")).ToString.Equals("99") Then
+                ElseIf CNullStr(.Item(0)("CURRENCY_CODE")).Equals("99") Then
                     CurrencyCode = ""
                 Else
                     CurrencyCode = CNullStr(.Item(0)("CURRENCY_SYMBOL"))
