@@ -14,13 +14,13 @@ Module modFMAPDF
 	Public Function OpenPDF(ByVal Params As String, ByRef DeleteTempFile As Boolean, ByRef MessageBox As Boolean) As String
 
 		'   Purpose : Generates a PDF from FMA and then displays it in the PDF Viewer
-        Dim oView As DataView = Nothing, UName As String, NumStr As String, GrpStr As String, JournalNo As String
+        Dim oView As DataView = Nothing, Company As String, NumStr As String, GrpStr As String, JournalNo As String
         Dim VoucherDate As String
 		Dim LocationBase As String, DocLocation As String
 		Dim FileName As String, FullPath As String, TempFullPath As String
 
 		'   Extract Params
-		UName = Mid(Params, 2, 3)
+		Company = Mid(Params, 2, 3)
 		' Params is fixed-width and 1-based, and its first character is skipped: company in 2-4,
 		' number in 5-11, group in 12-13, journal in 14-19, and the date as yyyymmdd in 20-27.
 		NumStr = Mid(Params, 5, 7)
@@ -35,7 +35,7 @@ Module modFMAPDF
 		TempFullPath = ""
 
 		'   Is there a PDF in the Document Management System
-		oView = GetFMAPDFView("FMA_VOUCHER_TYPES", UName)
+		oView = GetFMAPDFView("FMA_VOUCHER_TYPES", Company)
 		' Only the first voucher-type row for this group is used. Its one-character ZY_LOCATION is
 		' the key into the location records.
 		oView.RowFilter = "T71_VOUCHER_GROUP='" & GrpStr & "'"
@@ -47,7 +47,7 @@ Module modFMAPDF
 
 			Dim oView2 As DataView
 			'   Look up LOCATION_KEY in FMA_DOCUMENT_LOCATIONS
-			oView2 = GetFMAPDFView("FMA_DOCUMENT_LOCATIONS", UName)
+			oView2 = GetFMAPDFView("FMA_DOCUMENT_LOCATIONS", Company)
 			oView2.RowFilter = "LOCATION_KEY='" & DocLocationKey & "'"
 			If oView2.Count > 0 Then
 
@@ -64,7 +64,7 @@ Module modFMAPDF
 						MessageBox = False
 						Return ""
 					Else
-						If DownloadDocument(LocationBase, UName, FileName, TempFullPath) Then
+						If DownloadDocument(LocationBase, Company, FileName, TempFullPath) Then
 							DeleteTempFile = True
 							Return TempFullPath
 						Else
@@ -101,12 +101,12 @@ Module modFMAPDF
 
 		Dim oInv As DataView
 		' Quotes in the values are doubled before they go into the SQL text.
-		oInv = GetView("SELECT * FROM FMA_INV.INVOICES WHERE COMPANY = '" & Replace(UName, "'", "''") & "' AND VOUCHER_GROUP = '" & Replace(GrpStr, "'", "''") & "' AND VOUCHER_NUMBER = '" & Replace(JournalNo, "'", "''") & "'", False)
+		oInv = GetView("SELECT * FROM FMA_INV.INVOICES WHERE COMPANY = '" & Replace(Company, "'", "''") & "' AND VOUCHER_GROUP = '" & Replace(GrpStr, "'", "''") & "' AND VOUCHER_NUMBER = '" & Replace(JournalNo, "'", "''") & "'", False)
 
 		' This runs even when a share copy was found, so a matching invoice replaces that path.
 		If oInv.Count > 0 Then
 			'   We've got an AR document, so generate our own PDF
-			Dim Doc As New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, UName) With {.DocumentId = CInt(oInv(0).Item("INVOICE_ID"))}
+			Dim Doc As New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, Company) With {.DocumentId = CInt(oInv(0).Item("INVOICE_ID"))}
 
 			Dim strPath As String
 			strPath = System.IO.Path.GetTempPath()
@@ -132,7 +132,7 @@ Module modFMAPDF
 
 			' Writes to the temp folder under a random name, with email, fax and byte output all
 			' off.
-			Doc.GenerateDocument(blnEmail, blnFax, strFilename, blnReturnTempFile, strPath, blnReturnBytes, PrintSettings, UName, EmailMessage, EmailRecipient, False, "")
+			Doc.GenerateDocument(blnEmail, blnFax, strFilename, blnReturnTempFile, strPath, blnReturnBytes, PrintSettings, Company, EmailMessage, EmailRecipient, False, "")
 
 			' The caller is told to delete this generated file after viewing it.
 			DocLocation = strPath & strFilename & ".pdf"
