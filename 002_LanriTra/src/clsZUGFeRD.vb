@@ -288,7 +288,7 @@ Public Class clsZUGFeRD
 
         Dim strFMADBName As String = modFMAPDF.GetSharedCompany("01", Company)
 
-        dvZENVIVIAData = GetView(SQLSpecificDB("Select SUBSTRING(PAR_DBKEY, 11, 2) as NODE_ID, RTRIM(LTRIM(SUBSTRING(PAR_DATA,1,21))) as NODE_DESC, RTRIM(LTRIM(SUBSTRING(PAR_DATA, 23, 47))) as NODE_VALUE From EUROBS.ESPPAR Where PAR_DBKEY Like '0" & CStr(strFMADBName).Replace("'", "''") & "01%'"), False)
+        dvZENVIVIAData = GetView(SQLSpecificDB("Select SUBSTRING(PAR_DBKEY, 11, 2) as NODE_ID, RTRIM(LTRIM(SUBSTRING(PAR_DATA,1,21))) as NODE_DESC, RTRIM(LTRIM(SUBSTRING(PAR_DATA, 23, 47))) as NODE_VALUE From EUROBS.ESPPAR Where PAR_DBKEY Like '0" & strFMADBName.Replace("'", "''") & "01%'"), False)
 
         Return dvZENVIVIAData
     End Function
