@@ -35,7 +35,7 @@ Partial Public Class frmSalesInvControls
               " WHERE COMPANY = ~Company," & OleDbType.Char & ",3,COMPANY~ AND VOUCHER_GROUP = ~VoucherGroup," & OleDbType.Char & ",2,VOUCHER_GROUP~ AND ACCOUNT = ~Account," & OleDbType.Char & ",7,ACCOUNT~"
         ' SQL Server has no SYSDATE, so the timestamp function is swapped for GETDATE() before the
         ' command is built.
-        If DBIsSQLServer() = True Then strSQLCommand = CStr(strSQLCommand).Replace("SYSDATE", "GETDATE()")
+        If DBIsSQLServer() = True Then strSQLCommand = strSQLCommand.Replace("SYSDATE", "GETDATE()")
         mSQLUpdateCmdRVRules = New OleDbCommand(strSQLCommand, mCnn)
         GenerateParamsOleDbSQLCommand(mSQLUpdateCmdRVRules)
         With mSQLUpdateCmdRVRules.Parameters
@@ -49,7 +49,7 @@ Partial Public Class frmSalesInvControls
         ' INSERT Command
         strSQLCommand = "INSERT INTO FMA_INV.RECURRING_VOUCHER_RULES (COMPANY, VOUCHER_GROUP, ACCOUNT, CONTRA_ACCOUNT, PROJECT, COST_CENTRE, A_CODE, UPDATED_BY, UPDATED_AT) " & _
               "VALUES( ~Company," & OleDbType.Char & ",3,COMPANY~, ~VoucherGroup," & OleDbType.Char & ",2,VOUCHER_GROUP~, ~Account," & OleDbType.Char & ",7,ACCOUNT~, ~ContraAccount," & OleDbType.Char & ",7,CONTRA_ACCOUNT~, ~Project," & OleDbType.Char & ",7,PROJECT~, ~CostCentre," & OleDbType.Char & ",5,COST_CENTRE~, ~ACode," & OleDbType.Char & ",12,A_CODE~, ~UpdatedBy," & OleDbType.Char & ",3~, SYSDATE)"
-        If DBIsSQLServer() = True Then strSQLCommand = CStr(strSQLCommand).Replace("SYSDATE", "GETDATE()")
+        If DBIsSQLServer() = True Then strSQLCommand = strSQLCommand.Replace("SYSDATE", "GETDATE()")
         mSQLInsertCmdRVRules = New OleDbCommand(strSQLCommand, mCnn)
         GenerateParamsOleDbSQLCommand(mSQLInsertCmdRVRules)
         ' Company is set once here to the current company, since the rules on this screen always
@@ -58,7 +58,7 @@ Partial Public Class frmSalesInvControls
 
         ' DELETE Command
         strSQLCommand = "DELETE FROM FMA_INV.RECURRING_VOUCHER_RULES WHERE COMPANY = ~Company," & OleDbType.Char & ",3,COMPANY~ AND VOUCHER_GROUP = ~VoucherGroup," & OleDbType.Char & ",2,VOUCHER_GROUP~ AND ACCOUNT = ~Account," & OleDbType.Char & ",7,ACCOUNT~"
-        If DBIsSQLServer() = True Then strSQLCommand = CStr(strSQLCommand).Replace("SYSDATE", "GETDATE()")
+        If DBIsSQLServer() = True Then strSQLCommand = strSQLCommand.Replace("SYSDATE", "GETDATE()")
         mSQLDeleteCmdRVRules = New OleDbCommand(strSQLCommand, mCnn)
         GenerateParamsOleDbSQLCommand(mSQLDeleteCmdRVRules)
         With mSQLDeleteCmdRVRules.Parameters
