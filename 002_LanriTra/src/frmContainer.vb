@@ -434,7 +434,7 @@ Public Class frmContainer
         ' called directly instead. Either call returns at once while mblnAddTab is set, and the
         ' call at the end of AddControls does the real binding.
         If Me.c1Tab.TabPages.Count > 1 Then
-            Me.c1Tab.SelectedIndex = CInt(Me.c1Tab.TabPages.Count - 1)
+            Me.c1Tab.SelectedIndex = Me.c1Tab.TabPages.Count - 1
         Else
             c1Tab_SelectedIndexChanged(Me, Nothing)
         End If
@@ -892,10 +892,10 @@ Public Class frmContainer
             ' Bounds are saved only in Normal state, so a maximized or minimized window keeps the
             ' earlier values; each value is stored as a DWORD.
             If Me.WindowState = FormWindowState.Normal Then
-                .SetValue(Registry_Key, "WinLeft", CInt(Me.Left), Microsoft.Win32.RegistryValueKind.DWord)
-                .SetValue(Registry_Key, "WinTop", CInt(Me.Top), Microsoft.Win32.RegistryValueKind.DWord)
-                .SetValue(Registry_Key, "WinWidth", CInt(Me.Width), Microsoft.Win32.RegistryValueKind.DWord)
-                .SetValue(Registry_Key, "WinHeight", CInt(Me.Height), Microsoft.Win32.RegistryValueKind.DWord)
+                .SetValue(Registry_Key, "WinLeft", Me.Left, Microsoft.Win32.RegistryValueKind.DWord)
+                .SetValue(Registry_Key, "WinTop", Me.Top, Microsoft.Win32.RegistryValueKind.DWord)
+                .SetValue(Registry_Key, "WinWidth", Me.Width, Microsoft.Win32.RegistryValueKind.DWord)
+                .SetValue(Registry_Key, "WinHeight", Me.Height, Microsoft.Win32.RegistryValueKind.DWord)
             End If
         End With
 

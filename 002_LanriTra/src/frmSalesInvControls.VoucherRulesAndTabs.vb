@@ -394,7 +394,7 @@ InitialiseRVDataVbErr:
         ElseIf mdtGeneral.Rows(0).RowState = DataRowState.Added Then
             Return True
         Else
-            For intBindCount As Integer = 0 To CInt(mdtGeneral.Columns.Count - 1)
+            For intBindCount As Integer = 0 To mdtGeneral.Columns.Count - 1
                 ' Each column's Current and Original values are compared after CNullStr, so a null
                 ' and the string CNullStr returns for it compare as equal.
                 If (CNullStr(mdtGeneral.Rows(0)(intBindCount, DataRowVersion.Current)).Equals(CNullStr(mdtGeneral.Rows(0)(intBindCount, DataRowVersion.Original))) = False) Then
