@@ -362,7 +362,7 @@ Partial Public Class frmSalesInvNewInvoice
         ' recalculation.
         If Not obj.Equals(Me.ActiveControl) Then Exit Sub
         '
-        If c1tabInvoice.SelectedIndex = 5 Then
+        If c1tabInvoice.SelectedIndex = InvoicePage.ipDeferredRevenue Then
             '
             If mblnVoucherGroupIsCReditNote Then
                 ' Credit notes split the debit amount and other vouchers the credit amount; a
@@ -372,7 +372,7 @@ Partial Public Class frmSalesInvNewInvoice
                 tjnumSplitAdded.Value = fgPostingRV.Rows(fgPostingRV.Row)("CREDIT_NORMAL_AMOUNT") - CNullDec(obj.c1Numeric.Text)
             End If
             '
-        ElseIf c1tabInvoice.SelectedIndex = 4 Then
+        ElseIf c1tabInvoice.SelectedIndex = InvoicePage.ipPostings Then
             '
             tjnumSplitAdded.Value = fgPosting.Rows(fgPosting.Row)("AMOUNT") - CNullDec(obj.c1Numeric.Text)
             '

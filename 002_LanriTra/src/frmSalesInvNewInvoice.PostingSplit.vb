@@ -18,11 +18,11 @@ Partial Public Class frmSalesInvNewInvoice
         ' The split column must match the one the split routines change. For plain postings it is
         ' AMOUNT. For recurring vouchers it is the debit side when the group is a credit note and
         ' the credit side otherwise, which is the same mapping SplitPostingLineRV uses.
-        If c1tabInvoice.SelectedIndex = 4 Then
+        If c1tabInvoice.SelectedIndex = InvoicePage.ipPostings Then
             fg = fgPosting
             pnlSplitValues.Parent = c1tpPosting
             intSplitCol = fg.Cols("AMOUNT").Index
-        ElseIf c1tabInvoice.SelectedIndex = 5 Then
+        ElseIf c1tabInvoice.SelectedIndex = InvoicePage.ipDeferredRevenue Then
             fg = fgPostingRV
             pnlSplitValues.Parent = c1tpRecurringVouchers
             If mblnVoucherGroupIsCReditNote Then
@@ -138,7 +138,7 @@ Partial Public Class frmSalesInvNewInvoice
     ''' </summary>
     Private Sub btnSplitOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSplitOK.Click
 
-        If c1tabInvoice.SelectedIndex = 4 Then
+        If c1tabInvoice.SelectedIndex = InvoicePage.ipPostings Then
             SplitPostingLine(fgPosting.Row, CDec(tjnumSplitCurrent.Value))
             RecalculateSubtotalsPosting()
             ' Called directly to hide the panel and re-enable the grid before SplitPosting
@@ -149,7 +149,7 @@ Partial Public Class frmSalesInvNewInvoice
                 fgPosting.Focus()
             End If
 
-        ElseIf c1tabInvoice.SelectedIndex = 5 Then
+        ElseIf c1tabInvoice.SelectedIndex = InvoicePage.ipDeferredRevenue Then
             SplitPostingLineRV(fgPostingRV.Row, CDec(tjnumSplitCurrent.Value))
             btnSplitCancel_Click(btnSplitCancel, eventArgs)
             SplitPosting()
@@ -169,9 +169,9 @@ Partial Public Class frmSalesInvNewInvoice
     Private Sub btnSplitCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSplitCancel.Click
         Dim fg As C1FlexGrid
         pnlSplitValues.Visible = False
-        If c1tabInvoice.SelectedIndex = 4 Then
+        If c1tabInvoice.SelectedIndex = InvoicePage.ipPostings Then
             fg = fgPosting
-        ElseIf c1tabInvoice.SelectedIndex = 5 Then
+        ElseIf c1tabInvoice.SelectedIndex = InvoicePage.ipDeferredRevenue Then
             fg = fgPostingRV
         Else
             Exit Sub

@@ -441,7 +441,7 @@ ErrorHandler:
 
         ' Opens on tab index 1 and hides the new-invoice page, so that page can be reached only
         ' from code.
-        c1tabInvoice.SelectedIndex = 1
+        c1tabInvoice.SelectedIndex = InvoicePage.ipHeader
         c1tpNewInvoice.TabVisible = False
 
         ' Disable tabbing on header detail tabs to avoid tabbing issues

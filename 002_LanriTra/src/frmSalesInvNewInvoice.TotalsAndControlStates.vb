@@ -291,12 +291,12 @@ Partial Public Class frmSalesInvNewInvoice
         Dim blnRVRequested As Boolean = RecurringVouchersHaveBeenRequested()
 
         ' And binds tighter than Or, so this reads as the two bracketed tab cases joined by Or.
-        If blnRVRequested And c1tabInvoice.SelectedIndex = 5 Or (Not blnRVRequested And c1tabInvoice.SelectedIndex = 4) Then
+        If blnRVRequested And c1tabInvoice.SelectedIndex = InvoicePage.ipDeferredRevenue Or (Not blnRVRequested And c1tabInvoice.SelectedIndex = InvoicePage.ipPostings) Then
             ' On Finish, the button also needs the applied count to match a non-null occurrences
             ' field, except on tab index 4; mblnForceNextButtonDisabled blocks it in every case.
             btnNext.Text = mstrFinishButtonText
             ' SQL 2012
-            btnNext.Enabled = (((mlLastAppliedOccurrences = CNullLng(tjnumOccurrences.Value)) And Not tjnumOccurrences.ValueIsDbNull) Or c1tabInvoice.SelectedIndex = 4) And Not mblnForceNextButtonDisabled
+            btnNext.Enabled = (((mlLastAppliedOccurrences = CNullLng(tjnumOccurrences.Value)) And Not tjnumOccurrences.ValueIsDbNull) Or c1tabInvoice.SelectedIndex = InvoicePage.ipPostings) And Not mblnForceNextButtonDisabled
         Else
             ' Every other tab shows the Next caption, enabled unless it is forced off.
             btnNext.Text = mstrNextButtonText
