@@ -770,8 +770,7 @@ WHERE r.COMPANY = @Company
                 ' The original delivery address is shown only when it differs from the invoice
                 ' address, compared as whole strings.
                 If dvDocData(0).Item("INVOICE_ADDRESS") <> dvDocData(0).Item("DELIVERY_ADDRESS") Then
-                    Dim strDelivery As String = LGS("IOPDocDeliveryAddressOrig", "Original Delivery Address:", TextSuffixes.tsNone, , , , , Culture) & vbCrLf & dvDocData(0).Item("DELIVERY_ADDRESS")
-                    .Rows.Add(strDelivery)
+                    .Rows.Add(LGS("IOPDocDeliveryAddressOrig", "Original Delivery Address:", TextSuffixes.tsNone, , , , , Culture) & vbCrLf & dvDocData(0).Item("DELIVERY_ADDRESS"))
                 End If
                 .Rows.Add(LGS("IOPDocYourRef", "Your Ref.", TextSuffixes.tsNone, , , , , Culture) & " " & dvDocData(0).Item("PO_REF"))
                 .Rows.Add(LGS("IOPDocCustomerNumber", "Account:", TextSuffixes.tsNone, , , , , Culture) & " " & CNullStr(dvDocData(0).Item("ACCOUNT")).Substring(0, 1) & "." & CNullStr(dvDocData(0).Item("ACCOUNT")).Substring(1))
@@ -1368,8 +1367,7 @@ WHERE r.COMPANY = @Company
         Dim strPostcodeLine4 As String = ""
         Dim strPostcodeCounty As String = ""
         Dim strPostcodeCountry As String = ""
-        Dim delimStr As String = ":"
-        Dim strAddressArray() As String = Split(ZENVIVIA_Name_Address, delimStr, 7)
+        Dim strAddressArray() As String = Split(ZENVIVIA_Name_Address, ":", 7)
         Dim intArrayCount As Integer
 
         For intArrayCount = 0 To strAddressArray.GetUpperBound(0)
@@ -1592,8 +1590,7 @@ WHERE r.COMPANY = @Company
     ''' handled by SplitAddress.
     ''' </summary>
     Private Sub GetCoNameFromZENVIVIAData(ByRef ZENVIVIA_Name_Address As String, ByRef writer As XmlWriter)
-        Dim delimStr As String = ":"
-        Dim strAddressArray() As String = Split(ZENVIVIA_Name_Address, delimStr, 7)
+        Dim strAddressArray() As String = Split(ZENVIVIA_Name_Address, ":", 7)
 
         writer.WriteElementString("ram", "Name", Nothing, strAddressArray(0))
     End Sub
