@@ -69,8 +69,7 @@ Public Class frmSalesInvNarratives
             ' Otherwise it is the first three characters of that text, so any text set there must
             ' be at least three characters long.
             If Me.AccessibleDescription Is Nothing Then
-                Dim strFunction As String = "BSINVH"
-                Return FMAClient_Interface.GetFMACompanyForFMAFunction(strFunction)
+                Return FMAClient_Interface.GetFMACompanyForFMAFunction("BSINVH")
             Else
                 Return Me.AccessibleDescription.Substring(0, 3)
             End If
