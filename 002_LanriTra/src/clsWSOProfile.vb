@@ -269,13 +269,13 @@ Public Class clsWSOProfile
                                 ' Numeric values are rescaled only when the numeric marker was
                                 ' present. Otherwise the stored text is used as is. The same
                                 ' applies to dates and the date marker.
-                                If (mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = 6 Or mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = 14) And Len(strConn) > 0 Then
+                                If (mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = ucWSODataSets.DataTypes.flexDTCurrency Or mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = ucWSODataSets.DataTypes.flexDTDecimal) And Len(strConn) > 0 Then
                                     lPos = InStr(1, strTemp, DELIMITER)
                                     mSaves(UBound(mSaves)).FromValue = FormatNumericOpen(Mid(strTemp, 1, lPos - 1))
                                     strTemp = Right(strTemp, Len(strTemp) - lPos)
                                     lPos = InStr(1, strTemp, DELIMITER)
                                     mSaves(UBound(mSaves)).ToValue = FormatNumericOpen(Mid(strTemp, 1, lPos - 1))
-                                ElseIf mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = 7 And Len(strConnTo) > 0 Then
+                                ElseIf mParent.mItems(mSaves(UBound(mSaves)).RowData).DataType = ucWSODataSets.DataTypes.flexDTDate And Len(strConnTo) > 0 Then
                                     lPos = InStr(1, strTemp, DELIMITER)
                                     mSaves(UBound(mSaves)).FromValue = FormatDateOpen(Mid(strTemp, 1, lPos - 1))
                                     strTemp = Right(strTemp, Len(strTemp) - lPos)
@@ -391,9 +391,9 @@ Public Class clsWSOProfile
                     iCol = iCol * -1
                 End If
                 If mSaves(i).Index = 1 Then
-                    If mParent.mItems(iCol).DataType = 7 Then
+                    If mParent.mItems(iCol).DataType = ucWSODataSets.DataTypes.flexDTDate Then
                         strTemp &= FormatDateSave(mSaves(i).FromValue) & DELIMITER & FormatDateSave(mSaves(i).ToValue) & DELIMITER
-                    ElseIf mParent.mItems(iCol).DataType = 6 Or mParent.mItems(iCol).DataType = 14 Then
+                    ElseIf mParent.mItems(iCol).DataType = ucWSODataSets.DataTypes.flexDTCurrency Or mParent.mItems(iCol).DataType = ucWSODataSets.DataTypes.flexDTDecimal Then
                         strTemp &= FormatNumericSave(mSaves(i).FromValue) & DELIMITER & FormatNumericSave(mSaves(i).ToValue) & DELIMITER
                     Else
                         strTemp &= mSaves(i).FromValue & DELIMITER & mSaves(i).ToValue & DELIMITER

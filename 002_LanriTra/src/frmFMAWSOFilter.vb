@@ -291,7 +291,7 @@ Public Class frmFMAWSOFilter
                 c1deValueTo.Visible = False
                 txtValueFrom.Visible = False
                 txtValueTo.Visible = False
-            ElseIf mParent.mItems(intIndex).DataType = 7 Then 
+            ElseIf mParent.mItems(intIndex).DataType = ucWSODataSets.DataTypes.flexDTDate Then 
                 'Date
                 If IsDate(mstrValueFrom) Then
                     ' A stored value that is not a date leaves the editor null rather than
@@ -318,7 +318,7 @@ Public Class frmFMAWSOFilter
                 ' FormatText.
                 txtValueFrom.Tag = mParent.mItems(intIndex).ColFormat
                 txtValueTo.Tag = txtValueFrom.Tag
-                If mParent.mItems(intIndex).DataType = 8 AndAlso mParent.mItems(intIndex).ColFormat.Length = 0 Then
+                If mParent.mItems(intIndex).DataType = ucWSODataSets.DataTypes.flexDTString AndAlso mParent.mItems(intIndex).ColFormat.Length = 0 Then
                     'Allow Blanks search
                     chkBlanks.Visible = True
                     ' Open start and open end are offered only for include filters; exclude
@@ -398,7 +398,7 @@ Public Class frmFMAWSOFilter
         If mParent.mItems(valDataItem).DropDown <> 0 Then
             strValueFrom = c1cboValueFrom.Text
             strValueTo = c1cboValueTo.Text
-        ElseIf mParent.mItems(valDataItem).DataType = 7 Then 
+        ElseIf mParent.mItems(valDataItem).DataType = ucWSODataSets.DataTypes.flexDTDate Then 
             If Not c1deValueFrom.ValueIsDbNull Then strValueFrom = Format(c1deValueFrom.Value, GetUIDateFormatstr(False))
             If Not c1deValueTo.ValueIsDbNull Then strValueTo = Format(c1deValueTo.Value, GetUIDateFormatstr(False))
         Else
