@@ -395,7 +395,7 @@ Public Class frmFMAWSOFilter
 		Dim intCol As Integer
         Dim valDataItem As Integer = CInt(c1cboDataItems.SelectedValue)
 
-        If mParent.mItems(valDataItem).DropDown <> 0 Then
+        If mParent.mItems(valDataItem).DropDown <> clsWSOCombos.DropDownTypes.ddtNone Then
             strValueFrom = c1cboValueFrom.Text
             strValueTo = c1cboValueTo.Text
         ElseIf mParent.mItems(valDataItem).DataType = ucWSODataSets.DataTypes.flexDTDate Then 
@@ -547,13 +547,13 @@ Public Class frmFMAWSOFilter
     Private Sub c1cboValueFrom_Validated(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs) Handles c1cboValueFrom.Validated, c1cboValueTo.Validated
         If Not sender.Text Is Nothing Then
             Dim intIndex As Integer = CInt(c1cboDataItems.SelectedValue)
-            If mParent.mItems(intIndex).DropDown <> 8 AndAlso mParent.mItems(intIndex).DropDown <> 7 AndAlso mParent.mItems(intIndex).DropDown <> 39 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 12 AndAlso mParent.mItems(intIndex).DropDown <> 38 AndAlso mParent.mItems(intIndex).DropDown <> 9 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 10 AndAlso mParent.mItems(intIndex).DropDown <> 15 AndAlso mParent.mItems(intIndex).DropDown <> 16 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 17 AndAlso mParent.mItems(intIndex).DropDown <> 18 AndAlso mParent.mItems(intIndex).DropDown <> 19 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 20 AndAlso mParent.mItems(intIndex).DropDown <> 21 AndAlso mParent.mItems(intIndex).DropDown <> 22 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 23 AndAlso mParent.mItems(intIndex).DropDown <> 24 AndAlso mParent.mItems(intIndex).DropDown <> 26 AndAlso _
-                mParent.mItems(intIndex).DropDown <> 27 Then
+            If mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtAnyCurrency AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtCurrency AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtAnalType AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtRevKey AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtYearEndExcType AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtRepLine AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtBudgNum AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtTaxType AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtPayTerCod AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtCreditType AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtRepCode AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtAdminCode AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtSelectA AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtSelectB AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtBCU AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtBMU AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtBCUYear AndAlso mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtAssetType AndAlso _
+                mParent.mItems(intIndex).DropDown <> clsWSOCombos.DropDownTypes.ddtLocation Then
                 If Len(sender.tag) > 0 Then sender.text = FormatText(sender.Text.Trim, sender.tag) Else sender.text = sender.Text.Trim
             End If
             If sender.Equals(c1cboValueFrom) Then
