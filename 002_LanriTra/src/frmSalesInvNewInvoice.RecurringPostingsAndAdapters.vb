@@ -27,10 +27,10 @@ Partial Public Class frmSalesInvNewInvoice
         Dim intFMALine As Integer
         Dim intTMVTotal As Integer
         '
-        strFldDelim = "129"
+        strFldDelim = OleDbType.Char
         ' The type code put in every text placeholder is different when the database is SQL
         ' Server.
-        If DBIsSQLServer() Then strFldDelim = "200"
+        If DBIsSQLServer() Then strFldDelim = OleDbType.VarChar
         '
         'REUSE Table ...
         strSQL = "SELECT REUSE_DBKEY, DESCRIPTION, VOUCHER_GROUP, CURRENCY, OCCURRENCES_USED, REUSE_LINE_COUNT, CREATED_DATE, CREATED_BY_S, AMENDED_DATE, AMENDED_TIME, AMENDED_BY_S, POSTED_VOU_NO,

@@ -200,15 +200,15 @@ Partial Public Class frmSalesInvNewInvoice
 	'Writes teh FMA Posting Files
 	Private Sub WriteFMAPostings()
 		Dim strSQL As String
-		Const iQuoteCount As Integer = 129 'the 129 is eqivalent to a double quote (")
-		Const iNoQuoteCount As Integer = 131
+		Const iQuoteCount As Integer = OleDbType.Char 'the 129 is eqivalent to a double quote (")
+		Const iNoQuoteCount As Integer = OleDbType.Numeric
 		Dim strQuote As String
 
 		'DEFAULT QUOTE CHARACTER TO USE
 		strQuote = iQuoteCount
 
 		'IF USING SQL SERVER; Wrap data values in single quotes
-		If DBIsSQLServer() = True Then strQuote = 200 'This is the eqiv of a single quote
+		If DBIsSQLServer() = True Then strQuote = OleDbType.VarChar 'This is the eqiv of a single quote
 
 		'Establish select and insert commands (select used for primary key found checking, insert needs wrapping for different data types...)
 		'Header
