@@ -258,15 +258,13 @@ Partial Public Class frmSalesInvControls
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim sRuleName As String
-        Dim iRowIndex As Integer
 
         If (fgData.Row >= fgData.Rows.Fixed) Then
 
             sRuleName = CStr(fgData.Rows(fgData.Row).Item("VOUCHER_GROUP").ToString & " / " & fgData.Rows(fgData.Row).Item("ACCOUNT"))
 
             If MsgBoxTJ((LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", 0, sRuleName)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.Yes Then
-                iRowIndex = fgData.Row
-                fgData.RemoveItem(iRowIndex)
+                fgData.RemoveItem(fgData.Row)
 
                 Me.BindingContext.Item(mdtRVRules).EndCurrentEdit()
 
