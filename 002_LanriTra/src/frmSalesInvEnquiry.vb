@@ -43,7 +43,7 @@ Public Class frmSalesInvEnquiry
     ''' template lookup, RefreshData limits the voucher groups by usage code instead of by the
     ''' combo.
     ''' </summary>
-    Dim mblnTemplateVoucherGroup As String = ""
+    Dim mstrTemplateVoucherGroup As String = ""
     ''' <summary>
     ''' Set while Report_Load is building a preview document and cleared once the document is shown,
     ''' so a second call can tell that a load is already under way.
@@ -395,7 +395,7 @@ Public Class frmSalesInvEnquiry
 
                 ' A template lookup with no voucher group limits the result to groups whose usage
                 ' code starts with "ID" for this company.
-                If mblnGettingTemplate And Len(mblnTemplateVoucherGroup) = 0 Then
+                If mblnGettingTemplate And Len(mstrTemplateVoucherGroup) = 0 Then
                     strSQL = strSQL & _
                         " and HD.voucher_group IN (SELECT T71_VOUCHER_GROUP FROM FMAVIEW.T71_VIEW_ALL_CO WHERE T71_USAGE_CODE LIKE 'ID%' AND T71_CO = ~Company2," & c129 & ",3,COMPANY~)"
                 Else
@@ -947,7 +947,7 @@ ErrorHandler:
         mstrCopyInvCurrency = InvCurrency
         mstrCopyCustRef = CustRef
 
-        mblnTemplateVoucherGroup = VoucherGroup
+        mstrTemplateVoucherGroup = VoucherGroup
 
         'Set the toolbar to Copy New
         btnCopyNew.Visible = True
