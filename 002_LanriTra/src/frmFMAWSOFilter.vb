@@ -37,7 +37,7 @@ Public Class frmFMAWSOFilter
 	''' True means SetFocusFromTo prefers the From editor; False sends focus to the To editor. Only
 	''' UserData, DialogCol and a failed OK change it.
 	''' </summary>
-	Private mintFocusFrom As Boolean = False
+	Private mblnFocusFrom As Boolean = False
 
 	'An index to identify which collection we are updating
 	Private mintIndex As Integer
@@ -111,7 +111,7 @@ Public Class frmFMAWSOFilter
 
 			If mintUserData > 0 Then
 				c1cboDataItems.Enabled = False
-				mintFocusFrom = True
+				mblnFocusFrom = True
 			Else
 				btnDelete.Enabled = False
 				c1cboDataItems.Enabled = True
@@ -150,12 +150,12 @@ Public Class frmFMAWSOFilter
 
 	''' <summary>
 	''' Column number that ValidFilter reports for a failed OK. Value 2 sends focus to the To
-	''' editor; any other value leaves mintFocusFrom as it was.
+	''' editor; any other value leaves mblnFocusFrom as it was.
 	''' </summary>
 	Friend WriteOnly Property DialogCol() As Integer
 		Set(ByVal Value As Integer)
 
-			If Value = 2 Then mintFocusFrom = False
+			If Value = 2 Then mblnFocusFrom = False
 
 		End Set
 	End Property
@@ -178,7 +178,7 @@ Public Class frmFMAWSOFilter
 	''' </summary>
 	Private Sub SetFocusFromTo()
 		If txtValueFrom.Visible Then
-			If mintFocusFrom And txtValueFrom.Enabled Then
+			If mblnFocusFrom And txtValueFrom.Enabled Then
 				txtValueFrom.Focus()
 			ElseIf txtValueTo.Enabled Then 
 				txtValueTo.Focus()
@@ -186,7 +186,7 @@ Public Class frmFMAWSOFilter
 				btnOK.Focus()
 			End If
 		ElseIf c1cboValueFrom.Visible Then 
-			If mintFocusFrom And c1cboValueFrom.Enabled Then
+			If mblnFocusFrom And c1cboValueFrom.Enabled Then
 				c1cboValueFrom.Focus()
 			ElseIf c1cboValueTo.Enabled Then 
 				c1cboValueTo.Focus()
@@ -194,7 +194,7 @@ Public Class frmFMAWSOFilter
 				btnOK.Focus()
 			End If
 		ElseIf c1deValueFrom.Visible Then 
-			If mintFocusFrom And c1deValueFrom.Enabled Then
+			If mblnFocusFrom And c1deValueFrom.Enabled Then
 				c1deValueFrom.Focus()
 			ElseIf c1deValueTo.Enabled Then 
 				c1deValueTo.Focus()
@@ -424,8 +424,8 @@ Public Class frmFMAWSOFilter
             ' written.
             btnCancel_Click(btnOK, Nothing)
         Else
-            mintFocusFrom = True
-            ' DialogCol is set after mintFocusFrom is forced to True, so only column 2 moves focus
+            mblnFocusFrom = True
+            ' DialogCol is set after mblnFocusFrom is forced to True, so only column 2 moves focus
             ' to the To editor.
             DialogCol = intCol
             DialogMsg = strMsg
