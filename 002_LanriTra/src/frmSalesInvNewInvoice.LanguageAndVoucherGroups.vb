@@ -230,8 +230,7 @@ Partial Public Class frmSalesInvNewInvoice
             Case InvoicePage.ipDetails
                 ' Selects the NARRATIVE cell of the last grid row, so typing can go on at the end
                 ' of the details. The grid must have a column named NARRATIVE.
-                Dim intCol As Integer = fgData.Cols("NARRATIVE").Index
-                fgData.Select(fgData.Rows.Count - 1, intCol, True)
+                fgData.Select(fgData.Rows.Count - 1, fgData.Cols("NARRATIVE").Index, True)
                 fgData.Focus()
             Case InvoicePage.ipPostings
                 ' An empty book text takes focus first. Otherwise focus goes to the posting grid.
