@@ -123,7 +123,7 @@ Public Class frmContainer2
             mdecErrorId = 4
 
             mdecErrorId = 5
-            lblLoading.Text = LGS("litOpening", "Opening %1", 2, strMenuParentText, "", False, False, Nothing)
+            lblLoading.Text = LGS("litOpening", "Opening %1", TextSuffixes.tsEllipsis, strMenuParentText, "", False, False, Nothing)
             pnlLoading.Visible = True
             ' DoEvents lets the loading panel paint before the slow work below blocks the UI
             ' thread.
@@ -322,7 +322,7 @@ Public Class frmContainer2
         cfh.Name = TabName
         cfh.Height = 30
         cfh.HelpButton = False
-        cfh.HelpToolTip = LGS("litHelpFormSuffix", "Help", 0, "", "", False, False, Nothing)
+        cfh.HelpToolTip = LGS("litHelpFormSuffix", "Help", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
         ' The right-hand caption shows company number then name, for example "1 Main Company".
         ' FMACompany is late-bound and must expose both members.
@@ -454,32 +454,32 @@ Public Class frmContainer2
         stsInfo.BackColor = FMABackColour()
         ToolStrip1.BackColor = FMABackColour()
         Me.BackColor = FMABackColour()
-        Me.Text = "FMA  - " & LGS("litEnquiry", "Enquiry", 0, "", "", False, False, Nothing)
+        Me.Text = "FMA  - " & LGS("litEnquiry", "Enquiry", TextSuffixes.tsNone, "", "", False, False, Nothing)
         ' Bounds are restored before the toolbar texts are set, all during Load and before the
         ' form is shown.
         Call RegLoadWindow()
 
         'ToolStrip - Print, Search, International Characters & Help
-        PrintToolStripButton.ToolTipText = LGS("cmdPrint", "Print", 0, "", "", False, False, Nothing)
-        SearchSplitButton.ToolTipText = LGS("cmdlblSearch", "Search", 0, "", "", False, False, Nothing)
+        PrintToolStripButton.ToolTipText = LGS("cmdPrint", "Print", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchSplitButton.ToolTipText = LGS("cmdlblSearch", "Search", TextSuffixes.tsNone, "", "", False, False, Nothing)
         ' The account-notes button starts hidden and nothing in this form shows it.
         AccNotesButton.Visible = False
-        IntCharsButton.ToolTipText = LGS("litInternationalCharacters", "International Characters", 0, "", "", False, False, Nothing)
+        IntCharsButton.ToolTipText = LGS("litInternationalCharacters", "International Characters", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
-        HelpToolStripButton.ToolTipText = LGS("litFMAHelp", "FMAHelp", 0, "", "", False, False, Nothing)
+        HelpToolStripButton.ToolTipText = LGS("litFMAHelp", "FMAHelp", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
         'Search-StripMenu
-        SearchStripMenuItem_1.Text = LGS("litSubledgerAccounts", "Subledger Accounts", 0, "", "", False, False, Nothing)
-        SearchStripMenuItem_2.Text = LGS("litNominalAccounts", "Nominal Accounts", 0, "", "", False, False, Nothing)
-        SearchStripMenuItem_3.Text = LGS("litCostCentres", "Cost Centres", 0, "", "", False, False, Nothing)
-        SearchStripMenuItem_4.Text = LGS("litProjects", "Projects", 0, "", "", False, False, Nothing)
-        SearchStripMenuItem_5.Text = LGS("litACodes", "A-Codes", 0, "", "", False, False, Nothing)
-        SearchStripMenuItem_6.Text = LGS("litFixedAssets", "Fixed Assets", 0, "", "", False, False, Nothing)
+        SearchStripMenuItem_1.Text = LGS("litSubledgerAccounts", "Subledger Accounts", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchStripMenuItem_2.Text = LGS("litNominalAccounts", "Nominal Accounts", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchStripMenuItem_3.Text = LGS("litCostCentres", "Cost Centres", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchStripMenuItem_4.Text = LGS("litProjects", "Projects", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchStripMenuItem_5.Text = LGS("litACodes", "A-Codes", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        SearchStripMenuItem_6.Text = LGS("litFixedAssets", "Fixed Assets", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
         'Int. Chars-StripMenu
-        FrenchMenuItem.Text = LGS("litFrench", "French", 0, "", "", False, False, Nothing)
-        GermanMenuItem.Text = LGS("litGerman", "German", 0, "", "", False, False, Nothing)
-        OtherMenuItem.Text = LGS("litOther", "Other", 0, "", "", False, False, Nothing)
+        FrenchMenuItem.Text = LGS("litFrench", "French", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        GermanMenuItem.Text = LGS("litGerman", "German", TextSuffixes.tsNone, "", "", False, False, Nothing)
+        OtherMenuItem.Text = LGS("litOther", "Other", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
     End Sub
     Private Sub Me_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
@@ -542,7 +542,7 @@ Public Class frmContainer2
                         ' Cancel keeps everything.
                         If .TabPages.Count > 1 Then
                             dec = 3
-                            dr = modAppPublic.MsgBoxTJ(LGS("msgCloseAllTabs", "Close all tabs?", 0, "", "", False, False, Nothing), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, Me.Text, 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+                            dr = modAppPublic.MsgBoxTJ(LGS("msgCloseAllTabs", "Close all tabs?", TextSuffixes.tsNone, "", "", False, False, Nothing), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, Me.Text, 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
                             If dr <> System.Windows.Forms.DialogResult.Yes Then
                                 If dr = System.Windows.Forms.DialogResult.No Then
                                     dec = 4

@@ -216,7 +216,7 @@ Public Class frmFMASearch
 
         UcTJContlsFormHeader1.HelpButton = True
         UcTJContlsFormHeader1.HelpToolTip = _
-          LGS("litHelpFormSuffix", "Help", 0, "", "", False, False, Nothing)
+          LGS("litHelpFormSuffix", "Help", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
         RegLoadWindow()
 

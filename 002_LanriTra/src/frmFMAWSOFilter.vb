@@ -72,10 +72,10 @@ Public Class frmFMAWSOFilter
 		Set(ByVal Value As Boolean)
 			If Value Then
 				mintIndex = 1
-				lblDataItem.Text = Replace(LGS("litInclRecords", "Include records which have:", 0, "", "", False, False, Nothing), ":", "")
+				lblDataItem.Text = Replace(LGS("litInclRecords", "Include records which have:", TextSuffixes.tsNone, "", "", False, False, Nothing), ":", "")
 			Else
 				mintIndex = 0
-				lblDataItem.Text = Replace(LGS("litExclRecords", "Exclude records which have:", 0, "", "", False, False, Nothing), ":", "")
+				lblDataItem.Text = Replace(LGS("litExclRecords", "Exclude records which have:", TextSuffixes.tsNone, "", "", False, False, Nothing), ":", "")
 			End If
 		End Set
 	End Property
@@ -233,11 +233,11 @@ Public Class frmFMAWSOFilter
 		' Ensure FMA Background Colour is used
 		SetBackColour(Me, FMABackColour)
 
-		lblFrom.Text = LGS("litFrom", "from", 0, "", "", False, False, Nothing)
-		lblTo.Text = LGS("litTo", "to", 0, "", "", False, False, Nothing)
-		btnOK.Text = LGS("cmdOK", "OK", 0, "", "", False, False, Nothing)
-		btnCancel.Text = LGS("cmdCancel", "Cancel", 0, "", "", False, False, Nothing)
-		btnDelete.Text = LGS("cmdDelete", "Delete", 0, "", "", False, False, Nothing)
+		lblFrom.Text = LGS("litFrom", "from", TextSuffixes.tsNone, "", "", False, False, Nothing)
+		lblTo.Text = LGS("litTo", "to", TextSuffixes.tsNone, "", "", False, False, Nothing)
+		btnOK.Text = LGS("cmdOK", "OK", TextSuffixes.tsNone, "", "", False, False, Nothing)
+		btnCancel.Text = LGS("cmdCancel", "Cancel", TextSuffixes.tsNone, "", "", False, False, Nothing)
+		btnDelete.Text = LGS("cmdDelete", "Delete", TextSuffixes.tsNone, "", "", False, False, Nothing)
 
 	End Sub
 

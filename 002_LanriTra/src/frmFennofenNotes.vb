@@ -268,7 +268,7 @@ Public Class frmFennofenNotes
     iStep = 1
 
     If tjtxtShortCode.Text.Trim.Length = 0 Then
-      MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", 0, lblShortCode.Text.Replace(":", "")), _
+      MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", TextSuffixes.tsNone, lblShortCode.Text.Replace(":", "")), _
                MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
       tjtxtShortCode.SetFocus()
       Return False
@@ -286,7 +286,7 @@ Public Class frmFennofenNotes
       If NoteTypeIsSAC() Then
         ' A selected value of 0 is treated as no type chosen.
         If tjcboType.SelectedValue = 0 Then
-          iStep = 3 : MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", 0, lblType.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
+          iStep = 3 : MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", TextSuffixes.tsNone, lblType.Text.Replace(":", "")), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
           tjcboType.SetFocus()
           Return False
         End If
@@ -294,7 +294,7 @@ Public Class frmFennofenNotes
 
       iStep = 4
       If tjtxtNote.Text.Trim.Length = 0 Then
-        MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", 0, lblNote.Text.Replace(":", "")), _
+        MsgBoxTJ(LGS("msgFieldReqd", "%1 Is required.", TextSuffixes.tsNone, lblNote.Text.Replace(":", "")), _
                  MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
         tjtxtNote.SetFocus()
         Return False
@@ -342,7 +342,7 @@ Public Class frmFennofenNotes
     End If
 
     If mDB.GetField(strSQL) > 0 Then
-      MsgBoxTJ(LGS("msgFieldUnique", "%1 must be unique.", 0, Me.lblShortCode.Text.Replace(":", "")), _
+      MsgBoxTJ(LGS("msgFieldUnique", "%1 must be unique.", TextSuffixes.tsNone, Me.lblShortCode.Text.Replace(":", "")), _
                MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title)
       Return False
 

@@ -146,7 +146,7 @@ Public Class frmPrintEmailSave
 
                     If .PDF = True And .PDFPathExists = False Then
                         'folder doesnt' exist.
-                        MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", 0, .lblFolder.Text), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, .lblFolder.Text), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         ' The user is taken straight to the folder picker for the offending
                         ' control. They must press OK again afterwards.
                         .btnFolder.Focus()

@@ -22,7 +22,7 @@ Partial Public Class frmSalesInvControls
         If tjcboVoucherGroup.Enabled Then
             If CNullStr(tjcboVoucherGroup.SelectedValue).Length = 0 Then
                 tjcboVoucherGroup.Focus()
-                MsgBoxTJ((LGS("msgFieldReqd", "%1 Is required", 0, lblVoucherGroup.Text)), , , Me.Text)
+                MsgBoxTJ((LGS("msgFieldReqd", "%1 Is required", TextSuffixes.tsNone, lblVoucherGroup.Text)), , , Me.Text)
                 Return False
             End If
         End If
@@ -30,7 +30,7 @@ Partial Public Class frmSalesInvControls
         If tjcboVoucherGroup.Enabled Then
             If Not tjcboVoucherGroup.FMAValidated Then
                 tjcboVoucherGroup.Focus()
-                MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblVoucherGroup.Text)), , , Me.Text)
+                MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblVoucherGroup.Text)), , , Me.Text)
                 Return False
             End If
         End If
@@ -39,7 +39,7 @@ Partial Public Class frmSalesInvControls
         If tjcboVoucherGroup.Enabled Then
             If CNullStr(tjtxtAccount.Text).Length = 0 Then
                 tjtxtAccount.Focus()
-                MsgBoxTJ((LGS("msgFieldReqd", "%1 Is required", 0, lblAccount.Text)), , , Me.Text)
+                MsgBoxTJ((LGS("msgFieldReqd", "%1 Is required", TextSuffixes.tsNone, lblAccount.Text)), , , Me.Text)
                 Return False
             End If
         End If
@@ -47,7 +47,7 @@ Partial Public Class frmSalesInvControls
         If tjcboVoucherGroup.Enabled Then
             If Not tjtxtAccount.FMAValidated Then
                 tjtxtAccount.Focus()
-                MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblAccount.Text)), , , Me.Text)
+                MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblAccount.Text)), , , Me.Text)
                 Return False
             End If
         End If
@@ -55,7 +55,7 @@ Partial Public Class frmSalesInvControls
         If tjcboVoucherGroup.Enabled Then
             If CNullLng(GetField("Select COUNT(COMPANY) FROM FMA_INV.RECURRING_VOUCHER_RULES WHERE COMPANY = '" & FMACompany & "' AND VOUCHER_GROUP = '" & CNullStr(tjcboVoucherGroup.SelectedValue).Replace("'", "''") & "' AND ACCOUNT = '" & tjtxtAccount.Text.Replace(".", "").Replace("'", "''") & "'")) > 0 Then
                 tjtxtAccount.SetFocus()
-                MsgBoxTJ((LGS("msgFieldUnique", "%1 must be unique.", 0, lblVoucherGroup.Text & "/" & lblAccount.Text)), , , Me.Text)
+                MsgBoxTJ((LGS("msgFieldUnique", "%1 must be unique.", TextSuffixes.tsNone, lblVoucherGroup.Text & "/" & lblAccount.Text)), , , Me.Text)
                 Return False
             End If
         End If
@@ -63,7 +63,7 @@ Partial Public Class frmSalesInvControls
         'Contra   tjtxtContra   can be null but if it has a value then it must be valid.
         If Not tjtxtContra.FMAValidated Then
             tjtxtContra.Focus()
-            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblContra.Text)), , , Me.Text)
+            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblContra.Text)), , , Me.Text)
             Return False
         End If
         '------------------
@@ -75,19 +75,19 @@ Partial Public Class frmSalesInvControls
 
         If Not tjtxtProject.FMAValidated Then
             tjtxtProject.Focus()
-            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblProject.Text)), , , Me.Text)
+            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblProject.Text)), , , Me.Text)
             Return False
         End If
 
         If Not tjtxtCostCentre.FMAValidated Then
             tjtxtCostCentre.Focus()
-            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblCostCentre.Text)), , , Me.Text)
+            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblCostCentre.Text)), , , Me.Text)
             Return False
         End If
 
         If Not tjtxtACode.FMAValidated Then
             tjtxtACode.Focus()
-            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", 0, lblACode.Text)), , , Me.Text)
+            MsgBoxTJ((LGS("msgFieldInvalid", "%1 Is invalid.", TextSuffixes.tsNone, lblACode.Text)), , , Me.Text)
             Return False
         End If
 
@@ -108,13 +108,13 @@ Partial Public Class frmSalesInvControls
         sAccount = tjtxtAccount.Text
         If AccountIsAssetControlAccount(sAccount) Then
             tjtxtAccount.Focus()
-            MsgBoxTJ((LGS("MsgAssetControlNotAllowed", "A Fixed Asset Control Account cannot be used to identify a Recurring Voucher.", 0)), , , Me.Text)
+            MsgBoxTJ((LGS("MsgAssetControlNotAllowed", "A Fixed Asset Control Account cannot be used to identify a Recurring Voucher.", TextSuffixes.tsNone)), , , Me.Text)
             Return False
         End If
         sContra = tjtxtContra.Text
         If sContra.Length > 0 AndAlso AccountIsAssetControlAccount(sContra) Then
             tjtxtContra.Focus()
-            MsgBoxTJ((LGS("MsgAssetControlNotAllowed", "A Fixed Asset Control Account cannot be used to identify a Recurring Voucher.", 0)), , , Me.Text)
+            MsgBoxTJ((LGS("MsgAssetControlNotAllowed", "A Fixed Asset Control Account cannot be used to identify a Recurring Voucher.", TextSuffixes.tsNone)), , , Me.Text)
             Return False
         End If
         Return True
@@ -126,13 +126,13 @@ Partial Public Class frmSalesInvControls
         With DD
             If .Text.Length > 0 Then
                 If Not clsFMAData.AnalysisCodeAllowed(AnalysisType, clsFMAData.FMAAnalysisRule(CNullStr(tjtxtContra.Text)), Code2) Then
-                    MsgBoxTJ((LGS("msgFieldInvalid", "%1 is invalid.", 0, .Text)), , , Me.Text)
+                    MsgBoxTJ((LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, .Text)), , , Me.Text)
                     .Text = ""
                     .SetFocus()
                     Return False
                 End If
                 If Not clsFMAData.FMAPostingAllowed(tjtxtContra.Text, tjtxtProject.Text, tjtxtCostCentre.Text, tjtxtACode.Text, DBIsSQLServer()) Then
-                    MsgBoxTJ((LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89).", 0)), , , Me.Text)
+                    MsgBoxTJ((LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89).", TextSuffixes.tsNone)), , , Me.Text)
                     .SetFocus()
                     Return False
                 End If
@@ -231,7 +231,7 @@ Partial Public Class frmSalesInvControls
     End Sub
     Private Sub btnCancelRVRules_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelRVRules.Click
         If DataChangedRV() Then
-            If MsgBoxTJ((LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", 0)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.No Then
+            If MsgBoxTJ((LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", TextSuffixes.tsNone)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.No Then
                 Exit Sub
             End If
         End If
@@ -263,7 +263,7 @@ Partial Public Class frmSalesInvControls
 
             sRuleName = CStr(fgData.Rows(fgData.Row).Item("VOUCHER_GROUP").ToString & " / " & fgData.Rows(fgData.Row).Item("ACCOUNT"))
 
-            If MsgBoxTJ((LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", 0, sRuleName)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.Yes Then
+            If MsgBoxTJ((LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.tsNone, sRuleName)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.Yes Then
                 fgData.RemoveItem(fgData.Row)
 
                 Me.BindingContext.Item(mdtRVRules).EndCurrentEdit()
@@ -281,7 +281,7 @@ Partial Public Class frmSalesInvControls
     End Sub
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If DataChangedGeneral() Then
-            If MsgBoxTJ((LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", 0)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.Yes Then
+            If MsgBoxTJ((LGS("msgCancelConfirm", "Are you sure you want to cancel these changes?", TextSuffixes.tsNone)), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, Me.Text) = DialogResult.Yes Then
                 CancelChangesToGeneral()
                 Me.Close()
             End If

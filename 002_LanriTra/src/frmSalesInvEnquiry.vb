@@ -198,18 +198,18 @@ Public Class frmSalesInvEnquiry
         btnAmend.Text = LGS("cmdAmend", "Amend")
 
         'common labels
-        chkDates.Text = LGS("litVoucherDate", "Voucher Date", 1)
+        chkDates.Text = LGS("litVoucherDate", "Voucher Date", TextSuffixes.tsColon)
 
         lblFrom.Text = LGS("litFrom", "from")
         lblDateTo.Text = LGS("litTo", "to")
 
-        lblVoucherNumber.Text = LGS("litVoucherNumber", "Voucher Number", 1)
-        lblVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", 1)
+        lblVoucherNumber.Text = LGS("litVoucherNumber", "Voucher Number", TextSuffixes.tsColon)
+        lblVoucherGroup.Text = LGS("litVoucherGroup", "Voucher Group", TextSuffixes.tsColon)
 
-        lblCustomer.Text = LGS("litCustomer", "Customer", 1)
-        lblCustomerReference.Text = LGS("litCustomerReference", "Customer Reference", 1)
-        lblCurrency.Text = LGS("litCurrency", "Currency", 1)
-        lblUser.Text = LGS("litUser", "User", 1)
+        lblCustomer.Text = LGS("litCustomer", "Customer", TextSuffixes.tsColon)
+        lblCustomerReference.Text = LGS("litCustomerReference", "Customer Reference", TextSuffixes.tsColon)
+        lblCurrency.Text = LGS("litCurrency", "Currency", TextSuffixes.tsColon)
+        lblUser.Text = LGS("litUser", "User", TextSuffixes.tsColon)
 
 
         SetStatusStripFMA(stsInfo, FMAMenuNumber)
@@ -496,7 +496,7 @@ Public Class frmSalesInvEnquiry
             mdvInvoices.Sort = "[VOUCHER_DATE] desc, VOUCHER_GROUP ASC, VOUCHER_NUMBER desc"
             If mdvInvoices.Count > 0 Then
 
-                tsslRecordCount.Text = LGS("litSearchCompleteRecordsFound", "Search completed, %1 record(s) found.", 0, CStr(mdvInvoices.Count))
+                tsslRecordCount.Text = LGS("litSearchCompleteRecordsFound", "Search completed, %1 record(s) found.", TextSuffixes.tsNone, CStr(mdvInvoices.Count))
 
             Else
 
@@ -791,7 +791,7 @@ ErrorHandler:
         If tjtxtVoucherNumber.Text.Length = 0 AndAlso chkDates.Checked Then
             If Not tjdatFrom.ValueIsDBNull = True And Not tjdatTo.ValueIsDBNull = True Then
                 If tjdatFrom.Value > tjdatTo.Value Then
-                    MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", 0, LGS("litInvDateRange", "Date Range", 0)))
+                    MsgBoxTJ(LGS("msgFieldInvalid", "%1 is invalid.", TextSuffixes.tsNone, LGS("litInvDateRange", "Date Range", TextSuffixes.tsNone)))
                     tjdatFrom.Focus()
                     Exit Sub
                 End If
@@ -1033,7 +1033,7 @@ ErrorHandler:
 
         strHeaders(0, 0) = strTitleHeader
         dtePrintDate = ServerDateTime
-        strHeaders(2, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", 0, FormatDateTime(dtePrintDate, DateFormat.ShortDate), FormatDateTime(dtePrintDate, DateFormat.ShortTime))
+        strHeaders(2, 0) = LGS("litCreatedOnAt", "Created on %1 at %2", TextSuffixes.tsNone, FormatDateTime(dtePrintDate, DateFormat.ShortDate), FormatDateTime(dtePrintDate, DateFormat.ShortTime))
 
         SendFlexGridToExcel(New C1.Win.C1FlexGrid.C1FlexGrid() {fgData},
                   strHeaders,

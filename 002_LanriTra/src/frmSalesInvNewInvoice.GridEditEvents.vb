@@ -118,7 +118,7 @@ Partial Public Class frmSalesInvNewInvoice
                             ' type of "ID" gives ";ID;", which is found, while "I" gives ";I;",
                             ' which is not. The user is only warned; the account is kept.
                             If ";ID;CC;".Contains(";" & modFMASalesInvoicing.GetVoucherType(mstrVoucherGroup) & ";") Then
-                                MsgBoxTJ(LGS("msgInvExpenseAccount", "Warning - This is an ""expense"" account", 0))
+                                MsgBoxTJ(LGS("msgInvExpenseAccount", "Warning - This is an ""expense"" account", TextSuffixes.tsNone))
                             End If
                         End If
 
@@ -184,7 +184,7 @@ Partial Public Class frmSalesInvNewInvoice
                         UpdateACodes("A_CODE", fgFlex.Rows(e.Row).Item(e.Col), e.Row, sender)
                         If Not VBCodes.ValidContraWithVoucherType(fgFlex.Rows(e.Row).Item(e.Col), mstrVoucherGroup) Then
                             If ";ID;CC;".Contains(";" & modFMASalesInvoicing.GetVoucherType(mstrVoucherGroup) & ";") Then
-                                MsgBoxTJ(LGS("MsgExpenseAccount", "Warning - This is an ""expense"" account", 0))
+                                MsgBoxTJ(LGS("MsgExpenseAccount", "Warning - This is an ""expense"" account", TextSuffixes.tsNone))
                             End If
                         End If
                     Else

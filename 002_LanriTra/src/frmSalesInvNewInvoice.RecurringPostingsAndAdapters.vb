@@ -309,7 +309,7 @@ Partial Public Class frmSalesInvNewInvoice
                 Case PaymentTermsRules.ptrLiteral
                     .Command.Parameters("PaymentTerms").Value = CNullStr(ControlsDataView(False)(0)("PAYMENT_TERMS_LITERAL"))
                 Case PaymentTermsRules.ptrDueDate
-                    .Command.Parameters("PaymentTerms").Value = GetCharTrans(LGS("litDueDate", "Due Date", 1, "", "", False, False, LanguageCultureFromFMALanguageCode(tjcboDocLanguage.SelectedValue)), True) & _
+                    .Command.Parameters("PaymentTerms").Value = GetCharTrans(LGS("litDueDate", "Due Date", TextSuffixes.tsColon, "", "", False, False, LanguageCultureFromFMALanguageCode(tjcboDocLanguage.SelectedValue)), True) & _
                                                                 " " & CDate(tjdatDueDate.Value).ToString(GetFMADocsDateFormat(FMACompany).ShortDatePattern)
             End Select
             ' CInt(True) is -1, so negating gives 1 for gross values and 0 otherwise.
