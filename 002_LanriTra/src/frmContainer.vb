@@ -339,7 +339,7 @@ Public Class frmContainer
                 ' The start event is logged only for newly created pages, under strTabName2. The
                 ' close handlers log under the page's AccessibleName, which AddTabPage set to that
                 ' same strTabName2, so start and close entries carry one name.
-                modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710,
+                modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd,
                                 strTabName2, modLogEvents.EventsStartEnd.eseStart, "000")
             Else
                 Select Case ProgramName.ToUpper.Trim
@@ -689,7 +689,7 @@ Public Class frmContainer
                     decErrorId = 5D
                     ' Writes one CLOSED09 entry per remaining page, under its program name.
                     For Each ctlTabPage As C1.Win.C1Command.C1DockingTabPage In .TabPages
-                        modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710, _
+                        modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd, _
                          ctlTabPage.AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                     Next
 
@@ -829,7 +829,7 @@ Public Class frmContainer
                 ' no close entry. The last page's entry is written by Me_FormClosing.
                 If .Controls.Count > 0 AndAlso Me.c1Tab.TabPages.Count > 1 Then
                     decErrorId = 4D
-                    modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", 710,
+                    modLogEvents.AddToEventsLog(modAppPublic.gApp.SessionNumber, modAppPublic.gApp.CurrentFMAUser.UserID, "APPS", modLogEvents.EventsRecType.ertFunctionStartOrEnd,
                      .AccessibleName, modLogEvents.EventsStartEnd.eseEnd, "000")
                 End If
             End With

@@ -1063,7 +1063,7 @@ ErrorHandler:
 
     Private Sub frmSalesInvEnquiry_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
-        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "BSINVH", 9, FMAMenuNumber)
+        AddToEventsLog(gApp.SessionNumber, gApp.CurrentFMAUser.UserID, "APPS", EventsRecType.ertFunctionStartOrEnd, "BSINVH", EventsStartEnd.eseEnd, FMAMenuNumber)
 
     End Sub
 
