@@ -28,14 +28,14 @@ Partial Public Class ucGRNMatching
             ' Quantities are stored times 10000. Both SET expressions use the row's values from
             ' before the update. Example: QUANTITY 30000 (3 units), LINE_COST 300, Quantity 2
             ' gives QUANTITY 50000 and LINE_COST (300 / 3) * (3 + 2) = 500.
-            sql.Append("UPDATE EGRN.PRODSD SET QUANTITY = (QUANTITY + " & CInt(Quantity) * 10000 & "), ")
+            sql.Append("UPDATE EGRN.PRODSD SET QUANTITY = (QUANTITY + " & Quantity * 10000 & "), ")
 
             If DBIsSQLServer() Then
                 ' The casts make the division decimal, so a stored quantity such as 15000 divides
                 ' to 1.5 and is not cut to an integer.
-                sql.Append("LINE_COST = (CAST(LINE_COST AS decimal) / (CAST(QUANTITY AS decimal) / CAST(10000 AS decimal))) * ((CAST(QUANTITY AS decimal) / CAST(10000 AS decimal)) + " & CInt(Quantity) & "), ")
+                sql.Append("LINE_COST = (CAST(LINE_COST AS decimal) / (CAST(QUANTITY AS decimal) / CAST(10000 AS decimal))) * ((CAST(QUANTITY AS decimal) / CAST(10000 AS decimal)) + " & Quantity & "), ")
             Else
-                sql.Append("LINE_COST = (LINE_COST / (QUANTITY / 10000)) * ((QUANTITY / 10000) + " & CInt(Quantity) & "), ")
+                sql.Append("LINE_COST = (LINE_COST / (QUANTITY / 10000)) * ((QUANTITY / 10000) + " & Quantity & "), ")
             End If
 
             ' GRN_KEY holds the company in characters 1-3 and the GRN number in characters 4-10.
@@ -79,7 +79,7 @@ Partial Public Class ucGRNMatching
         sql.Append("QUANTITY, U_O_M_OURS, U_O_M_SUPPLIER, LINE_COST, INVOICED_AMT, UNIT_PRICE_OURS, UNIT_PRICE_SUPP, WARNING, MATCH_FLAG, MATCH_V_GROUP, ")
         sql.Append("MATCH_V_NUMBER, MATCH_DATE, MATCH_USER, STOPPED_DATE, STOPPED_USER, VARIANCE_ACCOUNT, CHARGED_ACCOUNT, ACCRUAL_ACCOUNT, ")
         sql.Append("GENERATION_COUNT, GRN_LINE_KEY) SELECT ACCOUNT_KEY, GRN_KEY, ANALYSIS_TYPE, ANALYSIS_CODES, PRODUCT_CODE, DESCRIPTION, ")
-        sql.Append("'" & CInt(Quantity) * 10000 & "', U_O_M_OURS, U_O_M_SUPPLIER,")
+        sql.Append("'" & Quantity * 10000 & "', U_O_M_OURS, U_O_M_SUPPLIER,")
 
         If DBIsSQLServer() Then
             ' Quantity is divided by the decimal-cast stored units, so the ratio keeps its
@@ -91,7 +91,7 @@ Partial Public Class ucGRNMatching
 
         ' The match date is written as yyyyMMdd. The flag chosen above decides whether the copy
         ' counts as approved or provisional.
-        sql.Append(CDec(Value * 100) & ", UNIT_PRICE_OURS, UNIT_PRICE_SUPP, WARNING, '" & strFlag & "', '" & EscapeSQLText(mstrVoucherGroup) & "', '" & EscapeSQLText(mstrVoucherNumber) & "', '" & DateTime.Today.ToString("yyyyMMdd") & "', '" & _
+        sql.Append(Value * 100 & ", UNIT_PRICE_OURS, UNIT_PRICE_SUPP, WARNING, '" & strFlag & "', '" & EscapeSQLText(mstrVoucherGroup) & "', '" & EscapeSQLText(mstrVoucherNumber) & "', '" & DateTime.Today.ToString("yyyyMMdd") & "', '" & _
                    EscapeSQLText(gApp.CurrentFMAUser.UserID) & "', STOPPED_DATE, STOPPED_USER, VARIANCE_ACCOUNT, CHARGED_ACCOUNT, ACCRUAL_ACCOUNT,")
         ' If no row matches the company, the GRN and the trimmed line key, nothing is inserted.
         ' The new row's GENERATION_COUNT is 0.
