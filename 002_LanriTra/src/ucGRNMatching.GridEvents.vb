@@ -109,7 +109,7 @@ Partial Public Class ucGRNMatching
     ''' whichever GRN_NUMBER is now current.
     ''' </summary>
     Private Sub fgGRNs_AfterSort(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.SortColEventArgs) Handles fgGRNs.AfterSort
-        Call RefreshDetailData(CStr(Me.fgGRNs.Rows.Item(Me.fgGRNs.Row).Item("GRN_NUMBER").ToString()), False)
+        Call RefreshDetailData(Me.fgGRNs.Rows.Item(Me.fgGRNs.Row).Item("GRN_NUMBER").ToString(), False)
     End Sub
 
     Private Sub fgGRNs_BeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgGRNs.BeforeEdit
@@ -175,7 +175,7 @@ Partial Public Class ucGRNMatching
             If Not mblnDetailRefreshing Then
                 mblnDetailRefreshing = True
 
-                Call RefreshDetailData(CStr(Me.fgGRNs.Rows.Item(Me.fgGRNs.Row).Item("GRN_NUMBER").ToString()), False)
+                Call RefreshDetailData(Me.fgGRNs.Rows.Item(Me.fgGRNs.Row).Item("GRN_NUMBER").ToString(), False)
                 mblnDetailRefreshing = False
             End If
         End If
