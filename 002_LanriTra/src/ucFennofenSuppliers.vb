@@ -429,7 +429,7 @@ Public Class ucFennofenSuppliers
                     iStep = 9
 
                     For r As Integer = .Rows.Fixed To .Rows.Count - 1
-                        If CInt(Id) = CInt(.Rows(r)(mColName_Id)) Then
+                        If Id = CInt(.Rows(r)(mColName_Id)) Then
                             .ShowCell(r, .Col)
                             .Row = r
                             Exit For
