@@ -461,7 +461,7 @@ Partial Public Class ucFMAAccountMaster
                             With CType(cntrl, ucTJTextBox)
 
                                 If .IsTextBox Then
-                                    ValueTo = .Text.ToString.Trim
+                                    ValueTo = .Text.Trim
                                 Else
                                     ' For a text box that is not a plain text box, empty text
                                     ' leaves ValueTo as the empty string set by GetValue.
