@@ -364,9 +364,7 @@ Partial Public Class ucGRNMatching
             End If
         End If
         ' mintStartUpdate ends up holding the tick count taken after the last row processed.
-        Dim intStartDate As Integer
-        intStartDate = Environment.TickCount
-        mintStartUpdate = intStartDate
+        mintStartUpdate = Environment.TickCount
 
     End Sub
 
