@@ -43,7 +43,6 @@ Public Class ucTJDate
     ''' </summary>
     Private Sub Me_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Const constControlHeight As Integer = 22
-        Dim intLeft As Integer
         ' Setting Height here raises Resize once more, but on that pass the height already
         ' matches, so the handler does not loop.
         If Me.Height <> constControlHeight Then
@@ -55,8 +54,7 @@ Public Class ucTJDate
         ' button is moved to Width + 1, just outside the visible area, so it is hidden while the
         ' control is read-only.
         If btnDropDown.Enabled Then
-            intLeft = Me.Size.Width - btnDropDown.Width - 2 ' minus border
-            btnDropDown.Left = intLeft
+            btnDropDown.Left = Me.Size.Width - btnDropDown.Width - 2 ' minus border
         Else
             btnDropDown.Left = Me.Size.Width + 1
         End If
