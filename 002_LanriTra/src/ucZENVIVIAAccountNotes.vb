@@ -230,9 +230,8 @@ Public Class ucFMAAccountNotes
 
                     .Styles.Add("Delete", .Styles.Normal)
                     .Styles("Delete").ForeColor = Color.Red
-                    Dim csNX As CellStyle = .Styles("Delete")
                     mCr = .GetCellRange(.Rows.Fixed, 0, .Rows.Count - 1, 0)
-                    mCr.Style = csNX
+                    mCr.Style = .Styles("Delete")
 
                 End If
 
