@@ -297,7 +297,7 @@ DataLoaded_Error:
 
 
                     'FS80154 - TF68415 - decapage des totaux numeriques et facturation - part 4 - v13717 - 18 juillet 2014 - Avatar 11650
-                    If mParent.mAdditionalItems(iAdIndex).Alignment = 4 Then
+                    If mParent.mAdditionalItems(iAdIndex).Alignment = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter Then
                         .Cols(iIndex).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
                     Else
                         .Cols(iIndex).TextAlign = mParent.mAdditionalItems(iAdIndex).Alignment

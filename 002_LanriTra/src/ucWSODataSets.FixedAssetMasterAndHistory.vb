@@ -106,20 +106,20 @@ Partial Public Class ucWSODataSets
                     Select Case mRow("ASSET_FLEX_TYPE")
                         Case "C", "L"
                             .Field = "ASSET_FLEX_DATA"
-                            .Alignment = 1
-                            .DataType = 8
+                            .Alignment = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
+                            .DataType = DataTypes.flexDTString
                             .Expression = ""
                             .ColFormat = ""
                         Case "D" ' date
                             .Field = "ASSET_FLEX_DATA"
-                            .Alignment = 10
-                            .DataType = 7
+                            .Alignment = C1.Win.C1FlexGrid.TextAlignEnum.GeneralCenter
+                            .DataType = DataTypes.flexDTDate
                             .Expression = ""
                             .ColFormat = ""
                         Case "N"
                             .Field = "ASSET_FLEX_NO"
-                            .Alignment = 7
-                            .DataType = 14
+                            .Alignment = C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
+                            .DataType = DataTypes.flexDTDecimal
 
                             ' A null length or decimal count is treated as zero, and with both
                             ' zero the format ends up as 0;(0) and the expression as / 1.
