@@ -496,12 +496,12 @@ Public Class ucInvApproverSelection
     End Sub
 
     ''' <summary>
-    ''' KeyValue 9 is the Tab key; together with the cancel handler below, this cycles focus from OK
-    ''' to Cancel to the first combo.
+    ''' Together with the cancel handler below, Tab cycles focus from OK to Cancel to the first
+    ''' combo.
     ''' </summary>
     Private Sub btnOK_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btnOK.KeyDown
 
-        If e.KeyValue = 9 Then
+        If e.KeyValue = Keys.Tab Then
             btnCancel.Focus()
             Exit Sub
         End If
@@ -515,7 +515,7 @@ Public Class ucInvApproverSelection
 
     Private Sub btnCancel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btnCancel.KeyDown
 
-        If e.KeyValue = 9 Then
+        If e.KeyValue = Keys.Tab Then
             cbApprover1.Focus()
             Exit Sub
         End If
