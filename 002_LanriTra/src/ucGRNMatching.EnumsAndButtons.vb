@@ -128,12 +128,12 @@ Partial Public Class ucGRNMatching
     Private Sub txtPONumberSearch_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtPONumberSearch.KeyPress
         ' Only Enter, and only once loading has finished, starts a search; the KeyPressEventArgs
         ' is passed on as the EventArgs of the click handler.
-        If Not mblnLoaded OrElse Not e.KeyChar = Chr(13) Then Exit Sub
+        If Not mblnLoaded OrElse Not e.KeyChar = ControlChars.Cr Then Exit Sub
         btnSearch_Click(sender, e)
     End Sub
     Private Sub txtApprovePassword_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtApprovePassword.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 ' Pressing Enter in the password box works the same as clicking the approve
                 ' button.
                 btnInvoiceApproved_Click(sender, e)
