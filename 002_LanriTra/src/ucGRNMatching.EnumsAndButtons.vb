@@ -93,11 +93,11 @@ Partial Public Class ucGRNMatching
         End If
 
         excelExport = New clsExcel
-        Dim strGRNMatchingGrids As C1.Win.C1FlexGrid.C1FlexGrid()
+        Dim fgGRNMatchingGrids As C1.Win.C1FlexGrid.C1FlexGrid()
         ' Grids are passed in this order, detail grid first and GRN list second.
-        strGRNMatchingGrids = {fgGRNDetail, fgGRNs}
+        fgGRNMatchingGrids = {fgGRNDetail, fgGRNs}
         Try
-            excelExport.SendFlexGridToExcel(strGRNMatchingGrids, strReportInfo, True, False, True)
+            excelExport.SendFlexGridToExcel(fgGRNMatchingGrids, strReportInfo, True, False, True)
         Finally
             fgGRNDetail.Redraw = True
         End Try
