@@ -330,34 +330,34 @@ Partial Public Class ucFennofenOrders
     End Sub
 
     ''' <summary>
-    ''' Loads the detail tabs for the current grid row. strStepDesc records how far the work got,
+    ''' Loads the detail tabs for the current grid row. intStep records how far the work got,
     ''' and the error handler reports it. The order id is stored in mintPurchOrderId, which the
     ''' tab-switch handler reads. With no data rows the detail tabs are disabled and the id is set
     ''' to 0.
     ''' </summary>
     Private Sub fgData_RowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgData.RowColChange
 
-        Dim strStepDesc As Integer = 0
+        Dim intStep As Integer = 0
         Dim intRow As Integer = -1
         Dim lngPurchOrderId As Integer = 0
 
         Try
 
             With fgData
-                strStepDesc = 1
+                intStep = 1
                 ' Redraw is False only while the grid is being reshaped, for example during
                 ' export. Loading details then would waste work.
                 If .Redraw = False Then Exit Sub
                 intRow = .Row
-                strStepDesc = 2
+                intStep = 2
                 ' Rows beyond the fixed header rows are data rows, so there must be at least one.
                 If (.Rows.Count > .Rows.Fixed) Then
                     Cursor = Cursors.WaitCursor
                     RaiseEvent StatusChange("Please wait...")
-                    strStepDesc = 3
+                    intStep = 3
                     lngPurchOrderId = .Rows(.Row)("PURCH_ORDER_ID")
                     mintPurchOrderId = lngPurchOrderId
-                    strStepDesc = 4
+                    intStep = 4
                     ' This array has ten slots, 0 to 9. Slot 9 is never filled, and slot 8 stays
                     ' Nothing unless a contract start value exists.
                     Dim strTopValues(9) As String
@@ -375,13 +375,13 @@ Partial Public Class ucFennofenOrders
                         strTopValues(8) = CNullStr(.Rows(.Row)("LONG_TERM_CONTRACT_START")) & " - " & _
                                           CNullStr(.Rows(.Row)("LONG_TERM_CONTRACT_END"))
                     End If
-                    strStepDesc = 5
+                    intStep = 5
                     ucFennofenOrderSupplier.RefreshTopPanel(strTopValues)
                     c1tabData.TabPages(1).Enabled = True
-                    strStepDesc = 6
+                    intStep = 6
                     ucFennofenOrderBuyer.RefreshTopPannel(strTopValues)
                     c1tabData.TabPages(2).Enabled = True
-                    strStepDesc = 7
+                    intStep = 7
                     ' The lines tab is enabled only when RefreshData returns True. Its caption is
                     ' reset to the Tag without a count, and the count is added when the tab is
                     ' selected.
@@ -389,21 +389,21 @@ Partial Public Class ucFennofenOrders
                         c1tabData.TabPages(3).Text = c1tabData.TabPages(3).Tag
                         c1tabData.TabPages(3).Enabled = True
                     End If
-                    strStepDesc = 8
+                    intStep = 8
                     c1tabData.TabPages(4).Text = c1tabData.TabPages(4).Tag
                     c1tabData.TabPages(4).Enabled = True
-                    strStepDesc = 9
+                    intStep = 9
                     ' Matching status is filled in only in housekeeping mode.
                     If mIndex = mEnquiries.poHousekeeping Then
                         PopulateSetMatchingStatus(.Row)
                     End If
 
-                    strStepDesc = 10
+                    intStep = 10
                     Windows.Forms.Application.DoEvents()
                     RaiseEvent StatusChange("")
                     Cursor = Cursors.Default
                 Else
-                    strStepDesc = 10
+                    intStep = 10
                     With c1tabData
                         .TabPages(1).Enabled = False
                         .TabPages(2).Enabled = False
@@ -419,8 +419,8 @@ Partial Public Class ucFennofenOrders
             ' The row and step are attached to the exception so the message can show where loading
             ' failed.
             ex.Data.Add("TJ_Row", intRow)
-            If strStepDesc > 0 Then
-                ex.Data.Add("TJ_Step", strStepDesc)
+            If intStep > 0 Then
+                ex.Data.Add("TJ_Step", intStep)
             End If
             MsgBoxTJ("An error occurred loading " & sender.AccessibleDescription & ".", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me.Title, , , ex)
             RaiseEvent StatusChange("")
