@@ -851,14 +851,14 @@ Public Class ucTJTextBox
     ''' Tab index captured when the parent is disabled, so enabling it again targets that same tab
     ''' even if the selection has moved.
     ''' </summary>
-    Private n As Integer
+    Private mintDisabledTabIndex As Integer
     Private Sub EnableParentFrom(value As Boolean)
         ' Inside the container only the current tab is disabled; anywhere else the whole parent
         ' form is, and it is brought to the front.
         If IsOnContainer Then
             With CType(Me.ParentForm, frmContainer)
-                If Not value Then n = .c1Tab.SelectedIndex
-                .TabEnabled(n, value)
+                If Not value Then mintDisabledTabIndex = .c1Tab.SelectedIndex
+                .TabEnabled(mintDisabledTabIndex, value)
             End With
             Exit Sub
         End If
