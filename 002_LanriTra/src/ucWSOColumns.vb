@@ -919,7 +919,7 @@ Public Class ucWSOColumns
     ''' Each arrow button runs its menu handler and returns focus to the grid, so keyboard commands
     ''' keep working there.
     ''' </summary>
-    Private Sub blnMoveDown_Click(sender As Object, e As EventArgs) Handles btnMoveDown.Click
+    Private Sub btnMoveDown_Click(sender As Object, e As EventArgs) Handles btnMoveDown.Click
         mnuMoveDown_Click(Me, Nothing)
         c1FlexGrid.Focus()
     End Sub

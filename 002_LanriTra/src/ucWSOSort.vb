@@ -551,7 +551,7 @@ Public Class ucWSOSort
     ''' Uses the menu handlers, so a click with no current data row does nothing; focus is then
     ''' given back to the grid.
     ''' </summary>
-    Private Sub blnMoveDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
+    Private Sub btnMoveDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
         mnuMoveDown_Click(Me, Nothing)
         c1FlexGrid.Focus()
     End Sub
