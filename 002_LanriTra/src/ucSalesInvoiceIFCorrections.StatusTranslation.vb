@@ -30,91 +30,91 @@ Partial Public Class ucSalesInvoiceIFCorrections
       ' inside the quotes before the looked-up text. Any change to the set of status codes must be
       ' made here, and on an instance whose cached string is already built it takes effect only
       ' after that cache is cleared.
-      mstrTranslateStatusCodes = "(CASE STATUS WHEN " & CStr(100) & " THEN '" _
+      mstrTranslateStatusCodes = "(CASE STATUS WHEN " & CStr(FMASalesInvoiceImportStatusCode.VoucherGroupIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
-       & "' WHEN " & CStr(101) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VoucherGroupIsInvalid) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
-       & "' WHEN " & CStr(112) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VoucherNumberNotAllowed) & " THEN '" _
        & Replace(LGS("msgFieldNotAllowed", "%1 is not allowed.", , LGS("litVoucherNumber", "Voucher Number")), "'", "''") _
-       & "' WHEN " & CStr(115) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VoucherBookTextIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litBookText", "Book Text")), "'", "''") _
-       & "' WHEN " & CStr(121) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CustomerAccountNotFound) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAccount", "Account")), "'", "''") _
-       & "' WHEN " & CStr(120) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CustomerAccountRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAccount", "Account")), "'", "''") _
-       & "' WHEN " & CStr(130) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VATCodeIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litVATCode", "VAT Code")), "'", "''") _
-       & "' WHEN " & CStr(131) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VATCodeNotAllowedWithVoucherGroup) & " THEN '" _
        & Replace(LGS("msgField1NotAllowedWithField2", "%1 is not allowed with %2.", _
          , LGS("litVATCode", "VAT Code"), LGS("litVoucherGroup", "Voucher Group")), "'", "''") _
-       & "' WHEN " & CStr(132) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.VATCodeDefaultNotAvailable) & " THEN '" _
        & Replace(LGS("msgDefaultVATRateNotFound", "A default VAT Rate could not be found the selected account."), "'", "''") _
-       & "' WHEN " & CStr(140) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CurrencyIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCurrency", "Currency")), "'", "''") _
-       & "' WHEN " & CStr(141) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CurrencyIsNotAValidFMACurrency) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCurrency", "Currency")), "'", "''") _
-       & "' WHEN " & CStr(142) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CurrencyIsNotAllowedWithCustomer) & " THEN '" _
        & Replace(LGS("msgField1NotAllowedWithField2", "%1 is not allowed with %2.", _
          , LGS("litCurrency", "Currency"), LGS("litAccount", "Account")), "'", "''") _
-       & "' WHEN " & CStr(150) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CurrencyConversionRateIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCurrencyRate", "Currency Rate")), "'", "''") _
-       & "' WHEN " & CStr(151) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.CurrencyConversionRateMustBeGreaterThanZero) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCurrencyRate", "Currency Rate")), "'", "''") _
-       & "' WHEN " & CStr(160) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.InvoiceLanguageIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litInvoiceLanguage", "Invoice Language")), "'", "''") _
-       & "' WHEN " & CStr(161) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.InvoiceLanguageIsInvalid) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litInvoiceLanguage", "Invoice Language")), "'", "''") _
-       & "' WHEN " & CStr(170) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.InvoiceAmountTotalIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litNetTotal", "Net Total")), "'", "''") _
-       & "' WHEN " & CStr(200) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.NarrativeIsRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litNarrative", "Narrative")), "'", "''") _
-       & "' WHEN " & CStr(210) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.LineTotalNotEqualToInvoiceTotal) & " THEN '" _
        & Replace(LGS("msgFieldSumToMatchFieldValue", "The sum of the %1 must equal the %2 value.", _
          , LGS("litInvoiceLineAmount", "Invoice Line Amount"), LGS("litInvoiceAmount", "Invoice Amount")), "'", "''") _
-       & "' WHEN " & CStr(211) & " THEN '1 " _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.LinesMustIncludeAtLeastOneAmount) & " THEN '1 " _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litInvoiceLineAmount", "Invoice Line Amount")), "'", "''") _
-       & "' WHEN " & CStr(212) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.LineAmountsAreIncorrect) & " THEN '" _
        & Replace(LGS("msgVATReconciliationConfirmNet", "VAT reconciliation - confirm Net Amount."), "'", "''") _
-       & "' WHEN " & CStr(300) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.PostingTotalNotEqualToInvoiceValue) & " THEN '" _
        & Replace(LGS("msgFieldSumToMatchFieldValue", "The sum of the %1 must equal the %2 value.", _
          , LGS("litPostingLineAmount", "Posting Line Amount"), LGS("litInvoiceAmount", "Invoice Amount")), "'", "''") _
-       & "' WHEN " & CStr(310) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.PostingLineAmountRequired) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litPostingLineAmount", "Posting Line Amount")), "'", "''") _
-       & "' WHEN " & CStr(322) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.AccountCodeDoesNotExist) & " THEN '" _
        & Replace(LGS("MsgFieldNotFound", "%1 not found.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
-       & "' WHEN " & CStr(321) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.AccountCodeInvalidFormat) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
-       & "' WHEN " & CStr(320) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.AccountCodeNotSpecified) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litContraAccount", "Contra Account")), "'", "''") _
-       & "' WHEN " & CStr(323) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.AccountCodeNotValidWithCurrency) & " THEN '" _
        & Replace(LGS("msgContraAccountNotValidWithCurrency", "The Account is not valid with the currency."), "'", "''") _
-       & "' WHEN " & CStr(340) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeInvalidCostCentre) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litCostCentre", "Cost Centre")), "'", "''") _
-       & "' WHEN " & CStr(341) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeInvalidProject) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litProject", "Project")), "'", "''") _
-       & "' WHEN " & CStr(342) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeInvalidFixedAsset) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
-       & "' WHEN " & CStr(343) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeInvalidACode) & " THEN '" _
        & Replace(LGS("msgFieldInvalid", "%1 is invalid.", , LGS("litAnalysisCode", "Analysis Code")), "'", "''") _
-       & "' WHEN " & CStr(330) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeRequiredCostCentre) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litCostCentre", "Cost Centre")), "'", "''") _
-       & "' WHEN " & CStr(331) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeRequiredProject) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litProject", "Project")), "'", "''") _
-       & "' WHEN " & CStr(332) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeRequiredFixedAsset) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litFixedAsset", "Fixed Asset")), "'", "''") _
-       & "' WHEN " & CStr(333) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodeRequiredACode) & " THEN '" _
        & Replace(LGS("msgFieldReqd", "%1 is required.", , LGS("litAnalysisCode", "Analysis Code")), "'", "''") _
-       & "' WHEN " & CStr(350) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.BookingCodesInvalidAgainstContra) & " THEN '" _
        & Replace(LGS("msgAccountACodeCombinationInvalid", "Account / Analysis Code combination is invalid (T.89)."), "'", "''") _
-       & "' WHEN " & CStr(400) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.DeferredRevenueNoRecords) & " THEN '" _
        & Replace(LGS("msgNoDeferredRevenueRecords", "There are no deferred revenue records to import."), "'", "''") _
-       & "' WHEN " & CStr(410) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.DeferredRevenueStartDateRequired) & " THEN '" _
        & Replace(LGS("msgDeferredRevenueStartDateRequired", "Deferred Revenue Start Date is required."), "'", "''") _
-       & "' WHEN " & CStr(420) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.DeferredRevenueOccurrencesNotValid) & " THEN '" _
        & Replace(LGS("msgDeferredRevenueOccurrencesNotValid", "Deferred Revenue Occurrences is not valid."), "'", "''") _
-       & "' WHEN " & CStr(430) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.DeferredRevenueDayOfPeriodNotValid) & " THEN '" _
        & Replace(LGS("msgDeferredRevenueDayOfPeriodNotValid", "Deferred Revenue Day of Period is not valid."), "'", "''") _
-       & "' WHEN " & CStr(450) & " THEN '" _
+       & "' WHEN " & CStr(FMASalesInvoiceImportStatusCode.DeferredRevenueCreditDoNotEqualDebits) & " THEN '" _
        & Replace(LGS("msgDeferredRevenueCreditsNotEqualToDebits", "Deferred Revenue Credits to equal Debits."), "'", "''") _
        & "' END) AS STATUS"
 
