@@ -142,7 +142,7 @@ Partial Public Class ucFennofenOrders
                 ' NOTES row itself instead of running a SQL string.
                 mDB.SetData("COMPANY", ZENVIVIACompany(False))
                 mDB.SetData("NOTE_TYPE", NoteType)
-                mDB.SetData("STATUS", 1)
+                mDB.SetData("STATUS", FennofenStatuses.stFENNOFENActive)
                 mDB.SetData("NOTE", Note)
                 mDB.SetData("UPDATE_ID", lngUpdateId)
                 [Step] = 6
