@@ -217,22 +217,22 @@ Partial Public Class ucFennofenOrders
             ' is better so far the former is in favour
 
             Dim colTemp As C1.Win.C1FlexGrid.Column
-            Dim strMsg As String
+            Dim strColName As String
             Dim rgeCombine As C1.Win.C1FlexGrid.CellRange
 
-            strMsg = ""
+            strColName = ""
             rgeCombine = Nothing
 
             With Me.fgData
-                strMsg = "LONG_TERM_CONTRACT_START"
+                strColName = "LONG_TERM_CONTRACT_START"
                 ' The column is looked up by name and then by its index, so this is the same
-                ' column as .Cols(strMsg).
-                .Cols(.Cols(strMsg).Index).Visible = True
+                ' column as .Cols(strColName).
+                .Cols(.Cols(strColName).Index).Visible = True
 
-                strMsg = "LONG_TERM_CONTRACT_END"
+                strColName = "LONG_TERM_CONTRACT_END"
                 ' The range covers only header row 0 of the end column, so only its caption
                 ' changes.
-                rgeCombine = .GetCellRange(0, .Cols(strMsg).Index, 0, .Cols(strMsg).Index)
+                rgeCombine = .GetCellRange(0, .Cols(strColName).Index, 0, .Cols(strColName).Index)
                 rgeCombine.Data = LGS("fennofenLongTerm", "Long-term") & " - " & LGS("litEndDate", "End Date")
                 .Focus()
                 ' With Redraw off, fgData_RowColChange exits at once, so the focus change above
@@ -250,8 +250,8 @@ Partial Public Class ucFennofenOrders
                 ' column's header goes back to "Long-term".
                 .Cols(.Cols("LONG_TERM_CONTRACT_START").Index).Visible = False
 
-                strMsg = "LONG_TERM_CONTRACT_END"
-                rgeCombine = .GetCellRange(0, .Cols(strMsg).Index, 0, .Cols(strMsg).Index)
+                strColName = "LONG_TERM_CONTRACT_END"
+                rgeCombine = .GetCellRange(0, .Cols(strColName).Index, 0, .Cols(strColName).Index)
                 rgeCombine.Data = LGS("fennofenLongTerm", "Long-term")
                 ' Styles.Alternate.Clear() removed the alternate row colour for the export, so the
                 ' pale yellow (255, 255, 220) is set again here.
