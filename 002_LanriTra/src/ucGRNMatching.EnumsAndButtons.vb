@@ -37,7 +37,6 @@ Partial Public Class ucGRNMatching
         ' rows 7 and 8 the captions and values of the current GRN row. When fgGRNs has no current
         ' row, every cell stays Nothing and the grids are still exported.
         Dim strReportInfo(8, 13) As String
-        Dim lngTempGRN As Integer
 
         If fgGRNs.Row > -1 Then
             strReportInfo(0, 0) = lblAccount.Text
@@ -69,9 +68,8 @@ Partial Public Class ucGRNMatching
             ' text as the rest of the screen.
             strReportInfo(5, 4) = Format(c1NumOtherAmounts.Value, mstrDefaultNumberFormat)
             strReportInfo(7, 0) = LGS("litGRN", "GRN")
-            lngTempGRN = CInt(fgGRNs.Rows(fgGRNs.Row).Item("GRN_NUMBER"))
             ' Pads the GRN number to six digits, for example 42 becomes "000042".
-            strReportInfo(8, 0) = lngTempGRN.ToString("D6")
+            strReportInfo(8, 0) = CInt(fgGRNs.Rows(fgGRNs.Row).Item("GRN_NUMBER")).ToString("D6")
             strReportInfo(7, 1) = LGS("litDate", "Date")
             strReportInfo(8, 1) = fgGRNs.Rows(fgGRNs.Row).Item("GRN_DATE_KEY")
             strReportInfo(7, 2) = LGS("litPONumber", "PO Number")
