@@ -47,18 +47,18 @@ Public Class ucWSOFilters
         With c1FlexGrid
             .Rows(0).Height = 28
             If mblnIncluded Then
-                .Rows(0).Item(0) = Replace(LGS("litInclRecords", "Include records which have:"), ":", "")
+                .Rows(0).Item(mCols.DataItem) = Replace(LGS("litInclRecords", "Include records which have:"), ":", "")
                 tjlnGridLineTop.Visible = False
             Else
-                .Rows(0).Item(0) = Replace(LGS("litExclRecords", "Exclude records which have:"), ":", "")
+                .Rows(0).Item(mCols.DataItem) = Replace(LGS("litExclRecords", "Exclude records which have:"), ":", "")
             End If
-            .Rows(0).Item(1) = LGS("litFrom", "from")
-            .Rows(0).Item(2) = LGS("litTo", "to")
-            .Cols(1).Width = 65 : .Cols(2).Width = 65
-            .Cols(1).TextAlignFixed = TextAlignEnum.LeftCenter : .Cols(1).TextAlign = TextAlignEnum.LeftCenter
-            .Cols(2).TextAlignFixed = TextAlignEnum.LeftCenter : .Cols(2).TextAlign = TextAlignEnum.LeftCenter
+            .Rows(0).Item(mCols.ValueFrom) = LGS("litFrom", "from")
+            .Rows(0).Item(mCols.ValueTo) = LGS("litTo", "to")
+            .Cols(mCols.ValueFrom).Width = 65 : .Cols(mCols.ValueTo).Width = 65
+            .Cols(mCols.ValueFrom).TextAlignFixed = TextAlignEnum.LeftCenter : .Cols(mCols.ValueFrom).TextAlign = TextAlignEnum.LeftCenter
+            .Cols(mCols.ValueTo).TextAlignFixed = TextAlignEnum.LeftCenter : .Cols(mCols.ValueTo).TextAlign = TextAlignEnum.LeftCenter
 
-            .Cols(3).Visible = False
+            .Cols(mCols.Fixed).Visible = False
 
             .KeyActionTab = KeyActionEnum.MoveAcross            ' tab moves across the grid
         End With
@@ -218,7 +218,7 @@ Public Class ucWSOFilters
                 .Row = Row
             ElseIf Fixed = 0 Then
                 .Row = lngRow
-                .Col = 0
+                .Col = mCols.DataItem
                 .Focus()
             End If
 
@@ -278,9 +278,9 @@ Public Class ucWSOFilters
                     ' arrive empty. It stays empty between rows because ValidFilter sets it only
                     ' when returning False.
                     If Not ValidFilter(strFrom, strTo, intUserData, j, intCol, strMsg) Then
-                        .Select(j, 0)
+                        .Select(j, mCols.DataItem)
                         Application.DoEvents()
-                        MsgBoxTJ(strMsg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, mParent.Title & " - " & .Rows(0).Item(0) & " " & .Rows(j).Item(0))
+                        MsgBoxTJ(strMsg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, mParent.Title & " - " & .Rows(0).Item(mCols.DataItem) & " " & .Rows(j).Item(mCols.DataItem))
                         Return False
                     End If
                 End If
@@ -461,7 +461,7 @@ Public Class ucWSOFilters
             With c1FlexGrid
                 For j As Integer = .Rows.Fixed To .Rows.Count - 1
                     If .Rows(j).UserData = 4 Then
-                        Return .Rows(j).Item(1)
+                        Return .Rows(j).Item(mCols.ValueFrom)
                     End If
                 Next j
             End With
@@ -504,7 +504,7 @@ Public Class ucWSOFilters
     ''' </summary>
     Friend Function IsRange(ByVal Row As Integer) As Object
         With c1FlexGrid
-            If Not .Rows(Row).Item(1) = .Rows(Row).Item(2) Then
+            If Not .Rows(Row).Item(mCols.ValueFrom) = .Rows(Row).Item(mCols.ValueTo) Then
                 Return True
             Else
                 Return False
