@@ -13,8 +13,7 @@ Imports System.ComponentModel
 Public Class ucWSOSort
 
     ''' <summary>
-    ''' Column indexes: DataItem is 0 and SortSequ is 1; much of the code uses the literals 0 and 1
-    ''' for the same columns.
+    ''' Column indexes: DataItem is 0 and SortSequ is 1.
     ''' </summary>
     Public Enum mCols
         DataItem
@@ -45,7 +44,7 @@ Public Class ucWSOSort
             .Cols(mCols.SortSequ).ImageAlign = ImageAlignEnum.CenterCenter
             ' The image column keeps 60 px; c1FlexGrid_Resize gives column 0 whatever width is
             ' left.
-            .Cols(1).Width = 60
+            .Cols(mCols.SortSequ).Width = 60
 
         End With
 
@@ -103,9 +102,9 @@ Public Class ucWSOSort
             .AddItem(Text)
             .Rows(.Rows.Count - 1).UserData = UserData
             If Descending Then
-                .SetCellImage(.Rows.Count - 1, 1, btnDescending.Image)
+                .SetCellImage(.Rows.Count - 1, mCols.SortSequ, btnDescending.Image)
             Else
-                .SetCellImage(.Rows.Count - 1, 1, btnAscending.Image)
+                .SetCellImage(.Rows.Count - 1, mCols.SortSequ, btnAscending.Image)
             End If
             ' Leaves no row selected after the add.
             .Row = -1
@@ -162,7 +161,7 @@ Public Class ucWSOSort
     ''' </summary>
     Private Sub c1FlexGrid_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1FlexGrid.Resize
         With c1FlexGrid
-            .Cols(0).Width = .DisplayRectangle.Width - .Cols(1).Width
+            .Cols(mCols.DataItem).Width = .DisplayRectangle.Width - .Cols(mCols.SortSequ).Width
             Dim GridWidth As Integer = .DisplayRectangle.Width
             If .ScrollBarsVisible Then
                 GridWidth -= 24
@@ -179,13 +178,13 @@ Public Class ucWSOSort
     Private Sub c1FlexGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1FlexGrid.DoubleClick
         With c1FlexGrid
             If .Row < .Rows.Fixed Then Exit Sub
-            If .Col = 0 Then
-                If .GetCellImage(.Row, 1) Is btnDescending.Image Then
+            If .Col = mCols.DataItem Then
+                If .GetCellImage(.Row, mCols.SortSequ) Is btnDescending.Image Then
                     ' ascending
-                    .SetCellImage(.Row, 1, btnAscending.Image)
+                    .SetCellImage(.Row, mCols.SortSequ, btnAscending.Image)
                 Else
                     ' descending
-                    .SetCellImage(.Row, 1, btnDescending.Image)
+                    .SetCellImage(.Row, mCols.SortSequ, btnDescending.Image)
                 End If
                 mParent.ProfileChanged = True
             End If
@@ -198,14 +197,14 @@ Public Class ucWSOSort
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ' Uses the row and column under the mouse, not the current selection, so a single
                 ' left click on any row's image toggles it at once.
-                If .MouseCol = 1 AndAlso .MouseRow >= .Rows.Fixed Then
+                If .MouseCol = mCols.SortSequ AndAlso .MouseRow >= .Rows.Fixed Then
                     ' =seqn column - toggle sort
-                    If .GetCellImage(.MouseRow, 1) Is btnDescending.Image Then
+                    If .GetCellImage(.MouseRow, mCols.SortSequ) Is btnDescending.Image Then
                         ' ascending
-                        .SetCellImage(.MouseRow, 1, btnAscending.Image)
+                        .SetCellImage(.MouseRow, mCols.SortSequ, btnAscending.Image)
                     Else
                         ' descending
-                        .SetCellImage(.MouseRow, 1, btnDescending.Image)
+                        .SetCellImage(.MouseRow, mCols.SortSequ, btnDescending.Image)
                     End If
                     mParent.ProfileChanged = True
                 End If
@@ -406,7 +405,7 @@ Public Class ucWSOSort
             For r As Integer = .Rows.Fixed To .Rows.Count - 1
                 ReDim Preserve mParent.mSorts(UBound(mParent.mSorts) + 1)
                 mParent.mSorts(UBound(mParent.mSorts)).Item = .Rows(r).UserData
-                If .GetCellImage(r, 1) Is btnAscending.Image Then
+                If .GetCellImage(r, mCols.SortSequ) Is btnAscending.Image Then
                     mParent.mSorts(UBound(mParent.mSorts)).Sort = 1
                 Else
                     mParent.mSorts(UBound(mParent.mSorts)).Sort = 2
@@ -484,7 +483,7 @@ Public Class ucWSOSort
                     ' Moves the current row to the first data row; ShowCell scrolls it into view
                     ' and Focus returns keyboard focus to the grid after the menu click.
                     .Rows(.Row).Move(.Rows.Fixed)
-                    .ShowCell(.Row, 0)
+                    .ShowCell(.Row, mCols.DataItem)
                     .Focus()
                     mParent.ProfileChanged = True
                 End If
@@ -497,7 +496,7 @@ Public Class ucWSOSort
             If .Row >= .Rows.Fixed Then
                 If .Row <> .Rows.Fixed Then
                     .Rows(.Row).Move(.Row - 1)
-                    .ShowCell(.Row, 0)
+                    .ShowCell(.Row, mCols.DataItem)
                     .Focus()
                     mParent.ProfileChanged = True
                 End If
@@ -511,7 +510,7 @@ Public Class ucWSOSort
                 ' The last row cannot move down, so nothing changes and the profile is not marked.
                 If .Row <> .Rows.Count - 1 Then
                     .Rows(.Row).Move(.Row + 1)
-                    .ShowCell(.Row, 0)
+                    .ShowCell(.Row, mCols.DataItem)
                     .Focus()
                     mParent.ProfileChanged = True
                 End If
@@ -524,7 +523,7 @@ Public Class ucWSOSort
             If .Row >= .Rows.Fixed Then
                 If .Row <> .Rows.Count - 1 Then
                     .Rows(.Row).Move(.Rows.Count - 1)
-                    .ShowCell(.Row, 0)
+                    .ShowCell(.Row, mCols.DataItem)
                     .Focus()
                     mParent.ProfileChanged = True
                 End If
