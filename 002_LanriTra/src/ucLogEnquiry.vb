@@ -161,7 +161,7 @@ Public Class ucLogEnquiry
 					' For kinds 4 to 6 the additional-data combo is optional. If it has a value
 					' that fails validation the search stops. If it is valid, its text is added to
 					' the header, e.g. "Master Data Amendments - X (Y)".
-					Case 4, 5, 6
+					Case clsLogEnquiry.mLogData.CostCentres, clsLogEnquiry.mLogData.Projects, clsLogEnquiry.mLogData.A_Codes
 						If Not tjcboTabbedData.SelectedValue Is Nothing Then
 							If tjcboTabbedData.FMAValidated Then
 								Me.AccessibleDescription = Me.AccessibleDescription & " (" & tjcboTabbedData.Text & ")"
@@ -342,7 +342,7 @@ Public Class ucLogEnquiry
 		With tjcboMasterData
 			If Not .SelectedValue Is Nothing Then
 				Select Case .SelectedValue.ToString
-					Case 1
+					Case clsLogEnquiry.mLogData.Nominals
 						tjtxtNominal.Text = ""
 						tjtxtNominal.Visible = True
 						lblNominal.Visible = True
@@ -351,7 +351,7 @@ Public Class ucLogEnquiry
 						lblNominal.Visible = False
 				End Select
 				Select Case .SelectedValue.ToString
-					Case 2
+					Case clsLogEnquiry.mLogData.Subledgers
 						tjtxtSubledger.Text = ""
 						tjtxtSubledger.Visible = True
 						lblSubledger.Visible = True
@@ -360,7 +360,7 @@ Public Class ucLogEnquiry
 						lblSubledger.Visible = False
 				End Select
 				Select Case .SelectedValue.ToString
-					Case 4, 5, 6
+					Case clsLogEnquiry.mLogData.CostCentres, clsLogEnquiry.mLogData.Projects, clsLogEnquiry.mLogData.A_Codes
 						tjcboTabbedData.SelectedValue = Nothing
 						tjcboTabbedData.Visible = True
 						lblAdditionalData.Visible = True
@@ -370,7 +370,7 @@ Public Class ucLogEnquiry
 				End Select
 				Select Case .SelectedValue.ToString
 					' The asset code is cleared but stays hidden until the ledger combo validates.
-					Case 3
+					Case clsLogEnquiry.mLogData.FixedAssets
 						tjcboLedger.SelectedValue = Nothing
 						tjcboLedger.Visible = True
 						lblLedger.Visible = True
@@ -382,7 +382,7 @@ Public Class ucLogEnquiry
 						lblAsset.Visible = False
 				End Select
 				Select Case .SelectedValue.ToString
-					Case 4
+					Case clsLogEnquiry.mLogData.CostCentres
 						tjtxtCostCentre.Text = ""
 						tjtxtCostCentre.Visible = True
 						lblCostCentre.Visible = True
@@ -391,7 +391,7 @@ Public Class ucLogEnquiry
 						lblCostCentre.Visible = False
 				End Select
 				Select Case .SelectedValue.ToString
-					Case 5
+					Case clsLogEnquiry.mLogData.Projects
 						tjtxtProject.Text = ""
 						tjtxtProject.Visible = True
 						lblProject.Visible = True
@@ -400,7 +400,7 @@ Public Class ucLogEnquiry
 						lblProject.Visible = False
 				End Select
 				Select Case .SelectedValue.ToString
-					Case 6
+					Case clsLogEnquiry.mLogData.A_Codes
 						tjtxtACode.Text = ""
 						tjtxtACode.Visible = True
 						lblACode.Visible = True
