@@ -339,7 +339,6 @@ Partial Public Class ucFennofenOrders
 
         Dim intStep As Integer = 0
         Dim intRow As Integer = -1
-        Dim lngPurchOrderId As Integer = 0
 
         Try
 
@@ -355,8 +354,7 @@ Partial Public Class ucFennofenOrders
                     Cursor = Cursors.WaitCursor
                     RaiseEvent StatusChange("Please wait...")
                     intStep = 3
-                    lngPurchOrderId = .Rows(.Row)("PURCH_ORDER_ID")
-                    mintPurchOrderId = lngPurchOrderId
+                    mintPurchOrderId = .Rows(.Row)("PURCH_ORDER_ID")
                     intStep = 4
                     ' This array has ten slots, 0 to 9. Slot 9 is never filled, and slot 8 stays
                     ' Nothing unless a contract start value exists.
