@@ -19,8 +19,8 @@ Partial Public Class ucGRNMatching
         Dim strHeadUpdate As String
         Dim strDetlUpdate As String
 
-        Dim arsGRNKeyMatched As DataView
-        Dim arrGRNKeyMatched As DataRowView
+        Dim dvGRNKeyMatched As DataView
+        Dim drvGRNKeyMatched As DataRowView
 
         Dim strVoucherGroupSql As String
         Dim strVoucherNumberSql As String
@@ -204,11 +204,11 @@ Partial Public Class ucGRNMatching
         ' Only approval mode needs the list of GRNs that already carry this voucher.
         If mmmMode = MatchingMode.mmApproval Then
             ' This select produces a list of GRN refs that have had part of them matched
-            arsGRNKeyMatched = GetView("SELECT DISTINCT GRN_KEY FROM EGRN.PRODSD WHERE MATCH_V_GROUP = '" & strVoucherGroupSql & "' AND MATCH_V_NUMBER = '" & strVoucherNumberSql & "'", False)
+            dvGRNKeyMatched = GetView("SELECT DISTINCT GRN_KEY FROM EGRN.PRODSD WHERE MATCH_V_GROUP = '" & strVoucherGroupSql & "' AND MATCH_V_NUMBER = '" & strVoucherNumberSql & "'", False)
             ' Item(0) is the single GRN_KEY column of each returned row.
-            For Each arrGRNKeyMatched In arsGRNKeyMatched
-                mstrGRNKeyMatched &= arrGRNKeyMatched.Item(0) & ";"
-            Next arrGRNKeyMatched
+            For Each drvGRNKeyMatched In dvGRNKeyMatched
+                mstrGRNKeyMatched &= drvGRNKeyMatched.Item(0) & ";"
+            Next drvGRNKeyMatched
         End If
     End Sub
 
