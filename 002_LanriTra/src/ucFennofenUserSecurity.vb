@@ -298,11 +298,11 @@ Public Class ucFennofenUserSecurity
         iStep = 8
         ' Paints the frozen columns of every second data row, starting at the first, with the
         ' grid's alternate back colour.
-        With CType(fgData.Styles.Add("altFrozen"), C1.Win.C1FlexGrid.CellStyle)
+        With fgData.Styles.Add("altFrozen")
           .BackColor = fgData.Styles.Alternate.BackColor
           For iRow = fgData.Rows.Fixed To fgData.Rows.Count - 1 Step 2
             For iCol = 0 To fgData.Cols.Frozen - 1
-              fgData.SetCellStyle(iRow, iCol, CType(fgData.Styles("altFrozen"), C1.Win.C1FlexGrid.CellStyle))
+              fgData.SetCellStyle(iRow, iCol, fgData.Styles("altFrozen"))
             Next iCol
           Next iRow
         End With
