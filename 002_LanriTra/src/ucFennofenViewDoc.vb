@@ -52,11 +52,11 @@ Public Class ucFennofenViewDoc
         With Me
             c1ppcFennofenDoc.BackColor = .BackColor
             c1ppcFennofenDoc.TopToolStripPanel.BackColor = .BackColor
-            CType(c1ppcFennofenDoc.ToolBars.File, C1.Win.C1Preview.C1PrintPreviewControl.PreviewToolBar).ToolStrip.BackColor = .BackColor
-            CType(c1ppcFennofenDoc.ToolBars.Navigation, C1.Win.C1Preview.C1PrintPreviewControl.PreviewToolBar).ToolStrip.BackColor = .BackColor
-            CType(c1ppcFennofenDoc.ToolBars.Page, C1.Win.C1Preview.C1PrintPreviewControl.PreviewToolBar).ToolStrip.BackColor = .BackColor
-            CType(c1ppcFennofenDoc.ToolBars.Text, C1.Win.C1Preview.C1PrintPreviewControl.PreviewToolBar).ToolStrip.BackColor = .BackColor
-            CType(c1ppcFennofenDoc.ToolBars.Zoom, C1.Win.C1Preview.C1PrintPreviewControl.PreviewToolBar).ToolStrip.BackColor = .BackColor
+            c1ppcFennofenDoc.ToolBars.File.ToolStrip.BackColor = .BackColor
+            c1ppcFennofenDoc.ToolBars.Navigation.ToolStrip.BackColor = .BackColor
+            c1ppcFennofenDoc.ToolBars.Page.ToolStrip.BackColor = .BackColor
+            c1ppcFennofenDoc.ToolBars.Text.ToolStrip.BackColor = .BackColor
+            c1ppcFennofenDoc.ToolBars.Zoom.ToolStrip.BackColor = .BackColor
         End With
     End Sub
 
