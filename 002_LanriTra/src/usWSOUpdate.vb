@@ -165,7 +165,7 @@ Public Class usWSOUpdate
         ' application is auto-closing, the import stops with False.
         XLSheets = New frmXLSheets
         XLSheets.Init(astrSheets)
-        XLSheets.Show(CType(mParent, Windows.Forms.IWin32Window))
+        XLSheets.Show(mParent)
         Me.ParentForm.Enabled = False
         While IsNothing(XLSheets) = False
           If FMAClient_Interface.IsFMAAutoClose Then
