@@ -484,40 +484,40 @@ Public Class ucImportCurrencyRates
     Friend Sub ImportWorksheet()
         Dim Msg As String = ""
         Dim Count As Integer = 0
-        Dim intI As Integer = 0
+        Dim intStep As Integer = 0
 
         'Import rates
         Try
-            intI = 1
+            intStep = 1
             Dim OpenFileDialog As New OpenFileDialog
 
-            intI = 2
+            intStep = 2
             OpenFileDialog.Title = Title
             OpenFileDialog.InitialDirectory = RegLoadPathForProfile("Import Data")
             OpenFileDialog.Filter = "Microsoft Excel Workbook (*.xlsx;*.xls)|*.xlsx;*.xls"
             OpenFileDialog.FileName = ""
             OpenFileDialog.AddExtension = True
 
-            intI = 4
+            intStep = 4
             If OpenFileDialog.ShowDialog(ParentForm) = DialogResult.Cancel Then
                 Exit Sub
             End If
 
-            intI = 5
+            intStep = 5
             If OpenFileDialog.FileName.Length > 0 Then
                 Application.DoEvents()
                 Me.Cursor = Cursors.WaitCursor
 
-                intI = 6
+                intStep = 6
                 'Delete any items in Grid
                 RefreshData()
                 Application.DoEvents()
 
-                intI = 7
+                intStep = 7
                 If ImportFromExcel(OpenFileDialog.FileName, "", Msg, Count) Then
                     Application.DoEvents()
 
-                    intI = 8
+                    intStep = 8
                     RegSavePathForProfile("Import Data", System.IO.Path.GetDirectoryName(OpenFileDialog.FileName))
 
                     Me.Cursor = Cursors.Default
@@ -531,13 +531,13 @@ Public Class ucImportCurrencyRates
 
             End If
 
-            intI = 9
+            intStep = 9
             Me.Cursor = Cursors.Default
             btnUpdate.Enabled = False
             OpenFileDialog = Nothing
 
         Catch ex As Exception
-            MsgBoxTJ(Err.Description & " (" & intI & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
+            MsgBoxTJ(Err.Description & " (" & intStep & ")", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, "", 0, "", Nothing, CType(-1, MessageBoxDefaultButton))
             Me.Cursor = Cursors.Default
         End Try
     End Sub
