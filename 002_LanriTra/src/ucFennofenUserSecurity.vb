@@ -567,7 +567,7 @@ Public Class ucFennofenUserSecurity
   Private Function SaveData() As Boolean
     Dim blnSaved As Boolean = False
     Dim sSQLCmd As String = ""
-    Dim i As Integer = 0
+    Dim iStep As Integer = 0
     Dim iRow As Integer = 0
     Dim iUserId As Integer = 0
     Dim iUpdateId As Integer = 0
@@ -575,19 +575,19 @@ Public Class ucFennofenUserSecurity
     mDB = New clsFennofenDBHandler
 
     Try
-      i = 1
+      iStep = 1
       mDB.Begin()
-      i = 2
+      iStep = 2
       With fgData
         For iRow = .Rows.Fixed To .Rows.Count - 1
-          i = 3
+          iStep = 3
           If .Rows(iRow).UserData = 1 Then
             iUserId = CInt(.Rows(iRow).Item(mColName_Id))
-            i = 4
+            iStep = 4
             ' Each changed user gets its own update-log id, which is written to that user's
             ' Update_Id column.
             iUpdateId = mDB.GetUpdateId("USERS", UpdateLogTypes.ultModified, iUserId)
-            i = 5
+            iStep = 5
             sSQLCmd = "Update FENNOFEN.USERS Set "
             ' Every stored flag is written from its display column 15 to the right: Checked gives
             ' 1, while Unchecked or None gives 0. Each assignment ends with a comma that the
@@ -602,7 +602,7 @@ Public Class ucFennofenUserSecurity
               End If
             Next iCol
             sSQLCmd += "Update_Id=? Where User_Id=?"
-            i = 6
+            iStep = 6
             mDB.ResetData()
             ' Set in the order of the ? placeholders: update id first, then user id.
             mDB.SetData("@Update_Id", iUpdateId)
@@ -615,7 +615,7 @@ Public Class ucFennofenUserSecurity
         Next iRow
         iRow = 0
       End With
-      i = 7
+      iStep = 7
       mDB.Commit()
 
       blnSaved = True
@@ -623,7 +623,7 @@ Public Class ucFennofenUserSecurity
       mDB.Rollback()
       If iUserId > 0 Then ex.Data.Add("TJ_Id", iUserId)
       If iRow > 0 Then ex.Data.Add("TJ_Row", iRow)
-      If i > 0 Then ex.Data.Add("TJ_Step", i)
+      If iStep > 0 Then ex.Data.Add("TJ_Step", iStep)
       If Not (mDB Is Nothing) Then mDB.SetExData(ex, "TJ", "")
       MsgBoxTJ(LGS("msgFailSave", "Unable to save data"), MessageBoxButtons.OK, MessageBoxIcon.Warning, Title, exMsg:=ex)
     End Try
