@@ -639,7 +639,7 @@ Module modAppPublic
 	End Function
 	
 	Public Function DirectoryExists(ByVal strPath As String, Optional ByVal Create As Boolean = False) As Boolean
-		On Error GoTo Error_Renamed
+		On Error GoTo ErrorHandler
 		Dim NumOfFolders As Long
 		Dim intSlash As Long
 		Dim intCtr As Long
@@ -675,7 +675,7 @@ Module modAppPublic
 		Next intCtr
 		DirectoryExists = True
         Exit Function
-Error_Renamed: 
+ErrorHandler: 
 		MsgBoxTJ("Unable to open the folder:" & vbCrLf & strPath & vbCrLf & vbCrLf & "Error '" & Err.Number & "': " & Err.Description, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 	End Function
 	
