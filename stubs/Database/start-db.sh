@@ -45,7 +45,7 @@ if ! odbcinst -q -d -n "MariaDB Unicode" >/dev/null 2>&1; then
     odbcinst -i -d -f "$DIR/odbcinst.ini" >/dev/null
 fi
 
-for f in "$HERE/setup.sql" "$HERE/host-schema.sql" "$ROOT"/002_LanriTra/db/*.sql; do
+for f in "$HERE/setup.sql" "$HERE/host-schema.sql" "$ROOT"/LanriTra/db/*.sql; do
     [ -f "$f" ] || continue
     mariadb --no-defaults --socket="$SOCK" -uroot < "$f" || { echo "failed: $f" >&2; exit 1; }
 done
