@@ -1148,7 +1148,7 @@ Partial Public Class FMAClient_Interface
                     ' text on every call, and it is brought to the front before Show.
                     fFMAUsers = New frmFMAUsers
                 End If
-                CType(fFMAUsers, Form).Text = mstrFMAMenuText
+                fFMAUsers.Text = mstrFMAMenuText
                 fFMAUsers.BringToFront()
                 fFMAUsers.Show()
 
