@@ -588,9 +588,9 @@ Email_Exit:
 			' Reads the default mail client name, then compares that client's default value with a
 			' fixed name. Missing keys raise errors that Resume Next skips, and the check then
 			' fails.
-			Dim subKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Clients\Mail", True)
+			Dim subKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Clients\Mail", False)
 			Dim sKeyName As String = CType(subKey.GetValue(String.Empty), String)
-			Dim subKey1 As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Clients\Mail\" + sKeyName, True)
+			Dim subKey1 As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Clients\Mail\" + sKeyName, False)
 			Dim bIsAffixa As Boolean = subKey1.GetValue(String.Empty) = "Affixa"
 			If bIsAffixa Then
 				mEmailSendMethod = EMAILSENDMETHODS.ESM_MAPI
