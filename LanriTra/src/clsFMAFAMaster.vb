@@ -692,6 +692,8 @@ Public Class clsFMAFAMaster
       End If
       dt = mdvT87.Table
       If dv.Count > 0 Then
+        ' A date in the first period has no earlier period end; P then starts on its month's first.
+        dtSaved = DateSerial(DatePart("yyyy", Value), DatePart("m", Value), 1)
         For I = 0 To dv.Count - 1
           ' Period ends are DDMMYY text; years below 50 become 20xx, others 19xx. For example,
           ' "300624" gives 30 June 2024 and "310199" gives 31 January 1999.

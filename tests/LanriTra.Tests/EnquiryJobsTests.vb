@@ -352,6 +352,33 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
+    Public Sub FixedAssetStartDateOfAPeriodFormulaInTheFirstPeriodIsInThatPeriod()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            ' A company on periods whose ledger formula P starts depreciation at the start of the
+            ' period of acquisition; the acquisition falls in the first period of the table.
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T94_VIEW SET T94_PROCESSING_CYCLE = 'P' WHERE T94_CO = '001'")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.TF1_VIEW_ALL_CO (TF1_CO, TF1_DESCRIPTION, TF1_START_DATE_FORMULA) VALUES ('001', 'Book', 'P')")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.T87_VIEW_ALL_CO (T87_CO, T87_KEY, T87_PERIOD_END_DMY) VALUES ('001', '2601', '310126')")
+            modDatabase.ExecuteSQL("INSERT INTO FMAVIEW.T87_VIEW_ALL_CO (T87_CO, T87_KEY, T87_PERIOD_END_DMY) VALUES ('001', '2602', '280226')")
+            Assert.Equal("1", host.SendCode("FAMAST  A"))
+            Dim master = WaitFor(Of ucFMAFAMaster)()
+            master.tjcboLedger.SelectedValue = "FA1"
+            Application.DoEvents()
+            Click(master, "btnAdd")
+            master.tjdatAcquisition.Value = New Date(2026, 1, 15)
+            GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(master.tjdatAcquisition.c1Date, {EventArgs.Empty})
+            Assert.Equal(New Date(2026, 1, 1), master.tjdatDepStart_1.Value)
+        Finally
+            modDatabase.ExecuteSQL("UPDATE FMAVIEW.T94_VIEW SET T94_PROCESSING_CYCLE = NULL WHERE T94_CO = '001'")
+            modDatabase.ExecuteSQL("DELETE FROM FMAVIEW.TF1_VIEW_ALL_CO WHERE TF1_CO = '001'")
+            modDatabase.ExecuteSQL("DELETE FROM FMAVIEW.T87_VIEW_ALL_CO WHERE T87_CO = '001'")
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FixedAssetAdditionalDataDefinesAField()
         Dim host = StartHost()
         Try
