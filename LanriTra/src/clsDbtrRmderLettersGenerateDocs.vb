@@ -194,16 +194,24 @@ Public Class clsDbtrRmderLettersGenerateDocs
 
                     'moved here as the FMAAuditTrail took a long time due to the number of audits and the formatting of rows to be displayed.
                     Dim strAccountNumber As String = dvReportLinesDigitalSignature(iCount)("ACCOUNT_NUMBER").ToString().Substring(0, 1) & "." & dvReportLinesDigitalSignature(iCount)("ACCOUNT_NUMBER").ToString().Substring(1)
+                    Dim blnSent As Boolean
+                    intRet = clsEmail.ResponseCodes.rcSuccess
                     If DevelopmentEmailReminderLetters Or IsRunningAtTJ() Then
-                        ValmeLin.Email(GetCharTrans(dvLetterTemplate(0)("EMAIL_SUBJECT").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetCharTrans(dvLetterTemplate(0)("EMAIL_MESSAGE").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber) & vbNewLine & "Send To - " & dvReportLinesDigitalSignature(iCount)("EMAIL").ToString, GetFMACompanyName(strFMACompany) & " - " & LGS("litReminderLetter", "Reminder Letter", TextSuffixes.tsNone, "", "", False, False, Nothing) & " " & Now.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", strTempFileName, "", DevelopmentEmailAddress, AutoSendEmailsReminderLetters, True, intRet, "")
+                        blnSent = ValmeLin.Email(GetCharTrans(dvLetterTemplate(0)("EMAIL_SUBJECT").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetCharTrans(dvLetterTemplate(0)("EMAIL_MESSAGE").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber) & vbNewLine & "Send To - " & dvReportLinesDigitalSignature(iCount)("EMAIL").ToString, GetFMACompanyName(strFMACompany) & " - " & LGS("litReminderLetter", "Reminder Letter", TextSuffixes.tsNone, "", "", False, False, Nothing) & " " & Now.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", strTempFileName, "", DevelopmentEmailAddress, AutoSendEmailsReminderLetters, True, intRet, "")
                     Else
-                        ValmeLin.Email(GetCharTrans(dvLetterTemplate(0)("EMAIL_SUBJECT").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetCharTrans(dvLetterTemplate(0)("EMAIL_MESSAGE").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetFMACompanyName(strFMACompany) & " - " & LGS("litReminderLetter", "Reminder Letter", TextSuffixes.tsNone, "", "", False, False, Nothing) & " " & Now.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", strTempFileName, "", dvReportLinesDigitalSignature(iCount)("EMAIL").ToString, AutoSendEmailsReminderLetters, True, intRet, "")
+                        blnSent = ValmeLin.Email(GetCharTrans(dvLetterTemplate(0)("EMAIL_SUBJECT").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetCharTrans(dvLetterTemplate(0)("EMAIL_MESSAGE").ToString, False).Replace("#AccountNumber#", strAccountNumber).Replace("#Kontonummer#", strAccountNumber), GetFMACompanyName(strFMACompany) & " - " & LGS("litReminderLetter", "Reminder Letter", TextSuffixes.tsNone, "", "", False, False, Nothing) & " " & Now.ToString(Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern) & ".pdf", strTempFileName, "", dvReportLinesDigitalSignature(iCount)("EMAIL").ToString, AutoSendEmailsReminderLetters, True, intRet, "")
                     End If
 
                     System.IO.File.Delete(strTempFileName)
 
-                    LogDocument(ReportEnhancer.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.eMail, strFMACompany)
-                    UpdateReminderNumber(ReportEnhancer.DbtrRmdrDataView, strFMACompany)
+                    'Only a letter the mail program took is logged as e-mailed and moves the reminder number on
+                    If blnSent And intRet = clsEmail.ResponseCodes.rcSuccess Then
+                        LogDocument(ReportEnhancer.DbtrRmdrDataView, clsDbtrRmderLettersGenerateDocs.MailMethod.eMail, strFMACompany)
+                        UpdateReminderNumber(ReportEnhancer.DbtrRmdrDataView, strFMACompany)
+                    Else
+                        iLetterCount3 -= 1
+                        StatusLabelEmailed.Text = iLetterCount3
+                    End If
 
                     Application.DoEvents()
 

@@ -336,6 +336,44 @@ Public Class DebtorJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReminderRunWithoutAMailProgramLeavesTheLetterUnrecorded()
+        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
+        Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            DeleteTemplateNine()
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & debtors)
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
+                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
+            Dim selection = UseTemplateNine(host)
+            selection.btnSelectItems.PerformClick()
+            Application.DoEvents()
+            ' Only 2000060's letter is produced, to be e-mailed: the other debtors are left out.
+            With selection.fgData
+                For r As Integer = .Rows.Fixed To .Rows.Count - 1
+                    .Rows(r).Selected = CStr(.Rows(r)("ACCOUNT_NUMBER")) <> "2000060"
+                Next
+            End With
+            selection.btnExclude.PerformClick()
+            Application.DoEvents()
+
+            ' No mail program is installed: the box that says so is answered.
+            AnswerNextMessageBox(DialogResult.OK)
+            selection.btnProduce.PerformClick()
+            Dim progress = WaitFor(Of ucDbtrRmdrLettersProdDocs)()
+            Assert.True(WaitUntil(Function() progress.btnClose.Enabled))
+            Assert.Equal("0", progress.lblEmailedNo.Text)
+            ' The items keep their reminder number, and no letter is in their history.
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '001200006000' AND SUBSTR(G04_DATA_1, 25, 1) = '1'"))
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors))
+        Finally
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Opens the reminder selection (REMINDER 6) and uses template 9, which the test has written.</summary>
     Private Shared Function UseTemplateNine(host As FMAClient.frmFMAClient) As ucDbtrRmdrSelection
         host.SendCode("REMINDER 6")
