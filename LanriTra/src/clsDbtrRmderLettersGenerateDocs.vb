@@ -109,8 +109,8 @@ Public Class clsDbtrRmderLettersGenerateDocs
                     gTrace.Trace("Start" & StrDup(15, vbTab) & strAccountNumberFilter & vbTab & "Total Time:- " & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", objStopWatch.Elapsed.Hours, objStopWatch.Elapsed.Minutes, objStopWatch.Elapsed.Seconds, objStopWatch.Elapsed.Milliseconds), 0)
                     ReportEnhancer.GenerateReminderLetters(rptReminderLetters, clsReportEnhancer.DocRenderMode.drmPrintDirectly, strAccountNumberFilter)
 
-                    StatusLabelImported.Text = iLetterCount
-                    StatusLabelPrinted.Text = iLetterCount
+                    If StatusLabelImported Is Nothing = False Then StatusLabelImported.Text = iLetterCount
+                    If StatusLabelPrinted Is Nothing = False Then StatusLabelPrinted.Text = iLetterCount
                     If ProgressBar Is Nothing = False Then ProgressBar.Value = iLetterCount
                     gTrace.Trace("Finished" & StrDup(15, vbTab) & strAccountNumberFilter & vbTab & "Total Time:- " & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", objStopWatch.Elapsed.Hours, objStopWatch.Elapsed.Minutes, objStopWatch.Elapsed.Seconds, objStopWatch.Elapsed.Milliseconds), 0)
 
