@@ -183,8 +183,8 @@ Public Class clsDbtrRmderLettersGenerateDocs
                     rptReminderLetters.C1Document.Outlines.Clear()
                     Pdfe.Export(strTempFileName)
 
-                    StatusLabelImported.Text = iLetterCount
-                    StatusLabelEmailed.Text = iLetterCount3
+                    If StatusLabelImported Is Nothing = False Then StatusLabelImported.Text = iLetterCount
+                    If StatusLabelEmailed Is Nothing = False Then StatusLabelEmailed.Text = iLetterCount3
                     If ProgressBar Is Nothing = False Then ProgressBar.Value = iLetterCount
                     gTrace.Trace("Finished" & StrDup(15, vbTab) & strAccountNumberFilter & vbTab & "Total Time:- " & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", objStopWatch.Elapsed.Hours, objStopWatch.Elapsed.Minutes, objStopWatch.Elapsed.Seconds, objStopWatch.Elapsed.Milliseconds), 0)
 
@@ -210,7 +210,7 @@ Public Class clsDbtrRmderLettersGenerateDocs
                         UpdateReminderNumber(ReportEnhancer.DbtrRmdrDataView, strFMACompany)
                     Else
                         iLetterCount3 -= 1
-                        StatusLabelEmailed.Text = iLetterCount3
+                        If StatusLabelEmailed Is Nothing = False Then StatusLabelEmailed.Text = iLetterCount3
                     End If
 
                     Application.DoEvents()
