@@ -80,6 +80,7 @@ Public Class clsDbtrRmderLettersGenerateDocs
         If dvReportLinesDigitalSignature.Count > 0 Then
             dvReportLinesDigitalSignature.Sort = "ACCOUNT_NUMBER ASC"
 
+            If pdReminderLettersPrint Is Nothing Then pdReminderLettersPrint = New PrintDialog
             If pdReminderLettersPrint.ShowDialog() = DialogResult.OK Then
 
                 'change current thread cultureinfo to reminder letter language

@@ -374,6 +374,38 @@ Public Class DebtorJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReminderLettersAreProducedWithoutTheProgressWindowsControls()
+        Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
+        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
+        Dim printedSince As Date = Now.AddSeconds(-1)
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            DeleteTemplateNine()
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
+                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
+            Dim selection = UseTemplateNine(host)
+            selection.btnSelectItems.PerformClick()
+            Application.DoEvents()
+            Dim accounts As String = CStr(GetType(ucDbtrRmdrSelection).GetMethod("BuildSQL_G01", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selection, {""}))
+
+            ' No progress bar, count labels or print dialog handed in: the user still picks the printer.
+            AnswerNextPrintDialog()
+            Assert.True(New clsDbtrRmderLettersGenerateDocs().GenerateLetters(accounts, 9, "001", strLetterCompany:="001"))
+            Dim printed As String = QueuedPdf(printedSince)
+            Assert.NotNull(printed)
+            File.Delete(printed)
+            Assert.Equal(3, Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Length)
+            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
+        Finally
+            CloseHost(host)
+            Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
+        End Try
+    End Sub
+
     ''' <summary>Opens the reminder selection (REMINDER 6) and uses template 9, which the test has written.</summary>
     Private Shared Function UseTemplateNine(host As FMAClient.frmFMAClient) As ucDbtrRmdrSelection
         host.SendCode("REMINDER 6")
