@@ -55,11 +55,14 @@ Public Class ucDbtrRmdrPending
   'Setting AccountExcluded to True disables the Include and Exclude buttons
   Friend WriteOnly Property AccountExcluded() As Boolean
     Set(ByVal value As Boolean)
-      ' Only True has an effect; False leaves both buttons as they are, and later row or selection
-      ' changes set them again through EnableDisableIncludeExcludeButtons.
+      ' True disables both buttons and False enables them, as a new window has them; later row or
+      ' selection changes set them again through EnableDisableIncludeExcludeButtons.
       If value Then
         btnInclude.Enabled = False
         btnExclude.Enabled = False
+      Else
+        btnInclude.Enabled = True
+        btnExclude.Enabled = True
       End If
     End Set
   End Property

@@ -62,9 +62,11 @@ Partial Public Class ucDbtrRmdrSelection
                     'clear submessage
                     Me.RemPending.UcDbtrRmdrOpenItems_StatusInfo(Nothing, "")
                 End If
-                ' AccountExcluded is assigned here only when the flag is 1.
+                ' AccountExcluded is True when the flag is 1, and False otherwise, as the window is reused.
                 If .Rows(Row).Item("ACCOUNT_EXCLUDED") = 1 Then
                     Me.RemPending.AccountExcluded = True
+                Else
+                    Me.RemPending.AccountExcluded = False
                 End If
                 ' AccountNo and Currency together identify the grid row that PendingTotalChanged
                 ' later writes back to.

@@ -406,6 +406,43 @@ Public Class DebtorJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PendingListOfAnIncludedAccountAfterAnExcludedOneLetsItemsBeExcluded()
+        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            DeleteTemplateNine()
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE G01_DBKEY IN " & debtors)
+            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, UPDATED_BY) " &
+                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 0, 'TST')")
+            Dim selection = UseTemplateNine(host)
+            selection.btnSelectItems.PerformClick()
+            Application.DoEvents()
+            With selection.fgData
+                Dim rowOf = Function(account As String) Enumerable.Range(.Rows.Fixed, .Rows.Count - .Rows.Fixed).Single(Function(r) CStr(.Rows(r)("ACCOUNT_NUMBER")) = account)
+                .Rows(rowOf("2000080")).Selected = True
+                selection.btnExclude.PerformClick()
+                Application.DoEvents()
+                ' Enter on the excluded account, then on 2000060, in the one pending list window.
+                .Row = rowOf("2000080")
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selection.fgData, {New KeyEventArgs(Keys.Enter)})
+                Dim pending = WaitFor(Of ucDbtrRmdrPending)()
+                Assert.False(pending.btnExclude.Enabled)
+                .Row = rowOf("2000060")
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selection.fgData, {New KeyEventArgs(Keys.Enter)})
+                Application.DoEvents()
+                Assert.Equal(2, pending.fgData.Rows.Count - pending.fgData.Rows.Fixed)
+                Assert.True(pending.btnExclude.Enabled)
+                Assert.True(pending.btnInclude.Enabled)
+            End With
+        Finally
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE REM_LETTER = 9")
+            DeleteTemplateNine()
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Opens the reminder selection (REMINDER 6) and uses template 9, which the test has written.</summary>
     Private Shared Function UseTemplateNine(host As FMAClient.frmFMAClient) As ucDbtrRmdrSelection
         host.SendCode("REMINDER 6")
