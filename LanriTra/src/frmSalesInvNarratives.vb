@@ -749,7 +749,15 @@ Public Class frmSalesInvNarratives
         mDataAdapter.UpdateCommand.Transaction = mdbTrans
         mDataAdapter.InsertCommand.Transaction = mdbTrans
         mDataAdapter.DeleteCommand.Transaction = mdbTrans
-        mDataAdapter.Update(mdtData)
+        Try
+            mDataAdapter.Update(mdtData)
+        Catch
+            ' A row the database rejects undoes the whole save and frees the connection before the
+            ' error is passed on, so the next save starts a transaction of its own.
+            If blnLocalTransBegun Then mdbTrans.Rollback()
+            If blnLocalConnOpen Then mCnn.Close()
+            Throw
+        End Try
 
         If blnLocalTransBegun Then
             mdbTrans.Commit()

@@ -453,6 +453,35 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 35: a narrative the database rejects is not saved, and the corrected one is
+    ''' committed on the next row change.</summary>
+    <Fact>
+    Public Sub BsinvhThreeCommitsTheNextSaveAfterARejectedRow()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
+            modDatabase.ExecuteSQL("ALTER TABLE FMA_INV.NARRATIVES ADD CONSTRAINT TST_REJECT CHECK (NARRATIVE <> 'Rejected')", "")
+            host.SendCode("3BSINVH")
+            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
+            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim rowB As Integer = grid.FindRow("TSTB", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            grid.Select(rowA, grid.Cols("NARRATIVE").Index)
+            EnterCell(grid, rowA, "NARRATIVE", "Rejected")
+            Assert.ThrowsAny(Of Exception)(Sub() grid.Select(rowB, grid.Cols("NARRATIVE").Index))
+
+            EnterCell(grid, rowA, "NARRATIVE", "Corrected")
+            grid.Select(rowB, grid.Cols("NARRATIVE").Index)
+            Assert.Equal("Corrected", modDatabase.GetField("SELECT NARRATIVE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTA'"))
+        Finally
+            modDatabase.ExecuteSQL("ALTER TABLE FMA_INV.NARRATIVES NOWAIT DROP CONSTRAINT IF EXISTS TST_REJECT", "")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')", "")
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Job 36: 4BSINVH saves the company's invoicing parameters.</summary>
     <Fact>
     Public Sub BsinvhFourSavesTheInvoicingControls()
