@@ -823,12 +823,15 @@ Public Class frmSalesInvNarratives
             If .MouseRow >= .Rows.Fixed Then
                 If Not .Rows(.MouseRow).IsNew Then
                     If .MouseCol = 0 Then
-                        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.tsNone, fgData(.Row, fgData.Cols("SHORT_CODE").Index).ToString), _
+                        ' The row clicked, not the current row, which stays where it was when the row
+                        ' change was cancelled.
+                        Dim intRow As Integer = .MouseRow
+                        If MsgBoxTJ(LGS("msgDeleteConfirm", "Are you sure that you want to delete %1 ?", TextSuffixes.tsNone, fgData(intRow, fgData.Cols("SHORT_CODE").Index).ToString), _
                                 MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                             Dim blnRedraw As Boolean = .Redraw
                             ' Redraw is saved and set back after the row is removed. UpdateRecords
                             ' then writes the delete to the database.
-                            .Rows.Remove(.Row)
+                            .Rows.Remove(intRow)
                             .Redraw = blnRedraw
                             UpdateRecords()
                         End If

@@ -482,6 +482,34 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 35: the delete image clicked on a row other than the current one deletes the
+    ''' clicked row.</summary>
+    <Fact>
+    Public Sub BsinvhThreeDeletesTheClickedRow()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
+            host.SendCode("3BSINVH")
+            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
+            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim rowB As Integer = grid.FindRow("TSTB", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            grid.Select(rowA, grid.Cols("NARRATIVE").Index)
+            Dim image As Rectangle = grid.GetCellRect(rowB, 0)
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.None, 0, image.X + 2, image.Y + 2, 0)})
+            Dim prompt As String = ""
+            AnswerNextMessageBox(DialogResult.Yes, Sub(text) prompt = text)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+            Assert.Contains("TSTB", prompt)
+            Assert.Equal("TSTA", modDatabase.GetField("SELECT SHORT_CODE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')"))
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Job 36: 4BSINVH saves the company's invoicing parameters.</summary>
     <Fact>
     Public Sub BsinvhFourSavesTheInvoicingControls()
