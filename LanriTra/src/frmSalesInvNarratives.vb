@@ -454,7 +454,8 @@ Public Class frmSalesInvNarratives
         End If
 
         With Me.fgData
-            If .Cols(Col).Visible = False Then
+            ' Hidden columns and the fixed delete-image column are never edited.
+            If .Cols(Col).Visible = False OrElse Col < .Cols.Fixed Then
                 Return False
             End If
 

@@ -510,6 +510,28 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 35: Tab on a row's Book Text goes on to the next row's Short Code.</summary>
+    <Fact>
+    Public Sub BsinvhThreeTabsFromBookTextToTheNextShortCode()
+        Dim host = StartHost()
+        Try
+            host.SendCode("EVENTLOG")
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
+            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
+            host.SendCode("3BSINVH")
+            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
+            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            grid.Select(rowA, grid.Cols("BOOK_TEXT").Index)
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Tab)})
+            Assert.Equal(rowA + 1, grid.Row)
+            Assert.Equal(grid.Cols("SHORT_CODE").Index, grid.Col)
+        Finally
+            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Job 36: 4BSINVH saves the company's invoicing parameters.</summary>
     <Fact>
     Public Sub BsinvhFourSavesTheInvoicingControls()
