@@ -355,10 +355,10 @@ Module modDatabase
         Return DateText
     End Function
     Public Function DBString(ByVal StringIn As String) As String
-        ' Doubles single quotes for SQL literals, so "it's" becomes "it''s"; backslashes are
-        ' doubled as well.
+        ' Doubles single quotes for SQL literals, so "it's" becomes "it''s". A backslash stays as
+        ' it is, as neither Oracle nor SQL Server reads it as an escape.
         StringIn = StringIn.Replace("'", "''")
-        Return StringIn.Replace("\", "\\")
+        Return StringIn
     End Function
     Public Function DBValue(ByVal ValueIn As String) As String
         ' Strips grouping commas so formatted numbers can go into SQL, so "1,234.50" becomes

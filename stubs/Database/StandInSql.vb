@@ -329,9 +329,7 @@ Namespace Global.System.Data.OleDb
                     If c <> "'"c Then pos += 1
                     pos += 1
                     While pos < s.Length
-                        If s(pos) = "\"c Then
-                            pos += 2
-                        ElseIf s(pos) = "'"c Then
+                        If s(pos) = "'"c Then
                             If pos + 1 < s.Length AndAlso s(pos + 1) = "'"c Then
                                 pos += 2
                             Else

@@ -1,7 +1,8 @@
 #!/bin/sh
 # Database stand-in: starts MariaDB 10.11 (Debian mariadb-server) on 127.0.0.1 in place of the
 # FMA database servers (Oracle through MSDAORA, SQL Server), which cannot run here.
-# Oracle mode (sql_mode ORACLE, PAD_CHAR_TO_FULL_LENGTH), lower_case_table_names=1, one database
+# Oracle mode (sql_mode ORACLE, PAD_CHAR_TO_FULL_LENGTH, and NO_BACKSLASH_ESCAPES, as neither Oracle
+# nor SQL Server reads a backslash in a string as an escape), lower_case_table_names=1, one database
 # per schema. Creates the data directory when absent, then (every time, idempotently) the
 # databases, the account the code's connection string names, the helper functions and the schema
 # with its few seed rows. Exits when the server is ready.
@@ -25,7 +26,7 @@ fi
 if ! mariadb-admin --no-defaults --socket="$SOCK" -uroot ping >/dev/null 2>&1; then
     mariadbd --no-defaults --user=root --datadir="$DATA" --socket="$SOCK" \
         --port="$PORT" --bind-address=127.0.0.1 --skip-name-resolve --skip-log-bin \
-        --lower-case-table-names=1 --sql-mode=ORACLE,PAD_CHAR_TO_FULL_LENGTH \
+        --lower-case-table-names=1 --sql-mode=ORACLE,PAD_CHAR_TO_FULL_LENGTH,NO_BACKSLASH_ESCAPES \
         --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
         --pid-file="$DIR/mariadb.pid" --log-error="$DIR/mariadb.err" >/dev/null 2>&1 &
     PID=$!

@@ -551,9 +551,12 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
-    ''' <summary>Job 34: 7BSINVH amends the selected invoice's header and saves the changed column.</summary>
-    <Fact>
-    Public Sub BsinvhSevenAmendsTheInvoiceHeader()
+    ''' <summary>Job 34: 7BSINVH amends the selected invoice's header and saves the changed column as
+    ''' it was typed.</summary>
+    <Theory>
+    <InlineData("PO-88")>
+    <InlineData("PO\88")>
+    Public Sub BsinvhSevenAmendsTheInvoiceHeader(reference As String)
         Dim host = StartHost()
         Try
             host.SendCode("7BSINVH")
@@ -567,11 +570,11 @@ Public Class SalesInvoicingTests
             frm.btnAmend.PerformClick()
             Dim hdr = WaitFor(Of frmSalesInvHeader)()
             Assert.NotNull(hdr)
-            hdr.tjtxtCustomerRef.Text = "PO-88"
+            hdr.tjtxtCustomerRef.Text = reference
             hdr.btnSave.PerformClick()
             LetThePreviewLoad()
 
-            Assert.Equal("PO-88", modDatabase.GetField("SELECT CUSTOMER_REFERENCE FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id))
+            Assert.Equal(reference, modDatabase.GetField("SELECT CUSTOMER_REFERENCE FROM FMA_INV.INVOICES WHERE INVOICE_ID = " & id))
         Finally
             DeleteStagedInvoice()
             CloseHost(host)
