@@ -6,6 +6,7 @@ Partial Public Class frmFMATest
         ' before this one returns; both exit paths below turn it back on.
         btnAccountMaster.Enabled = False
         Dim strParameters As String = ""
+        mFMAInterface.FMAMenuNumber = "000"
 
         ' Select Case True runs the first branch, in the order written, whose radio button is
         ' checked.
@@ -14,9 +15,8 @@ Partial Public Class frmFMATest
                 mFMAInterface.FMAMenuNumber = "121"
                 mFMAInterface.FMAMenuText = rbtn_MasterData_1.Text
                 strParameters = "ACMAST  AN"
-            ' Options 2, 3, 4, 6, 8, 10, 12, 14 and 16 assign no FMAMenuNumber, so they carry the
-            ' last number set. For example, checking option 5 and clicking, then checking option 6
-            ' and clicking, sends option 6's text with "123".
+            ' Options 2, 3, 4, 6, 8, 10, 12, 14 and 16 assign no FMAMenuNumber of their own, so
+            ' they send "000", not the number of an earlier button.
             Case rbtn_MasterData_2.Checked
                 mFMAInterface.FMAMenuText = rbtn_MasterData_2.Text
                 strParameters = "ACMAST   N"
@@ -98,6 +98,7 @@ Partial Public Class frmFMATest
     End Sub
 
     Private Sub btnGRENQ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGRENQ.Click
+        mFMAInterface.FMAMenuNumber = "000"
         mFMAInterface.FMAMenuText = "GRN Enquiry"
         Dim strParameters As String = "GRENQ       "
         ' The enquiry, import, FENNOFEN, user-list and voucher buttons all pass False as Communicate's
@@ -107,6 +108,7 @@ Partial Public Class frmFMATest
     End Sub
 
     Private Sub btnCURRIMP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCURRIMP.Click
+        mFMAInterface.FMAMenuNumber = "000"
         mFMAInterface.FMAMenuText = "Import Currency Rates"
         Dim strParameters As String = "CURRIMP   4 "
 
@@ -120,6 +122,7 @@ Partial Public Class frmFMATest
     End Sub
 
     Private Sub btnFENNOFEN_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFENNOFEN.Click
+        mFMAInterface.FMAMenuNumber = "000"
         mFMAInterface.FMAMenuText = "FENNOFEN Management"
         Dim strParameters As String = "FENNOFEN    C   "
 

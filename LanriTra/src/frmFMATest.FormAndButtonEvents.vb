@@ -468,12 +468,13 @@ Partial Public Class frmFMATest
     End Sub
 
     ''' <summary>
-    ''' Option 1 alone sets FMAMenuNumber; the others change only FMAMenuText, so any earlier menu
-    ''' number stays. With no option checked, Exit Sub means neither the parent text nor a command
+    ''' Option 1 alone sets FMAMenuNumber; the others send "000", not the number of an earlier
+    ''' button. With no option checked, Exit Sub means neither the parent text nor a command
     ''' is sent.
     ''' </summary>
     Private Sub btnFixedAssets_Click(sender As Object, e As EventArgs) Handles btnFixedAssets.Click
 		Dim s As String = ""
+        mFMAInterface.FMAMenuNumber = "000"
         Select Case True
             Case rbtnFixedAssets_1.Checked
                 mFMAInterface.FMAMenuNumber = "141"

@@ -63,6 +63,48 @@ Public Class EnquiryJobsTests
     End Sub
 
     <Fact>
+    Public Sub DeveloperPanelMasterDataOptionKeepsNoMenuNumberOfTheUserList()
+        Dim host = StartHost()
+        Try
+            host.SendCode("CHISTC")
+            Dim number As String = Nothing, assetNumber As String = Nothing, ratesNumber As String = Nothing, seen As Boolean = False
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        Dim panel = Application.OpenForms.OfType(Of frmFMATest)().FirstOrDefault()
+                                        If panel Is Nothing Then Return
+                                        If Not seen Then seen = True : Return
+                                        closer.Stop()
+                                        ' The user list (menu 992), then the nominal account enquiry, which has no number of its own.
+                                        Click(panel, "btnFMAUsers")
+                                        CType(panel.Controls.Find("rbtn_MasterData_2", True).Single(), RadioButton).Checked = True
+                                        Click(panel, "btnAccountMaster")
+                                        Dim screen = WaitFor(Of ucFMAAccountMaster)()
+                                        If screen IsNot Nothing Then number = screen.Parent.AccessibleDescription
+                                        ' The same after the server's user list (993) for the fixed asset enquiry.
+                                        Click(panel, "btnFMAServer")
+                                        CType(panel.Controls.Find("rbtnFixedAssets_4", True).Single(), RadioButton).Checked = True
+                                        Click(panel, "btnFixedAssets")
+                                        Dim assets = WaitFor(Of ucFMAFAMaster)()
+                                        If assets IsNot Nothing Then assetNumber = assets.Parent.AccessibleDescription
+                                        ' And after the user list again for the currency rates import.
+                                        Click(panel, "btnFMAUsers")
+                                        Click(panel, "btnCURRIMP")
+                                        Dim rates = WaitFor(Of ucImportCurrencyRates)()
+                                        If rates IsNot Nothing Then ratesNumber = rates.Parent.AccessibleDescription
+                                        panel.Close()
+                                    End Sub
+            closer.Start()
+            host.FMAApps.Test_Communicate()
+            Assert.Equal("000", number)
+            Assert.Equal("000", assetNumber)
+            Assert.Equal("000", ratesNumber)
+        Finally
+            AnswerNextMessageBox(DialogResult.Yes)    ' close all tabs
+            CloseHost(host)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UnknownCodeOpensNothingAndRepliesOne()
         Dim host = StartHost()
         Try
