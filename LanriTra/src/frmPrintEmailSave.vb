@@ -51,8 +51,8 @@ Public Class frmPrintEmailSave
 
     Public ReadOnly Property GenerateDocuments() As Boolean
         Get
-            ' btnOK_Click sets this to True before it runs any check, and nothing resets it, so it
-            ' stays True even after a failed check keeps the form open.
+            ' btnOK_Click sets this to True only once every check has passed, so a failed check
+            ' followed by Cancel leaves it False.
             Return mblnPrint
         End Get
     End Property
@@ -137,7 +137,6 @@ Public Class frmPrintEmailSave
 #End Region
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        mblnPrint = True
         ' Controls are checked and saved in collection order. A failed check returns at once, so
         ' controls visited before it have already saved their settings.
         For Each ctlControl As Control In Me.Controls
@@ -173,6 +172,7 @@ Public Class frmPrintEmailSave
             End If
 
         Next
+        mblnPrint = True
         RaiseEvent ActionComplete(True)
         Me.Close()
     End Sub

@@ -391,6 +391,36 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>Job 15: Create Documents refused for a missing PDF folder and then cancelled
+    ''' generates no documents.</summary>
+    <Fact>
+    Public Sub CreateDocumentsCancelledAfterAMissingFolderGeneratesNothing()
+        Dim host = StartHost()
+        Try
+            StartApps(host)
+            Dim doc As New clsActiveReports(clsActiveReports.arDocument.ardFMASalesInvoice, "001") With {.DocumentId = InsertInvoice(0, 1)}
+            doc.arvPrinterButton_Click(host, EventArgs.Empty)
+            Dim docs = WaitFor(Of frmPrintEmailSave)()
+            docs.UctjpdMainOutput.rbtSaveAsPDF.Checked = True
+            docs.UctjpdMainOutput.txtFolder.Text = Path.Combine(Path.GetTempPath, "si_missing_" & Guid.NewGuid.ToString("N"))
+            ' "Folder: is invalid.", then the folder dialog it opens is cancelled.
+            AnswerNextMessageBox(DialogResult.OK)
+            Dim folders As New Timer With {.Interval = 100}
+            AddHandler folders.Tick, Sub()
+                                         Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "DialogForm" AndAlso x.Visible)
+                                         If dialog IsNot Nothing Then folders.Dispose() : dialog.DialogResult = DialogResult.Cancel
+                                     End Sub
+            folders.Start()
+            docs.btnOK.PerformClick()
+            docs.btnCancel.PerformClick()
+            Assert.False(docs.GenerateDocuments)
+        Finally
+            Application.OpenForms.OfType(Of frmPrintEmailSave).ToList.ForEach(Sub(f) f.Close())
+            DeleteNewInvoices()
+            CloseHost(host)
+        End Try
+    End Sub
+
     ''' <summary>Runs the message loop a while: the enquiry loads the selected invoice's preview on its timer.</summary>
     Private Shared Sub LetThePreviewLoad()
         Dim until As Date = Now.AddSeconds(2)
