@@ -322,6 +322,7 @@ Partial Public Class frmFMATest
 	''' menu fields first.
 	''' </summary>
 	Private Sub btnLoadExpenseAccruals_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoadExpenseAccruals.Click
+		mFMAInterface.FMAMenuNumber = "000"
 		mFMAInterface.FMAMenuText = "Unapproved Invoice Accruals Aid"
 		mFMAInterface.Communicate(False, "BWOPUNE      ", False)
 	End Sub
