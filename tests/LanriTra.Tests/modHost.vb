@@ -38,8 +38,8 @@ Public Module modHost
     End Function
 
     ''' <summary>Answers the next message box with Result from the message loop the box runs, and
-    ''' hands its text (Mono's box keeps it in msgbox_text) to Answered.</summary>
-    Public Sub AnswerNextMessageBox(Result As DialogResult, Optional Answered As Action(Of String) = Nothing)
+    ''' hands its text (Mono's box keeps it in msgbox_text) to Answered; the timer that waits for it.</summary>
+    Public Function AnswerNextMessageBox(Result As DialogResult, Optional Answered As Action(Of String) = Nothing) As Timer
         Dim answer As New Timer With {.Interval = 100}
         AddHandler answer.Tick, Sub()
                                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
@@ -49,7 +49,8 @@ Public Module modHost
                                     box.DialogResult = Result
                                 End Sub
         answer.Start()
-    End Sub
+        Return answer
+    End Function
 
     ''' <summary>Answers the next print dialog with OK from the message loop it runs.</summary>
     Public Sub AnswerNextPrintDialog()
