@@ -307,10 +307,8 @@ Public Class SalesInvoicingTests
         Finally
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPPAR SET PAR_DATA = '1.085    150126' WHERE PAR_DBKEY = '000156USD'")
             modFMASalesInvCachedData.FMAExchangeRates(True)
-            ' Drop the changed invoice on closing; an answer left unused would answer a later test's box.
-            Dim drop As Timer = AnswerNextMessageBox(DialogResult.Yes)
+            AnswerNextMessageBox(DialogResult.Yes)    ' drop the changed invoice on closing
             CloseHost(host)
-            drop.Dispose()
         End Try
     End Sub
 

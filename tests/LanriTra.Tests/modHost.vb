@@ -37,10 +37,14 @@ Public Module modHost
         Return Nothing
     End Function
 
+    ''' <summary>The answers that AnswerNextMessageBox has set up since the last host was closed.</summary>
+    Private ReadOnly mAnswers As New List(Of Timer)
+
     ''' <summary>Answers the next message box with Result from the message loop the box runs, and
-    ''' hands its text (Mono's box keeps it in msgbox_text) to Answered; the timer that waits for it.</summary>
-    Public Function AnswerNextMessageBox(Result As DialogResult, Optional Answered As Action(Of String) = Nothing) As Timer
+    ''' hands its text (Mono's box keeps it in msgbox_text) to Answered.</summary>
+    Public Sub AnswerNextMessageBox(Result As DialogResult, Optional Answered As Action(Of String) = Nothing)
         Dim answer As New Timer With {.Interval = 100}
+        mAnswers.Add(answer)
         AddHandler answer.Tick, Sub()
                                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
                                     If box Is Nothing Then Return
@@ -49,8 +53,7 @@ Public Module modHost
                                     box.DialogResult = Result
                                 End Sub
         answer.Start()
-        Return answer
-    End Function
+    End Sub
 
     ''' <summary>Answers the next print dialog with OK from the message loop it runs.</summary>
     Public Sub AnswerNextPrintDialog()
@@ -88,10 +91,13 @@ Public Module modHost
         Return Nothing
     End Function
 
-    ''' <summary>Closes the host window, which ends the applications through Quit.</summary>
+    ''' <summary>Closes the host window, which ends the applications through Quit; an answer whose box
+    ''' has not come by then is dropped, so that it cannot answer a later test's box.</summary>
     Public Sub CloseHost(Host As FMAClient.frmFMAClient)
         Host.Close()
         Application.DoEvents()
+        mAnswers.ForEach(Sub(t) t.Dispose())
+        mAnswers.Clear()
     End Sub
 
 End Module
