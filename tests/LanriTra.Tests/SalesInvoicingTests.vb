@@ -462,7 +462,7 @@ Public Class SalesInvoicingTests
             Dim frm = WaitFor(Of frmSalesInvNarratives)()
             Assert.NotNull(frm)
             Dim grid = frm.fgData
-            Dim row As Integer = grid.FindRow("TSTCONS", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim row As Integer = NarrativeRow(grid, "TSTCONS")
             Assert.True(row >= grid.Rows.Fixed)
             Assert.Equal("Consulting services", CStr(grid(row, "NARRATIVE")))
 
@@ -473,7 +473,7 @@ Public Class SalesInvoicingTests
             grid.Select(row, grid.Cols("NARRATIVE").Index)
             Assert.NotEqual("", modDatabase.GetField("SELECT NARRATIVE_ID FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTNEW' AND BOOK_TEXT = 'Travel'"))
 
-            newRow = grid.FindRow("TSTNEW", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            newRow = NarrativeRow(grid, "TSTNEW")
             EnterCell(grid, newRow, "NARRATIVE", "Travel expenses")
             grid.Select(row, grid.Cols("NARRATIVE").Index)
             Assert.Equal("Travel expenses", modDatabase.GetField("SELECT NARRATIVE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE = 'TSTNEW'"))
@@ -483,21 +483,31 @@ Public Class SalesInvoicingTests
         End Try
     End Sub
 
+    ''' <summary>3BSINVH opened on narratives TSTA ("First") and TSTB ("Second"), which it writes; its grid.</summary>
+    Private Shared Function TwoNarrativesGrid(host As FMAClient.frmFMAClient) As C1.Win.C1FlexGrid.C1FlexGrid
+        host.SendCode("EVENTLOG")
+        modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
+        modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
+        host.SendCode("3BSINVH")
+        Return WaitFor(Of frmSalesInvNarratives)().fgData
+    End Function
+
+    ''' <summary>The grid row of the narrative with the short code.</summary>
+    Private Shared Function NarrativeRow(grid As C1.Win.C1FlexGrid.C1FlexGrid, shortCode As String) As Integer
+        Return grid.FindRow(shortCode, grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+    End Function
+
     ''' <summary>Job 35: a narrative the database rejects is not saved, and the corrected one is
     ''' committed on the next row change.</summary>
     <Fact>
     Public Sub BsinvhThreeCommitsTheNextSaveAfterARejectedRow()
         Dim host = StartHost()
         Try
-            host.SendCode("EVENTLOG")
-            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
+            Dim grid = TwoNarrativesGrid(host)
             modDatabase.ExecuteSQL("ALTER TABLE FMA_INV.NARRATIVES ADD CONSTRAINT TST_REJECT CHECK (NARRATIVE <> 'Rejected')", "")
-            host.SendCode("3BSINVH")
-            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
-            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
-            Dim rowB As Integer = grid.FindRow("TSTB", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim rowA As Integer = NarrativeRow(grid, "TSTA")
+            Dim rowB As Integer = NarrativeRow(grid, "TSTB")
             grid.Select(rowA, grid.Cols("NARRATIVE").Index)
             EnterCell(grid, rowA, "NARRATIVE", "Rejected")
             Assert.ThrowsAny(Of Exception)(Sub() grid.Select(rowB, grid.Cols("NARRATIVE").Index))
@@ -518,14 +528,9 @@ Public Class SalesInvoicingTests
     Public Sub BsinvhThreeDeletesTheClickedRow()
         Dim host = StartHost()
         Try
-            host.SendCode("EVENTLOG")
-            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
-            host.SendCode("3BSINVH")
-            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
-            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
-            Dim rowB As Integer = grid.FindRow("TSTB", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim grid = TwoNarrativesGrid(host)
+            Dim rowA As Integer = NarrativeRow(grid, "TSTA")
+            Dim rowB As Integer = NarrativeRow(grid, "TSTB")
             grid.Select(rowA, grid.Cols("NARRATIVE").Index)
             Dim image As Rectangle = grid.GetCellRect(rowB, 0)
             GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.None, 0, image.X + 2, image.Y + 2, 0)})
@@ -545,13 +550,8 @@ Public Class SalesInvoicingTests
     Public Sub BsinvhThreeTabsFromBookTextToTheNextShortCode()
         Dim host = StartHost()
         Try
-            host.SendCode("EVENTLOG")
-            modDatabase.ExecuteSQL("DELETE FROM FMA_INV.NARRATIVES WHERE COMPANY = '001' AND SHORT_CODE IN ('TSTA', 'TSTB')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTA', 'First', 'TST')")
-            modDatabase.ExecuteSQL("INSERT INTO FMA_INV.NARRATIVES (COMPANY, SHORT_CODE, NARRATIVE, UPDATED_BY) VALUES ('001', 'TSTB', 'Second', 'TST')")
-            host.SendCode("3BSINVH")
-            Dim grid = WaitFor(Of frmSalesInvNarratives)().fgData
-            Dim rowA As Integer = grid.FindRow("TSTA", grid.Rows.Fixed, grid.Cols("SHORT_CODE").Index, False, True, False)
+            Dim grid = TwoNarrativesGrid(host)
+            Dim rowA As Integer = NarrativeRow(grid, "TSTA")
             grid.Select(rowA, grid.Cols("BOOK_TEXT").Index)
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Tab)})
             Assert.Equal(rowA + 1, grid.Row)
