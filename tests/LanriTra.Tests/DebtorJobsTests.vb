@@ -9,6 +9,9 @@ Imports LanriTra
 <Collection("gApp")>
 Public Class DebtorJobsTests
 
+    ''' <summary>The database keys of the seed's debtors 2000060 to 2000090, as an SQL list.</summary>
+    Private Const Debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
+
     ''' <summary>What the host has written to its log (replies, SendDataToFMA, AccessTerminalStream).</summary>
     Private Shared Function HostLog(host As FMAClient.frmFMAClient) As String
         Return host.Controls.OfType(Of TextBox)().Single(Function(t) t.Multiline).Text
@@ -260,8 +263,7 @@ Public Class DebtorJobsTests
             host.SendCode("CHISTC")
             DeleteTemplateNine()
             modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 18), '" & dueText & "', SUBSTR(G04_DATA_1, 25)) WHERE G04_DBKEY = '0012000060RL000102'")
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, UPDATED_BY) " &
-                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 0, 'TST')")
+            InsertTemplateNine(False)
             Dim selection = UseTemplateNine(host)
             ' Items more than one day overdue.
             selection.c1cboOverdueDays.SelectedValue = "01"
@@ -281,20 +283,18 @@ Public Class DebtorJobsTests
     Public Sub ReminderRunEmailsTheLetterForTheSelectedOverdueItems()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
-        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
         Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
             DeleteTemplateNine()
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
-                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors)
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & Debtors)
+            InsertTemplateNine(True)
             Dim selection = UseTemplateNine(host)
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
-            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
+            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & Debtors & " AND REM_LETTER = 9 AND REM_SELECT = 'Y'"))
             ' The buttons under the accounts lie inside the window.
             Dim window As Rectangle = selection.ParentForm.RectangleToScreen(selection.ParentForm.ClientRectangle)
             Assert.True(window.Contains(selection.btnProduce.Parent.RectangleToScreen(selection.btnProduce.Bounds)))
@@ -328,8 +328,8 @@ Public Class DebtorJobsTests
             Assert.Contains("Reminder Letter", message)
             Assert.Single(messages, Function(m) m.Contains("To: accounts@second.example"))
             ' The letters' items now carry reminder number 1, and the letters are in their history.
-            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & debtors & " AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
-            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
+            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY IN " & Debtors & " AND SUBSTR(G04_DATA_1, 25, 1) = '1' AND REM_LETTER = 0"))
+            Assert.Equal("4", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors & " AND REM_LETTER = 9"))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
@@ -338,16 +338,14 @@ Public Class DebtorJobsTests
 
     <Fact>
     Public Sub ReminderRunWithoutAMailProgramLeavesTheLetterUnrecorded()
-        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
             DeleteTemplateNine()
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
-                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors)
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL, G04_DATA_1 = CONCAT(SUBSTR(G04_DATA_1, 1, 24), '0000000', SUBSTR(G04_DATA_1, 32)) WHERE G01_DBKEY IN " & Debtors)
+            InsertTemplateNine(True)
             Dim selection = UseTemplateNine(host)
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
@@ -368,7 +366,7 @@ Public Class DebtorJobsTests
             Assert.Equal("0", progress.lblEmailedNo.Text)
             ' The items keep their reminder number, and no letter is in their history.
             Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04D WHERE G01_DBKEY = '001200006000' AND SUBSTR(G04_DATA_1, 25, 1) = '1'"))
-            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors))
+            Assert.Equal("0", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors))
         Finally
             CloseHost(host)
         End Try
@@ -378,15 +376,13 @@ Public Class DebtorJobsTests
     Public Sub ReminderLettersAreProducedWithoutTheProgressWindowsControls()
         Dim mailFolder As String = Path.Combine(Path.GetTempPath(), "DebtorJobsTests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", mailFolder)
-        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
         Dim printedSince As Date = Now.AddSeconds(-1)
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
             DeleteTemplateNine()
-            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
-                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 1, 'Reminder #AccountNumber#', 'Please pay.', 'TST')")
+            modDatabase.ExecuteSQL("DELETE FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors)
+            InsertTemplateNine(True)
             Dim selection = UseTemplateNine(host)
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
@@ -399,7 +395,7 @@ Public Class DebtorJobsTests
             Assert.NotNull(printed)
             File.Delete(printed)
             Assert.Equal(3, Directory.GetFiles(Path.Combine(mailFolder, "Drafts"), "*.eml").Length)
-            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & debtors & " AND REM_LETTER = 9"))
+            Assert.Equal("5", modDatabase.GetField("SELECT COUNT(*) FROM EUROBS.ESPG04R WHERE G01_DBKEY IN " & Debtors & " AND REM_LETTER = 9"))
         Finally
             CloseHost(host)
             Environment.SetEnvironmentVariable("COMSERVERS_OUTLOOK_DIR", Nothing)
@@ -408,14 +404,12 @@ Public Class DebtorJobsTests
 
     <Fact>
     Public Sub PendingListOfAnIncludedAccountAfterAnExcludedOneLetsItemsBeExcluded()
-        Dim debtors As String = "('001200006000', '001200007000', '001200008000', '001200009000')"
         Dim host = StartHost()
         Try
             host.SendCode("CHISTC")
             DeleteTemplateNine()
-            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE G01_DBKEY IN " & debtors)
-            modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, UPDATED_BY) " &
-                                   "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', 0, 'TST')")
+            modDatabase.ExecuteSQL("UPDATE EUROBS.ESPG04D SET REM_LETTER = NULL, REM_SELECT = NULL WHERE G01_DBKEY IN " & Debtors)
+            InsertTemplateNine(False)
             Dim selection = UseTemplateNine(host)
             selection.btnSelectItems.PerformClick()
             Application.DoEvents()
@@ -454,6 +448,12 @@ Public Class DebtorJobsTests
         Application.DoEvents()
         Return selection
     End Function
+
+    ''' <summary>Template 9 written, with an e-mail subject and message when it e-mails its letters.</summary>
+    Private Shared Sub InsertTemplateNine(autoEmail As Boolean)
+        modDatabase.ExecuteSQL("INSERT INTO EUROBS.REMINDER_LETTERS (COMPANY, LETTER_ID, LETTER_NAME, PRINT_LETTERHEADS, LETTER_LANG, SINGLE_AMOUNT_COLUMN, REMINDER_NUMBER_COLUMN, HEADER_TEXT, ALLOW_AUTO_EMAIL, EMAIL_SUBJECT, EMAIL_MESSAGE, UPDATED_BY) " &
+                               "VALUES ('001', 9, 'Overdue items', 0, 0, 0, 0, 'These items are overdue.', " & If(autoEmail, "1, 'Reminder #AccountNumber#', 'Please pay.'", "0, NULL, NULL") & ", 'TST')")
+    End Sub
 
     ''' <summary>Template 9 and its saved selections removed.</summary>
     Private Shared Sub DeleteTemplateNine()
